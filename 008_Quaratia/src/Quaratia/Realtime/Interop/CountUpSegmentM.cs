@@ -1,0 +1,6 @@
+namespace Quaratia.Realtime.Interop
+{
+public partial class CountUpSegmentM : SegmentM
+{
+}
+}

@@ -1,0 +1,89 @@
+namespace Rowpro.Realtime.Interop
+{
+
+	using Microsoft.VisualC;
+	using Rowpro.Realtime.Display3D;
+	using System;
+	using System.Collections;
+	using System.Runtime.CompilerServices;
+	using System.Runtime.InteropServices;
+
+	/// <summary>
+	/// Block-layout course whose setters forward to the native block course profile held in
+	/// m_realCP.
+	/// </summary>
+	public class BlockCourseM : CourseM
+	{
+
+		private unsafe BlockManagerCourseProfile* m_realCP;
+
+		/// <summary>
+		/// Each name is copied to an ANSI buffer, passed to the native side, then freed, so the
+		/// native side must copy the text and not keep the pointer. An empty list sends nothing; a
+		/// non-string element arrives as null through the "as" cast.
+		/// </summary>
+		public unsafe void SetBlockNames(ArrayList nameList)
+		{
+			IEnumerator enumerator = nameList.GetEnumerator();
+			if (enumerator.MoveNext())
+			{
+				do
+				{
+					string text = enumerator.Current as string;
+					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
+					sbyte* ptr = (sbyte*)intPtr.ToPointer();
+					Module.agl(m_realCP, ptr);
+					IntPtr intPtr2 = new IntPtr((void*)ptr);
+					Marshal.FreeHGlobal(intPtr2);
+				}
+				while (enumerator.MoveNext());
+			}
+		}
+
+		public unsafe void SetBlockLength(double length)
+		{
+			Module.agm(m_realCP, length);
+		}
+
+		/// <summary>
+		/// The temporary ANSI copy is freed right after the call, so the native side must not keep
+		/// the pointer.
+		/// </summary>
+		public unsafe void SetNormalBuoyName(string name)
+		{
+			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
+			sbyte* ptr = (sbyte*)intPtr.ToPointer();
+			Module.agn(m_realCP, ptr);
+			IntPtr intPtr2 = new IntPtr((void*)ptr);
+			Marshal.FreeHGlobal(intPtr2);
+		}
+
+		public unsafe void SetBuoyInterval(double interval)
+		{
+			Module.ago(m_realCP, interval);
+		}
+
+		/// <summary>
+		/// The ANSI buffer lives only for the duration of the native call.
+		/// </summary>
+		public unsafe void SetSpecialBuoyName(string name)
+		{
+			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
+			sbyte* ptr = (sbyte*)intPtr.ToPointer();
+			Module.agp(m_realCP, ptr);
+			IntPtr intPtr2 = new IntPtr((void*)ptr);
+			Marshal.FreeHGlobal(intPtr2);
+		}
+
+		public unsafe void SetSpecialBuoyInterval(double interval)
+		{
+			Module.agq(m_realCP, interval);
+		}
+
+		public unsafe void SetNumberOfLanes(int num)
+		{
+			Module.agr(m_realCP, num);
+		}
+
+	}
+}

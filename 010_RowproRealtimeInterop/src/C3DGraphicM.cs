@@ -1,0 +1,93 @@
+namespace Rowpro.Realtime.Interop
+{
+	using Microsoft.VisualC;
+	using std;
+	using System.Collections;
+	using System.Runtime.CompilerServices;
+
+	public partial class C3DGraphicM : SessionGraphicM
+	{
+
+		protected ArrayList m_rowerList;
+
+		protected CourseM m_course;
+
+		protected DirectorM m_director;
+
+		protected unsafe dg* m_players;
+
+		protected string m_mediaPath;
+
+		protected string m_texturePath;
+
+		public virtual ArrayList GetField()
+		{
+			ArrayList rowerList = m_rowerList;
+			return rowerList;
+		}
+
+		public virtual CourseM GetCourse()
+		{
+			CourseM courseM = m_course;
+			return courseM;
+		}
+
+		public virtual DirectorM GetDirector()
+		{
+			DirectorM directorM = m_director;
+			return directorM;
+		}
+
+		/// <summary>
+		/// When no director is set yet, a DirectorOarsmanM default is created, so the course always
+		/// has a director attached before the graphic is set up.
+		/// </summary>
+		public virtual void SetCourse(CourseM course)
+		{
+			m_course = course;
+			if (null == m_director)
+			{
+				DirectorOarsmanM directorOarsmanM = new DirectorOarsmanM();
+				m_director = directorOarsmanM;
+			}
+			SetDirector(m_director);
+			SetUpGraphic();
+		}
+
+		/// <summary>
+		/// The director is attached to the native course only when a course exists; the graphic is
+		/// rebuilt either way.
+		/// </summary>
+		public virtual unsafe void SetDirector(DirectorM director)
+		{
+			m_director = director;
+			if (null != m_course)
+			{
+				Module.ajj(m_course.GetRealObj(), director.GetRealObj());
+			}
+			SetUpGraphic();
+		}
+
+		/// <summary>
+		/// The course is set before the director, so the given director replaces any default and is
+		/// attached to the new course. SetUpGraphic therefore runs more than once.
+		/// </summary>
+		public virtual void SetScene(ArrayList rowerList, CourseM course, DirectorM director)
+		{
+			SetField(rowerList);
+			SetCourse(course);
+			SetDirector(director);
+		}
+
+		public virtual void SetMediaPath(string path)
+		{
+			m_mediaPath = path;
+		}
+
+		public virtual void SetTexturePath(string path)
+		{
+			m_texturePath = path;
+		}
+
+	}
+}

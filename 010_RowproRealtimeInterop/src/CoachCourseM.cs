@@ -1,0 +1,13 @@
+namespace Rowpro.Realtime.Interop
+{
+	using Microsoft.VisualC;
+	using Rowpro.Realtime.Display3D;
+	using System.Runtime.CompilerServices;
+
+	public class CoachCourseM : CourseM
+	{
+
+		private unsafe CoachCourseProfile* m_realCP;
+
+	}
+}

@@ -1,0 +1,9 @@
+namespace Rowpro.Realtime.Interop
+{
+	using Microsoft.VisualC;
+	using System.Runtime.CompilerServices;
+
+	public class CountUpSegmentM : SegmentM
+	{
+	}
+}

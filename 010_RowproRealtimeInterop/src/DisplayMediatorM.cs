@@ -1,0 +1,396 @@
+namespace Rowpro.Realtime.Interop
+{
+
+	using Microsoft.VisualC;
+	using Rowpro.Realtime.Callback;
+	using Rowpro.Realtime.Display;
+	using Rowpro.Realtime.Util;
+	using RowProCallback;
+	using System;
+	using System.Runtime.CompilerServices;
+	using System.Runtime.InteropServices;
+	using System.Windows.Forms;
+
+	/// <summary>
+	/// Singleton window over the native display mediator; Handle returns the native window's HWND,
+	/// so it can serve as a WinForms owner.
+	/// </summary>
+	public class DisplayMediatorM : IWin32Window
+	{
+
+		protected unsafe DisplayMediator* m_realObj;
+
+		protected GCHandle m_setupCommand;
+
+		protected GCHandle m_controlCentreCommand;
+
+		protected GCHandle m_coachingClinicCommand;
+
+		protected GCHandle m_displayClosedCommand;
+
+		protected GCHandle m_helpCommand;
+
+		protected GCHandle m_adjustFPSCommand;
+
+		protected GCHandle m_errorCommand;
+
+		protected GCHandle m_setupFinishedCommand;
+
+		protected ManagedObserverBridge m_foundPMObserver;
+
+		private FoundPMEventHandler OnFoundPMEvent;
+
+		private FocusEventHandler OnFocusEvent;
+
+		private static DisplayMediatorM m_instance;
+
+		private unsafe DisplayMediatorM()
+		{
+			m_setupCommand = default(GCHandle);
+			m_controlCentreCommand = default(GCHandle);
+			m_coachingClinicCommand = default(GCHandle);
+			m_displayClosedCommand = default(GCHandle);
+			m_helpCommand = default(GCHandle);
+			m_adjustFPSCommand = default(GCHandle);
+			m_errorCommand = default(GCHandle);
+			m_setupFinishedCommand = default(GCHandle);
+			OnFoundPMEvent = null;
+			OnFocusEvent = null;
+			m_realObj = Module.alf();
+			VoidCallback callback = new VoidCallback(UpdateFoundPM);
+			// The native side notifies this bridge when a monitor is found, and the bridge raises
+			// OnFoundPM through UpdateFoundPM.
+			Observable* subject = Module.ale(16);
+			m_foundPMObserver = new ManagedObserverBridge(subject, callback);
+		}
+
+		/// <summary>
+		/// Lazy creation is not locked, so the first call must come from a single thread. The C
+		/// runtime is initialised before the first native object is created.
+		/// </summary>
+		public static DisplayMediatorM Instance()
+		{
+			if (m_instance == null)
+			{
+				Module.__crt_dll_initialize();
+				m_instance = new DisplayMediatorM();
+			}
+			return m_instance;
+		}
+
+		/// <summary>
+		/// Shuts down the C runtime but leaves m_instance set, so calls made after this still reach
+		/// the old native object.
+		/// </summary>
+		public static void Terminate()
+		{
+			Module.__crt_dll_terminate();
+		}
+
+		/// <summary>
+		/// The command argument is ignored.
+		/// </summary>
+		public unsafe void Show(CommandM command)
+		{
+			Module.ajz(m_realObj);
+		}
+
+		public unsafe void Hide()
+		{
+			Module.aka(m_realObj);
+		}
+
+		public unsafe bool IsVisible()
+		{
+			bool flag;
+			if (Module.akb(m_realObj) != 0)
+			{
+				flag = true;
+			}
+			else
+			{
+				flag = false;
+			}
+			return flag;
+		}
+
+		public unsafe DisplayMediatorM.HelpContext GetHelpContext()
+		{
+			// Reads the help context as an int at a fixed byte offset inside the native mediator,
+			// so it depends on the native object's memory layout.
+			DisplayMediatorM.HelpContext iD = (DisplayMediatorM.HelpContext)(*(int*)((byte*)m_realObj + 7644));
+			return iD;
+		}
+
+		/// <summary>
+		/// Button codes are bit flags and can be OR-ed together; ALL is -1, which sets every bit
+		/// once cast to uint.
+		/// </summary>
+		public unsafe void EnableButtons(DisplayMediatorM.ButtonCode buttoncode)
+		{
+			Module.akk(m_realObj, (uint)buttoncode);
+		}
+
+		public unsafe void DisableButtons(DisplayMediatorM.ButtonCode buttoncode)
+		{
+			Module.akl(m_realObj, (uint)buttoncode);
+		}
+
+		public unsafe void SetCommPort(int port)
+		{
+			Module.akj(m_realObj, port);
+		}
+
+		public unsafe void RedrawOn()
+		{
+			Module.akd(m_realObj);
+		}
+
+		public unsafe void RedrawOff()
+		{
+			Module.ake(m_realObj);
+		}
+
+		public unsafe double QueryFPS()
+		{
+			return Module.akm(m_realObj);
+		}
+
+		/// <summary>
+		/// Converts the returned native ANSI string into a managed copy; ownership of the native
+		/// buffer stays with the mediator.
+		/// </summary>
+		public unsafe string GetErrorMessage()
+		{
+			IntPtr num;
+			sbyte* sbytePointer = Module.akr(m_realObj);
+			IntPtr intPtr = new IntPtr((void*)sbytePointer);
+			num = intPtr;
+			return Marshal.PtrToStringAnsi(num);
+		}
+
+		public unsafe string GetErrorFileAndLine()
+		{
+			IntPtr num;
+			sbyte* sbytePointer = Module.aks(m_realObj);
+			IntPtr intPtr = new IntPtr((void*)sbytePointer);
+			num = intPtr;
+			return Marshal.PtrToStringAnsi(num);
+		}
+
+		public unsafe void SetWindowTitle(string title)
+		{
+			IntPtr intPtr = Marshal.StringToHGlobalAnsi(title);
+			sbyte* num = (sbyte*)intPtr.ToPointer();
+			Module.ako(m_realObj, num);
+			IntPtr intPtr1 = new IntPtr((void*)num);
+			Marshal.FreeHGlobal(intPtr1);
+		}
+
+		public unsafe void HideMessagePane()
+		{
+			Module.akp(m_realObj);
+		}
+
+		public unsafe void TakeFocus()
+		{
+			Module.akc(m_realObj);
+		}
+
+		public unsafe string GetPMLabel()
+		{
+			string str = new string(Module.akv());
+			return str;
+		}
+
+		public unsafe string GetPMHardwareVersion()
+		{
+			string str = new string(Module.akw());
+			return str;
+		}
+
+		public unsafe string GetPMFirmwareVersion()
+		{
+			string str = new string(Module.akx());
+			return str;
+		}
+
+		public unsafe string GetPMScreenContentVersion()
+		{
+			string str = new string(Module.aky());
+			return str;
+		}
+
+		public unsafe string GetPMSerialNumber()
+		{
+			string str = new string(Module.akz());
+			return str;
+		}
+
+		public int GetPMStatus()
+		{
+			int num = Module.aku();
+			return num;
+		}
+
+		public void StopDiscovery()
+		{
+			Module.aju();
+		}
+
+		public void StartDiscovery()
+		{
+			Module.ajv();
+		}
+
+		public unsafe void SetChallengeMode(bool state)
+		{
+			Module.alb(m_realObj, state);
+		}
+
+		public virtual unsafe IntPtr Handle
+		{
+			get
+			{
+				IntPtr num;
+				HWND__* hWNDPointer = Module.alc(m_realObj);
+				IntPtr intPtr = new IntPtr((void*)hWNDPointer);
+				num = intPtr;
+				return num;
+			}
+		}
+
+		public unsafe void SetDistanceLimit(double distance)
+		{
+			Module.ald(m_realObj, distance);
+		}
+
+		/// <summary>
+		/// The mediator's command processing runs between two module-level calls, and all three
+		/// must stay in this order.
+		/// </summary>
+		public unsafe void ProcessCommands()
+		{
+			Module.ajy();
+			Module.ajx(m_realObj);
+			Module.ajw();
+		}
+
+		/// <summary>
+		/// The GCHandle is passed to native code as a raw pointer. The callback fires only when a
+		/// command has been registered.
+		/// </summary>
+		protected unsafe void CallSessionSetUp()
+		{
+			if (m_setupCommand.IsAllocated)
+			{
+				GCHandle gCHandle = m_setupCommand;
+				IntPtr intPtr = (IntPtr)gCHandle;
+				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+			}
+		}
+
+		protected unsafe void CallControlCentre()
+		{
+			if (m_controlCentreCommand.IsAllocated)
+			{
+				GCHandle gCHandle = m_controlCentreCommand;
+				IntPtr intPtr = (IntPtr)gCHandle;
+				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+			}
+		}
+
+		protected unsafe void CallDisplayClosed()
+		{
+			if (m_displayClosedCommand.IsAllocated)
+			{
+				GCHandle gCHandle = m_displayClosedCommand;
+				IntPtr intPtr = (IntPtr)gCHandle;
+				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+			}
+		}
+
+		protected void UpdateFoundPM()
+		{
+			raise_OnFoundPM();
+		}
+
+		public event FoundPMEventHandler OnFoundPM
+		{
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add
+			{
+				OnFoundPMEvent = (FoundPMEventHandler)Delegate.Combine(OnFoundPMEvent, value);
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove
+			{
+				OnFoundPMEvent = (FoundPMEventHandler)Delegate.Remove(OnFoundPMEvent, value);
+			}
+		}
+
+		/// <summary>
+		/// Synchronized, so raising the event waits while a handler is being added or removed.
+		/// </summary>
+		[SpecialName]
+		[MethodImpl(MethodImplOptions.Synchronized)]
+		protected void raise_OnFoundPM()
+		{
+			if (OnFoundPMEvent != null)
+			{
+				OnFoundPMEvent();
+			}
+		}
+
+		public event FocusEventHandler OnFocus
+		{
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add
+			{
+				OnFocusEvent = (FocusEventHandler)Delegate.Combine(OnFocusEvent, value);
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove
+			{
+				OnFocusEvent = (FocusEventHandler)Delegate.Remove(OnFocusEvent, value);
+			}
+		}
+
+		[SpecialName]
+		[MethodImpl(MethodImplOptions.Synchronized)]
+		protected void raise_OnFocus()
+		{
+			if (OnFocusEvent != null)
+			{
+				OnFocusEvent();
+			}
+		}
+
+		static DisplayMediatorM()
+		{
+			m_instance = null;
+		}
+
+		/// <summary>
+		/// Values are single-bit flags (2 to 64) meant to be combined; value 1 is not used.
+		/// </summary>
+		public enum ButtonCode
+		{
+			ALL = -1,
+			EXIT = 2,
+			SESSION_SETUP = 4,
+			CONTROL_CENTRE = 8,
+			COACHING_CLINIC = 16,
+			HELP = 32,
+			STOP_ROW = 64
+		}
+
+		public enum HelpContext
+		{
+			HelpButton,
+			InRow,
+			CoachingClinic,
+			InternetStart
+		}
+	}
+}

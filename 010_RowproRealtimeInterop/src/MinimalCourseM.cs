@@ -1,0 +1,68 @@
+namespace Rowpro.Realtime.Interop
+{
+
+	using Microsoft.VisualC;
+	using Rowpro.Realtime.Display3D;
+	using System;
+	using System.Collections;
+	using System.Runtime.CompilerServices;
+	using System.Runtime.InteropServices;
+
+	public class MinimalCourseM : CourseM
+	{
+
+		private unsafe MinimalCourseProfile* m_realCP;
+
+		public unsafe void SetBlockNames(ArrayList nameList)
+		{
+			IEnumerator enumerator = nameList.GetEnumerator();
+			if (enumerator.MoveNext())
+			{
+				do
+				{
+					string text = enumerator.Current as string;
+					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
+					sbyte* ptr = (sbyte*)intPtr.ToPointer();
+					Module.alr(m_realCP, ptr);
+					IntPtr intPtr2 = new IntPtr((void*)ptr);
+					Marshal.FreeHGlobal(intPtr2);
+				}
+				while (enumerator.MoveNext());
+			}
+		}
+
+		public unsafe void SetBlockLength(double length)
+		{
+			Module.als(m_realCP, length);
+		}
+
+		public unsafe void SetNormalBuoyName(string name)
+		{
+			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
+			sbyte* ptr = (sbyte*)intPtr.ToPointer();
+			Module.alt(m_realCP, ptr);
+			IntPtr intPtr2 = new IntPtr((void*)ptr);
+			Marshal.FreeHGlobal(intPtr2);
+		}
+
+		public unsafe void SetBuoyInterval(double interval)
+		{
+			Module.alu(m_realCP, interval);
+		}
+
+		public unsafe void SetSpecialBuoyName(string name)
+		{
+			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
+			sbyte* ptr = (sbyte*)intPtr.ToPointer();
+			Module.alv(m_realCP, ptr);
+			IntPtr intPtr2 = new IntPtr((void*)ptr);
+			Marshal.FreeHGlobal(intPtr2);
+		}
+
+		public unsafe void SetSpecialBuoyInterval(double interval)
+		{
+			Module.alw(m_realCP, interval);
+		}
+
+	}
+}

@@ -1,0 +1,4 @@
+Partial Class frmCustomSessionStudio
+    Inherits System.Windows.Forms.Form
+
+End Class
