@@ -2,8 +2,6 @@ Imports System.Data.OleDb
 Imports System.IO
 
 Partial Public Class clsDatabase
-    Public Const Provider As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0}" & _
-                                                  ";Jet OLEDB:Database Password=<db-password>"
 
     'Private member variables
 
