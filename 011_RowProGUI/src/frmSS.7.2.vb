@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On 
 Imports Rowpro.Realtime.Interop
 Partial Public Class frmSS
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Returns a new list of SegmentM objects in play order, chosen by clsSession.SessionOrigin. An

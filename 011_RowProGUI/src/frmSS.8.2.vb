@@ -14,7 +14,6 @@ Imports Microsoft.Win32.Registry
 Imports SessionServer
 Imports Rowpro.Realtime.Interop
 Partial Public Class frmSS
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Runs when the warm-up ends. It logs the warm-up splits and releases the warm-up session. It
@@ -146,6 +145,8 @@ Partial Public Class frmSS
 
     End Sub
 
+    ' The rest of this file repeats frmSS.6.vb and frmSS.7.vb, which are built; only FinishedWarmUp is taken from here.
+#If False Then
     Sub FinishedMainSession()
         ' This starts as True, so scsAborted and any status other than scsComplete are treated as
         ' an aborted row.
@@ -610,4 +611,5 @@ Partial Public Class frmSS
     End Sub
 
 #End Region
+#End If
 End Class

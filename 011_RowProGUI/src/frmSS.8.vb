@@ -541,10 +541,6 @@ Partial Public Class frmSS
     ''' Callback signatures for network server results on lane assignment, quick race and session
     ''' list retrieval.
     ''' </summary>
-    Public Delegate Sub NetServerConnection_LocalErg_LaneAssignment_ErrorCallback()
-    Public Delegate Sub NetServerConnection_LocalErg_LanesAssignedCallback(ByVal RaceSession As InternetSession, ByVal LocalErgLaneAssignment As Microsoft.VisualBasic.Collection)
-    Public Delegate Sub NetServerConnection_QuickRace_ErrorCallback()
-    Public Delegate Sub NetServerConnection_RunQuickRace_SessionCallback(ByVal RaceSession As InternetSession)
     Public Delegate Sub NetServerConnection_SessionList_RetreivedCallback(ByVal SessionList As InternetSession())
 
 End Class

@@ -1,5 +1,4 @@
 Partial Class frmTrainingPlanWizard
-    Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponentPart4()

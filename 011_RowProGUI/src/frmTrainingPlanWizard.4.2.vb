@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Partial Public Class frmTrainingPlanWizard
-    Inherits System.Windows.Forms.Form
 
 
     <System.Diagnostics.DebuggerStepThrough()>

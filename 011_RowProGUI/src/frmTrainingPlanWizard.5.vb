@@ -1,5 +1,4 @@
 Partial Public Class frmTrainingPlanWizard
-    Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerStepThrough()> _

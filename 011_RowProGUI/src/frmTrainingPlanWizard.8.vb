@@ -3,7 +3,6 @@ Option Explicit On
 Imports System.Data.OleDb
 
 Partial Public Class frmTrainingPlanWizard
-    Inherits System.Windows.Forms.Form
 
     Public intChosenLevel As Integer
 
@@ -38,6 +37,8 @@ Partial Public Class frmTrainingPlanWizard
     Friend WithEvents picElite As System.Windows.Forms.Label
     Friend WithEvents picCompetitive As System.Windows.Forms.Label
 
+    ' The code below repeats frmTrainingPlanWizard.3.vb and .4.vb, which are built; only the fields above are taken from here.
+#If False Then
     Public Sub ChangeFocus()
         Dim ctl As Control
 
@@ -513,4 +514,5 @@ Partial Public Class frmTrainingPlanWizard
     End Sub
 
 
+#End If
 End Class

@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class frmTrainingPlanWizard
-	Inherits System.Windows.Forms.Form
 	
        Friend WithEvents Label3 As System.Windows.Forms.Label
        Friend WithEvents Label18 As System.Windows.Forms.Label
