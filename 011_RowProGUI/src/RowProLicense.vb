@@ -7,7 +7,6 @@ Public Class RowProLicense
 
     Private Shared WithEvents _rowprolicense As RowProLicense
 
-    Private lfhandle As Integer
     Private intSerialNumber As Integer
     Private intLicenseType As LicenseTypeOf
 

@@ -9,7 +9,7 @@ namespace com_solvonixwww {
         /// Only code in this assembly can construct it. The array reference is stored as given, so
         /// the slot layout is fixed by whoever builds the array.
         /// </summary>
-        internal SessionListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -39,7 +39,7 @@ namespace com_solvonixwww {
     public class SessionListBetaCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal SessionListBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionListBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -58,7 +58,7 @@ namespace com_solvonixwww {
     public class SessionResultsCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal SessionResultsCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionResultsCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -77,7 +77,7 @@ namespace com_solvonixwww {
     public class ResultsListCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal ResultsListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public ResultsListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -96,7 +96,7 @@ namespace com_solvonixwww {
     public class ErrorTestCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal ErrorTestCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public ErrorTestCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -108,7 +108,7 @@ namespace com_solvonixwww {
     public class fullSessionListCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal fullSessionListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public fullSessionListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -127,7 +127,7 @@ namespace com_solvonixwww {
     public class fullSessionListBetaCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal fullSessionListBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public fullSessionListBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -146,7 +146,7 @@ namespace com_solvonixwww {
     public class ServerTimeCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal ServerTimeCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public ServerTimeCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -158,7 +158,7 @@ namespace com_solvonixwww {
     public class UserUpdateCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal UserUpdateCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public UserUpdateCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -180,7 +180,7 @@ namespace com_solvonixwww {
     public class RowerUpdateCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal RowerUpdateCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public RowerUpdateCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -202,7 +202,7 @@ namespace com_solvonixwww {
     public class CallSessionServerCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal CallSessionServerCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public CallSessionServerCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -221,7 +221,7 @@ namespace com_solvonixwww {
     public class ServerURLCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal ServerURLCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public ServerURLCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -240,7 +240,7 @@ namespace com_solvonixwww {
     public class SessionServerUpCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal SessionServerUpCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionServerUpCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -252,7 +252,7 @@ namespace com_solvonixwww {
     public class BoatListCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal BoatListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public BoatListCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -271,7 +271,7 @@ namespace com_solvonixwww {
     public class sessionStatusCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal sessionStatusCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public sessionStatusCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -283,7 +283,7 @@ namespace com_solvonixwww {
     public class StateCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal StateCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public StateCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -295,7 +295,7 @@ namespace com_solvonixwww {
     public class CreateQuickSessionCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal CreateQuickSessionCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public CreateQuickSessionCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -307,7 +307,7 @@ namespace com_solvonixwww {
     public class CreateQuickSessionBetaCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal CreateQuickSessionBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public CreateQuickSessionBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -319,7 +319,7 @@ namespace com_solvonixwww {
     public class rowerSearchCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal rowerSearchCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public rowerSearchCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -338,7 +338,7 @@ namespace com_solvonixwww {
     public class SessionSaveCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal SessionSaveCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionSaveCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -359,7 +359,7 @@ namespace com_solvonixwww {
     public class SessionSaveBetaCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal SessionSaveBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionSaveBetaCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
@@ -380,7 +380,7 @@ namespace com_solvonixwww {
     public class SessionGetCompletedEventArgs : global::System.ComponentModel.AsyncCompletedEventArgs {
         private object[] results;
         
-        internal SessionGetCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
+        public SessionGetCompletedEventArgs(object[] results, global::System.Exception exception, bool cancelled, object userState) : 
                 base(exception, cancelled, userState) {
             this.results = results;
         }
