@@ -97,7 +97,7 @@ Module LicenseInfo
             Case Else
                 Throw New InvalidCastException
         End Select
-        modGlobal.SetWindowTitle()
+        modGlobal.SetWindowTitle(MainForm, "")
         Return 1
     End Function
 

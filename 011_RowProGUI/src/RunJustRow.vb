@@ -455,6 +455,14 @@ Public Class uclCheckFPS
 
     End Sub
 
+    ''' <summary>
+    ''' Run by the display once it has measured the frame rate; the rate is kept for About, the
+    ''' error report and the system info.
+    ''' </summary>
+    Public Overrides Sub Execute()
+        intFPS = CInt(frmDisplayMediator.QueryFPS())
+    End Sub
+
     Private Sub ShowWelcomeForm(ByVal WelcomeText As String)
         Dim WelcomeForm As frmResPrompt
 

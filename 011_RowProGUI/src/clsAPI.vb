@@ -52,4 +52,16 @@ Public Class clsAPI
     Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal hwnd As Integer, ByVal nIndex As Integer) As Long
     Public Declare Function IsWindow Lib "user32" (ByVal hwnd As Integer) As Integer
 
+    ''' <summary>
+    ''' Argument of FlashWindowEx; cbSize is the structure's size in bytes (20).
+    ''' </summary>
+    Public Structure FLASHWINFO
+        Public cbSize As Integer
+        Public hWnd As Integer
+        Public dwFlags As Integer
+        Public uCount As Integer
+        Public dwTimeout As Integer
+    End Structure
+    Public Declare Function FlashWindowEx Lib "user32" (ByRef pfwi As FLASHWINFO) As Integer
+
 End Class

@@ -196,7 +196,7 @@ Public Class frmActivationWizard
                     ElseIf rdbRunRowPro.Checked Then
                         Me.Hide()
                         Me.Close()
-                        SetWindowTitle()
+                        SetWindowTitle(MainForm, "")
                     Else
                         EnableButton(rdbOnline, lblOnline, 1.5)
                         EnableButton(rdbManual, lblManual, 2.5)
@@ -530,7 +530,7 @@ Public Class frmActivationWizard
         Else
             Me.Hide()
             Me.Close()
-            SetWindowTitle()
+            SetWindowTitle(MainForm, "")
         End If
     End Sub
 

@@ -406,4 +406,136 @@ Public Class frmChat
         Node.Tag = Presence
     End Sub
 
+
+    ' The station list of the RaceClient chat (clsChat): clsChat calls RecieveMessage and
+    ' RefreshComputerList; the station list is kept in lsvComputers.
+    Friend WithEvents lsvComputers As New System.Windows.Forms.ListView
+    ''' <summary>
+    ''' The values are used directly as ImageIndex of the lsvComputers items.
+    ''' </summary>
+    Private Enum IconState As Integer
+        Racing = 0
+        Typing = 1
+        NotIdle = 2
+        Idle = 3
+        Disabled = 4
+        NoState = 5
+    End Enum
+
+    Public Sub RecieveMessage(ByVal Message As String, Optional ByVal ResetText As Boolean = False)
+        'this function is used to show local/remote messages
+        'and to handle the chat history
+
+        With Me.txtDialog
+            .Focus()
+            If ResetText Then
+                .Text = Message
+            Else
+                .AppendText(Message)
+            End If
+
+            'go to very bottom of string
+            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, 7, 0)
+
+        End With
+        txtSendText.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The order sets priority. Racing comes before everything else. Chat turned off shows Disabled
+    ''' whatever the typing or idle state is. Typing comes before idle.
+    ''' </summary>
+    Private Function GetImageIndex(ByVal eRowState As Realtime.Interop.RaceClientM.ERowState) As IconState
+        Select Case eRowState.race
+            Case Realtime.Interop.RaceClientM.ERowRaceState.eRACE_ACTIVE
+                GetImageIndex = IconState.Racing
+            Case Else
+                Select Case eRowState.chat
+                    Case Realtime.Interop.RaceClientM.ERowChatState.eCHAT_ACTIVE
+                        Select Case eRowState.type
+                            Case Realtime.Interop.RaceClientM.ERowTypeState.eTYPE_ACTIVE
+                                GetImageIndex = IconState.Typing
+                            Case Else
+                                Select Case eRowState.idle
+                                    Case Realtime.Interop.RaceClientM.ERowIdleState.eIDLE_NONE
+                                        GetImageIndex = IconState.NotIdle
+                                    Case Else
+                                        GetImageIndex = IconState.Idle
+                                End Select
+                        End Select
+                    Case Else
+                        GetImageIndex = IconState.Disabled
+                End Select
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Computers is taken as the full list of connected stations. Missing stations are added, icons
+    ''' whose state changed are updated, and items not in Computers are removed. This machine's own
+    ''' name is never added.
+    ''' </summary>
+    Public Sub RefreshComputerList(ByVal Computers As ArrayList)
+        'this will add/remove computers to the list
+
+        'add
+        Dim i As Integer
+        For i = 0 To Computers.Count - 1
+            Dim robjComputer As Realtime.Interop.RaceClientM.ComputerData = CType(Computers.Item(i), Realtime.Interop.RaceClientM.ComputerData)
+
+            If robjComputer.name = Chat.Computer Then GoTo Next_i
+
+            Dim blnFound As Boolean = False
+            Dim blnNeedsRefresh As Boolean = False
+            Dim intUpdateIndex As Integer
+            Dim item As ListViewItem
+            For Each item In lsvComputers.Items
+                If item.Text = robjComputer.name Then
+                    blnFound = True
+                    If item.ImageIndex <> CInt(GetImageIndex(robjComputer.state)) Then
+                        intUpdateIndex = item.Index
+                        blnNeedsRefresh = True
+                    End If
+                    Exit For
+                End If
+            Next
+
+            If blnFound Then
+                If blnNeedsRefresh Then
+                    lsvComputers.Items(intUpdateIndex).ImageIndex = CInt(GetImageIndex(robjComputer.state))
+                End If
+            Else
+                lsvComputers.Items.Add(robjComputer.name, CInt(GetImageIndex(robjComputer.state)))
+            End If
+Next_i:
+        Next
+
+        'remove
+        Dim robjItems As ListViewItem
+        ' The loop walks backwards so RemoveAt(i) does not shift items that have not been checked
+        ' yet.
+        For i = lsvComputers.Items.Count - 1 To 0 Step -1
+            robjItems = lsvComputers.Items(i)
+
+            ' Here blnFound ends up True when the item's name is not in Computers, and that is the
+            ' case that removes it.
+            Dim blnFound As Boolean = True
+            Dim robjComputers As Realtime.Interop.RaceClientM.ComputerData
+            For Each robjComputers In Computers
+                If robjComputers.name = robjItems.Text Then
+                    blnFound = False
+                    Exit For
+                End If
+            Next
+
+            If blnFound Then lsvComputers.Items.RemoveAt(i)
+        Next
+
+
+        ' With exactly one other station it is selected automatically, so a message can be sent
+        ' without picking a recipient.
+        If lsvComputers.Items.Count = 1 Then lsvComputers.Items.Item(0).Selected = True
+
+        CanSend()
+    End Sub
+
 End Class

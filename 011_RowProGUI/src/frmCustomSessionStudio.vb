@@ -9,7 +9,7 @@ Partial Public Class frmCustomSessionStudio
     ''' Created in the constructor rather than by the designer, so its settings are in New and
     ''' not in InitializeComponent.
     ''' </summary>
-    Friend WithEvents PaceTimePicker As RowPro.Controls.ctlPaceBox
+    Friend WithEvents PaceTimePicker As ctlPaceBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents TxtName As System.Windows.Forms.TextBox

@@ -30,7 +30,7 @@ Option Explicit On
 	Friend WithEvents picRowerStatus7 As System.Windows.Forms.PictureBox
 	Friend WithEvents picRowerStatus8 As System.Windows.Forms.PictureBox
 	Friend WithEvents tipRaceAssembly As System.Windows.Forms.ToolTip
-	Friend WithEvents uclInternetRefresh As RowProCallback.uclInternetRefresh
+	Friend WithEvents uclInternetRefresh As uclInternetRefresh
     Friend WithEvents lblLane4 As System.Windows.Forms.Label
     Friend WithEvents imlConnectionStatus As System.Windows.Forms.ImageList
     Private components As System.ComponentModel.IContainer
@@ -51,7 +51,7 @@ Option Explicit On
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents imlUserConnection As System.Windows.Forms.ImageList
     Friend WithEvents btnChat As System.Windows.Forms.Button
-    Friend WithEvents uclRaceClock As RowProCallback.uclClock
+    Friend WithEvents uclRaceClock As uclClock
 	Friend WithEvents pnlLane3 As System.Windows.Forms.Panel
 	Friend WithEvents pnlLane2 As System.Windows.Forms.Panel
 	Friend WithEvents lblLane2 As System.Windows.Forms.Label
@@ -80,7 +80,7 @@ Option Explicit On
         Me.Label4 = New System.Windows.Forms.Label
         Me.picStatus = New System.Windows.Forms.PictureBox
         Me.pnlStartClock = New System.Windows.Forms.Panel
-        Me.uclRaceClock = New RowProCallback.uclClock
+        Me.uclRaceClock = New uclClock
         Me.Label6 = New System.Windows.Forms.Label
         Me.pnlRowerList = New System.Windows.Forms.Panel
         Me.lblLane6 = New System.Windows.Forms.Label
@@ -123,7 +123,7 @@ Option Explicit On
         Me.imlUserConnection = New System.Windows.Forms.ImageList(Me.components)
         Me.btnChat = New System.Windows.Forms.Button
         Me.tipRaceAssembly = New System.Windows.Forms.ToolTip(Me.components)
-        Me.uclInternetRefresh = New RowProCallback.uclInternetRefresh
+        Me.uclInternetRefresh = New uclInternetRefresh
         Me.pnlHeader.SuspendLayout()
         Me.pnlStartClock.SuspendLayout()
         Me.pnlRowerList.SuspendLayout()

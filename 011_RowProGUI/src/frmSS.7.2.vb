@@ -4,7 +4,7 @@ Imports Rowpro.Realtime.Interop
 Partial Public Class frmSS
 
     ''' <summary>
-    ''' Returns a new list of SegmentM objects in play order, chosen by clsSession.SessionOrigin. An
+    ''' Returns a new list of SegmentM objects in play order, chosen by clsSession.Origin. An
     ''' origin not matched below returns an empty list. The caller owns the list.
     ''' </summary>
     Public Function CreateSessionPlayList() As ArrayList
@@ -18,11 +18,11 @@ Partial Public Class frmSS
         frmDisplayMediator.SetChallengeMode(False)
         Targets = clsSession.Field.GetTargets(False)
 
-        Select Case clsSession.SessionOrigin
-            Case conSessionOrigin.stSingleSession
+        Select Case clsSession.Origin
+            Case SessionOrigin.SetPiece, SessionOrigin.Venue
                 Select Case clsSession.EventType
-                    Case conEventType.stDistance
-                        If clsSession.StartType = conStartType.stImmediate Then
+                    Case conEventType.Distance
+                        If clsSession.StartType = clsSessionA.conStartType.Workout Then
                             ' The split length is read from the label's Tag and converted
                             ' late-bound, which Option Strict Off allows.
                             objSegment = New DistanceWorkoutSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag)
@@ -30,8 +30,8 @@ Partial Public Class frmSS
                             objSegment = New DistanceRaceSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag, 5)
                         End If
 
-                    Case conEventType.stTime
-                        If clsSession.StartType = conStartType.stImmediate Then
+                    Case conEventType.Time
+                        If clsSession.StartType = clsSessionA.conStartType.Workout Then
                             objSegment = New TimeWorkoutSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag)
                         Else
                             objSegment = New TimeRaceSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag, 5)
@@ -44,13 +44,13 @@ Partial Public Class frmSS
                 objSegment.SetUserData(conSplitType.Active)
                 objIntervals.Add(objSegment)
 
-            Case conSessionOrigin.stTrainingPlan
+            Case SessionOrigin.TrainingPlan
                 ' A plan row with IntervalReps > 0 is expanded into reps. Otherwise it becomes one
                 ' segment using the work targets, the label's split and the plan's colour.
                 If dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalReps") > 0 Then
                     intDuration = 0
                     Select Case clsSession.EventType
-                        Case conEventType.stDistance
+                        Case conEventType.Distance
 
                             ' Each rep adds an active segment and a recovery segment, so the list
                             ' alternates and always ends on recovery. It holds 2 * IntervalReps
@@ -58,18 +58,10 @@ Partial Public Class frmSS
                             For intRep = 1 To dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalReps")
                                 'Active interval.
 
-                                With Targets
-                                    ' The second argument 1 selects the work targets. The recovery
-                                    ' segment below is built after reloading the same fields with
-                                    ' 0.
-                                    .PaceHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceHi, 1))
-                                    .PaceLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceLo, 1))
-                                    .HeartRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateHi, 1))
-                                    .HeartRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateLo, 1))
-                                    .StrokeRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateHi, 1))
-                                    .StrokeRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateLo, 1))
-                                    .HeartRateText = clsSession.GetHRCues
-                                End With
+                                ' The second argument 1 selects the work targets. The recovery
+                                ' segment below is built after reloading the same fields with
+                                ' 0.
+                                clsSession.GetTrainingPlanWorkLevel(Targets, 1)
 
                                 If dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("TrainingType") = "ST" Then
                                     ' IntervalDuration is passed as both the length and the split,
@@ -89,15 +81,7 @@ Partial Public Class frmSS
                                 ' Only the closing segment after the last rep reads it.
                                 intDuration = intDuration + dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalDuration")
 
-                                With Targets
-                                    .PaceHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceHi, 0))
-                                    .PaceLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceLo, 0))
-                                    .HeartRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateHi, 0))
-                                    .HeartRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateLo, 0))
-                                    .StrokeRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateHi, 0))
-                                    .StrokeRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateLo, 0))
-                                    .HeartRateText = clsSession.GetHRCues
-                                End With
+                                clsSession.GetTrainingPlanWorkLevel(Targets, 0)
 
                                 ' Every rep except the last is followed by a rest of IntervalRest.
                                 ' The last rep is followed by a closing segment that takes
@@ -121,21 +105,13 @@ Partial Public Class frmSS
                                 objIntervals.Add(objRest)
 
                             Next
-                        Case conEventType.stTime
+                        Case conEventType.Time
                             ' This mirrors the distance branch, with time segments and the same
                             ' rep, rest and closing-segment rules.
                             For intRep = 1 To dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalReps")
                                 'Active interval.
 
-                                With Targets
-                                    .PaceHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceHi, 1))
-                                    .PaceLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceLo, 1))
-                                    .HeartRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateHi, 1))
-                                    .HeartRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateLo, 1))
-                                    .StrokeRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateHi, 1))
-                                    .StrokeRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateLo, 1))
-                                    .HeartRateText = clsSession.GetHRCues
-                                End With
+                                clsSession.GetTrainingPlanWorkLevel(Targets, 1)
 
                                 If dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("TrainingType") = "ST" Then
                                     objSegment = New TimeRaceSegmentM(objMainSession, Targets, dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalDuration"), dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalDuration"), 5)
@@ -149,15 +125,7 @@ Partial Public Class frmSS
 
                                 intDuration = intDuration + dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalDuration")
 
-                                With Targets
-                                    .PaceHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceHi, 0))
-                                    .PaceLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceLo, 0))
-                                    .HeartRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateHi, 0))
-                                    .HeartRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateLo, 0))
-                                    .StrokeRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateHi, 0))
-                                    .StrokeRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateLo, 0))
-                                    .HeartRateText = clsSession.GetHRCues
-                                End With
+                                clsSession.GetTrainingPlanWorkLevel(Targets, 0)
 
 
                                 If intRep < dstTrainingPlan.Tables("Result").Rows(intSelectedIndex)("IntervalReps") Then
@@ -175,25 +143,17 @@ Partial Public Class frmSS
                     End Select
                 Else
                     ' These are the work-level targets, the same as for an active rep.
-                    With Targets
-                        .PaceHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceHi, 1))
-                        .PaceLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stPaceLo, 1))
-                        .HeartRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateHi, 1))
-                        .HeartRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stHeartRateLo, 1))
-                        .StrokeRateHi = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateHi, 1))
-                        .StrokeRateLo = CDbl(clsSession.GetTrainingPlanWorkLevel(conTarget.stStrokeRateLo, 1))
-                        .HeartRateText = clsSession.GetHRCues
-                    End With
+                    clsSession.GetTrainingPlanWorkLevel(Targets, 1)
                     Select Case clsSession.EventType
-                        Case conEventType.stDistance
-                            If clsSession.StartType = conStartType.stImmediate Then
+                        Case conEventType.Distance
+                            If clsSession.StartType = clsSessionA.conStartType.Workout Then
                                 objSegment = New DistanceWorkoutSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag)
                             Else
                                 objSegment = New DistanceRaceSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag, 5)
                             End If
 
-                        Case conEventType.stTime
-                            If clsSession.StartType = conStartType.stImmediate Then
+                        Case conEventType.Time
+                            If clsSession.StartType = clsSessionA.conStartType.Workout Then
                                 objSegment = New TimeWorkoutSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag)
                             Else
                                 objSegment = New TimeRaceSegmentM(objMainSession, Targets, clsSession.Duration, lblSplitValue.Tag, 5)
@@ -206,8 +166,8 @@ Partial Public Class frmSS
                     objIntervals.Add(objSegment)
                 End If
 
-            Case conSessionOrigin.stCustomSession
-                Dim objCon As New OleDb.OleDbConnection(DBConnectionString)
+            Case SessionOrigin.Custom
+                Dim objCon As New OleDb.OleDbConnection(db.DBConnectionString)
                 Dim objDataAdapter As New OleDb.OleDbDataAdapter
                 Dim objDataSet As New DataSet
                 Dim intInterval, intSplit As Int32
@@ -234,15 +194,7 @@ Partial Public Class frmSS
                     ' here share one.
                     Dim objTargets As New SegmentM.SegmentTarget
 
-                    With objTargets
-                        .HeartRateHi = CDbl(clsSession.GetSessionWorkLevel(objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"), conTarget.stHeartRateHi))
-                        .HeartRateLo = CDbl(clsSession.GetSessionWorkLevel(objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"), conTarget.stHeartRateLo))
-                        .PaceHi = CDbl(clsSession.GetSessionWorkLevel(objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"), conTarget.stPaceHi))
-                        .PaceLo = CDbl(clsSession.GetSessionWorkLevel(objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"), conTarget.stPaceLo))
-                        .StrokeRateHi = CDbl(clsSession.GetSessionWorkLevel(objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"), conTarget.stStrokeRateHi))
-                        .StrokeRateLo = CDbl(clsSession.GetSessionWorkLevel(objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"), conTarget.stStrokeRateLo))
-                        .HeartRateText = clsSession.GetHRCues
-                    End With
+                    clsSession.GetSessionWorkLevel(objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level"))
 
                     ' The label's split value is used only when the session has exactly one
                     ' interval. With several intervals, every segment gets a split of 0.
@@ -258,22 +210,22 @@ Partial Public Class frmSS
                     If objDataSet.Tables("SessionIntervals").Rows(intInterval)("Level") = 0 Then
                         intIntervalNo = intIntervalNo + 1
                         Select Case clsSession.EventType
-                            Case conEventType.stDistance
+                            Case conEventType.Distance
                                 objSegment = New DistanceRestSegmentM(objMainSession, objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Duration"), intIntervalNo)
-                            Case conEventType.stTime
+                            Case conEventType.Time
                                 objSegment = New TimeRestSegmentM(objMainSession, objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Duration"), intIntervalNo)
                         End Select
                     Else
                         Select Case clsSession.EventType
-                            Case conEventType.stDistance
-                                If clsSession.StartType = conStartType.stImmediate Then
+                            Case conEventType.Distance
+                                If clsSession.StartType = clsSessionA.conStartType.Workout Then
                                     objSegment = New DistanceWorkoutSegmentM(objMainSession, objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Duration"), intSplit)
                                 Else
                                     objSegment = New DistanceRaceSegmentM(objMainSession, objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Duration"), intSplit, 5)
                                 End If
 
-                            Case conEventType.stTime
-                                If clsSession.StartType = conStartType.stImmediate Then
+                            Case conEventType.Time
+                                If clsSession.StartType = clsSessionA.conStartType.Workout Then
                                     objSegment = New TimeWorkoutSegmentM(objMainSession, objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Duration"), intSplit)
                                 Else
                                     objSegment = New TimeRaceSegmentM(objMainSession, objTargets, objDataSet.Tables("SessionIntervals").Rows(intInterval)("Duration"), intSplit, 5)
@@ -288,9 +240,9 @@ Partial Public Class frmSS
                 Next
 
 
-            Case conSessionOrigin.stConconi
+            Case SessionOrigin.Test
 
-                Dim objCon As New OleDb.OleDbConnection(DBConnectionString)
+                Dim objCon As New OleDb.OleDbConnection(db.DBConnectionString)
                 Dim objDataAdapter As New OleDb.OleDbDataAdapter
                 Dim objDataSet As New DataSet
                 Dim intInterval As Int32
@@ -330,7 +282,7 @@ Partial Public Class frmSS
                     Next
                 End If
 
-            Case conSessionOrigin.stCountUpSession
+            Case SessionOrigin.JustRow
                 Dim objCountUpTargets As SegmentM.SegmentTarget
                 objCountUpTargets = clsSession.Field.GetTargets(True)
                 Dim objCountUpSegment As New CountUpSegmentM(objMainSession, objCountUpTargets, 0)
@@ -338,15 +290,15 @@ Partial Public Class frmSS
                 objIntervals.Add(objCountUpSegment)
 
                 
-            Case conSessionOrigin.stPlayback
+            Case SessionOrigin.Playback, SessionOrigin.Demo
                 Dim objTargets As SegmentM.SegmentTarget
                 objTargets = clsSession.Field.GetTargets(True)
                 Select Case clsSession.EventType
-                    Case conEventType.stDistance
+                    Case conEventType.Distance
                         ' Playback uses the session duration and the label's split, like a single
                         ' session.
                         objSegment = New DistancePlaybackSegmentM(objMainSession, objTargets, clsSession.Duration, lblSplitValue.Tag)
-                    Case conEventType.stTime
+                    Case conEventType.Time
                         objSegment = New TimePlaybackSegmentM(objMainSession, objTargets, clsSession.Duration, lblSplitValue.Tag)
                 End Select
                 objSegment.SetUserData(conSplitType.Active)

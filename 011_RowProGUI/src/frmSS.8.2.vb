@@ -68,7 +68,7 @@ Partial Public Class frmSS
             frmDisplayMediator.TakeFocus()
             Application.DoEvents()
             frmLoading.ShowForm(frmLoading.conLoadingImage.Graphics)
-            clsJustRowSession.RunJustRow()
+            JustRowSession.GetInstance.RunJustRow()
         Else
             Dim objCurrentUser As New User
             objCurrentUser.SetCurrentUser(clsSession.UserID)
@@ -76,8 +76,8 @@ Partial Public Class frmSS
             Dim fConconiSetup As frmTrainingPlanDayDetails
             Dim c2dGraphic As Rowpro.Realtime.Interop.C2DGraphicM
             Dim c3dGraphic As Rowpro.Realtime.Interop.C3DGraphicM
-            Select Case clsSession.SessionOrigin
-                Case clsSession.clsSessionOrigin.Conconi
+            Select Case clsSession.Origin
+                Case SessionOrigin.Test
                     objMainSession = New Rowpro.Realtime.Interop.ConconiSessionM(New clsMainSessionEnded(Me), New clsMainSessionEnded(Me), "Start your Conconi Test", objCurrentUser.Heartrates(80))
                     objMainSession.SetGraphic(New Rowpro.Realtime.Interop.ConconiGraphicM)
                 Case Else
@@ -90,37 +90,37 @@ Partial Public Class frmSS
                         c3dGraphic = clsSession.Get3DGraphic
                         objMainSession.SetGraphic(c3dGraphic)
                     End If
-                    objField = clsSession.Field.GetFieldArray
+                    objField = clsSession.Field.GetFieldArray(4)
                     ' This check must agree with the one above. Only the graphic chosen there is
                     ' assigned; the other variable stays Nothing.
                     If Config.ResolutionLevel = clsConfig.ResolutionLevelType.Res2D Then
                         c2dGraphic.SetField(objField)
                         Select Case clsUser.SessionDefaults.HRMType
-                            Case HRMType.Wireless : c2dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.Bars)
-                            Case HRMType.Thumb : c2dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.Number)
-                            Case HRMType.None : c2dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.None)
+                            Case 0 : c2dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.HR_BELT)
+                            Case 1 : c2dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.HR_WATCH)
+                            Case 2 : c2dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.HR_OFF)
                         End Select
                     Else
                         c3dGraphic.SetField(objField)
                         Select Case clsUser.SessionDefaults.HRMType
-                            Case HRMType.Wireless : c3dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.Bars)
-                            Case HRMType.Thumb : c3dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.Number)
-                            Case HRMType.None : c3dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.None)
+                            Case 0 : c3dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.HR_BELT)
+                            Case 1 : c3dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.HR_WATCH)
+                            Case 2 : c3dGraphic.SetHeartRateDisplayMode(Realtime.Interop.SessionGraphicM.HeartRateDisplayMode.HR_OFF)
                         End Select
                     End If
             End Select
-            objMainSession.SetTitle(clsSession.SessionOriginTitle)
-            If clsSession.StartType = SessionM.StartType.Floating Then
-                objMainSession.SetStartMessage(conStartMessage & clsSession.SessionOriginTitle)
+            objMainSession.SetTitle(clsSession.OriginTitle)
+            If clsSession.StartType = clsSessionA.conStartType.Workout Then
+                objMainSession.SetStartMessage(GlobalStrings.GetInstance.StartMessage(clsSession.OriginTitle))
             Else
-                objMainSession.SetStartMessage("Press the Space Bar to start your race countdown for your " & clsSession.SessionOriginTitle)
+                objMainSession.SetStartMessage("Press the Space Bar to start your race countdown for your " & clsSession.OriginTitle)
             End If
 
             objMainSession.SetFinishMessage("")
             objMainSession.SetPlaylist(CreateSessionPlayList)
-            ' Only a fixed start gets a countdown of 5. Floating starts use conStartMessage
+            ' Only a race start gets a countdown of 5. Workout starts use the start message
             ' instead.
-            If clsSession.StartType = SessionM.StartType.Fixed Then
+            If clsSession.StartType = clsSessionA.conStartType.Race Then
                 objMainSession.SetStartCountDown(5)
             End If
             frmPrompt.WarmUp = clsSession.WarmUp

@@ -21,7 +21,7 @@ Partial Class frmSS
     Friend WithEvents ubtnDeleteVenueRace As System.Windows.Forms.Button
     Friend WithEvents ubtnEditVenueRace As System.Windows.Forms.Button
     Friend WithEvents btnVRDuration As System.Windows.Forms.Button
-    Friend WithEvents txtVRDurationTime As RowPro.Controls.ctlPaceBox
+    Friend WithEvents txtVRDurationTime As ctlPaceBox
     Friend WithEvents nudVRRepeat As System.Windows.Forms.NumericUpDown
     Friend WithEvents btnWorkout As System.Windows.Forms.RadioButton
 #Region " Windows Form Designer generated code "
@@ -76,11 +76,11 @@ Partial Class frmSS
     Friend WithEvents imlConnectionStatus As System.Windows.Forms.ImageList
     Friend WithEvents picStatus As System.Windows.Forms.PictureBox
     Friend WithEvents imgListIcons As System.Windows.Forms.ImageList
-    Friend WithEvents UclInternetRefresh As RowPro.Controls.uclInternetRefresh
-    Friend WithEvents uclLane3 As RowPro.Controls.uclLaneButton
-    Friend WithEvents uclLane4 As RowPro.Controls.uclLaneButton
-    Friend WithEvents uclLane1 As RowPro.Controls.uclLaneButton
-    Friend WithEvents uclLane2 As RowPro.Controls.uclLaneButton
+    Friend WithEvents UclInternetRefresh As uclInternetRefresh
+    Friend WithEvents uclLane3 As uclLaneButton
+    Friend WithEvents uclLane4 As uclLaneButton
+    Friend WithEvents uclLane1 As uclLaneButton
+    Friend WithEvents uclLane2 As uclLaneButton
     Friend WithEvents ubtnCancel As System.Windows.Forms.Button
     Friend WithEvents ubtnRow As System.Windows.Forms.Button
     Friend WithEvents ubtnCustomSessionStudio As System.Windows.Forms.Button

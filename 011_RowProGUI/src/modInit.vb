@@ -70,6 +70,8 @@ Module modInit
     Public colSelectedButton As Color = conBackground
 
     Public ReportViewer As New GUI.frmReportViewer
+    Public Connection As New clsConnection
+    Public Chat As New clsChat
     Public clsRowingLogFilter As New RowingLogFilter
 
 

@@ -17,7 +17,7 @@ Public Class uclLaneButton
         If IsNothing(Me.frmLaneOption) Then
             Me.frmLaneOption = New frmLaneOption
         End If
-        Me.frmLaneOption.Show(CInt(Me.Tag))
+        Me.frmLaneOption.ShowMe(CInt(Me.Tag), Me.ParentForm)
 
     End Sub
 

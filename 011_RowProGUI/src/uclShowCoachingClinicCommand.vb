@@ -18,7 +18,7 @@ Public Class uclShowCoachingClinicCommand
     Public Overrides Sub Execute()
         ' Runs the clinic on the shared clsCoachingClinicSession, whose StartSession the end
         ' command later reads.
-        clsCoachingClinicSession.RunCoachingClinic()
+        CoachingClinicSession.GetInstance.RunCoachingClinic()
     End Sub
 
 #End Region

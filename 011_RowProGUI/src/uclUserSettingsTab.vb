@@ -24,11 +24,11 @@ Public Class uclUserSettingsTab
         '----------------------------------------------------------------------------
         Select Case clsUser.SessionDefaults.HRMType
             ' An HRMType outside these three cases leaves the radio selection as it was.
-            Case HRM.None
+            Case conHRMType.None
                 rdbHRMNone.Checked = True
-            Case HRM.Watch
+            Case conHRMType.Watch
                 rdbHRMWatch.Checked = True
-            Case HRM.Online
+            Case conHRMType.Online
                 rdbHRMOnline.Checked = True
         End Select
         chkUseCheckList.Checked = clsUser.SessionDefaults.UseCheckList
@@ -78,11 +78,11 @@ Public Class uclUserSettingsTab
             ' saved.
             Select Case sender.Name
                 Case "rdbHRMNone"
-                    clsUser.SessionDefaults.HRMType = HRM.None
+                    clsUser.SessionDefaults.HRMType = conHRMType.None
                 Case "rdbHRMWatch"
-                    clsUser.SessionDefaults.HRMType = HRM.Watch
+                    clsUser.SessionDefaults.HRMType = conHRMType.Watch
                 Case "rdbHRMOnline"
-                    clsUser.SessionDefaults.HRMType = HRM.Online
+                    clsUser.SessionDefaults.HRMType = conHRMType.Online
             End Select
             clsJustRowSession.AllowAbort()
         End If
