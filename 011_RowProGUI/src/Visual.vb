@@ -659,6 +659,52 @@ Public Class Visual
 
         Return Rower
     End Function
+
+    ''' <summary>
+    ''' The boat texture: a plain picture in the boat colour. intType picks where the colour comes
+    ''' from, as in GetOarImage: 1 or 2 a Row, 4 a Boat's Visual, 8 a theme's Visual, anything else
+    ''' this object's Boat. A missing row or a Null colour also falls back to Boat. The lane and
+    ''' description are taken as the lanes pass them; the texture carries the colour only.
+    ''' </summary>
+    Public Function GetBoatImage(ByVal intType As Integer, ByVal intLane As Integer, Optional ByVal intID As Integer = 0, Optional ByVal Description As String = "") As Atalasoft.ImgX6Net.ImgX
+        Dim BoatColour As Long = Boat
+        Dim strSQL As String = ""
+
+        Select Case intType
+            Case 1, 2
+                strSQL = "Select BoatColour from [Row] where RowId = @ID"
+            Case 4
+                strSQL = "SELECT Visual.Boat FROM Visual INNER JOIN Boat ON Visual.VisualId = Boat.VisualId WHERE BoatId = @ID"
+            Case 8
+                strSQL = "SELECT Visual.Boat FROM Visual INNER JOIN VisualTheme ON Visual.VisualId = VisualTheme.VisualId WHERE VisualThemeId = @ID"
+        End Select
+
+        If strSQL <> "" Then
+            Dim conCN As OleDbConnection = New OleDbConnection(db.DBConnectionString)
+            Dim adpAdapter As New OleDbDataAdapter
+            Dim dsData As New DataSet
+
+            adpAdapter.SelectCommand = New OleDbCommand(strSQL, conCN)
+            adpAdapter.SelectCommand.Parameters.Add("ID", OleDbType.Integer).Value = intID
+            conCN.Open()
+            adpAdapter.Fill(dsData, "RowData")
+            conCN.Close()
+            conCN.Dispose()
+
+            If dsData.Tables("RowData").Rows.Count > 0 AndAlso Not IsDBNull(dsData.Tables("RowData").Rows(0).Item(0)) Then
+                BoatColour = dsData.Tables("RowData").Rows(0).Item(0)
+            End If
+        End If
+
+        Return New Atalasoft.ImgX6Net.ImgX(128, 128, Color.FromArgb(BoatColour), Atalasoft.ImgX6Interop.ImgX_ImageTypes.ixitRGB_24)
+    End Function
+
+    ''' <summary>
+    ''' Same texture as GetBoatImage, in the internet rower's own boat colour.
+    ''' </summary>
+    Public Function GetInternetBoatImage(ByVal InternetRower As com_solvonixwww.InternetRower, ByVal intLane As Integer) As Atalasoft.ImgX6Net.ImgX
+        Return New Atalasoft.ImgX6Net.ImgX(128, 128, Color.FromArgb(InternetRower.RowerVisual.Boat), Atalasoft.ImgX6Interop.ImgX_ImageTypes.ixitRGB_24)
+    End Function
     ''' <summary>
     ''' Examples for lane 3: "" → "I3", "a" → "A3", "jo" → "Jo", "john smith" → "JS", "johnny" →
     ''' "Jo". Only leading and trailing spaces are trimmed.
