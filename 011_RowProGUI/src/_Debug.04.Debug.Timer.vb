@@ -147,9 +147,9 @@ Public Class InternetConnection
         ' tried.
         If IsNothing(colKnownSites) Then
             colKnownSites = New Microsoft.VisualBasic.Collection()
-            colKnownSites.Add("http://www.vendor.example")
-            colKnownSites.Add("http://www.google.com")
-            colKnownSites.Add("http://www.msn.com")
+            colKnownSites.Add(My.MySettings.Default.RPEngine_SessionServer_SessionServer)
+            colKnownSites.Add(My.MySettings.Default.RPEngine_License_LicenseService)
+            colKnownSites.Add(My.MySettings.Default.RPEngine_SolvoNix_RowFile)
         End If
 
         ' Starting a timer that is already running has no effect. iTick and intRetryCount are
@@ -159,13 +159,8 @@ Public Class InternetConnection
 
 
     ' Methods + Helpers
-    Private Declare Ansi Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
-    ' DLL call to set Internet options
-    Private Declare Ansi Function InternetSetOptionStr Lib "wininet.dll" Alias "InternetSetOptionA" (ByVal hInet As Integer, ByVal dwOption As Integer, ByVal sBuffer As String, ByVal dwBufferLength As Integer) As Boolean
-
-    Private Declare Ansi Function InternetOpen Lib "wininet.dll" Alias "InternetOpenA" (ByVal lpszAgent As String, ByVal dwAccessType As Integer, ByVal lpszProxyName As String, ByVal lpszProxyBypass As String, ByVal dwFlags As Integer) As Integer
-    Private Declare Ansi Function InternetOpenUrl Lib "wininet.dll" Alias "InternetOpenUrlA" (ByVal hInet As Integer, ByVal lpszUrl As String, ByVal lpszHeaders As String, ByVal dwHeadersLength As Integer, ByVal dwFlags As Integer, ByVal dwContext As Integer) As Integer
-    Private Declare Ansi Function InternetCloseHandle Lib "wininet.dll" (ByVal hInet As Integer) As Integer
+    ' The wininet.dll calls below (InternetGetConnectedState, InternetOpen, InternetOpenUrl,
+    ' InternetSetOptionStr, InternetCloseHandle) are answered by the WinInet stand-in module.
 
     ' Members and management thereof 
     Private Shared colKnownSites As Collection

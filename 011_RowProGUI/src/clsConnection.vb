@@ -57,7 +57,7 @@ Public Class clsConnection
             End If
         Catch Ex As Exception
             'Connection Error
-            Dim strUri As New Uri("http://www.solvonix.com/")
+            Dim strUri As New Uri(My.MySettings.Default.RPEngine_SessionServer_SessionServer)
 
             ' The site is probed separately so that a failing service can be told apart from a
             ' site that cannot be reached.
@@ -80,8 +80,8 @@ Public Class clsConnection
                 String.Format(MLString.ml_string(821, "ERROR 102: The website www.solvonix.com is unavailable.  Please inform {1} and try again later.{0}{0}Message: {2}"), vbNewLine, GlobalStrings.GetInstance.AssistEmail, Ex.Message)))
             Catch
 
-                ' A second, unrelated public site shows whether any internet access exists at all.
-                strUri = New Uri("http://www.microsoft.com/")
+                ' A second site, the row-file service's address, shows whether any internet access exists at all.
+                strUri = New Uri(My.MySettings.Default.RPEngine_SolvoNix_RowFile)
                 request = System.Net.WebRequest.Create(strUri)
 
                 request.Timeout = conTimeOut
