@@ -31,7 +31,7 @@ Public Class clsConfig
     Private intNSConnection As ConnectionType
     Private strStartUpMode As String
     Private intActiveRowerLayout As Integer
-    Private objErgFloorPlan As New RowPro.RK.clsErgFloorPlan
+    Private objErgFloorPlan As New clsErgFloorPlan
     Private blnModified As Boolean = False
 
     Private Const ValidCourses As String = "|Generic|"
@@ -307,11 +307,11 @@ Public Class clsConfig
         End Set
     End Property
 
-    Public Property ErgFloorPlan() As RK.clsErgFloorPlan
+    Public Property ErgFloorPlan() As clsErgFloorPlan
         Get
             Return objErgFloorPlan
         End Get
-        Set(ByVal Value As RK.clsErgFloorPlan)
+        Set(ByVal Value As clsErgFloorPlan)
             objErgFloorPlan = Value
         End Set
     End Property
