@@ -3,7 +3,7 @@ Option Explicit On
 Imports System
 Imports System.IO
 Imports System.Data
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 ''' <summary>
 ''' Copies one user's data between RowPro databases through a pair of files sharing one base name: a

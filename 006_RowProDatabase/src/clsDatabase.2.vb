@@ -12,16 +12,16 @@ Partial Public Class clsDatabase
     ''' </summary>
     Dim strDBName As String = "\Rowing.mdb"
 
-    Friend sqlGetBoatTypes As String = _
+    Public sqlGetBoatTypes As String = _
         "SELECT BoatTypeId, Name, Title, Description FROM BoatType ORDER BY BoatTypeId "
-    Friend sqlGetSessionTypes As String = _
+    Public sqlGetSessionTypes As String = _
         "SELECT SessionTypeId, Name, Title, Description FROM SessionType ORDER BY SessionTypeId "
     ''' <summary>
     ''' The flag is turned into text once, when this field is initialized, and Jet reads it as a
     ''' True or False literal. Assigning blnUseTests afterwards does not change this query. Types 5
     ''' and 7 are listed only when that literal is True, and type 8 is never listed.
     ''' </summary>
-    Friend sqlGetRowTypes As String = _
+    Public sqlGetRowTypes As String = _
         "SELECT SessionTypeID as ID, Title as Description " & _
         "FROM SessionType " & _
         "WHERE SessionTypeID <> 5 AND SessionTypeID <> 7 AND SessionTypeID <> 8 " & _
@@ -35,7 +35,7 @@ Partial Public Class clsDatabase
     ''' durations are treated as seconds and shown as m:ss. DurationValue joins unit and duration,
     ''' for example "2-1800". Sorting uses the numeric columns, not the text.
     ''' </summary>
-    Friend sqlGetDurations As String = _
+    Public sqlGetDurations As String = _
         "(SELECT DISTINCT trim(str(Duration)) + ' ' + Unit.Description as Description, " & _
             "[Session].UnitId, [Session].Duration, " & _
             "trim(str( [Session].UnitId)) +'-'+ trim(str([Session].Duration)) as DurationValue " & _
@@ -51,7 +51,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' Intervals is returned as Split and UnitID as Type.
     ''' </summary>
-    Friend sqlGetDuration As String = _
+    Public sqlGetDuration As String = _
         "SELECT Duration, UnitID AS Type , Intervals AS Split " & _
         "FROM [Session] " & _
         "WHERE SessionID = @DurationID"
@@ -59,7 +59,7 @@ Partial Public Class clsDatabase
     ''' The caller must replace both &lt;UserCriteria&gt; markers and append a sort column after the
     ''' trailing "order by". Boat 1 is left out of lists because it holds the default splits.
     ''' </summary>
-    Friend sqlGetPaceBoats As String = _
+    Public sqlGetPaceBoats As String = _
         "(SELECT Boat.BoatId, " & _
             "[User].FirstNames + ' ' + [User].Surname as UserName, " & _
             "Boat.Name, " & _
@@ -85,7 +85,7 @@ Partial Public Class clsDatabase
             "INNER JOIN BoatType ON Boat.Type = BoatType.BoatTypeId " & _
             "WHERE BoatID <> 1 and Boat.UnitId = 2 <UserCriteria>) " & _
             "order by "
-    Friend sqlGetPaceBoatsByDuration As String = _
+    Public sqlGetPaceBoatsByDuration As String = _
         "SELECT Boat.BoatID AS ID, " & _
             "[FirstNames] & '  ' & [Surname] AS UserName, " & _
             "BoatType.Name AS [Type], " & _
@@ -100,7 +100,7 @@ Partial Public Class clsDatabase
     ''' its time matches, so both parameters must be given. Name is the row date, followed by the
     ''' type 5 note when one exists.
     ''' </summary>
-    Friend sqlGetUserRowsByDuration As String = _
+    Public sqlGetUserRowsByDuration As String = _
         "SELECT Row.RowID AS ID, Row.RowDate, AveragePace, " & _
             "SessionOrigin.Description AS Detail, " & _
             "Format(Row.RowDate,'Short Date') AS FormattedDate, " & _
@@ -116,7 +116,7 @@ Partial Public Class clsDatabase
             "AND (SELECT Count(*) FROM Stroke WHERE Stroke.RowID = Row.RowID) > 0 " & _
             "AND (TotalDistance = @Distance " & _
             "OR TotalTime = @Time)"
-    Friend sqlGetOthersRowsByDuration As String = _
+    Public sqlGetOthersRowsByDuration As String = _
         "SELECT Row.RowID AS ID, Row.RowDate, AveragePace, " & _
             "Row.Name & ' (' & SessionOrigin.Description & ')' AS Detail, " & _
             "Format(Row.RowDate,'Short Date') AS FormattedDate " & _
@@ -132,7 +132,7 @@ Partial Public Class clsDatabase
     ''' As with pace boats, the caller must fill both &lt;UserCriteria&gt; markers and finish the
     ''' ORDER BY clause. Only types 0 to 4 and 12 are listed, and session 1 is never listed.
     ''' </summary>
-    Friend sqlGetSessions As String = _
+    Public sqlGetSessions As String = _
         "(SELECT [Session].SessionId, " & _
             "[User].FirstNames + ' ' + [User].Surname as UserName, " & _
             "[Session].Name, " & _
@@ -162,7 +162,7 @@ Partial Public Class clsDatabase
     ''' Session 1 holds the default work levels. A default level is returned only when the session
     ''' has no row of its own for that level. The first branch leaves out the session's own level 0.
     ''' </summary>
-    Friend sqlGetCustomSessionWorkLevels As String = _
+    Public sqlGetCustomSessionWorkLevels As String = _
         "(SELECT WorkLevelId, Pace, HR, SPM " & _
             "FROM SessionWorkLevel " & _
             "WHERE SessionId = @SessionId AND WorkLevelID <> 0) " & _
@@ -177,7 +177,7 @@ Partial Public Class clsDatabase
     ''' Rows with UserID 0 are the defaults. A user's own row for a level replaces the default.
     ''' Level -1 is never returned.
     ''' </summary>
-    Friend sqlGetWorkLevels As String = _
+    Public sqlGetWorkLevels As String = _
         "(SELECT WorkLevelId, Description, Color " & _
             "FROM WorkLevel " & _
             "WHERE WorkLevelId > -1 and UserID = @UserId) " & _
@@ -191,11 +191,11 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' A boat with no Split value gets its whole Duration as one split.
     ''' </summary>
-    Friend sqlGetPaceBoat As String = _
+    Public sqlGetPaceBoat As String = _
         "SELECT  BoatId, Name, Type, Duration, UnitId, VisualId, iif(isnull(Split),Duration,Split) as Split, Gender " & _
         "FROM Boat " & _
         "WHERE BoatID = @BoatID"
-    Friend sqlGetCustomSession As String = _
+    Public sqlGetCustomSession As String = _
         "SELECT  SessionID, Name, TypeId, Duration, UnitId, Pace, HR, SPM, ChallengeMode, PaceTypeId, Intervals " & _
         "FROM [Session] " & _
         "WHERE SessionID = @SessionID"
@@ -204,7 +204,7 @@ Partial Public Class clsDatabase
     ''' result up to 20. For example, a boat with 8 splits gets 12 of boat 1's splits after its own.
     ''' Passing 1 returns only boat 1's splits.
     ''' </summary>
-    Friend sqlGetPaceBoatSplits As String = _
+    Public sqlGetPaceBoatSplits As String = _
         "SELECT top 20 BoatSplit.Pace, BoatSplit.SPM, BoatSplit.DutyCycle " & _
         "FROM BoatSplit " & _
         "WHERE BoatID = @BoatID or boatid = 1 " & _
@@ -213,7 +213,7 @@ Partial Public Class clsDatabase
     ''' Each active interval (type 1) is paired with the other-type row of the same number. The
     ''' recovery columns are Null when there is no such row.
     ''' </summary>
-    Friend sqlGetCustomSessionIntervals As String = _
+    Public sqlGetCustomSessionIntervals As String = _
         "SELECT Active.IntervalNo, Active.Duration as ActiveDuration, Active.Level as ActiveLevel, Recovery.Duration as RecoveryDuration, Recovery.Level as RecoveryLevel " & _
         "FROM SessionInterval Active left outer join SessionInterval Recovery on Active.SessionId = Recovery.SessionId and Active.IntervalNo = Recovery.IntervalNo and Active.IntervalType <> Recovery.IntervalType " & _
         "WHERE Active.SessionID = @SessionID and Active.IntervalType = 1 ORDER BY Active.IntervalNo asc"
@@ -222,13 +222,13 @@ Partial Public Class clsDatabase
     ''' WHERE tests WorkLevel columns, so an interval whose Level has no matching WorkLevel row is
     ''' not returned. Within an interval number, type 1 sorts before type 0.
     ''' </summary>
-    Friend sqlGetCustomIntervals As String = _
+    Public sqlGetCustomIntervals As String = _
         "(SELECT SessionInterval.*, IIF(SessionInterval.IntervalType = 0, -131146, WorkLevel.Color) AS Color FROM SessionInterval LEFT OUTER JOIN WorkLevel ON WorkLevel.WorkLevelId = SessionInterval.Level WHERE SessionInterval.SessionID = @SessionID AND WorkLevel.WorkLevelId > -1 AND WorkLevel.UserId = @UserID) UNION (SELECT SessionInterval.*, IIF(SessionInterval.IntervalType = 0, -131146, WorkLevel.Color) AS Color FROM SessionInterval LEFT OUTER JOIN WorkLevel ON WorkLevel.WorkLevelId = SessionInterval.Level WHERE SessionInterval.SessionID = @SessionID AND WorkLevel.WorkLevelId > -1 AND WorkLevel.UserId = 0 AND WorkLevel.WorkLevelId NOT IN (SELECT WorkLevelId FROM WorkLevel WHERE UserID = @UserId)) ORDER BY IntervalNo ASC, IntervalType DESC"
     ''' <summary>
     ''' The level -1 row of the same session holds the ranges that go with each level's Pace, HR and
     ''' SPM.
     ''' </summary>
-    Friend sqlGetSessionWorkLevels As String = _
+    Public sqlGetSessionWorkLevels As String = _
         "SELECT SWL1.SessionId, SWL1.WorkLevelId, [Session].Pace AS UsePace, " & _
         "[Session].HR AS UseHR, [Session].SPM AS UseSPM, SWL1.Pace, SWL1.HR, SWL1.SPM, " & _
         "SWL2.Pace AS PaceRange, SWL2.HR AS HRRange, SWL2.SPM AS SPMRange " & _
@@ -241,7 +241,7 @@ Partial Public Class clsDatabase
     ''' The active stroke-rate band comes from the session's training type. Recovery always uses
     ''' band 'M', both taken for the plan's training focus.
     ''' </summary>
-    Friend sqlGetTrainingPlanWorkLevels As String = _
+    Public sqlGetTrainingPlanWorkLevels As String = _
         "SELECT TrainingPlanSession.TrainingPlanSessionID, " & _
         "TrainingPlan.TrainingFocusID, TrainingType.HRBand, TrainingType.SRBand, " & _
         "(SELECT SRUpper FROM SRBand WHERE SRBand.SRBand = TrainingType.SRBand " & _
@@ -256,23 +256,23 @@ Partial Public Class clsDatabase
             "ON TrainingType.TrainingType = TrainingPlanSession.TrainingType) " & _
             "ON TrainingPlan.TrainingPlanID = TrainingPlanSession.TrainingPlanID " & _
         "WHERE TrainingPlanSession.TrainingPlanSessionID = [@TrainingPlanSessionID]"
-    Friend sqlGetPaceTypes As String = _
+    Public sqlGetPaceTypes As String = _
         "SELECT PaceTypeId, Description FROM PaceType ORDER BY PaceTypeId"
-    Friend sqlGetPaceBoatVisuals As String = _
+    Public sqlGetPaceBoatVisuals As String = _
         "SELECT Visual.VisualId, Visual.Hair, Visual.Skin, Visual.Shirt, Visual.Shorts, Visual.Boat, Visual.Oar " & _
         "FROM Visual INNER JOIN Boat ON Visual.VisualId = Boat.VisualId " & _
         "WHERE BoatID = @BoatID"
     ''' <summary>
     ''' Names only clash within the same user. Boat 1 is ignored.
     ''' </summary>
-    Friend sqlDuplicateBoatCheck As String = _
+    Public sqlDuplicateBoatCheck As String = _
         "SELECT BoatId " & _
         "FROM Boat " & _
         "WHERE UserID = @UserID and Name = @Name and BoatID <> 1"
     ''' <summary>
     ''' Names only clash within the same user. Session 1 is ignored.
     ''' </summary>
-    Friend sqlDuplicateSessionCheck As String = _
+    Public sqlDuplicateSessionCheck As String = _
         "SELECT SessionId " & _
         "FROM [Session] " & _
         "WHERE UserID = @UserID and Name = @Name and SessionID <> 1"
@@ -280,60 +280,60 @@ Partial Public Class clsDatabase
     ''' The visual is found through the Boat row. This must therefore run before sqlDeleteBoat, or
     ''' it matches nothing.
     ''' </summary>
-    Friend sqlDeleteBoatVisual As String = _
+    Public sqlDeleteBoatVisual As String = _
         "DELETE FROM Visual " & _
         "WHERE VisualId = (SELECT VisualId FROM Boat WHERE BoatID = @BoatID); "
-    Friend sqlDeleteBoatSplits As String = _
+    Public sqlDeleteBoatSplits As String = _
         "DELETE FROM BoatSplit " & _
         "WHERE BoatID = @BoatID; "
-    Friend sqlDeleteBoat As String = _
+    Public sqlDeleteBoat As String = _
         "DELETE FROM Boat " & _
         "WHERE BoatID = @BoatID; "
-    Friend sqlDeleteSessionIntervals As String = _
+    Public sqlDeleteSessionIntervals As String = _
         "DELETE FROM SessionInterval " & _
         "WHERE SessionID = @SessionID; "
-    Friend sqlDeleteSessionWorkLevels As String = _
+    Public sqlDeleteSessionWorkLevels As String = _
         "DELETE FROM SessionWorkLevel " & _
         "WHERE SessionID = @SessionID; "
-    Friend sqlDeleteSession As String = _
+    Public sqlDeleteSession As String = _
         "DELETE FROM [Session] " & _
         "WHERE SessionID = @SessionID; "
-    Friend sqlUserWorkLevelDescriptionDelete As String = _
+    Public sqlUserWorkLevelDescriptionDelete As String = _
         "DELETE FROM WorkLevel " & _
         "WHERE WorkLevelID = @WorkLevelID and UserID = @UserID; "
-    Friend sqlUserWorkLevelDescriptionInsert As String = _
+    Public sqlUserWorkLevelDescriptionInsert As String = _
         "INSERT INTO WorkLevel( WorkLevelId, UserId, Description, Color ) " & _
         "VALUES(@WorkLevelId, @UserId, @Description, @Color ); "
-    Friend sqlInsertVisual As String = _
+    Public sqlInsertVisual As String = _
         "INSERT INTO Visual(VisualID, Hair, Skin, Shirt, Shorts, Boat, Oar ) " & _
         "VALUES(@VisualID, @Hair, @Skin, @Shirt, @Shorts, @Boat, @Oar ); "
-    Friend sqlInsertBoat As String = _
+    Public sqlInsertBoat As String = _
         "INSERT INTO Boat( BoatID, UserId, Name, [Type], Duration, UnitId, VisualId, Split, Gender ) " & _
         "VALUES(@BoatID, @UserId, @Name, @Type, @Duration, @UnitId, @VisualId, @Split, @Gender); "
-    Friend sqlInsertBoatSplit As String = _
+    Public sqlInsertBoatSplit As String = _
         "INSERT INTO BoatSplit( BoatId, SplitNo, Pace, SPM, DutyCycle ) " & _
         "VALUES(@BoatId, @SplitNo, @Pace, @SPM, @DutyCycle ); "
     ''' <summary>
     ''' SessionId is not in the column list, so the table must supply it. Boat inserts, by contrast,
     ''' take BoatID from the caller.
     ''' </summary>
-    Friend sqlInsertSession As String = _
+    Public sqlInsertSession As String = _
         "INSERT INTO [Session]( UserId, Name, TypeId, Duration, UnitId, Pace, HR, SPM, ChallengeMode, PaceTypeId, Intervals ) " & _
         "Values(@UserId, @Name, @Type, @Duration, @UnitId, @Pace, @HR, @SPM, @ChallengeMode, @PaceTypeId, @Intervals); "
-    Friend sqlInsertSessionInterval As String = _
+    Public sqlInsertSessionInterval As String = _
         "INSERT INTO SessionInterval( SessionId, IntervalNo, IntervalType, Duration, [Level] ) " & _
         "VALUES(@SessionId, @IntervalNo, @IntervalType, @Duration, @Level ); "
-    Friend sqlInsertSessionWorkLevel As String = _
+    Public sqlInsertSessionWorkLevel As String = _
         "INSERT INTO SessionWorkLevel( SessionId, WorkLevelId, Pace, HR, SPM ) " & _
         "VALUES(@SessionId, @WorkLevelId, @Pace, @HR, @SPM ); "
-    Friend sqlDeleteUser As String = _
+    Public sqlDeleteUser As String = _
         "DELETE FROM [User] " & _
         "WHERE UserID = @UserID "
     ''' <summary>
     ''' Jet needs DISTINCTROW to delete from one side of a join. Rows are found through UserRow, so
     ''' this only removes rows while the user's UserRow links still exist.
     ''' </summary>
-    Friend sqlDeleteUserRows As String = _
+    Public sqlDeleteUserRows As String = _
         "DELETE DistinctRow [Row].* " & _
         "FROM [Row] INNER JOIN UserRow " & _
         "ON UserRow.RowID = [Row].RowID " & _
@@ -342,25 +342,25 @@ Partial Public Class clsDatabase
     ''' The login name is FirstNames + ' ' + Surname. With '+', a Null in either part makes the
     ''' whole name Null, and it never matches.
     ''' </summary>
-    Friend sqlLoginDuplicateCheck As String = _
+    Public sqlLoginDuplicateCheck As String = _
         "SELECT UserID " & _
         "FROM [User] " & _
         "WHERE Firstnames + ' ' + Surname = @Login "
     ''' <summary>
     ''' This applies the same check, limited to users with Origin 0.
     ''' </summary>
-    Friend sqlRowProLoginDuplicateCheck As String = _
+    Public sqlRowProLoginDuplicateCheck As String = _
         "SELECT UserID " & _
         "FROM [User] " & _
         "WHERE Firstnames + ' ' + Surname = @Login AND [Origin] = 0 "
-    Friend sqlLoginCheck As String = _
+    Public sqlLoginCheck As String = _
         "SELECT COUNT(*) " & _
         "FROM [User] " & _
         "WHERE UserID = @Login AND Password = @Password "
-    Friend sqlGetUserDetails As String = _
+    Public sqlGetUserDetails As String = _
         "SELECT * FROM [User] " & _
         "WHERE UserID = @UserID "
-    Friend sqlGetAnalysisRows As String = _
+    Public sqlGetAnalysisRows As String = _
         "SELECT DISTINCT Row.RowID, Row.RowDate, " & _
             "Format(Row.RowDate,'Short Date') AS FormattedDate, " & _
             "SessionOrigin.Description AS Category, " & _
@@ -399,7 +399,7 @@ Partial Public Class clsDatabase
     ''' For example, 125340 gives 125 seconds plus ".3". Padding with '0000' keeps Right(…, 3) valid
     ''' below 100 ms, so 45 becomes "045" and gives ".0".
     ''' </summary>
-    Friend sqlGetRowingLogSplits As String = _
+    Public sqlGetRowingLogSplits As String = _
         "SELECT Split.SplitID, " & _
             "TimeSerial(0,0,Fix([Split.Time]/1000)) & '.' & Fix(Right(('0000' & [Split.Time]),3)/100) AS SplitTime, " & _
             "Split.Distance, Split.Pace, Split.Watts, Split.Calories, Split.StrokeRate, Split.HR " & _
@@ -409,7 +409,7 @@ Partial Public Class clsDatabase
     ''' Set pieces are type 6 sessions. UserName is an empty string literal so the columns line up
     ''' with the other session lists.
     ''' </summary>
-    Friend sqlGetSetPiece As String = _
+    Public sqlGetSetPiece As String = _
         "(SELECT [Session].SessionId, [Session].Name, """" AS UserName, SessionType.Name as Type, " & _
             "trim(str([Session].Duration)) + ' ' + Unit.Description as Duration , Format([Session].Modified,""d Mmm yyyy"") as Modified, Unit.UnitID, [Session].Duration as Length " & _
             "FROM (([Session] INNER JOIN Unit ON [Session].UnitId = Unit.UnitId)" & _
@@ -426,7 +426,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' This is the set-piece list restricted to durations under 1000.
     ''' </summary>
-    Friend sqlGetSetPieceRFM As String = _
+    Public sqlGetSetPieceRFM As String = _
         "(SELECT [Session].SessionId, [Session].Name, """" AS UserName, SessionType.Name as Type, " & _
         "trim(str([Session].Duration)) + ' ' + Unit.Description as Duration , Format([Session].Modified,""d Mmm yyyy"") as Modified, Unit.UnitID, [Session].Duration as Length " & _
         "FROM (([Session] INNER JOIN Unit ON [Session].UnitId = Unit.UnitId)" & _
@@ -440,7 +440,7 @@ Partial Public Class clsDatabase
         "INNER JOIN SessionType ON [Session].TypeId = SessionType.SessionTypeId) " & _
         "WHERE [Session].UnitId = 2 and [Session].TypeId = 6 AND [Session].Duration < 1000) " & _
         "ORDER BY 1"
-    Friend sqlGetCustom As String = _
+    Public sqlGetCustom As String = _
         "(SELECT [Session].SessionId, " & _
             "[User].FirstNames + ' ' + [User].Surname as UserName, " & _
             "[Session].Name, " & _
@@ -470,7 +470,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' This lists sessions of every user except user 0, sorted by user name, then SessionId.
     ''' </summary>
-    Friend sqlGetAllCustom As String = _
+    Public sqlGetAllCustom As String = _
         "(SELECT [Session].SessionId, " & _
         "[User].FirstNames + ' ' + [User].Surname as UserName, " & _
         "[Session].Name, " & _
@@ -498,18 +498,18 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' This counts intervals at level 0 for the session.
     ''' </summary>
-    Friend sqlGetCustomRestCount As String = _
+    Public sqlGetCustomRestCount As String = _
         "SELECT COUNT(*) FROM SessionInterval " & _
         "WHERE SessionID = @SessionID AND [Level] = 0"
     ''' <summary>
     ''' The columns are aliased to the names used by the session lists, so the same display can show
     ''' races.
     ''' </summary>
-    Friend sqlGetVenue As String = _
+    Public sqlGetVenue As String = _
         "SELECT VenueRaceID AS SessionID, '' AS Type, Description AS Name, " & _
         "'Ergs: ' & NoErgs & ' / Crew: ' & Crew AS UserName, Duration, Modified " & _
         "FROM VenueRace "
-    Friend sqlGetTest As String = _
+    Public sqlGetTest As String = _
         "SELECT [Session].SessionId, " & _
         "'' AS UserName, " & _
         "[Session].Name, " & _
@@ -529,14 +529,14 @@ Partial Public Class clsDatabase
     ''' default entry therefore appears only while the User table has at least one row. The WHERE on
     ''' Row columns makes the right join drop UserRow links without a Row.
     ''' </summary>
-    Friend sqlGetUserTests As String = _
+    Public sqlGetUserTests As String = _
         "SELECT 0 AS RowID, '(Age Based Defaults)' AS Description " & _
         "FROM [User] " & _
         "UNION " & _
         "SELECT Row.RowID, 'Test on ' & CStr([RowDate]) AS Description " & _
         "FROM [Row] RIGHT JOIN UserRow ON [Row].RowID = UserRow.RowID " & _
         "WHERE [Row].SessionOriginID = 4 AND UserRow.UserID = @UserID; "
-    Friend sqlGetCurrentPlanSessions As String = _
+    Public sqlGetCurrentPlanSessions As String = _
         "SELECT TrainingPlanSession.TrainingPlanSessionID, " & _
         "TrainingPlan.Description, TrainingPlanSession.TrainingType, " & _
         "Format(DateAdd('d',[TrainingPlanSession].[Day]-1,[TrainingPlan].[StartDate]),'ddd') AS SessionDate, " & _
@@ -566,7 +566,7 @@ Partial Public Class clsDatabase
     ''' Unlike the query above, this returns every session of the user's current plan with no date
     ''' window, in plan-day order.
     ''' </summary>
-    Friend sqlGetAllCurrentPlanSessions As String = _
+    Public sqlGetAllCurrentPlanSessions As String = _
         "SELECT TrainingPlanSession.TrainingPlanSessionID, " & _
         "TrainingPlan.Description, TrainingPlanSession.TrainingType, " & _
         "Format(DateAdd('d',[TrainingPlanSession].[Day]-1,[TrainingPlan].[StartDate]),'ddd, d MMM') AS SessionDate, " & _
@@ -592,7 +592,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' This is the same as the full plan list, except that sessions of type 'ST' are left out.
     ''' </summary>
-    Friend sqlGetAllCurrentPlanSessionsPM3 As String = _
+    Public sqlGetAllCurrentPlanSessionsPM3 As String = _
         "SELECT TrainingPlanSession.TrainingPlanSessionID, " & _
         "TrainingPlan.Description, TrainingPlanSession.TrainingType, " & _
         "Format(DateAdd('d',[TrainingPlanSession].[Day]-1,[TrainingPlan].[StartDate]),'ddd, d MMM') AS SessionDate, " & _
@@ -621,7 +621,7 @@ Partial Public Class clsDatabase
     ''' on or after now minus three days. The inner join makes the count 0 when the user has no
     ''' current plan.
     ''' </summary>
-    Friend sqlGetCurrentValidPlan As String = _
+    Public sqlGetCurrentValidPlan As String = _
             "SELECT Count(*) FROM [User] INNER JOIN TrainingPlan " & _
             "ON User.CurrentTrainingPlanID = TrainingPlan.TrainingPlanID " & _
             "WHERE User.UserID = @UserID " & _
@@ -630,17 +630,17 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' A new user has an empty password, today's date as birthday, and IN and LB as units.
     ''' </summary>
-    Friend sqlCreateUser As String = _
+    Public sqlCreateUser As String = _
         "INSERT INTO [User] ( UserID, [Password], Surname, FirstNames, [State], Country, Birthday, " & _
         "VisualID, HeightUnit, WeightUnit, C2Index, Origin ) " & _
         "VALUES ( @UserID, '', @Surname, @FirstNames, '', '', DATE(), @VisualID, 'IN', 'LB', '', @Origin) "
-    Friend sqlChangeUserOrigin As String = _
+    Public sqlChangeUserOrigin As String = _
         "UPDATE [User] SET Origin = @Origin WHERE UserID = @UserID "
-    Friend sqlGetSRBand As String = _
+    Public sqlGetSRBand As String = _
         "SELECT SRLower, SRUpper FROM SRBand " & _
         "WHERE SRCode = @SRCode " & _
         "AND TrainingFocusID = @TrainingFocusID "
-    Friend sqlCreateRow As String = _
+    Public sqlCreateRow As String = _
         "INSERT INTO [Row] (RowID, RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID, " & _
         "Format, Name, DOB, Gender, Weight, HairColour, SkinColour, ShirtColour, " & _
         "ShortsColour, BoatColour, OarImage, UploadStatusID, RowPermissionID) " & _
@@ -652,7 +652,7 @@ Partial Public Class clsDatabase
     ''' Totals and the row date are not copied. The copy always starts with upload status 0 and
     ''' permission 1.
     ''' </summary>
-    Friend sqlCopyRow As String = _
+    Public sqlCopyRow As String = _
         "INSERT INTO [Row] (RowID, RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID, " & _
         "Format, Name, DOB, Gender, Weight, HairColour, SkinColour, ShirtColour, " & _
         "ShortsColour, BoatColour, OarImage, UploadStatusID, RowPermissionID) " & _
@@ -664,26 +664,26 @@ Partial Public Class clsDatabase
     ''' This takes the name from the parameter rather than a User row, and stores no birthday and a
     ''' weight of 0.
     ''' </summary>
-    Friend sqlCreateRowForRace As String = _
+    Public sqlCreateRowForRace As String = _
         "INSERT INTO [Row] (RowID, RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID, " & _
         "Format, Name, DOB, Gender, Weight, HairColour, SkinColour, ShirtColour, " & _
         "ShortsColour, BoatColour, OarImage, UploadStatusID, RowPermissionID) " & _
         "VALUES  (@RowID, @RowerTypeID, @SessionOriginID, @EventTypeID, @SessionTypeID, " & _
         "@Format, @Name, NULL, @Gender, 0, @HairColour, @SkinColour, @ShirtColour, " & _
         "@ShortsColour, @BoatColour, @OarImage, 0, 1)  "
-    Friend sqlCreateRace As String = _
+    Public sqlCreateRace As String = _
         "INSERT INTO [Race] (RaceID, SessionOriginID, RaceDate, Description, EventTypeID, Duration) " & _
         "VALUES (@RaceID, @SessionOriginID, @RaceDate, @Description, @EventTypeID, @Duration)"
-    Friend sqlCreateRaceRow As String = _
+    Public sqlCreateRaceRow As String = _
         "INSERT INTO [RaceRow] (RaceID, RowID, ParentID) VALUES (@RaceID, @RowID, @ParentID)"
-    Friend sqlUpdateUserInRow As String = _
+    Public sqlUpdateUserInRow As String = _
         "UPDATE [Row] SET Name = [User].FirstNames + ' ' + [User].Surname FROM [User] " & _
         "WHERE [User].UserID = @UserID"
     ''' <summary>
     ''' Unlike sqlCreateRow, weight comes from the User row here, and the totals are filled at
     ''' creation.
     ''' </summary>
-    Friend sqlCreateSmartCardRow As String = _
+    Public sqlCreateSmartCardRow As String = _
         "INSERT INTO [Row] (RowID, RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID, " & _
         "Format, Name, DOB, Gender, Weight, HairColour, SkinColour, ShirtColour, " & _
         "ShortsColour, BoatColour, OarImage, UploadStatusID, RowPermissionID, RowDate, " & _
@@ -698,7 +698,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' Manual rows are always stored with SessionTypeID 9.
     ''' </summary>
-    Friend sqlCreateManualRow As String = _
+    Public sqlCreateManualRow As String = _
         "INSERT INTO [Row] (RowID, RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID, RowDate, " & _
         "TotalDistance, TotalTime, AveragePace, AverageWatts, " & _
         "TotalCalories, Name, DOB, Gender, Weight, UploadStatusID, RowPermissionID, Format) " & _
@@ -707,54 +707,54 @@ Partial Public Class clsDatabase
         "@TotalCalories, [User].FirstNames + ' ' + [User].Surname, " & _
         "[User].Birthday, [User].Gender, [User].Weight, 0, 1, @Format FROM [User] " & _
         "WHERE [User].UserID = @UserID"
-    Friend sqlUpdateRowStats As String = _
+    Public sqlUpdateRowStats As String = _
             "UPDATE [Row] SET Row.RowDate = @RowDate, Row.TotalTime = @TotalTime, " & _
             "Row.TotalDistance = @TotalDistance, Row.AveragePace = @AveragePace, " & _
             "Row.TotalCalories = @TotalCalories, Row.AverageHR = @AverageHR, " & _
             "Row.LastHR = @LastHR, Row.DutyCycle = @DutyCycle " & _
             "WHERE Row.RowID = @RowID"
-    Friend sqlUpdateRow As String = _
+    Public sqlUpdateRow As String = _
         "UPDATE [Row] SET Row.SessionTypeID = @SessionTypeID, Row.Format = @Format " & _
         "WHERE Row.RowID = @RowID"
-    Friend sqlCreateUserRow As String = _
+    Public sqlCreateUserRow As String = _
         "INSERT INTO UserRow (UserID, RowID) VALUES (@UserID, @RowID) "
-    Friend sqlCreateRowTestResult As String = _
+    Public sqlCreateRowTestResult As String = _
         "INSERT INTO RowTestResult (RowID, MaxHR) VALUES (@RowID, @MaxHR) "
-    Friend sqlCreateSplit As String = _
+    Public sqlCreateSplit As String = _
         "INSERT INTO Split (RowID, SplitID, SplitTypeID, [Time], Distance, StrokeRate, " & _
         "Pace, HR, Calories, Watts, AverageHR) " & _
         "VALUES (@RowID, @SplitID, @SplitTypeID, @Time, @Distance, @StrokeRate, " & _
         "@Pace, @HR, @Calories, @Watts, @AverageHR) "
-    Friend sqlCopySplits As String = _
+    Public sqlCopySplits As String = _
         "INSERT INTO Split (RowID, SplitID, SplitTypeID, [Time], Distance, StrokeRate, " & _
         "Pace, HR, Calories, Watts, AverageHR) " & _
         "SELECT @NewRowID, SplitID, SplitTypeID, Time, Distance, StrokeRate, " & _
         "Pace, HR, Calories, Watts, AverageHR FROM Split " & _
         "WHERE RowID = @RowID "
-    Friend sqlCreateSplitTarget As String = _
+    Public sqlCreateSplitTarget As String = _
         "INSERT INTO SplitTarget (RowID, SplitID, SRUpper, SRLower, HRUPPer, HRLower, " & _
         "PaceUpper, PaceLower) " & _
         "VALUES (@RowID, @SplitID, @SRUpper, @SRLower, @HRUPPer, @HRLower, @PaceUpper, " & _
         "@PaceLower) "
-    Friend sqlCreateStroke As String = _
+    Public sqlCreateStroke As String = _
         "INSERT INTO Stroke (RowID, StrokeID, StrokeTime, StrokeDistance, DutyCycle, " & _
         "StrokeRate, Pace, HR, Calories, Watts) " & _
         "VALUES (@RowID, @StrokeID, @StrokeTime, @StrokeDistance, @DutyCycle, " & _
         "@StrokeRate, @Pace, @HR, @Calories, @Watts) "
-    Friend sqlCopyStrokes As String = _
+    Public sqlCopyStrokes As String = _
         "INSERT INTO Stroke (RowID, StrokeID, StrokeTime, StrokeDistance, DutyCycle, " & _
         "StrokeRate, Pace, HR, Calories, Watts) " & _
         "SELECT @NewRowID, StrokeID, StrokeTime, StrokeDistance, DutyCycle, StrokeRate, " & _
         "Pace, HR, Calories, Watts FROM Stroke WHERE RowID = @RowID "
-    Friend sqlUpdateAverageHR As String = _
+    Public sqlUpdateAverageHR As String = _
          "UPDATE Split SET AverageHR = @AverageHR WHERE RowID = @RowID AND SplitID = @SplitID "
-    Friend sqlGetStrokes As String = _
+    Public sqlGetStrokes As String = _
         "SELECT * FROM Stroke WHERE RowID = @RowID ORDER BY StrokeID "
     ''' <summary>
     ''' When the session has no row for the level, the second branch supplies session 1's values and
     ''' its level -1 adjustments. The count test keeps the two branches from both returning rows.
     ''' </summary>
-    Friend sqlGetCustomTargets As String = _
+    Public sqlGetCustomTargets As String = _
         "SELECT A.Pace AS Pace, A.HR AS HR, A.SPM AS SPM, " & _
             "B.Pace AS PaceAdj, B.HR AS HRAdj, B.SPM AS SPMAdj " & _
         "FROM SessionWorkLevel A INNER JOIN SessionWorkLevel AS B " & _
@@ -774,7 +774,7 @@ Partial Public Class clsDatabase
     ''' The first two characters of the type's HRBand select the cue. The right join returns a row
     ''' with a Null Cue when no cue matches.
     ''' </summary>
-    Friend sqlGetHRCues As String = _
+    Public sqlGetHRCues As String = _
         "SELECT HRCues.Cue FROM (TrainingType LEFT JOIN HRCues " & _
             "ON LEFT(TrainingType.HRBand, 2) = HRCues.HRBand) " & _
             "RIGHT JOIN TrainingPlanSession ON TrainingType.TrainingType " & _

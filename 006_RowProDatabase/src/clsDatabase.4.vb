@@ -1,7 +1,7 @@
 Option Explicit On 
 
 Imports System.IO
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.Xml
 
 Partial Public Class clsDatabase

@@ -1,5 +1,5 @@
 Option Strict Off
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Partial Public Class clsDatabase
 #Region "Enumerated Types"

@@ -29,9 +29,9 @@ Public Class FrmSessionList
             LblSortCol.Text = CStr(OrderColumn)
         End If
         LsvSessions.Items.Clear()
-        Dim conn As New Data.OleDb.OleDbConnection(db.DBConnectionString)
-        Dim cmd As New Data.OleDb.OleDbCommand("", conn)
-        Dim dr As Data.OleDb.OleDbDataReader
+        Dim conn As New OleDb.OleDbConnection(db.DBConnectionString)
+        Dim cmd As New OleDb.OleDbCommand("", conn)
+        Dim dr As OleDb.OleDbDataReader
         Dim tim As ListViewItem
         If ChkShowAll.Checked = True Then
             ' The <UserCriteria> placeholder in db.sqlGetSessions is removed to list every user's
@@ -111,10 +111,10 @@ Public Class FrmSessionList
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim conn As New Data.OleDb.OleDbConnection(db.DBConnectionString)
+        Dim conn As New OleDb.OleDbConnection(db.DBConnectionString)
         ' Intervals and work levels go before the session row; the one SessionId parameter serves
         ' all three statements.
-        Dim cmd As New Data.OleDb.OleDbCommand(db.sqlDeleteSessionIntervals, conn)
+        Dim cmd As New OleDb.OleDbCommand(db.sqlDeleteSessionIntervals, conn)
         Dim intRows As Integer
         btnDelete.Enabled = False
         btnEdit.Enabled = False

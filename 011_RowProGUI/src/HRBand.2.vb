@@ -1,5 +1,5 @@
 Imports System.Data
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Public Class HRBand
     Private gvintUserDOB As Date = DateSerial(1950, 1, 1)

@@ -1,5 +1,5 @@
 Imports System.Math
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 ''' <summary>
 ''' Derives max and AT heart rate from age, manual values or a test row, and fits HR against watts
 ''' from the test splits so each band can also be given as watts and pace.
@@ -54,7 +54,7 @@ Public Class HRBand
                 gvintATHR = CInt(gvintMaxHR * 0.9)
             Else
                 Dim TestResultDS As New DataSet
-                Dim conn As New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
+                Dim conn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
                 Dim da As New OleDbDataAdapter
 
                 ' Must run before the query, because the query filters splits against 90% of the
@@ -104,8 +104,8 @@ Public Class HRBand
     ''' otherwise.
     ''' </summary>
     Private Sub SetMaxHR()
-        Dim conn As New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
-        Dim cmd As New System.Data.OleDb.OleDbCommand("SELECT MaxHR FROM RowTestResult Where RowID=@RowId", conn)
+        Dim conn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
+        Dim cmd As New RowPro.OleDb.OleDbCommand("SELECT MaxHR FROM RowTestResult Where RowID=@RowId", conn)
         Dim TestHR As Integer
 
         cmd.Parameters.Clear()

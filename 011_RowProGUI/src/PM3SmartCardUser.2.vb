@@ -1,6 +1,6 @@
 Option Explicit On 
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.Collections.Generic
 
 Public Class PM3SmartCardUser

@@ -35,7 +35,7 @@ Public Class PaceBoat
         Dim Params As clsDatabase.typParameters() = Nothing
 
         ' An id of 0 loads boat 1, so the parameterless constructor still has a boat row to read.
-        Params = db.AddParameterToArray(Params, "BoatId", IIf(gvintBoatId = 0, 1, gvintBoatId), System.Data.OleDb.OleDbType.Integer)
+        Params = db.AddParameterToArray(Params, "BoatId", IIf(gvintBoatId = 0, 1, gvintBoatId), RowPro.OleDb.OleDbType.Integer)
         gvobjBoatDS = db.GetDataSet(gvobjBoatDS, db.sqlGetPaceBoat, Params)
         gvobjBoatDS = db.GetDataSet(gvobjBoatDS, db.sqlGetPaceBoatSplits, Params)
         gvobjBoatDS = db.GetDataSet(gvobjBoatDS, db.sqlGetDurations)

@@ -521,7 +521,7 @@ Public Class RowFile
 		Dim cmdInsert As OleDb.OleDbCommand = New OleDb.OleDbCommand("INSERT INTO [Row] (RowID, RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID, Format, Name, DOB, Gender, Weight, HairColour, SkinColour, ShirtColour, ShortsColour, BoatColour, OarImage, UploadStatusID, RowPermissionID)  " & _
 		 "SELECT @RowID, @RowerTypeID, @SessionOriginID, @EventTypeID, @SessionTypeID, @Format, @Name, @Birthday, @Gender, @Weight, @HairColour, @SkinColour, @ShirtColour, @ShortsColour, @BoatColour, @OarImage, 0, 1 ", cn)
 
-		Dim transaction As System.Data.OleDb.OleDbTransaction
+		Dim transaction As RowPro.OleDb.OleDbTransaction
 
 		cn.Open()
 		transaction = cn.BeginTransaction(IsolationLevel.ReadCommitted)

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports rowpro.controls
 Imports Microsoft.VisualBasic.DateAndTime
 Imports rowpro.database.modDB

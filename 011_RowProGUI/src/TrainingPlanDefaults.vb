@@ -1,5 +1,5 @@
 Imports RowPro.Database.clsDatabase
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 ''' <summary>
 ''' Holds one user's training-plan defaults. Each property setter writes its value straight to the
 ''' UserTrainingPlanDefaults table, so there is no separate save step.

@@ -1,6 +1,6 @@
 Imports RowPro.Database.clsDatabase
 Imports RowPro.RK
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 ''' <summary>
 ''' The current user's profile. While LoadingUser is False and UserID is above 0, most setters write
 ''' their value to that user's row in [User] immediately.

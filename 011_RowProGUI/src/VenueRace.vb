@@ -1,5 +1,5 @@
 Imports InRow.Base
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports RowPro.GUI.MLString
 
 Public Class VenueRace

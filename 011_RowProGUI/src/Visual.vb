@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 
 ''' <summary>

@@ -58,18 +58,18 @@ Public Class VisualTheme
     ''' </summary>
     Public Sub New(ByVal VisualThemeID As Integer)
 
-        Dim cnn As New Data.OleDb.OleDbConnection(db.DBConnectionString)
-        Dim sql As New Data.OleDb.OleDbDataAdapter
+        Dim cnn As New OleDb.OleDbConnection(db.DBConnectionString)
+        Dim sql As New OleDb.OleDbDataAdapter
         Dim objDS As New DataSet
 
         intVisualThemeID = VisualThemeID
 
         'first, bring the visual in
         Dim strSQL As String = "SELECT * FROM VisualTheme WHERE VisualThemeId = @VisualThemeId"
-        sql.SelectCommand = New Data.OleDb.OleDbCommand(strSQL, cnn)
+        sql.SelectCommand = New OleDb.OleDbCommand(strSQL, cnn)
         ' OleDb binds parameters by position, not by name, so this single parameter fills the one
         ' placeholder.
-        sql.SelectCommand.Parameters.Add("VisualThemeId", Data.OleDb.OleDbType.Integer).Value = VisualThemeID
+        sql.SelectCommand.Parameters.Add("VisualThemeId", OleDb.OleDbType.Integer).Value = VisualThemeID
 
         cnn.Open()
         sql.Fill(objDS, "VisualTheme")
@@ -130,11 +130,11 @@ Public Class VisualTheme
         'now save the visual to the database - get the next visual ID
         intVisualID = objVisual.CreateVisual
 
-        Dim cnn As New Data.OleDb.OleDbConnection(db.DBConnectionString)
-        Dim cmd As Data.OleDb.OleDbCommand
+        Dim cnn As New OleDb.OleDbConnection(db.DBConnectionString)
+        Dim cmd As OleDb.OleDbCommand
 
         'insert the data
-        cmd = New Data.OleDb.OleDbCommand("INSERT INTO VisualTheme (VisualThemeID, Description, VisualID)" & _
+        cmd = New OleDb.OleDbCommand("INSERT INTO VisualTheme (VisualThemeID, Description, VisualID)" & _
             " VALUES (@VisualThemeID, @Description, @VisualID)", cnn)
 
         'open the connection
@@ -167,11 +167,11 @@ Public Class VisualTheme
         'first drop the visual
         objVisual.Delete()
 
-        Dim cnn As New Data.OleDb.OleDbConnection(db.DBConnectionString)
-        Dim cmd As Data.OleDb.OleDbCommand
+        Dim cnn As New OleDb.OleDbConnection(db.DBConnectionString)
+        Dim cmd As OleDb.OleDbCommand
 
         'create the delete command
-        cmd = New Data.OleDb.OleDbCommand("DELETE FROM VisualTheme WHERE VisualThemeID = @VisualThemeID", cnn)
+        cmd = New OleDb.OleDbCommand("DELETE FROM VisualTheme WHERE VisualThemeID = @VisualThemeID", cnn)
 
         'open connection
         cnn.Open()

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On 
 
 Imports System.Data
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.Data.SqlClient
 
 Imports RowPro.Database.clsDatabase

@@ -1,6 +1,6 @@
 Option Strict On
 Option Explicit On
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Friend Class clsFormula
 

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Data
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports Rowpro.Database
 Imports Rowpro.Realtime.Interop
 

@@ -1,7 +1,7 @@
 #Region " Imports "
 
 Imports System.Data
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports CrystalDecisions
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.CrystalReports

@@ -188,17 +188,17 @@ Partial Public Class frmCustomSessionStudio
 
         Dim objReport As SessionProfile = New SessionProfile
         Dim objRP As rptSessionProfile = New rptSessionProfile
-        Dim objConn As New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
-        Dim objRSPD As System.Data.OleDb.OleDbDataAdapter
+        Dim objConn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
+        Dim objRSPD As RowPro.OleDb.OleDbDataAdapter
 
         'Add command to data adapter
-        objRSPD = New System.Data.OleDb.OleDbDataAdapter
+        objRSPD = New RowPro.OleDb.OleDbDataAdapter
         ' OleDb binds parameters by position, not name. The single SessionId parameter fills the
         ' one placeholder in the query set below.
-        objRSPD.SelectCommand = New System.Data.OleDb.OleDbCommand("", objConn)
+        objRSPD.SelectCommand = New RowPro.OleDb.OleDbCommand("", objConn)
 
         'Add parameters to command
-        objRSPD.SelectCommand.Parameters.Add("SessionId", System.Data.OleDb.OleDbType.Integer).Value = SessionID
+        objRSPD.SelectCommand.Parameters.Add("SessionId", RowPro.OleDb.OleDbType.Integer).Value = SessionID
 
         'Open connection
         objConn.Open()

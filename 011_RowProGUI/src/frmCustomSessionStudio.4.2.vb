@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports Rowpro.classSession
 Imports System.Math
 

@@ -1,5 +1,5 @@
 Imports RowPro.Database
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.Drawing.Printing
 Imports System.Drawing
 Imports System.Windows.Forms

@@ -1,5 +1,5 @@
 Imports Rowpro.DAL
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Partial Public Class frmCustomSessionStudio
     Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports RowPro.Database
 Imports RowPro.HelperTools.DataTableOmatic
 Imports InRow

@@ -1,6 +1,6 @@
 Option Explicit On 
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.IO
 
 Public Class frmImport

@@ -1,5 +1,5 @@
 Option Explicit On
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports RowPro.RK
 
 ''' <summary>

@@ -179,9 +179,9 @@ Public Class frmLaneOption
 
         Dim strList() As String
         Dim clsListItem As ListViewItem
-        Dim clsCmd As System.Data.OleDb.OleDbCommand
-        Dim clsDR As System.Data.OleDb.OleDbDataReader
-        Dim clsCn As System.Data.OleDb.OleDbConnection
+        Dim clsCmd As RowPro.OleDb.OleDbCommand
+        Dim clsDR As RowPro.OleDb.OleDbDataReader
+        Dim clsCn As RowPro.OleDb.OleDbConnection
         Dim sqlSort As String
 
         Try
@@ -194,8 +194,8 @@ Public Class frmLaneOption
             Me.lsvSelect.Columns(1).Width = 90
             Me.lsvSelect.Columns(2).Width = 255
 
-            clsCn = New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
-            clsCmd = New System.Data.OleDb.OleDbCommand("", clsCn)
+            clsCn = New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
+            clsCmd = New RowPro.OleDb.OleDbCommand("", clsCn)
 
             ' The saved order is added to the SQL text only if it contains just word characters,
             ' spaces, commas, dots and brackets. Anything else gives an unsorted query. On the

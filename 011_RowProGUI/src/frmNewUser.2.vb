@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Public Class frmNewUser
     Inherits System.Windows.Forms.Form

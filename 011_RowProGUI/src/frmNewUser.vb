@@ -30,8 +30,8 @@ Public Class frmNewUser
             'get the new user id from a logbook user
             Dim intUserID As Integer
             Dim objVisual As Visual = New Visual
-            Dim dbConn As New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
-            Dim cmdSelect As New System.Data.OleDb.OleDbCommand(db.sqlChangeUserOrigin, dbConn)
+            Dim dbConn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
+            Dim cmdSelect As New RowPro.OleDb.OleDbCommand(db.sqlChangeUserOrigin, dbConn)
             ' OleDb parameters bind by position, not by name, so the order here must match the
             ' placeholders in sqlChangeUserOrigin: origin first, then the user ID.
             cmdSelect.Parameters.Add("Origin", User.UserOrigin.RowPro)
@@ -76,8 +76,8 @@ Public Class frmNewUser
 
                 Dim intUserID As Integer
                 Dim objVisual As Visual = New Visual
-                Dim dbConn As New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
-                Dim cmdInsert As New System.Data.OleDb.OleDbCommand(db.sqlCreateUser, dbConn)
+                Dim dbConn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
+                Dim cmdInsert As New RowPro.OleDb.OleDbCommand(db.sqlCreateUser, dbConn)
                 objVisual.RequireCommit = False
                 Call objVisual.GetVisual(0)
                 ' The new ID is read from NextUserID, and the counter is only advanced after the

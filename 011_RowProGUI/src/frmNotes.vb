@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 ''' <summary>
 ''' Dialog editing the notes of one row; each field is stored as its own RowNote row keyed by RowId

@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports RowPro.Database
 Partial Public Class frmPaceBoatStudio
 
@@ -289,10 +289,10 @@ Partial Public Class frmPaceBoatStudio
             olcCommand.Parameters.Clear()
             olcCommand.CommandText = db.sqlInsertBoatSplit
             olcCommand.Parameters.Add("BoatId", OverwriteBoat)
-            olcCommand.Parameters.Add("SplitNo", System.Data.OleDb.OleDbType.Integer)
-            olcCommand.Parameters.Add("Pace", System.Data.OleDb.OleDbType.Double)
-            olcCommand.Parameters.Add("SPM", System.Data.OleDb.OleDbType.Integer)
-            olcCommand.Parameters.Add("DutyCycle", System.Data.OleDb.OleDbType.Integer)
+            olcCommand.Parameters.Add("SplitNo", RowPro.OleDb.OleDbType.Integer)
+            olcCommand.Parameters.Add("Pace", RowPro.OleDb.OleDbType.Double)
+            olcCommand.Parameters.Add("SPM", RowPro.OleDb.OleDbType.Integer)
+            olcCommand.Parameters.Add("DutyCycle", RowPro.OleDb.OleDbType.Integer)
             ' Only the first intSplitCount rows of BoatSplit are written, so BoatSplit must hold
             ' at least 1, 4, or the number of grid rows for the chosen tab. DutyCycle is always
             ' 33.

@@ -1,5 +1,5 @@
 Option Explicit On 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Partial Public Class frmRowingLogManual
     Inherits RowPro.Controls.Template

@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports InRow
 Imports RowPro.Database
 Imports RowPro.DK

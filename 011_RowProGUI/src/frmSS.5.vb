@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports InFORM.Units
 Imports RowPro.Controls
 Imports System.Windows.Forms.VisualStyles

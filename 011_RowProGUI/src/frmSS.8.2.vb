@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices.Marshal
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.Windows.Forms
 
 Imports ADOX
@@ -26,15 +26,15 @@ Partial Public Class frmSS
         frmDisplayMediator.DisableButtons(DisplayMediatorM.ButtonCode.MainRow Or DisplayMediatorM.ButtonCode.WarmUp)
         frmDisplayMediator.EnableButtons(DisplayMediatorM.ButtonCode.MainRowControls Or DisplayMediatorM.ButtonCode.RowerStatistics)
 
-        ' Only a deleted warm-up skips the main row. Complete and aborted both leave
-        ' blnRunMainSession False, so the main row still follows.
+        ' Only a warm-up cancelled by the user skips the main row. Finished and terminated both
+        ' leave blnRunMainSession False, so the main row still follows.
         If clsSession.WarmUp > 0 Then
             Select Case objWarmUpSession.GetStatusCode
-                Case SessionM.SessionStatusCode.scsComplete
+                Case SessionM.SessionStatusCode.FINISHED
                     blnRunMainSession = False
-                Case SessionM.SessionStatusCode.scsDeleted
+                Case SessionM.SessionStatusCode.CANCELLED_BY_USER
                     blnRunMainSession = True
-                Case SessionM.SessionStatusCode.scsAborted
+                Case SessionM.SessionStatusCode.USER_TERMINATED
             End Select
             If blnCanAddToLog Then
                 Dim objSegmentResults As Rowpro.Realtime.Interop.SegmentM.SegmentResults
@@ -43,7 +43,7 @@ Partial Public Class frmSS
                 segmentEnum = objPlayList.GetEnumerator
                 While segmentEnum.MoveNext()
                     With CType(segmentEnum.Current, Rowpro.Realtime.Interop.SegmentM)
-                        objSegmentResults = .GetResults
+                        objSegmentResults = .GetResults(0)
                         ' One split is written per playlist segment, each from that segment's own
                         ' results.
                         clsSession.CreateSplit(0, 2, objSegmentResults.Time, objSegmentResults.Distance, _
@@ -64,7 +64,7 @@ Partial Public Class frmSS
         DisposeSession(objWarmUpSession)
         If blnRunMainSession Then
             frmPrompt.AbortWarmUp()
-            frmPrompt.ShowDialog(frmDisplayMediator)
+            frmPrompt.ShowDialog(frmMain)
             frmDisplayMediator.TakeFocus()
             Application.DoEvents()
             frmLoading.ShowForm(frmLoading.conLoadingImage.Graphics)
@@ -135,7 +135,7 @@ Partial Public Class frmSS
                 fConconiSetup.Dispose()
             Else
                 frmPrompt.StartMainRow()
-                frmPrompt.ShowDialog(frmDisplayMediator)
+                frmPrompt.ShowDialog(frmMain)
                 frmDisplayMediator.TakeFocus()
                 Application.DoEvents()
             End If

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Imports RowPro.Engine
 Public Class frmTailorTrainingPlan

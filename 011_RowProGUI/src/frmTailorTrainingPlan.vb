@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Data
 Imports System.Data.SqlClient
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Imports RowPro.Database.clsDatabase
 

@@ -23,11 +23,11 @@ Public Class frmThemeList
 
         Dim CurItem As ListViewItem
         Dim CurInt As Integer
-        Dim cmdThemes As Data.OleDb.OleDbCommand
-        Dim dtrThemes As Data.OleDb.OleDbDataReader
-        Dim cnnThemes As New Data.OleDb.OleDbConnection(db.DBConnectionString)
+        Dim cmdThemes As OleDb.OleDbCommand
+        Dim dtrThemes As OleDb.OleDbDataReader
+        Dim cnnThemes As New OleDb.OleDbConnection(db.DBConnectionString)
 
-        cmdThemes = New Data.OleDb.OleDbCommand("SELECT * FROM VisualTheme ORDER BY Description", cnnThemes)
+        cmdThemes = New OleDb.OleDbCommand("SELECT * FROM VisualTheme ORDER BY Description", cnnThemes)
         cnnThemes.Open()
         ' Images are cleared along with the items so that image index 0 again belongs to the first
         ' row read.

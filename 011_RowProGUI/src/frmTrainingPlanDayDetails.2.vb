@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Public Class frmTrainingPlanDayDetails
 #Region "Declarations"
     Dim objTrainingPlanDay As New uclTrainingPlanDay

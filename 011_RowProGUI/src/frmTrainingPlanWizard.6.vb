@@ -1,6 +1,6 @@
 #Region " Imports "
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports rpTabControl
 Imports RowProEngine.modGlobal
 Imports RowPro.Engine

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Partial Public Class frmTrainingPlanWizard
 

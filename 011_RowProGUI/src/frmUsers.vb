@@ -123,10 +123,10 @@ Public Class frmUsers
 
             If Messaging.MessageBox(String.Format(MLString.ml_string(1133, "Delete {0} User"), GlobalStrings.GetInstance.ProductLabel), strConfirmText, Messaging.MessageBoxStyle.YesNo) = "Yes" Then
                 'delete the user
-                Dim dbConn As New System.Data.OleDb.OleDbConnection(db.DBConnectionString)
+                Dim dbConn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
                 ' User rows are deleted first. The Visual delete must run before the User row is
                 ' removed, because its subquery reads VisualID from that row.
-                Dim cmdDelete As New System.Data.OleDb.OleDbCommand(db.sqlDeleteUserRows, dbConn)
+                Dim cmdDelete As New RowPro.OleDb.OleDbCommand(db.sqlDeleteUserRows, dbConn)
                 cmdDelete.Parameters.Add("UserID", lviUser.ImageKey)
                 dbConn.Open()
                 cmdDelete.ExecuteNonQuery()

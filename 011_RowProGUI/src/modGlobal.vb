@@ -3,7 +3,7 @@ Imports System.Diagnostics
 Imports System.Reflection
 Imports Rowpro.Realtime.Interop
 Imports RowPro.Database
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.IO
 
 Module modGlobal
@@ -303,7 +303,7 @@ Module modGlobal
 
                 ' Every export file in this run uses the one dtmNow stamp (yyyyMMddHHmmss).
                 ExportFile = dirBackups & "\ExportSystemData-" & Format(dtmNow, "yyyyMMddHHmmss")
-                objSystemFile.Export(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirBeta & "\Rowing.mdb"), ExportFile, SystemFile.SystemFileVersion.v2205)
+                objSystemFile.Export(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirBeta & "\Rowing.mdb"), ExportFile, SystemFile.SystemFileVersion.Version_2205)
                 objSystemFile.Import(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirAppPath & "\Rowing.mdb"), ExportFile)
 
                 Dim cnn As OleDb.OleDbConnection
@@ -322,7 +322,7 @@ Module modGlobal
                 Dim dtr As OleDbDataReader = modInit.db.GetDataReader("SELECT UserID, TRIM(FirstNames + ' ' + Surname) AS Name FROM [User] WHERE UserID > 0 AND Origin = 0", Nothing)
                 Do While dtr.Read
                     ExportFile = dirBackups & "\ExportUserData-" & dtr.Item("Name") & "-" & Format(dtmNow, "yyyyMMddHHmmss")
-                    objUserFile.Export(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirBeta & "\Rowing.mdb"), CInt(dtr.Item("UserID")), ExportFile, UserFile.UserFileVersion.v2205)
+                    objUserFile.Export(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirBeta & "\Rowing.mdb"), CInt(dtr.Item("UserID")), ExportFile, UserFile.UserFileVersion.Version_2205)
                     objUserFile.Import(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirAppPath & "\Rowing.mdb"), ExportFile)
                     modInit.db.UpdateRaceDurations()
                     ' After each import, NextUserID is advanced once the highest UserID reaches

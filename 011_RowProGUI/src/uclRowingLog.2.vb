@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 Public Class uclRowingLog
     Inherits System.Windows.Forms.UserControl

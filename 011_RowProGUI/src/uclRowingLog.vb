@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 Imports System.Drawing.Imaging
 Imports System.IO
 Imports RowPro.Database

@@ -1,6 +1,6 @@
 #Region "Imports"
 
-Imports System.Data.OleDb
+Imports RowPro.OleDb
 
 #End Region
 
