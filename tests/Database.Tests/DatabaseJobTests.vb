@@ -66,6 +66,7 @@ Public Class DatabaseJobTests
             source.AddUser(1, "Ann", "Lee")
             source.AddRow(1, 1, #3/1/2008 10:00:00 AM#, 2000, 480000, 3)
             source.Execute("Insert into RowNote(RowID, TypeId, [Value]) Values(@RowId,@TypeId,@NoteValue)", 1, 0, "good")
+            source.AddPlan(1, 1, #3/1/2008#, 101)
             target.AddUser(1, "Bob", "Day")
             target.AddRow(1, 1, #3/2/2008#, 5000, 1200000)
             target.Execute("UPDATE RowProGeneral SET NextUserID = 2")
@@ -82,6 +83,7 @@ Public Class DatabaseJobTests
             Assert.Equal(3L, target.Db.GetTableCount("Stroke", "WHERE RowID = " & rowID))
             Assert.Equal("good", target.Db.GetString("SELECT [Value] FROM RowNote WHERE RowID = " & rowID))
             Assert.Equal(#3/1/2008 10:00:00 AM#, target.Db.GetDate("SELECT RowDate FROM [Row] WHERE RowID = " & rowID))
+            Assert.Equal(20L, target.Db.GetTableCount("TrainingPlanSession", "WHERE TrainingPlanID IN (SELECT TrainingPlanID FROM TrainingPlan WHERE UserID = 2)"))
         End Using
     End Sub
 

@@ -74,14 +74,7 @@ Public Class SqlTranslationTests
     Public Sub DateFunctionsServeTheTrainingPlanQueries()
         t.AddUser(1, "Ann", "Lee")
         Dim start As Date = Date.Today.AddDays(-1)
-        ' modTrainingPlan's statements, as the training plan wizard runs them.
-        t.Execute("INSERT INTO TrainingPlan ( TrainingPlanID, UserID, Description, StartDate, TotalDays, TrainingLevelID, TrainingFocusID, TrainingPeriods, MesoCycle, MentalFocus, OptionalDays, Source ) " &
-                  "SELECT @TrainingPlanID, @UserID, @Description AS Description, @StartDate as StartDate, Template.TotalDays, Template.TrainingLevelID, Template.TrainingFocusID, Template.TrainingPeriods, Template.MesoCycle, Template.MentalFocus, Template.OptionalDays, 'Wizard' " &
-                  "FROM Template WHERE Template.TemplateID = @TemplateID", 1, 1, "Plan", start, 703)
-        t.Execute("INSERT INTO TrainingPlanSession (TrainingPlanSessionID, TrainingPlanID, [Day], RowDescription, TrainingType, EventTypeID, Duration, IntervalReps, IntervalDuration, IntervalRest ) " &
-                  "SELECT TemplateSessionID + @Offset, @TrainingPlanID, TemplateSession.[Day], TemplateSession.RowDescription, TemplateSession.TrainingType, TemplateSession.EventTypeID, TemplateSession.Duration, TemplateSession.IntervalReps, TemplateSession.IntervalDuration, TemplateSession.IntervalRest " &
-                  "FROM TemplateSession WHERE TemplateSession.TemplateID = @TemplateID ORDER BY TemplateSession.[Day] ", 1 - 703001, 1, 703)
-        t.Execute("UPDATE [User] SET [User].CurrentTrainingPlanID = @TrainingPlanID WHERE [User].UserID = @UserID ", 1, 1)
+        t.AddPlan(1, 1, start, 703)
 
         ' DateAdd against Now(): the plan is current.
         Dim params As clsDatabase.typParameters() = Nothing

@@ -99,7 +99,8 @@ CREATE TABLE BoatSplit (BoatID LONG NOT NULL, SplitNo LONG NOT NULL, Pace DOUBLE
 CREATE TABLE TrainingPlan (TrainingPlanID LONG NOT NULL PRIMARY KEY, UserID LONG, Description TEXT(255) COLLATE NOCASE,
   StartDate DATETIME, TotalDays LONG, TrainingLevelID LONG, TrainingFocusID LONG, TrainingPeriods TEXT(255) COLLATE NOCASE,
   MesoCycle TEXT(255) COLLATE NOCASE, MentalFocus TEXT(255) COLLATE NOCASE, OptionalDays TEXT(20) COLLATE NOCASE,
-  Source TEXT(50) COLLATE NOCASE, Tailored BIT DEFAULT 0, TestRowID LONG DEFAULT 0, TrainingPlanStatusID LONG DEFAULT 1);
+  Source TEXT(50) COLLATE NOCASE, Tailored BIT DEFAULT 0, TestRowID LONG DEFAULT 0, TrainingPlanStatusID LONG DEFAULT 1,
+  CreationDate DATETIME DEFAULT (datetime('now','localtime')));
 CREATE TABLE TrainingPlanSession (TrainingPlanSessionID LONG NOT NULL PRIMARY KEY, TrainingPlanID LONG, "Day" LONG,
   RowDescription TEXT(255) COLLATE NOCASE, TrainingType TEXT(4) COLLATE NOCASE, EventTypeID LONG, Duration LONG,
   IntervalReps LONG DEFAULT 0, IntervalDuration LONG DEFAULT 0, IntervalRest LONG DEFAULT 0);
