@@ -31,7 +31,6 @@ namespace Rowpro.Realtime.Callback
 		public void __dtor()
 		{
 			GC.SuppressFinalize((object)this);
-			Finalize();
 		}
 	}
 }

@@ -17,6 +17,12 @@ namespace Rowpro.Realtime.Interop
 
 		private unsafe BlockManagerCourseProfile* m_realCP;
 
+		public unsafe BlockCourseM()
+		{
+			m_realCP = Module.ConstructBlockManagerCourseProfile((BlockManagerCourseProfile*)Module.@new(CourseSize));
+			m_realObj = (CourseProfile*)m_realCP;
+		}
+
 		/// <summary>
 		/// Each name is copied to an ANSI buffer, passed to the native side, then freed, so the
 		/// native side must copy the text and not keep the pointer. An empty list sends nothing; a

@@ -24,6 +24,17 @@ namespace Rowpro.Realtime.Interop
 
 		protected string m_texturePath;
 
+		public unsafe C2DGraphicM(bool isInternet)
+		{
+			m_realObj = (Rowpro.Realtime.Display.WidgetManager*)Module.ConstructC2DPaneManager((Rowpro.Realtime.Display.C2DPaneManager*)Module.@new(GraphicSize), isInternet);
+		}
+
+		public override void SetField(ArrayList rowerList)
+		{
+			m_rowerList = rowerList;
+			base.SetField(rowerList);
+		}
+
 		public virtual ArrayList GetField()
 		{
 			ArrayList rowerList = m_rowerList;

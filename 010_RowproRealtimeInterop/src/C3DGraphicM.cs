@@ -20,6 +20,25 @@ namespace Rowpro.Realtime.Interop
 
 		protected string m_texturePath;
 
+		public unsafe C3DGraphicM()
+		{
+			m_realObj = (Rowpro.Realtime.Display.WidgetManager*)Module.ConstructC3DPaneManager((Rowpro.Realtime.Display.C3DPaneManager*)Module.@new(GraphicSize));
+		}
+
+		public override void SetField(ArrayList rowerList)
+		{
+			m_rowerList = rowerList;
+			base.SetField(rowerList);
+		}
+
+		/// <summary>
+		/// Hands the course and its director to the native pane manager.
+		/// </summary>
+		protected virtual unsafe void SetUpGraphic()
+		{
+			Module.Graphic_SetScene(m_realObj, m_course == null ? null : m_course.GetRealObj(), m_director == null ? null : m_director.GetRealObj());
+		}
+
 		public virtual ArrayList GetField()
 		{
 			ArrayList rowerList = m_rowerList;

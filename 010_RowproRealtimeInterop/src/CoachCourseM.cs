@@ -9,5 +9,11 @@ namespace Rowpro.Realtime.Interop
 
 		private unsafe CoachCourseProfile* m_realCP;
 
+		public unsafe CoachCourseM()
+		{
+			m_realCP = Module.ConstructCoachCourseProfile((CoachCourseProfile*)Module.@new(CourseSize));
+			m_realObj = (CourseProfile*)m_realCP;
+		}
+
 	}
 }

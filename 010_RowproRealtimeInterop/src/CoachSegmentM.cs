@@ -5,5 +5,12 @@ namespace Rowpro.Realtime.Interop
 
 	public class CoachSegmentM : SegmentM
 	{
+		/// <summary>
+		/// A clinic segment: it runs until the clinic is ended.
+		/// </summary>
+		public unsafe CoachSegmentM(SessionM session, SegmentM.SegmentTarget target) : base(session, target)
+		{
+			m_realObj = (Rowpro.Realtime.Session.Segment*)Module.ConstructCoachSegment((Rowpro.Realtime.Session.CoachSegment*)Module.@new(SegmentSize), session.GetRealObject(), m_targetU);
+		}
 	}
 }

@@ -5,5 +5,9 @@ namespace Rowpro.Realtime.Interop
 
 	public class ConconiGraphicM : SessionGraphicM
 	{
+		public unsafe ConconiGraphicM()
+		{
+			m_realObj = (Rowpro.Realtime.Display.WidgetManager*)Module.ConstructConconiPaneManager((Rowpro.Realtime.Display.ConconiPaneManager*)Module.@new(GraphicSize));
+		}
 	}
 }

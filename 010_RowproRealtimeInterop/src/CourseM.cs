@@ -13,6 +13,11 @@ namespace Rowpro.Realtime.Interop
 
 		protected unsafe CourseProfile* m_realObj;
 
+		/// <summary>
+		/// Bytes a subclass allocates for its native course profile before constructing it in place.
+		/// </summary>
+		protected const uint CourseSize = 16;
+
 		protected CourseM()
 		{
 		}

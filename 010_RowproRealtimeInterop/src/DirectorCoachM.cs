@@ -5,5 +5,9 @@ namespace Rowpro.Realtime.Interop
 
 	public class DirectorCoachM : DirectorM
 	{
+		public unsafe DirectorCoachM()
+		{
+			m_realObj = (Rowpro.Realtime.Display3D.Director*)Module.ConstructDirectorCoach((Rowpro.Realtime.Display3D.DirectorCoach*)Module.@new(DirectorSize));
+		}
 	}
 }

@@ -5,5 +5,9 @@ namespace Rowpro.Realtime.Interop
 
 	public class DirectorInternetAerialM : DirectorM
 	{
+		public unsafe DirectorInternetAerialM(bool isInternet)
+		{
+			m_realObj = Module.ConstructDirectorInternetAerial((Rowpro.Realtime.Display3D.Director*)Module.@new(DirectorSize), isInternet);
+		}
 	}
 }

@@ -12,6 +12,11 @@ namespace Rowpro.Realtime.Interop
 
 		protected unsafe Director* m_realObj;
 
+		/// <summary>
+		/// Bytes a subclass allocates for its native director before constructing it in place.
+		/// </summary>
+		protected const uint DirectorSize = 16;
+
 		protected DirectorM()
 		{
 		}

@@ -5,5 +5,16 @@ namespace Rowpro.Realtime.Interop
 
 	public class DirectorOarsmanM : DirectorM
 	{
+		public unsafe DirectorOarsmanM()
+		{
+			m_realObj = (Rowpro.Realtime.Display3D.Director*)Module.ConstructDirectorOarsman((Rowpro.Realtime.Display3D.DirectorOarsman*)Module.@new(DirectorSize));
+		}
+
+		/// <summary>
+		/// The oarsman's view is the same for a local and an online race.
+		/// </summary>
+		public DirectorOarsmanM(bool isInternet) : this()
+		{
+		}
 	}
 }

@@ -5,7 +5,6 @@ namespace Rowpro.Realtime.Interop
 	using Rowpro.Realtime.Callback;
 	using Rowpro.Realtime.Display;
 	using Rowpro.Realtime.Util;
-	using RowProCallback;
 	using System;
 	using System.Runtime.CompilerServices;
 	using System.Runtime.InteropServices;
@@ -62,6 +61,7 @@ namespace Rowpro.Realtime.Interop
 			// OnFoundPM through UpdateFoundPM.
 			Observable* subject = Module.ale(16);
 			m_foundPMObserver = new ManagedObserverBridge(subject, callback);
+			m_rowingStartedObserver = new ManagedObserverBridge(Module.ale(17), new VoidCallback(UpdateRowingStarted));
 		}
 
 		/// <summary>
@@ -90,7 +90,7 @@ namespace Rowpro.Realtime.Interop
 		/// <summary>
 		/// The command argument is ignored.
 		/// </summary>
-		public unsafe void Show(CommandM command)
+		public unsafe void Show(Callback.CommandM command)
 		{
 			Module.ajz(m_realObj);
 		}
@@ -274,6 +274,85 @@ namespace Rowpro.Realtime.Interop
 			Module.ajy();
 			Module.ajx(m_realObj);
 			Module.ajw();
+			Module.RunEngineEvents();
+		}
+
+		public void SetHelpCallback(Callback.CommandM command)
+		{
+			m_helpCommand = command.GetGCHandle();
+		}
+
+		public void SetErrorCallback(Callback.CommandM command)
+		{
+			m_errorCommand = command.GetGCHandle();
+		}
+
+		/// <summary>
+		/// The command runs once the display has finished setting up.
+		/// </summary>
+		public void SetSetupFinishedCallback(Callback.CommandM command)
+		{
+			m_setupFinishedCommand = command.GetGCHandle();
+		}
+
+		/// <summary>
+		/// The display measures its frame rate and runs the command to have the detail adjusted.
+		/// </summary>
+		public unsafe void AdjustFPS(Callback.CommandM command)
+		{
+			m_adjustFPSCommand = command.GetGCHandle();
+			Module.Mediator_AdjustFPS(m_realObj);
+		}
+
+		/// <summary>
+		/// Stops the session that is rowing; its finished command then runs.
+		/// </summary>
+		public unsafe void StopRow()
+		{
+			Module.Mediator_StopRow(m_realObj);
+		}
+
+		public unsafe void SetChallengeMode(DisplayMediatorM.ChallengeModeM mode)
+		{
+			Module.alb(m_realObj, mode == DisplayMediatorM.ChallengeModeM.CHALLENGE_MODE);
+		}
+
+		/// <summary>
+		/// Runs the command the native mediator asks for (the order of its callback numbers).
+		/// </summary>
+		internal void RunCallback(int which)
+		{
+			switch (which)
+			{
+				case 0: CallSessionSetUp(); break;
+				case 1: CallControlCentre(); break;
+				case 2: CallCommand(m_coachingClinicCommand); break;
+				case 3: CallDisplayClosed(); break;
+				case 4: CallCommand(m_helpCommand); break;
+				case 5: CallCommand(m_adjustFPSCommand); break;
+				case 6: CallCommand(m_errorCommand); break;
+				case 7: CallCommand(m_setupFinishedCommand); break;
+			}
+		}
+
+		protected unsafe void CallCommand(GCHandle command)
+		{
+			if (command.IsAllocated)
+			{
+				Module.DisplayMediatorMCallback(((IntPtr)command).ToPointer());
+			}
+		}
+
+		internal void RaiseStartForm(bool show, int context)
+		{
+			if (show)
+			{
+				raise_OnShowStartForm((RaceClientM.StartFormContext)context);
+			}
+			else
+			{
+				raise_OnHideStartForm((RaceClientM.StartFormContext)context);
+			}
 		}
 
 		/// <summary>
@@ -313,6 +392,46 @@ namespace Rowpro.Realtime.Interop
 		protected void UpdateFoundPM()
 		{
 			raise_OnFoundPM();
+		}
+
+		protected ManagedObserverBridge m_rowingStartedObserver;
+
+		protected void UpdateRowingStarted()
+		{
+			if (OnRowingStarted != null)
+			{
+				OnRowingStarted();
+			}
+		}
+
+		/// <summary>
+		/// The rower has taken the first stroke of a session.
+		/// </summary>
+		public event VoidCallback OnRowingStarted;
+
+		public delegate void StartFormEventHandler(RaceClientM.StartFormContext context);
+
+		/// <summary>
+		/// The display asks for the race start form (check-in) of a race session, and to hide it.
+		/// </summary>
+		public event StartFormEventHandler OnShowStartForm;
+
+		public event StartFormEventHandler OnHideStartForm;
+
+		protected void raise_OnShowStartForm(RaceClientM.StartFormContext context)
+		{
+			if (OnShowStartForm != null)
+			{
+				OnShowStartForm(context);
+			}
+		}
+
+		protected void raise_OnHideStartForm(RaceClientM.StartFormContext context)
+		{
+			if (OnHideStartForm != null)
+			{
+				OnHideStartForm(context);
+			}
 		}
 
 		public event FoundPMEventHandler OnFoundPM
@@ -382,15 +501,38 @@ namespace Rowpro.Realtime.Interop
 			CONTROL_CENTRE = 8,
 			COACHING_CLINIC = 16,
 			HELP = 32,
-			STOP_ROW = 64
+			STOP_ROW = 64,
+			MainRow = 128,
+			WarmUp = 256,
+			MainRowControls = 512,
+			RowerStatistics = 1024
 		}
 
+		/// <summary>
+		/// After the native contexts come the names the GUI's help handlers give them, each set to
+		/// the context whose help page they open; ProgramRowDesigner is the session setup screen.
+		/// </summary>
 		public enum HelpContext
 		{
 			HelpButton,
 			InRow,
 			CoachingClinic,
-			InternetStart
+			InternetStart,
+			ProgramRowDesigner,
+			Home = HelpButton,
+			InRowDisplayScreen = InRow,
+			InRowDisplayHelp = InRow,
+			Concept2Help = CoachingClinic,
+			RaceLobbyHelp = InternetStart
+		}
+
+		/// <summary>
+		/// SINGLES_MODE: each boat rows its own race; CHALLENGE_MODE: the display's challenge.
+		/// </summary>
+		public enum ChallengeModeM
+		{
+			SINGLES_MODE,
+			CHALLENGE_MODE
 		}
 	}
 }

@@ -5,5 +5,12 @@ namespace Rowpro.Realtime.Interop
 
 	public class DistanceRaceSegmentM : SegmentM
 	{
+		/// <summary>
+		/// A race over a distance, started after a countdown (seconds).
+		/// </summary>
+		public unsafe DistanceRaceSegmentM(SessionM session, SegmentM.SegmentTarget target, double distance, double splitDistance, double countDown) : base(session, target)
+		{
+			m_realObj = (Rowpro.Realtime.Session.Segment*)Module.ConstructDistanceRaceSegment((Rowpro.Realtime.Session.DistanceRaceSegment*)Module.@new(SegmentSize), session.GetRealObject(), m_targetU, distance, splitDistance, countDown);
+		}
 	}
 }

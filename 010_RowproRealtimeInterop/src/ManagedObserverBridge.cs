@@ -19,5 +19,19 @@ namespace Rowpro.Realtime.Interop
 
 		private unsafe Observable* m_subject;
 
+		/// <summary>
+		/// The native observer holds the callback's GC handle at +4 and is attached to the
+		/// subject, which notifies it through the engine's command processing.
+		/// </summary>
+		public unsafe ManagedObserverBridge(Observable* subject, VoidCallback callback)
+		{
+			m_callback = callback;
+			m_gch = GCHandle.Alloc(callback);
+			m_observer = (ManagedVoidCallbackObserver*)Module.ConstructObserver((Observer*)Module.@new(8u));
+			*(int*)((byte*)m_observer + 4) = (int)(long)(System.IntPtr)m_gch;
+			m_subject = subject;
+			Module.Observable_Attach(subject, (Observer*)m_observer);
+		}
+
 	}
 }

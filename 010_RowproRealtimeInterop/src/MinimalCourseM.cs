@@ -13,6 +13,17 @@ namespace Rowpro.Realtime.Interop
 
 		private unsafe MinimalCourseProfile* m_realCP;
 
+		public unsafe MinimalCourseM()
+		{
+			m_realCP = Module.ConstructMinimalCourseProfile((MinimalCourseProfile*)Module.@new(CourseSize));
+			m_realObj = (CourseProfile*)m_realCP;
+		}
+
+		public unsafe void SetNumberOfLanes(int num)
+		{
+			Module.SetMinimalProfileIndex(m_realCP, num);
+		}
+
 		public unsafe void SetBlockNames(ArrayList nameList)
 		{
 			IEnumerator enumerator = nameList.GetEnumerator();

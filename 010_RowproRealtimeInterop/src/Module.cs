@@ -9,7 +9,7 @@ using System;
 /// externs call native routines directly. The helpers read native objects at fixed byte offsets, so
 /// every offset here must match the native layout of the same build.
 /// </summary>
-internal class Module
+internal partial class Module
 {
     /// <summary>
     /// SuppressUnmanagedCodeSecurity skips the security stack walk on each call. That matters for
@@ -17,509 +17,628 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyException(exception* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyString(std.g* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* GetStringChars(std.g* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void delete(void* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void ReleaseObject(void* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void* AllocateBlock(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint strlen(sbyte* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.BlockManagerCourseProfile* ConstructBlockManagerCourseProfile(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void* @new(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileText(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileValue(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileText2(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileValue2(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileText3(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileValue3(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetCourseProfileIndex(Rowpro.Realtime.Display3D.BlockManagerCourseProfile* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void ReleaseInputStream(std.u* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.u* CreateInputStream(std.ai* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void InitializeReader(std.r* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.r* GetReader(std.ah* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void ResetInputStream(std.u* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyReader(std.r* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std.g* ConstructString(std.g* p0, std.g* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe exception* ConstructException(exception* p0, exception* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void ReleaseLock(std._Lockit* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyFacet(std.locale.facet* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DeleteFacet(std.locale.facet* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void _CxxThrowException(void* p0, _s__ThrowInfo* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe bad_cast* ConstructBadCast(bad_cast* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint RegisterFacet(std.locale.facet** p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.locale.facet* GetLocaleFacet(std.locale* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint GetLocaleId(std.locale.id* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std._Lockit* ConstructLock(std._Lockit* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint RegisterWideFacet(std.locale.facet** p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.g* AppendString(std.g* p0, std.g* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std.g* ConstructString(std.g* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std.g* ConstructString(std.g* p0, uint p1, sbyte p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.g* AppendString(std.g* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.g* AppendString(std.g* p0, sbyte p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyWideString(std.ac* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* AssignWideString(std.ac* p0, std.ac* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* ConstructWideString(std.ac* p0, std.ac* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* ConstructWideString(std.ac* p0, ushort* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* ConstructWideString(std.ac* p0, uint p1, ushort p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* AssignWideString(std.ac* p0, ushort* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* AssignWideString(std.ac* p0, ushort p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.m* GetOutputStream(std.m* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.m* GetBufferStream(std.ai* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool IsStreamGood(std.ios_base* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void CompleteOutput(std.m* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern bool UncaughtException();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool PrepareInput(std.o* p0, bool p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool PrepareInput(std.p* p0, bool p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.n* FlushStream(std.n* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.n* GetTiedStream(std.ah* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void CompleteOutput(std.n* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int StreamWidth(std.ios_base* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void __CxxUnregisterExceptionObject(void* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetStreamState(std.ah* p0, int p1, bool p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int __CxxRegisterExceptionObject(void* p0, void* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int PeekChar(std.r* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.g* AppendChars(std.g* p0, uint p1, sbyte p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte ToChar(int* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool IsCharType(std.j* p0, short p1, sbyte p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool EqualsIntType(int* p0, int* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int NextChar(std.r* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint StringSize(std.g* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int StreamWidth(std.ios_base* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.g* EraseString(std.g* p0, uint p1, uint p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyLocale(std.locale* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.locale* GetStreamLocale(std.ios_base* p0, std.locale* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern int __CxxQueryExceptionSize();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int __CxxDetectRethrow(void* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int __CxxExceptionFilter(void* p0, void* p1, int p2, void* p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint StringLength(std.g* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int TakeChar(std.r* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int ParseInteger(sbyte* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* StringCharAt(std.g* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte GetFillChar(std.ah* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int PutChar(std.r* p0, sbyte p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int GetStreamFlags(std.ios_base* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void InitializeBuffer(std.ai* p0, int p1, bool p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort GetWideFill(std.u* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* AppendWideChars(std.ac* p0, uint p1, ushort p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort ToWideChar(ushort* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool IsCharType(std.k* p0, short p1, ushort p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool EqualsIntType(ushort* p0, ushort* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort ReadWideChar(std.u* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint WideStringSize(std.ac* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.ac* EraseWideString(std.ac* p0, uint p1, uint p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe uint WideStringLength(std.ac* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort PeekWideChar(std.u* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort ToWideIntType(ushort* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort* WideStringCharAt(std.ac* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort ReadBufferWideChar(std.ai* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort SetWideFill(std.u* p0, ushort p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte WidenChar(std.ah* p0, sbyte p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe ushort WidenBufferChar(std.ai* p0, sbyte p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe exception* ConstructException(exception* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display.C2DPaneManager* ConstructC2DPaneManager(Rowpro.Realtime.Display.C2DPaneManager* p0, bool p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void* memmove(void* p0, void* p1, uint p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display.C3DPaneManager* ConstructC3DPaneManager(Rowpro.Realtime.Display.C3DPaneManager* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void AttachCourseProfile(Rowpro.Realtime.Display3D.CourseProfile* p0, Rowpro.Realtime.Display3D.Director* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.CoachBoat* ConstructCoachBoat(Rowpro.Realtime.Datasource.CoachBoat* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.CoachCourseProfile* ConstructCoachCourseProfile(Rowpro.Realtime.Display3D.CoachCourseProfile* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.CoachSegment* ConstructCoachSegment(Rowpro.Realtime.Session.CoachSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display.ConconiPaneManager* ConstructConconiPaneManager(Rowpro.Realtime.Display.ConconiPaneManager* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.ConconiWorkoutSegment* ConstructConconiWorkoutSegment(Rowpro.Realtime.Session.ConconiWorkoutSegment* p0, Rowpro.Realtime.Session.RowSession* p1, double p2, double p3, double p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.CountUpSegment* ConstructCountUpSegment(Rowpro.Realtime.Session.CountUpSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.DirectorAerial* ConstructDirectorAerial(Rowpro.Realtime.Display3D.DirectorAerial* p0, bool p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.DirectorCoach* ConstructDirectorCoach(Rowpro.Realtime.Display3D.DirectorCoach* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.DirectorInternet* ConstructDirectorInternet(Rowpro.Realtime.Display3D.DirectorInternet* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.DirectorOarsman* ConstructDirectorOarsman(Rowpro.Realtime.Display3D.DirectorOarsman* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void NativeRoutine1();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void NativeRoutine2();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void NativeRoutine3();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib, EntryPoint = "MediatorProcessCommands")]
     public static extern unsafe void DestroyDisplayMediator(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void NativeRoutine4();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int _DllMainCRTStartup(void* p0, uint p1, void* p2);
 
     /// <summary>
@@ -527,6 +646,7 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void Sleep(uint p0);
 
     /// <summary>
@@ -535,241 +655,297 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int InterlockedExchange(int* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern uint GetCurrentThreadId();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction1(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction2(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int MediatorQuery1(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction3(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction4(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction5(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorSetValue(Rowpro.Realtime.Display.DisplayMediator* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorSetIndex1(Rowpro.Realtime.Display.DisplayMediator* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorSetIndex2(Rowpro.Realtime.Display.DisplayMediator* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int MediatorQuery2(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorSetText(Rowpro.Realtime.Display.DisplayMediator* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction6(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* MediatorGetText1(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* MediatorGetText2(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern int GetNativeValue();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* GetNativeText1();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* GetNativeText2();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* GetNativeText3();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* GetNativeText4();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe sbyte* GetNativeText5();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int ProcessBuffer(byte* p0, int* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorSetFlag(Rowpro.Realtime.Display.DisplayMediator* p0, bool p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe HWND__* MediatorGetWindow(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorSetNumber(Rowpro.Realtime.Display.DisplayMediator* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Util.Observable* GetObservable(int p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display.DisplayMediator* GetDisplayMediator();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.DistanceInternetRaceSegment* ConstructDistanceInternetRaceSegment(Rowpro.Realtime.Session.DistanceInternetRaceSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4, bool p5, int p6, double p7, sbyte* p8);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.DistancePlaybackSegment* ConstructDistancePlaybackSegment(Rowpro.Realtime.Session.DistancePlaybackSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.DistanceRaceSegment* ConstructDistanceRaceSegment(Rowpro.Realtime.Session.DistanceRaceSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4, double p5);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.DistanceRestSegment* ConstructDistanceRestSegment(Rowpro.Realtime.Session.DistanceRestSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, int p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.DistanceWorkoutSegment* ConstructDistanceWorkoutSegment(Rowpro.Realtime.Session.DistanceWorkoutSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.Live* ConstructLive(Rowpro.Realtime.Datasource.Live* p0, Rowpro.Realtime.Datasource.Predictor* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.ErgPredictor2* ConstructErgPredictor2(Rowpro.Realtime.Datasource.ErgPredictor2* p0, Rowpro.Realtime.Datasource.Predictor* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.Predictor8* ConstructPredictor8(Rowpro.Realtime.Datasource.Predictor8* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.IniFileCourseProfile* ConstructIniFileCourseProfile(Rowpro.Realtime.Display3D.IniFileCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display.ImagePaneManager* ConstructImagePaneManager(Rowpro.Realtime.Display.ImagePaneManager* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.MinimalCourseProfile* ConstructMinimalCourseProfile(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetMinimalProfileText(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetMinimalProfileValue(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetMinimalProfileText2(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetMinimalProfileValue2(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetMinimalProfileText3(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SetMinimalProfileValue3(Rowpro.Realtime.Display3D.MinimalCourseProfile* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.PaceBoat* ConstructPaceBoat(Rowpro.Realtime.Datasource.PaceBoat* p0, std.dv* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.PaceSetter* ConstructPaceSetter(Rowpro.Realtime.Datasource.PaceSetter* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.Peer* ConstructPeer(Rowpro.Realtime.Datasource.Peer* p0, int p1, int p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Util.Observer* ConstructObserver(Rowpro.Realtime.Util.Observer* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SmartCardAction1(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SmartCardAction2(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SmartCardAction3(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SmartCardAction4(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void SmartCardAction5(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int SmartCardQuery1(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int SmartCardQuery2(Rowpro.Realtime.PM.PM3SmartCard* p0);
 
     /// <summary>
@@ -778,23 +954,28 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe short ReadCardDataBlock(Rowpro.Realtime.PM.PM3SmartCard* p0, uint p1, uint p2, byte* p3, uint* p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe short ReadCardDataBlock2(Rowpro.Realtime.PM.PM3SmartCard* p0, uint p1, uint p2, byte* p3, uint* p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyObserver(Rowpro.Realtime.Util.Observer* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void AttachSmartCardObserver(Rowpro.Realtime.PM.PM3SmartCard* p0, int p1, Rowpro.Realtime.Util.Observer* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.PM.PM3SmartCard* ConstructPM3SmartCard(Rowpro.Realtime.PM.PM3SmartCard* p0, uint p1);
 
     /// <summary>
@@ -803,66 +984,81 @@ internal class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool NotifyRowState(Rowpro.Realtime.Race.RaceClient* p0, Rowpro.Realtime.Race.ERowState p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Race.RaceClient* CreateRaceClient();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction7(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void RaceObserverCall1(Rowpro.Realtime.Race.RaceClient* p0, int p1, Rowpro.Realtime.Util.Observer* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void RaceObserverCall2(Rowpro.Realtime.Race.RaceClient* p0, int p1, Rowpro.Realtime.Util.Observer* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool RaceClientRequest1(Rowpro.Realtime.Race.RaceClient* p0, std.g* p1, std.g* p2, std.g* p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool RaceClientCheck1(Rowpro.Realtime.Race.RaceClient* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void RaceObserverCall3(Rowpro.Realtime.Race.RaceClient* p0, int p1, Rowpro.Realtime.Util.Observer* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void RaceObserverCall4(Rowpro.Realtime.Race.RaceClient* p0, int p1, Rowpro.Realtime.Util.Observer* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void MediatorAction8(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool RaceClientRequest2(Rowpro.Realtime.Race.RaceClient* p0, std.g* p1, std.g* p2, bool p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
+    [DllImport(Lib)]
     public static extern unsafe bool RaceClientCheck2(Rowpro.Realtime.Race.RaceClient* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int RaceClientQuery(Rowpro.Realtime.Race.RaceClient* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void RaceClientUpdate(Rowpro.Realtime.Race.RaceClient* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe std.ei* GetComputerDataList(Rowpro.Realtime.Race.RaceClient* p0, std.ei* p1);
 
     /// <summary>
@@ -871,136 +1067,167 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void DestroyRaceClient(Rowpro.Realtime.Race.RaceClient* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.PlayerProfile* ConstructPlayerProfile(Rowpro.Realtime.Datasource.PlayerProfile* p0, sbyte* p1, Rowpro.Realtime.Datasource.MovementModel* p2, sbyte* p3, sbyte* p4, sbyte* p5, sbyte* p6, sbyte* p7);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.MovementModel* GetMovementModel(Rowpro.Realtime.Datasource.PlayerProfile* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void InitializePlayerProfile(Rowpro.Realtime.Datasource.PlayerProfile* p0, sbyte* p1, int p2, int p3, int p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.RowSession* ConstructRowSession(Rowpro.Realtime.Session.RowSession* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void ShowSession(Rowpro.Realtime.Display.DisplayMediator* p0, Rowpro.Realtime.Session.RowSession* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int SessionQuery1(Rowpro.Realtime.Session.RowSession* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int SessionQuery2(Rowpro.Realtime.Session.RowSession* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Datasource.Stroke* ConstructStroke(Rowpro.Realtime.Datasource.Stroke* p0, std.dl* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.TimeInternetRaceSegment* ConstructTimeInternetRaceSegment(Rowpro.Realtime.Session.TimeInternetRaceSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4, bool p5, int p6, double p7, sbyte* p8);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.TimePlaybackSegment* ConstructTimePlaybackSegment(Rowpro.Realtime.Session.TimePlaybackSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.TimeRaceSegment* ConstructTimeRaceSegment(Rowpro.Realtime.Session.TimeRaceSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4, double p5);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.TimeRestSegment* ConstructTimeRestSegment(Rowpro.Realtime.Session.TimeRestSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, int p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Session.TimeWorkoutSegment* ConstructTimeWorkoutSegment(Rowpro.Realtime.Session.TimeWorkoutSegment* p0, Rowpro.Realtime.Session.RowSession* p1, Rowpro.Realtime.Datasource.SegmentTargetU* p2, double p3, double p4);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glCullFace(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glDepthFunc(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glEnable(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glClearColor(float p0, float p1, float p2, float p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void gluPerspective(double p0, double p1, double p2, double p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glLoadIdentity();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glMatrixMode(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glPopMatrix();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glTranslatef(float p0, float p1, float p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void GetEntityPosition(Rowpro.Realtime.Display3D.EntityItem* p0, float* p1, float* p2, float* p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glPushMatrix();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glClear(uint p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void CameraSetVector1(Rowpro.Realtime.Display3D.Camera* p0, double p1, double p2, double p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void CameraSetVector2(Rowpro.Realtime.Display3D.Camera* p0, double p1, double p2, double p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe void CameraSetVector3(Rowpro.Realtime.Display3D.Camera* p0, double p1, double p2, double p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.Player* ConstructPlayer(Rowpro.Realtime.Display3D.Player* p0, Rowpro.Realtime.Datasource.PlayerProfile* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
+    [DllImport(Lib)]
     public static extern unsafe Rowpro.Realtime.Display3D.Camera* ConstructCamera(Rowpro.Realtime.Display3D.Camera* p0);
 
     /// <summary>
@@ -1008,18 +1235,22 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int wglMakeCurrent(HDC__* p0, HGLRC__* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe HGLRC__* wglCreateContext(HDC__* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int SetPixelFormat(HDC__* p0, int p1, tagPIXELFORMATDESCRIPTOR* p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int DescribePixelFormat(HDC__* p0, int p1, uint p2, tagPIXELFORMATDESCRIPTOR* p3);
 
     /// <summary>
@@ -1028,22 +1259,27 @@ internal class Module
     /// </summary>
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int SwapBuffers(HDC__* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe HDC__* GetDC(HWND__* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern unsafe int wglDeleteContext(HGLRC__* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glFinish();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
+    [DllImport(Lib)]
     public static extern void glViewport(int p0, int p1, int p2, int p3);
 
     /// <summary>

@@ -18,6 +18,19 @@ namespace Rowpro.Realtime.Interop
 			m_realModel = null;
 		}
 
+		/// <summary>
+		/// Bytes a subclass allocates for its native model before constructing it in place.
+		/// </summary>
+		protected const uint ModelSize = 16;
+
+		/// <summary>
+		/// The share of each stroke spent in the drive (0.4 for 40 percent).
+		/// </summary>
+		public virtual unsafe void SetDutyCycle(double dutyCycle)
+		{
+			Module.MovementModel_SetDutyCycle(m_realModel, dutyCycle);
+		}
+
 		public virtual unsafe MovementModel* GetRealModel()
 		{
 			MovementModel* ptr = m_realModel;

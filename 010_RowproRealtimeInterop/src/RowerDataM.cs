@@ -69,6 +69,15 @@ namespace Rowpro.Realtime.Interop
 		}
 
 		/// <summary>
+		/// The same rower for the given lane of the field.
+		/// </summary>
+		public unsafe RowerDataM(string name, MovementModelM movementModel, string rowerModel, string rowerSkin, string boatSkin, string oarSkin, string oarlockSkin, int lane)
+			: this(name, movementModel, rowerModel, rowerSkin, boatSkin, oarSkin, oarlockSkin)
+		{
+			Module.PlayerProfile_SetLane(m_realObj, lane);
+		}
+
+		/// <summary>
 		/// The computer name buffer is freed once the call returns.
 		/// </summary>
 		public unsafe void SetInternetRaceData(string computerName, int locationIndex, int playerNo, int ergIndex)

@@ -11,7 +11,7 @@ namespace Rowpro.Realtime.Interop
 	/// Managed side of a workout segment, holding the pinned target and user data handles along
 	/// with the native segment pointer.
 	/// </summary>
-	public class SegmentM
+	public partial class SegmentM
 	{
 
 		protected GCHandle m_target;
@@ -81,6 +81,38 @@ namespace Rowpro.Realtime.Interop
 		{
 			Segment* segmentPointer = m_realObj;
 			return segmentPointer;
+		}
+
+		/// <summary>
+		/// Bytes a subclass allocates for its native segment before constructing it in place.
+		/// </summary>
+		protected const uint SegmentSize = 16;
+
+		/// <summary>
+		/// The segment's totals, splits and strokes as rowed on erg ergNo (0: the erg of a
+		/// single-erg session).
+		/// </summary>
+		public virtual unsafe SegmentM.SegmentResults GetResults(int ergNo)
+		{
+			m_results = Module.ToSegmentResults(Module.Segment_GetResults(m_realObj, ergNo));
+			return m_results;
+		}
+
+		/// <summary>
+		/// The same for the boat in lane laneNo, whatever drives it.
+		/// </summary>
+		public virtual unsafe SegmentM.SegmentResults GetBoatResults(int laneNo)
+		{
+			m_results = Module.ToSegmentResults(Module.Segment_GetBoatResults(m_realObj, laneNo));
+			return m_results;
+		}
+
+		/// <summary>
+		/// The colour (ARGB) the display gives the segment.
+		/// </summary>
+		public virtual unsafe void SetColor(int argb)
+		{
+			Module.Segment_SetColor(m_realObj, argb);
 		}
 
 		[MiscellaneousBits(1)]

@@ -4,6 +4,7 @@ namespace Rowpro.Realtime.Interop
 	using Rowpro.Realtime.Callback;
 	using Rowpro.Realtime.Display;
 	using Rowpro.Realtime.Session;
+	using System;
 	using System.Collections;
 	using System.Runtime.CompilerServices;
 	using System.Runtime.InteropServices;
@@ -38,7 +39,7 @@ namespace Rowpro.Realtime.Interop
 			Init();
 		}
 
-		public SessionM(CommandM cmdFinished)
+		public SessionM(Callback.CommandM cmdFinished)
 		{
 			Init();
 			SetSessionFinishedCallback(cmdFinished);
@@ -47,7 +48,7 @@ namespace Rowpro.Realtime.Interop
 		/// <summary>
 		/// The course argument is not stored here.
 		/// </summary>
-		public SessionM(CommandM cmdFinished, string startMessage, CourseM course)
+		public SessionM(Callback.CommandM cmdFinished, string startMessage, CourseM course)
 		{
 			Init();
 			SetSessionFinishedCallback(cmdFinished);
@@ -142,6 +143,13 @@ namespace Rowpro.Realtime.Interop
 			Module.ani(m_dm, m_realObj);
 		}
 
+		/// <summary>
+		/// The names after the native ones are those the GUI's ended-commands test, each set to
+		/// the native code it acts on: a session stopped by Abort or Stop Row ends as
+		/// RP_SESSION_ABORTED (Ended, FINISHED, scsDeleted); one whose playlist is done as
+		/// RP_SESSION_FINISHED (CANCELLED_BY_USER, scsComplete); one closed with the display as
+		/// RP_SESSION_SHUTDOWN (Aborted, USER_TERMINATED, scsAborted).
+		/// </summary>
 		public enum SessionStatusCode
 		{
 			RP_SESSION_NOTSTARTED,
@@ -149,7 +157,100 @@ namespace Rowpro.Realtime.Interop
 			RP_SESSION_ABORTED,
 			RP_SESSION_FINISHED,
 			RP_SESSION_SHUTDOWN,
-			RP_SESSION_ERROR
+			RP_SESSION_ERROR,
+			RP_SESSION_PAUSED,
+			NotStarted = RP_SESSION_NOTSTARTED,
+			Running = RP_SESSION_RUNNING,
+			InProgress = RP_SESSION_RUNNING,
+			Ended = RP_SESSION_ABORTED,
+			FINISHED = RP_SESSION_ABORTED,
+			scsDeleted = RP_SESSION_ABORTED,
+			CANCELLED_BY_USER = RP_SESSION_FINISHED,
+			scsComplete = RP_SESSION_FINISHED,
+			Aborted = RP_SESSION_SHUTDOWN,
+			USER_TERMINATED = RP_SESSION_SHUTDOWN,
+			scsAborted = RP_SESSION_SHUTDOWN,
+			Failed = RP_SESSION_ERROR,
+			MODEL_ERROR = RP_SESSION_ERROR,
+			Paused = RP_SESSION_PAUSED
+		}
+
+		/// <summary>
+		/// The command runs when the session ends, whatever its status; the native session holds
+		/// its GC handle.
+		/// </summary>
+		public virtual unsafe void SetSessionFinishedCallback(Callback.CommandM cmdFinished)
+		{
+			m_finishedCommand = cmdFinished.GetGCHandle();
+			Module.RowSession_SetFinishedCallback(m_realObj, ((IntPtr)m_finishedCommand).ToPointer());
+		}
+
+		public virtual unsafe void SetSessionAbortedCallback(Callback.CommandM cmdAborted)
+		{
+			m_abortedCommand = cmdAborted.GetGCHandle();
+			Module.RowSession_SetAbortedCallback(m_realObj, ((IntPtr)m_abortedCommand).ToPointer());
+		}
+
+		/// <summary>
+		/// The graphic shows the session; a graphic with no native object (none set up) leaves the
+		/// session without one.
+		/// </summary>
+		public virtual unsafe void SetGraphic(SessionGraphicM graphic)
+		{
+			m_graphic = graphic;
+			Module.RowSession_SetGraphic(m_realObj, graphic == null ? null : graphic.GetRealObj());
+		}
+
+		/// <summary>
+		/// The segments run in list order; each was built for this session.
+		/// </summary>
+		public virtual unsafe void SetPlaylist(ArrayList playList)
+		{
+			m_playList = playList;
+			Module.RowSession_ClearPlaylist(m_realObj);
+			foreach (object item in playList)
+			{
+				SegmentM segment = item as SegmentM;
+				if (segment != null)
+				{
+					Module.RowSession_AddSegment(m_realObj, segment.GetRealObject());
+				}
+			}
+		}
+
+		public virtual unsafe void SetStartCountDown(int seconds)
+		{
+			Module.RowSession_SetStartCountDown(m_realObj, seconds);
+		}
+
+		/// <summary>
+		/// Ends a running session; its finished command then runs from the mediator's command
+		/// processing, as for any other end.
+		/// </summary>
+		public virtual unsafe void Abort()
+		{
+			if (m_realObj != null)
+			{
+				Module.RowSession_Abort(m_realObj);
+			}
+		}
+
+		/// <summary>
+		/// Frees the native session; a second call does nothing.
+		/// </summary>
+		public virtual unsafe void Dispose()
+		{
+			if (m_disposed)
+			{
+				return;
+			}
+			m_disposed = true;
+			if (m_realObj != null)
+			{
+				Module.RowSession_Destroy(m_realObj);
+				Module.delete((void*)m_realObj);
+				m_realObj = null;
+			}
 		}
 	}
 }

@@ -30,6 +30,52 @@ public delegate void VoidCallback();
 /// </summary>
 public unsafe class PM3SmartCardM 
 {
+  /// <summary>
+  /// The native card reader, with an observer each for the driver state (0) and the card state
+  /// (1); the reader is polled once Initialise runs.
+  /// </summary>
+  public PM3SmartCardM() {
+   this.m_realObj = Module.ConstructPM3SmartCard((Rowpro.Realtime.PM.PM3SmartCard*) Module.@new(48u), 0u);
+   this.m_driverGCH = GCHandle.Alloc(new VoidCallback(this.UpdateDriverState));
+   this.m_driverStateObserver = NewObserver(this.m_driverGCH);
+   Module.AttachSmartCardObserver(this.m_realObj, 0, this.m_driverStateObserver);
+   this.m_logcardGCH = GCHandle.Alloc(new VoidCallback(this.UpdateLogcardState));
+   this.m_logcardStateObserver = NewObserver(this.m_logcardGCH);
+   Module.AttachSmartCardObserver(this.m_realObj, 1, this.m_logcardStateObserver);
+  }
+
+  private static Rowpro.Realtime.Util.Observer* NewObserver(GCHandle callback) {
+   Rowpro.Realtime.Util.Observer* observer = Module.ConstructObserver((Rowpro.Realtime.Util.Observer*) Module.@new(8u));
+   *(int*) ((byte*) observer + 4) = (int)(long)(IntPtr) callback;
+   return observer;
+  }
+
+  /// <summary>
+  /// Copies card bytes start to end (inclusive) into data; 0 when the read succeeded.
+  /// </summary>
+  public int Read(int start, int end, byte[] data, ref int transferred) {
+   uint count = 0;
+   short result;
+   fixed (byte* buffer = data) {
+    result = Module.ReadCardDataBlock(this.m_realObj, (uint) start, (uint) end, buffer, &count);
+   }
+   transferred = (int) count;
+   return result;
+  }
+
+  /// <summary>
+  /// Writes data to card bytes start to end (inclusive); 0 when the write succeeded.
+  /// </summary>
+  public int Write(int start, int end, byte[] data, ref int transferred) {
+   uint count = 0;
+   short result;
+   fixed (byte* buffer = data) {
+    result = Module.ReadCardDataBlock2(this.m_realObj, (uint) start, (uint) end, buffer, &count);
+   }
+   transferred = (int) count;
+   return result;
+  }
+
 
   public static void DLLInit()
    {
@@ -113,4 +159,53 @@ public unsafe class PM3SmartCardM
   private Rowpro.Realtime.Util.Observer* m_logcardStateObserver;
   private GCHandle m_driverGCH;
   private Rowpro.Realtime.Util.Observer* m_driverStateObserver;
+}
+
+/// <summary>
+/// The driver states under the names the GUI's card screen gives them (frmPm3LoadRow.vb),
+/// on the native values: 3 while the reader is being looked for, 1 once it is ready, 2 after a
+/// failed read, 4 after a failed write.
+/// </summary>
+public enum DriverState
+{
+    Inactive = 0,
+    Initialised = 1,
+    ReadError = 2,
+    Initialising = 3,
+    WriteError = 4
+}
+
+/// <summary>
+/// The card states under the GUI's names: its callers (frmPm3LoadRow.vb) take no_card for the
+/// state in which the card is in the reader and can be read.
+/// </summary>
+public enum LogcardState
+{
+    NotPresent = 0,
+    no_card = 1,
+    Invalid = 2
+}
+
+public delegate void SmartCardDriverStateEventHandler(DriverState driverState);
+
+/// <summary>
+/// The card reader under the name and state types that the GUI's clsPM3SmartCard uses.
+/// </summary>
+public class SmartCardM : PM3SmartCardM
+{
+    public new event SmartCardDriverStateEventHandler OnDriverStateChanged;
+
+    public SmartCardM()
+    {
+        base.OnDriverStateChanged += delegate (PM3DriverState state)
+        {
+            SmartCardDriverStateEventHandler handler = OnDriverStateChanged;
+            if (handler != null) handler((DriverState)state);
+        };
+    }
+
+    public new LogcardState GetCardState()
+    {
+        return (LogcardState)base.GetCardState();
+    }
 }

@@ -1,24 +1,12 @@
 using System.Runtime.InteropServices;
 
-namespace Quaratia.Realtime.Interop
+namespace Rowpro.Realtime.Interop
 {
-public abstract class CommandM
+/// <summary>
+/// The callback assembly's CommandM (004) under the name the newer build gives it; its members
+/// (Execute, the GC handle to itself) are the ones 004 holds.
+/// </summary>
+public abstract class CommandM : Rowpro.Realtime.Callback.CommandM
 {
-public abstract void Execute();
-public CommandM()
-{
-// Each command holds a GC handle to itself from construction, so native code can refer to it.
-m_gch = GCHandle.Alloc(this);
-}
-
-public GCHandle GetGCHandle()
-{
-if (!m_gch.IsAllocated)
-{
-GCHandle forceInit = GCHandle.Alloc(this);
-}
-return m_gch;
-}
-protected GCHandle m_gch;
 }
 }

@@ -1,7 +1,7 @@
 using System.Runtime.CompilerServices;
 using Microsoft.VisualC;
 
-namespace Quaratia.Realtime.Interop
+namespace Rowpro.Realtime.Interop
 {
 /// <summary>
 /// Managed face of the native device manager; it re-raises native device enumeration as a .NET
@@ -18,9 +18,59 @@ public void PrivateOnDeviceEnumerated(string serialNo, string model, int ergNo)
 raise_OnDeviceEnumerated(serialNo, model, ergNo);
 }
 
-public bool IsErgDataSuppressed()
+public unsafe bool IsErgDataSuppressed()
 {
-return Module1.IsErgDataSuppressed(Module1.DeviceManager_Instance());
+return Module.IsErgDataSuppressed(Module.DeviceManager_Instance());
+}
+
+/// <summary>
+/// While suppressed, the ergs' strokes do not reach the running session (a dialog is open).
+/// </summary>
+public unsafe void SuppressErgData(bool suppress)
+{
+Module.DeviceManager_SuppressErgData(Module.DeviceManager_Instance(), suppress);
+}
+
+/// <summary>
+/// Gives the erg with this serial number the number ergNo; false when no such erg is connected.
+/// </summary>
+public unsafe bool SetErgNumber(string serialNo, int ergNo)
+{
+System.IntPtr ip = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(serialNo);
+bool found = Module.DeviceManager_SetErgNumber(Module.DeviceManager_Instance(), (sbyte*)ip.ToPointer(), ergNo);
+System.Runtime.InteropServices.Marshal.FreeHGlobal(ip);
+return found;
+}
+
+/// <summary>
+/// Takes the number ergNo back from its erg, which returns to single-erg (Just Row) use.
+/// </summary>
+public unsafe void SetErgToDefault(int ergNo)
+{
+Module.DeviceManager_SetErgToDefault(Module.DeviceManager_Instance(), ergNo);
+}
+
+public unsafe string GetPMLabel(int ergNo)
+{
+return new string(Module.DeviceManager_GetPMLabel(Module.DeviceManager_Instance(), ergNo));
+}
+
+public unsafe string GetFirmwareVersion(int ergNo)
+{
+return new string(Module.DeviceManager_GetFirmwareVersion(Module.DeviceManager_Instance(), ergNo));
+}
+
+/// <summary>
+/// Numbers the connected ergs in turn; each is reported through OnDeviceEnumerated.
+/// </summary>
+public unsafe void StartEnumeration()
+{
+Module.DeviceManager_StartEnumeration(Module.DeviceManager_Instance());
+}
+
+public unsafe void FinishEnumeration()
+{
+Module.DeviceManager_FinishEnumeration(Module.DeviceManager_Instance());
 }
 
 // Singleton...

@@ -4,6 +4,7 @@ using System.Drawing;
 using Microsoft.VisualC;
 using Rowpro.Realtime.Display3D;
 using Rowpro.Realtime.Datasource;
+using Rowpro.Realtime.Interop;
 
 namespace Rowpro.Realtime.OpenGL
 {
@@ -70,5 +71,59 @@ namespace Rowpro.Realtime.OpenGL
       
       protected double m_aspectRatio;
       protected double m_fieldOfViewY;
+
+      /// <summary>
+      /// Shows the given rower: its profile names the rower, boat and oar textures.
+      /// </summary>
+      public unsafe void SetRower(RowerDataM rower)
+      {
+        m_playerProfile = rower.GetRealObject();
+        m_mm = rower.GetMovementModel();
+        this.Invalidate();
+      }
+
+      /// <summary>
+      /// Draws the preview: the rower's, boat's and oar's textures from the media folder, side by
+      /// side under the rower's name.
+      /// </summary>
+      protected override unsafe void glDraw()
+      {
+        Rowpro.Realtime.OpenGL.ExportsModule.glLoadIdentity();
+        using (Graphics g = this.CreateGraphics())
+        {
+          g.Clear(Color.FromArgb(36, 56, 92));
+          if (m_playerProfile == null)
+          {
+            return;
+          }
+          string lane = ProfileText(6);
+          string[] textures = new string[] {
+            ProfileText(2) != "" ? ProfileText(2) : "rower_lane_" + lane, ProfileText(4), ProfileText(5) };
+          int width = this.Width / textures.Length;
+          for (int i = 0; i < textures.Length; i++)
+          {
+            string file = System.IO.Path.Combine(System.IO.Path.Combine(System.IO.Path.Combine(
+              AppDomain.CurrentDomain.BaseDirectory, "Media"), "hires"), textures[i] + ".jpg");
+            if (textures[i] != "" && System.IO.File.Exists(file))
+            {
+              using (var stream = new System.IO.MemoryStream(System.IO.File.ReadAllBytes(file)))
+              using (Image image = Image.FromStream(stream))
+              {
+                g.DrawImage(image, new Rectangle(i * width + 4, 24, width - 8, this.Height - 28));
+              }
+            }
+          }
+          using (Brush brush = new SolidBrush(Color.White))
+          {
+            g.DrawString(ProfileText(0), this.Font, brush, 4, 4);
+          }
+        }
+      }
+
+      private unsafe string ProfileText(int index)
+      {
+        sbyte* text = Module.PlayerProfile_GetText(m_playerProfile, index);
+        return text == null ? "" : new string(text);
+      }
     }
 }

@@ -89,5 +89,23 @@ namespace Rowpro.Realtime.OpenGL
     }
       
       protected Thread m_glThread;
+
+      /// <summary>
+      /// Makes this control's GL context current, creating it (device context, pixel format,
+      /// context) on first use.
+      /// </summary>
+      unsafe protected void GrabContext()
+      {
+        if (m_hglrc == null)
+        {
+          m_hwnd = (HWND__*)this.Handle.ToPointer();
+          m_hdc = Module.GetDC(m_hwnd);
+          tagPIXELFORMATDESCRIPTOR pfd = default(tagPIXELFORMATDESCRIPTOR);
+          int format = Module.DescribePixelFormat(m_hdc, 1, (uint)sizeof(tagPIXELFORMATDESCRIPTOR), &pfd);
+          Module.SetPixelFormat(m_hdc, format, &pfd);
+          m_hglrc = Module.wglCreateContext(m_hdc);
+        }
+        Module.wglMakeCurrent(m_hdc, m_hglrc);
+      }
   }
 }
