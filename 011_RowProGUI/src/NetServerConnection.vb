@@ -234,7 +234,7 @@ Public Class NetServerConnection
 #Disable Warning BC42016 ' Conversion from string "yyyy-MM-dd" to type 'Date' is not supported. Wrap it in a call to the 'CDate' conversion function.
         ' The birthday is formatted as yyyy-MM-dd and the string is converted back to Date
         ' implicitly, which drops any time of day.
-        Rower.Birthdate = Format(clsUser.Birthday, "yyyy-MM-dd")
+        Rower.Birthdate = Strings.Format(clsUser.Birthday, "yyyy-MM-dd")
 #Enable Warning BC42016 ' Conversion from string "yyyy-MM-dd" to type 'Date' is not supported. Wrap it in a call to the 'CDate' conversion function.
         Weight.unit = clsUser.GetInternetWeight ' od_pounds '2
         Weight.value = CDec(clsUser.Weight)

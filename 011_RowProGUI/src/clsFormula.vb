@@ -27,7 +27,7 @@ Friend Class clsFormula
         Dim intYear As Integer
 
         If (Month(datNow) > Month(datBirthday)) Or (Month(datNow) = Month(datBirthday) And _
-        Day(datNow) >= Day(datBirthday)) Then
+        DateAndTime.Day(datNow) >= DateAndTime.Day(datBirthday)) Then
             intYear = CInt(DateDiff(DateInterval.Year, datBirthday, datNow))
 
         Else

@@ -578,7 +578,7 @@ Imports Atalasoft.ImgX6Net
         With objSession
             .SetTitle(strTitle)
             ' strTitle doubles as the key for the localised start message.
-            .SetStartMessage(GlobalStrings.GetInstance.Item(strTitle))
+            .SetStartMessage(GlobalStrings.GetInstance.StartMessage(strTitle))
             .SetFinishMessage("")
 
             .SetPlaylist(CreateWarmUpDownPlayList(intWarmUpDown, objSession))
@@ -640,7 +640,7 @@ Imports Atalasoft.ImgX6Net
         End If
         With objSession
             .SetTitle(strTitle)
-            .SetStartMessage(GlobalStrings.GetInstance.Item(strTitle))
+            .SetStartMessage(GlobalStrings.GetInstance.StartMessage(strTitle))
             .SetFinishMessage("")
 
             .SetPlaylist(CreateWarmUpDownPlayList(intWarmUpDown, objSession))

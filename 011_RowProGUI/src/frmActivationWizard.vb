@@ -554,7 +554,7 @@ Public Class frmActivationWizard
 
     Private Sub llbAssist_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llbAssist.LinkClicked
 
-        LaunchWebsite("mailto:assist@solvonix.com", LaunchType.Email)
+        LaunchWebsite("mailto:assist@solvonix.com")
 
 
     End Sub

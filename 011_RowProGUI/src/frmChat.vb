@@ -407,9 +407,20 @@ Public Class frmChat
     End Sub
 
 
-    ' The station list of the RaceClient chat (clsChat): clsChat calls RecieveMessage and
-    ' RefreshComputerList; the station list is kept in lsvComputers.
+    ' The RaceClient chat (clsChat) opens the window with ShowDialog(TextHistory) and calls
+    ' RecieveMessage and RefreshComputerList; the station list is kept in lsvComputers.
     Friend WithEvents lsvComputers As New System.Windows.Forms.ListView
+
+    Public Overloads Function ShowDialog(ByVal TextHistory As String)
+        Me.Text = "RowPro Chat - " & Chat.Computer
+
+        'handle chat history
+        RecieveMessage(TextHistory)
+
+        'get the users online
+        Chat.SendRequestComputerList()
+        MyBase.ShowDialog()
+    End Function
     ''' <summary>
     ''' The values are used directly as ImageIndex of the lsvComputers items.
     ''' </summary>

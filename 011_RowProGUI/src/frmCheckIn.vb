@@ -628,7 +628,7 @@ Partial Public Class frmCheckIn
         arrLanes.Clear()
         tbpLanes.Controls.Clear()
 
-        For i = 1 To intNoLanes
+        For i As Integer = 1 To intNoLanes
             arrLanes.Add(CreateLane(i, Height))
         Next
 

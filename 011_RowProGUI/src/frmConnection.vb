@@ -20,7 +20,7 @@ Public Class frmConnection
     ''' </summary>
     Public Function ShowDialog(ByVal ConnectionType As clsConnection.ConnectionType) As ConnectionMessage
         objConnectionType = ConnectionType
-        ShowDialog()
+        MyBase.ShowDialog()
         Return Me.objConnectionMessage
     End Function
 

@@ -369,7 +369,7 @@ Partial Public Class frmCustomSessionStudio
         Else
             ' In time units the total is formatted from milliseconds. Distance totals show the raw
             ' sum.
-            LblActiveTotal.Text = MillisecondsToString(CalcDuration(gvobjSessionDS.Tables("SessionInterval").Rows.Count, "Active"), 0)
+            LblActiveTotal.Text = formula.MillisecondsToString(CalcDuration(gvobjSessionDS.Tables("SessionInterval").Rows.Count, "Active"), 0)
         End If
     End Sub
 
@@ -378,7 +378,7 @@ Partial Public Class frmCustomSessionStudio
         If gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitId") <> 2 AndAlso Not OptClassic.Checked Then
             LblRecoveryTotal.Text = CalcDuration(gvobjSessionDS.Tables("SessionInterval").Rows.Count, "Recovery")
         Else
-            LblRecoveryTotal.Text = MillisecondsToString(CalcDuration(gvobjSessionDS.Tables("SessionInterval").Rows.Count, "Recovery"), 0)
+            LblRecoveryTotal.Text = formula.MillisecondsToString(CalcDuration(gvobjSessionDS.Tables("SessionInterval").Rows.Count, "Recovery"), 0)
         End If
 
     End Sub
@@ -458,7 +458,7 @@ Partial Public Class frmCustomSessionStudio
                     ' 5000 seconds.
                     colstyle = New DataGridNumericUpDownColumnStyle(gvobjSessionDS.Tables("SessionInterval"), 100, 99999, 500)
                 Else
-                    colstyle = New DataGridDateTimePickerColumnStyle(gvobjSessionDS.Tables("SessionInterval"), "m:ss", SecondstoDate(20), SecondstoDate(5000))
+                    colstyle = New DataGridDateTimePickerColumnStyle(gvobjSessionDS.Tables("SessionInterval"), "m:ss", formula.SecondstoDate(20), formula.SecondstoDate(5000))
                 End If
                 With colstyle
                     .MappingName = "ActiveDuration"
@@ -482,7 +482,7 @@ Partial Public Class frmCustomSessionStudio
                     ' Recovery uses a time picker for FixedInterval or in time units; otherwise it
                     ' takes 100–5000 in steps of 250.
                     If CInt(gvobjSessionDS.Tables("[Session]").Rows(0).Item("TypeId")) = Type.FixedInterval Or OptTime.Checked Then
-                        colstyle = New DataGridDateTimePickerColumnStyle(gvobjSessionDS.Tables("SessionInterval"), "m:ss", SecondstoDate(20), SecondstoDate(5000))
+                        colstyle = New DataGridDateTimePickerColumnStyle(gvobjSessionDS.Tables("SessionInterval"), "m:ss", formula.SecondstoDate(20), formula.SecondstoDate(5000))
 
                     Else
                         colstyle = New DataGridNumericUpDownColumnStyle(gvobjSessionDS.Tables("SessionInterval"), 100, 5000, 250)
@@ -563,7 +563,7 @@ Partial Public Class frmCustomSessionStudio
             ' duration, 4 recovery level. The column order must match.
             itmNew = dr.ItemArray
             If gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitId") = 2 Then
-                itmNew(1) = MillisecondsToString(dr.Item("ActiveDuration"), 0)
+                itmNew(1) = formula.MillisecondsToString(dr.Item("ActiveDuration"), 0)
             End If
 
             ' WorkLevelID returns the id at a row position, and WorkLevelName uses that id as a
@@ -572,7 +572,7 @@ Partial Public Class frmCustomSessionStudio
             ' Recovery shows as time either in time units or for a rest interval (level 0), whose
             ' recovery is always in minutes.
             If gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitId") = 2 Or dr.Item("RecoveryLevel") = 0 Then
-                itmNew(3) = MillisecondsToString(dr.Item("RecoveryDuration"), 0)
+                itmNew(3) = formula.MillisecondsToString(dr.Item("RecoveryDuration"), 0)
             End If
             itmNew(4) = WorkLevelName(WorkLevelID(dr.Item("RecoveryLevel")))
             Table.Rows.Add(itmNew)

@@ -77,7 +77,7 @@ Partial Public Class frmCustomSessionStudio
                 Inter2Lev = 2
                 SessionTime = CalcDuration(1, "Active")
 
-            Case Type.Just_Row_Intervals
+            Case Type.Just_Row_Intervals, Type.VariableIntervalEasy
                 '---------------------------------------------------------------
                 '   Just Row Intervals (Total time = (active + recovery) * Reps, active and recovery levels)
                 '---------------------------------------------------------------
@@ -215,7 +215,7 @@ Partial Public Class frmCustomSessionStudio
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("ActiveDuration")
                         cmdOle.Parameters.Item("Level").Value = 2
 
-                    Case Type.Just_Row_Intervals, Type.Just_Row_Intervals_Active
+                    Case Type.Just_Row_Intervals, Type.VariableIntervalEasy, Type.Just_Row_Intervals_Active
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("ActiveDuration")
                         cmdOle.Parameters.Item("Level").Value = 3
 
@@ -243,7 +243,7 @@ Partial Public Class frmCustomSessionStudio
 
                 Select Case CType(gvobjSessionDS.Tables("[Session]").Rows(0)("TypeId"), Type)
 
-                    Case Type.Just_Row_Intervals
+                    Case Type.Just_Row_Intervals, Type.VariableIntervalEasy
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("RecoveryDuration")
                         cmdOle.Parameters.Item("Level").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("RecoveryLevel")
                         cmdOle.ExecuteNonQuery()
@@ -462,7 +462,7 @@ Partial Public Class frmCustomSessionStudio
         'NEW OCT09 CHALLENGE
         Select Case member
             Case "ACTIVE", "ACTIVEX"
-                SetSessionIntervalValue(Value, index & "," & Type.Active)
+                SetSessionIntervalValue(Value, index & "," & SessionVal.Active)
                 ' This keeps the split between ActiveDuration \ 20 and ActiveDuration. For
                 ' example, with an ActiveDuration of 2000, Intervals is held within 100 to 2000,
                 ' using integer division.
@@ -478,7 +478,7 @@ Partial Public Class frmCustomSessionStudio
                 End If
 
             Case "RECOVERY", "RECOVERYX"
-                SetSessionIntervalValue(Value, index & "," & Type.Recovery)
+                SetSessionIntervalValue(Value, index & "," & SessionVal.Recovery)
 
             Case "PACE"
                 gvobjSessionDS.Tables("SessionWorkLevel").Rows(index)("Pace") = Value

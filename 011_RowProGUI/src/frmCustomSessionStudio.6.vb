@@ -16,6 +16,20 @@ Partial Public Class frmCustomSessionStudio
         VariableIntervalEasy = 3
         VariableIntervalNone = 4
         FixedIntervalNone = 12
+        ' Names the load and save code (frmCustomSessionStudio.3.vb, .5.vb) uses for the same types.
+        Just_Row = Continuous
+        VariableInterval = VariableIntervalStop
+        Just_Row_Intervals = VariableIntervalStop
+        FlexibleInterval = VariableIntervalNone
+        Just_Row_Intervals_Active = VariableIntervalNone
+        FixedDistance = FixedInterval
+    End Enum
+    ''' <summary>
+    ''' Grid columns of the active and recovery durations, as SetSessionIntervalValue reads them.
+    ''' </summary>
+    Public Enum SessionVal
+        Active = 2
+        Recovery = 4
     End Enum
     Public Enum CustomType
         Continuous = 0

@@ -63,27 +63,27 @@ Public Class frmLaneOption
         rdbPacesetter.Enabled = clsSession.Field.AllowPaceSetter
 
         Select Case objLane.LaneType
-            Case conLaneType.PaceBoat
+            Case clsLane.conLaneType.PaceBoat
                 Me.rdbPaceBoat.Checked = True
                 Me.chkQuickPaceBoat.Checked = False
                 Me.ctlPaceBox.Time = 130
                 Me.OptionChanged(Me.rdbPaceBoat)
-            Case conLaneType.QuickPaceBoat
+            Case clsLane.conLaneType.QuickPaceBoat
                 Me.rdbPaceBoat.Checked = True
                 Me.chkQuickPaceBoat.Checked = True
                 Me.ctlPaceBox.Time = CType(objLane, clsLane_QuickPaceBoat).Pace
                 Me.ctlSPM.Value = CType(objLane, clsLane_QuickPaceBoat).SPM
                 Me.OptionChanged(Me.rdbPaceBoat)
-            Case conLaneType.PaceSetter
+            Case clsLane.conLaneType.PaceSetter
                 Me.rdbPacesetter.Checked = True
                 Me.OptionChanged(Me.rdbPacesetter)
-            Case conLaneType.PastRow
+            Case clsLane.conLaneType.PastRow
                 Me.rdbPastRow.Checked = True
                 Me.OptionChanged(Me.rdbPastRow)
-            Case conLaneType.Competitor
+            Case clsLane.conLaneType.Competitor
                 Me.rdbCompetitor.Checked = True
                 Me.OptionChanged(Me.rdbCompetitor)
-            Case conLaneType.Myself
+            Case clsLane.conLaneType.Myself
                 Me.rdbMeLive.Checked = True
                 Me.OptionChanged(Me.rdbMeLive)
             Case Else
@@ -237,7 +237,7 @@ Public Class frmLaneOption
 
             clsCn.Open()
 
-            Dim clsFormula As RK.clsFormula = New RK.clsFormula
+            Dim clsFormula As clsFormula = New clsFormula
 
             clsDR = clsCmd.ExecuteReader()
 

@@ -404,6 +404,56 @@ Public Class frmPm3LoadRow
         Me.Close()
     End Sub
 
+    ' The card buttons, attached in New. Each write rebuilds the card from the image held by
+    ' Pm3SmartCard; a read replaces that image and keeps a recovery copy until the dialog closes.
+    Private Sub btnReadCard_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        Pm3SmartCard.ReadSmartCard()
+        Pm3SmartCard.BackupArrayToFile()
+        ShowCardUsers()
+        System.Windows.Forms.Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim CurrentUser As PM3SmartCardUser = Pm3SmartCard.GetUser(comUserList.SelectedValue.UserID)
+        For Each EntryCard As ListViewItem In LsvRows.SelectedItems
+            CurrentUser.DeleteRowFromCard(EntryCard.ImageIndex)
+        Next
+        Pm3SmartCard.WriteSmartCard()
+        RefreshRowList()
+    End Sub
+
+    Private Sub btnClearCard_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Pm3SmartCard.ClearSmartCard()
+        Pm3SmartCard.ReadSmartCard()
+        ShowCardUsers()
+    End Sub
+
+    Private Sub btnRestore_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The image restored from LogCardBackup.hex in ShowDialog goes back onto the card.
+        Pm3SmartCard.WriteSmartCard()
+        Pm3SmartCard.DeleteBackupFile()
+        lblBackup.Visible = False
+        btnRestoreCard.Visible = False
+    End Sub
+
+    Private Sub btnSaveWorkouts_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Pm3SmartCard.WriteSmartCard()
+        RefreshWorkoutList()
+    End Sub
+
+    Private Sub ShowCardUsers()
+        comUserList.DataSource = Nothing
+        pnlEnable.Enabled = Pm3SmartCard.GetUserList()
+        comUserList.Enabled = pnlEnable.Enabled
+        If pnlEnable.Enabled Then
+            comUserList.DataSource = Pm3SmartCard.UserList
+            comUserList.DisplayMember = "UserIdentifierString"
+        Else
+            LsvRows.Items.Clear()
+        End If
+    End Sub
+
     Private Sub tabPM3LogCard_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabPM3LogCard.SelectedIndexChanged
         ' Tabs are told apart by Name, so renaming a tab page silently skips both branches.
         Dim TabPage As String = tabPM3LogCard.SelectedTab.Name

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports SessionServer
+Imports com_solvonixwww
 Imports System.ComponentModel
 
 Public Class frmRaceAssembly
@@ -24,7 +24,7 @@ Public Class frmRaceAssembly
     Private Sub frmRaceAssembly_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Format Screen
         uclRaceClock.BackColor = pnlStartClock.BackColor
-        uclRaceClock.StartClock()
+        uclRaceClock.StartClock(Now)
 
         'Set Data
         lblSessionName.Text = lvInternet.SelectedSession.Name

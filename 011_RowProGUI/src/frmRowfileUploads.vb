@@ -79,7 +79,7 @@ Public Class frmRowfileUploads
 
                 If objStatus = Status.Cancelled Then Exit For
 
-                frmImport.ExportRow(frmExport.ExportType.Concept2Online, colUploadRows(i)(0))
+                frmImport.ExportRow(frmExport.ExportType.Concept2, colUploadRows(i)(0))
                 ' Only items whose export did not throw are added, holding element 1 of each in
                 ' upload order.
                 colUploadedRows.Add(colUploadRows(i)(1))

@@ -367,7 +367,7 @@ Inherits RowPro.Controls.Template
         ' A playback session takes priority over the chosen button and forces the Playback origin.
         If clsSession.Field.PlaybackSession Then
             clsSession.Origin = SessionOrigin.Playback
-            clsSession.SessionType = SessionType.Piece
+            clsSession.SessionType = conSessionType.Continuous
             ubtnRow.Enabled = False
             pnlLanes.Enabled = True
             pnlStartType.Enabled = False
@@ -396,7 +396,7 @@ Inherits RowPro.Controls.Template
 
                 Case SessionOrigin.SetPiece
 
-                    clsSession.SessionType = SessionType.Piece
+                    clsSession.SessionType = conSessionType.Continuous
 
                     pnlLanes.Enabled = True
                     pnlStartType.Enabled = True
@@ -427,7 +427,7 @@ Inherits RowPro.Controls.Template
 
                     ' Training plan sessions have no event type, and their splits are not set by
                     ' the user.
-                    clsSession.EventType = Race.conEventType.None
+                    clsSession.EventType = conEventType.None
                     SetSplits(False)
                     pnlWarmUpDn.Enabled = True
 
@@ -481,7 +481,7 @@ Inherits RowPro.Controls.Template
                 ' Row is always enabled.
                 Case SessionOrigin.Demo
                     clsSession.Origin = SessionOrigin.Demo
-                    clsSession.SessionType = SessionType.Piece
+                    clsSession.SessionType = conSessionType.Continuous
                     clsSession.Field.ResetDemo()
                     RefreshField(False)
                     ubtnRow.Enabled = True
@@ -530,8 +530,8 @@ Inherits RowPro.Controls.Template
                     End If
 
                     clsSession.Origin = SessionOrigin.Venue
-                    clsSession.SessionType = SessionType.Piece
-                    clsSession.EventType = Race.conEventType.Venue
+                    clsSession.SessionType = conSessionType.Continuous
+                    clsSession.EventType = conEventType.None
                     chkUseBroadcastCameraWork.Enabled = False
 
             End Select

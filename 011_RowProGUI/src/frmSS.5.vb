@@ -144,7 +144,7 @@ Partial Public Class frmSS
         ' settles on 10 splits of 100 m. If even one split is too short, the count is left
         ' unchanged.
         If (clsSession.Duration / nudNumSplits.Value < MaxValue) Then
-            For iSplit = CInt(nudNumSplits.Value - 1) To 1 Step -1
+            For iSplit As Integer = CInt(nudNumSplits.Value - 1) To 1 Step -1
                 If (clsSession.Duration / iSplit) >= MaxValue Then
                     nudNumSplits.Value = iSplit
                     Exit For
@@ -313,7 +313,7 @@ Partial Public Class frmSS
                 Case Else
                     ' The firmware check applies only to PM3 and PM4 monitors. Other types pass
                     ' once their status is not an error.
-                    Select Case PMInfo.GetInstance().PMType
+                    Select Case PMInfo.GetInstance().Type(False)
                         Case PMInfo.PMType.PM3, PMInfo.PMType.PM4
                             If Not PMInfo.GetInstance().ValidPM() Then
                                 Dim strMessage As String = String.Format(ml_string(1105, "The {1} connected to RowPro is running an older version of Firmware that will not work with RowPro.{0}{0}You must upgrade your {1} Firmware before using it with RowPro.{0}{0}Visit www.concept2.com to download the latest {1} Firmware upgrade package."), vbNewLine, frmDisplayMediator.GetPMLabel())
@@ -392,7 +392,7 @@ Partial Public Class frmSS
         ' Setting DialogResult closes this modal form once the handler returns, and the caller
         ' sees OK.
         Me.DialogResult = DialogResult.OK
-        MainForm.EnableRowingButtons(False)
+        MainForm.EnableRowingButtons(False, False)
         If clsSession.Origin = SessionOrigin.Playback Then
             RunPlayback()
         ElseIf clsSession.Origin = SessionOrigin.Demo Then

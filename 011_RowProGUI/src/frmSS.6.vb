@@ -551,17 +551,17 @@ Partial Public Class frmSS
                             CheckInForm.GetInstance().ShowDialog( _
                                 RaceServerConnection.GetInstance().RaceSession, _
                                 RaceServerConnection.GetInstance().SessionGraphic, _
-                                frmCheckIn.FormStatus.INITIALISE, Me)
+                                frmCheckIn.FormStatus.Start, Me)
                         Case SessionOrigin.Venue
                             CheckInForm.GetInstance().ShowDialog( _
                                 RaceServerConnection.GetInstance().SessionGraphic, _
                                 CInt(comVRErgs.SelectedItem.ToString), _
-                                frmCheckIn.FormStatus.INITIALISE, frmCheckIn.RaceType.VenueRace, Me)
+                                frmCheckIn.FormStatus.Start, frmCheckIn.RaceType.VirtualRace, Me)
                         Case Else
                             CheckInForm.GetInstance().ShowDialog( _
                                 RaceServerConnection.GetInstance().SessionGraphic, _
                                 4, _
-                                frmCheckIn.FormStatus.INITIALISE, frmCheckIn.RaceType.TimeRace, Me)
+                                frmCheckIn.FormStatus.Start, frmCheckIn.RaceType.RaceStart, Me)
                     End Select
                 Else
                     ' When the check-in dialog is already open, only its start is enabled, so no
@@ -576,18 +576,18 @@ Partial Public Class frmSS
                         CheckInForm.GetInstance().ShowDialog( _
                             RaceServerConnection.GetInstance().RaceSession, _
                             RaceServerConnection.GetInstance().SessionGraphic, _
-                            frmCheckIn.FormStatus.CHECKIN, Me)
+                            frmCheckIn.FormStatus.Start, Me)
                     Case SessionOrigin.Venue
                         'TO AVOID NULL REFERENCE, PASS GRAPHIC INTO 
                         CheckInForm.GetInstance().ShowDialog( _
                             RaceServerConnection.GetInstance().SessionGraphic, _
                             CInt(comVRErgs.SelectedItem.ToString), _
-                            frmCheckIn.FormStatus.CHECKIN, frmCheckIn.RaceType.VenueRace, Me)
+                            frmCheckIn.FormStatus.Start, frmCheckIn.RaceType.VirtualRace, Me)
                     Case Else
                         CheckInForm.GetInstance().ShowDialog( _
                         RaceServerConnection.GetInstance().SessionGraphic, _
                         4, _
-                        frmCheckIn.FormStatus.CHECKIN, frmCheckIn.RaceType.TimeRace, Me)
+                        frmCheckIn.FormStatus.Start, frmCheckIn.RaceType.RaceStart, Me)
                 End Select
             Case RaceClientM.StartFormContext.CHAMPIONSHIP_COMPLETE
                 'enable or disable the other buttons depending on the status of the current row
@@ -596,12 +596,12 @@ Partial Public Class frmSS
                     Case SessionOrigin.Internet
                         CheckInForm.GetInstance().ShowDialog(RaceServerConnection.GetInstance().RaceSession, _
                             RaceServerConnection.GetInstance().SessionGraphic, _
-                            frmCheckIn.FormStatus.DONE, Me)
+                            frmCheckIn.FormStatus.Results, Me)
                     Case SessionOrigin.Venue
                         'TO AVOID NULL REFERENCE, PASS GRAPHIC INTO 
                         CheckInForm.GetInstance().ShowDialog(RaceServerConnection.GetInstance().SessionGraphic, _
                             CInt(comVRErgs.SelectedItem.ToString), _
-                            frmCheckIn.FormStatus.DONE, frmCheckIn.RaceType.VenueRace, Me)
+                            frmCheckIn.FormStatus.Results, frmCheckIn.RaceType.VirtualRace, Me)
                     ' Local non-venue races get no DONE dialog: the session is ended on the race
                     ' connection and the buttons are re-enabled here.
                     Case Else
@@ -797,7 +797,7 @@ Partial Public Class frmSS
 
             With objMainSession
                 .SetTitle("Online Row")
-                .SetStartMessage(GlobalStrings.GetInstance("Online Row"))
+                .SetStartMessage(GlobalStrings.GetInstance.StartMessage("Online Row"))
                 .SetFinishMessage("")
                 .SetPlaylist(Playlist)
             End With

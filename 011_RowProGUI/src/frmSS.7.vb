@@ -220,7 +220,7 @@ Partial Public Class frmSS
             Exit Sub
         End If
 
-        If clsSession.SessionRaceType = RowPro.Objects.clsSessionA.RaceType.Scheduled Then
+        If clsSession.SessionRaceType = clsSessionA.RaceType.Scheduled Then
 
 
             ShowMessage(New ConnectionMessage(ConnectionMessage.MessageType.MessageOnly, String.Format(ml_string(1935, "Please Wait: retrieving {0}Online sessions..."), vbCrLf), "", ""))
@@ -490,7 +490,7 @@ Partial Public Class frmSS
     ''' The button toggles between the scheduled list and the quick-row panel.
     ''' </summary>
     Private Sub ubtnQuickRace_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ubtnQuickRace.Click
-        If clsSession.SessionRaceType = RowPro.Objects.clsSessionA.RaceType.Scheduled Then
+        If clsSession.SessionRaceType = clsSessionA.RaceType.Scheduled Then
             clsSession.SessionRaceType = clsSessionA.RaceType.Quick
         Else
             clsSession.SessionRaceType = clsSessionA.RaceType.Scheduled

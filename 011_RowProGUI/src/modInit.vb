@@ -40,6 +40,7 @@ Module modInit
     Public Const conDefaultSplitNumber As Integer = 0
     Public Const conDefaultSplitActual As Integer = 1
     Public Const conDefaultRaceCountdown As Integer = 5
+    Public Const conSecsInMin As Integer = 60
     Public Const conDefaultErgNo As Integer = 0
     Public Const conDefaultEntryID As Integer = -1
 
@@ -115,6 +116,8 @@ Module modInit
 
 
     Public Enum conEventType
+        ' No event type yet: a training plan session, or a venue race until one is loaded.
+        None = 0
         Distance = 1
         Time = 2
         JustRow = 3

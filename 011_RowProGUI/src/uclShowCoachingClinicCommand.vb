@@ -2,7 +2,7 @@ Imports Rowpro.Realtime.Callback
 Imports Rowpro.Realtime.Interop
 
 Public Class uclShowCoachingClinicCommand
-    Inherits CommandM
+    Inherits Rowpro.Realtime.Callback.CommandM
 
 #Region "Constructors"
 

@@ -84,7 +84,7 @@ Public Class uclSystemSettingsTab
 
         ' Inverse of the load mapping: index 0 ("COM1") is stored as 1.
         Config.ComPort = comPort.SelectedIndex + 1
-        clsJustRowSession.AllowAbort()
+        JustRowSession.GetInstance.AllowAbort()
 
     End Sub
 
@@ -94,7 +94,7 @@ Public Class uclSystemSettingsTab
         ' newly checked one writes. The value is the Tag plus "x", e.g. rdbNoTrees gives "4x".
         If sender.Checked Then
             Config.Resolution = sender.Tag & "x"
-            clsJustRowSession.AllowAbort()
+            JustRowSession.GetInstance.AllowAbort()
         End If
 
     End Sub
@@ -209,7 +209,7 @@ Public Class uclSystemSettingsTab
 
                         RaiseEvent DatabaseRestored()
 
-                        clsJustRowSession.AllowAbort()
+                        JustRowSession.GetInstance.AllowAbort()
                         StartDiscovery()
                         MsgBox("The database has been restored successfully.", MsgBoxStyle.OKOnly, "Restore Database Successful")
                     Catch ErrMsg
@@ -224,7 +224,7 @@ Public Class uclSystemSettingsTab
                             IO.File.Move(dirBackups & "\Temp.rpb", DBFil)
                             IO.File.SetAttributes(DBFil, IO.FileAttributes.Normal)
                             RaiseEvent DatabaseRestored()
-                            clsJustRowSession.AllowAbort()
+                            JustRowSession.GetInstance.AllowAbort()
                         End If
                         StartDiscovery()
                         Exit Sub

@@ -84,7 +84,7 @@ Public Class uclUserSettingsTab
                 Case "rdbHRMOnline"
                     clsUser.SessionDefaults.HRMType = conHRMType.Online
             End Select
-            clsJustRowSession.AllowAbort()
+            JustRowSession.GetInstance.AllowAbort()
         End If
 
     End Sub

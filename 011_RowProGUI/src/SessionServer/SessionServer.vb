@@ -102,7 +102,7 @@ Namespace Global.com_solvonixwww
         ''' </summary>
         Public Sub New()
             MyBase.New
-            Me.Url = My.MySettings.Default.RPEngine_SessionServer_SessionServer
+            Me.Url = Global.RowPro.GUI.My.MySettings.Default.RPEngine_SessionServer_SessionServer
             ' For a local endpoint, default credentials are switched on automatically and the flag
             ' is left False. A later Url change to a remote host can then undo the switch.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
