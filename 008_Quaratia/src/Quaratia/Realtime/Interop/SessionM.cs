@@ -18,6 +18,7 @@ ip = Marshal.StringToHGlobalAnsi(text);
 unsafe
 {
 sbyte* s = (sbyte*)ip.ToPointer();
+Module.RowSession_SetTitle(m_realObj, s);
 
 System.IntPtr p = new System.IntPtr(s);
 
@@ -51,6 +52,7 @@ ip = Marshal.StringToHGlobalAnsi(text);
 unsafe
 {
 sbyte* s = (sbyte*)ip.ToPointer();
+Module.RowSession_SetFinishMessage(m_realObj, s);
 
 System.IntPtr p = new System.IntPtr(s);
 
