@@ -146,6 +146,7 @@ static void notify(observable_t *subject)
 EXPORT void *ConstructObserver(void *p) { if (p) memset(p, 0, 8); return p; }
 
 static void detach_all(void *observer);
+static void cards_tick(void);
 EXPORT void DestroyObserver(void *observer) { detach_all(observer); }
 
 /* ---------------------------------------------------------------- the ergometers (PMs) */
@@ -202,7 +203,8 @@ static void load_pm(const char *path)
     while (fgets(line, sizeof line, f)) {
         lineNo++;
         if (line[0] == '#') {
-            for (char *pair = strtok(line + 1, ";"); pair; pair = strtok(NULL, ";")) header_pair(pm, pair);
+            char *save;
+            for (char *pair = strtok_r(line + 1, ";", &save); pair; pair = strtok_r(NULL, ";", &save)) header_pair(pm, pair);
             continue;
         }
         char *p = line;
@@ -238,8 +240,8 @@ static void load_pms(void)
     snprintf(loaded_list, sizeof loaded_list, "%s", list);
     for (int i = 0; i < pm_count; i++) free(pms[i].strokes);
     pm_count = 0;
-    char *copy = strdup(list);
-    for (char *path = strtok(copy, ":"); path; path = strtok(NULL, ":")) load_pm(path);
+    char *copy = strdup(list), *save;
+    for (char *path = strtok_r(copy, ":", &save); path; path = strtok_r(NULL, ":", &save)) load_pm(path);
     free(copy);
 }
 
@@ -891,6 +893,7 @@ EXPORT void MediatorProcessCommands(void *p)
     if (pms_reloaded) { pms_reloaded = 0; dm.foundSent = 0; }
     if (dm.discovery && pm_count && !dm.foundSent) { dm.foundSent = 1; notify(GetObservable(16)); }
     if (error_pending) { error_pending = 0; post(EV_MEDIATOR, 0, CB_ERROR, NULL, NULL); }
+    cards_tick();
     if (current && current->status == S_RUNNING) run_session(current);
     if (current && current->status != S_RUNNING) set_help(HC_HELPBUTTON);
 }
@@ -967,7 +970,13 @@ enum { D_INACTIVE, D_ACTIVE, D_PMERROR, D_DISCOVERY, D_WRITEERROR };
 enum { C_NOTPRESENT, C_PRESENT, C_INVALID };
 typedef struct { int driver, card, polling, pending; observable_t driverObs, cardObs; } card_t;
 
-EXPORT void *ConstructPM3SmartCard(void *p, u32 port) { return attach(p, sizeof(card_t)); }
+static void *cards[8];
+EXPORT void *ConstructPM3SmartCard(void *p, u32 port)
+{
+    attach(p, sizeof(card_t));
+    for (int i = 0; i < 8; i++) if (!cards[i]) { cards[i] = p; break; }
+    return p;
+}
 
 static void card_error(void *p, const char *text) { put32((char *)p + 40, dup_text(text)); }
 
@@ -998,9 +1007,17 @@ EXPORT void SmartCardAction1(void *p)
 {
     card_t *c = OBJ(card_t, p);
     if (!c) return;
-    c->driver = D_DISCOVERY; c->polling = 1; c->pending = 1;
+    c->driver = D_DISCOVERY; c->polling = 1; c->pending = 2;
     notify(&c->driverObs);
-    card_look(p);
+}
+
+/* The reader is looked for on the tick after the one that reported the discovery state. */
+static void cards_tick(void)
+{
+    for (int i = 0; i < 8; i++) {
+        card_t *c = OBJ(card_t, cards[i]);
+        if (c && c->pending && --c->pending == 0) { c->pending = 1; card_look(cards[i]); }
+    }
 }
 EXPORT void SmartCardAction2(void *p) { card_t *c = OBJ(card_t, p); if (c) { c->driver = D_INACTIVE; c->polling = 0; notify(&c->driverObs); } }
 EXPORT void SmartCardAction3(void *p) { SmartCardAction1(p); }
@@ -1010,7 +1027,7 @@ EXPORT int SmartCardQuery1(void *p) { card_t *c = OBJ(card_t, p); return c ? c->
 EXPORT int SmartCardQuery2(void *p)
 {
     card_t *c = OBJ(card_t, p);
-    if (c && c->polling && c->driver != D_INACTIVE) card_look(p);
+    if (c && c->polling && !c->pending && c->driver != D_INACTIVE) card_look(p);
     return c ? c->card : C_NOTPRESENT;
 }
 
