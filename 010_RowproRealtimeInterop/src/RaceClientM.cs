@@ -545,6 +545,9 @@ namespace Rowpro.Realtime.Interop
         Disconnected,
       }
 
+      /// <summary>
+      /// After the server's states come the names frmCheckIn's lane icons give them.
+      /// </summary>
       public enum BoatPresenceState
       {
         BoatPresence_NotConnected,
@@ -561,6 +564,13 @@ namespace Rowpro.Realtime.Interop
         BoatPresence_Withdrawn,
         BoatPresence_NoShow,
         BoatPresence_Typing,
+        Open = BoatPresence_NotReady,
+        PrepToStart = BoatPresence_PrepareToStart,
+        Starting = BoatPresence_Moving,
+        Rowing = BoatPresence_Rowing,
+        Stopping = BoatPresence_Finished,
+        Stalled = BoatPresence_NoShow,
+        Offline = BoatPresence_NotConnected,
       }
 
       public enum HostStarterStateM
