@@ -725,6 +725,7 @@ EXPORT void RowSession_Destroy(void *p)
     session_t *s = OBJ(session_t, p);
     if (!s) return;
     if (current == s) current = NULL;
+    for (int i = 0; i < s->segCount; i++) s->segs[i]->session = NULL;
     free(s->title); free(s->startMessage); free(s->finishMessage);
     free(s);
     *(void **)p = NULL;
