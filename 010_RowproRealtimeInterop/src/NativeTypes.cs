@@ -11,12 +11,12 @@ internal struct exception { }
 public struct HWND__ { }
 public struct HDC__ { }
 public struct HGLRC__ { }
-[StructLayout(LayoutKind.Sequential, Size = 40)] public struct tagPIXELFORMATDESCRIPTOR { }
-public struct _s__ThrowInfo { }
-public struct bad_cast { }
-public struct Fl_Widget { }
+[StructLayout(LayoutKind.Sequential, Size = 40)] internal struct tagPIXELFORMATDESCRIPTOR { }
+internal struct _s__ThrowInfo { }
+internal struct bad_cast { }
+internal struct Fl_Widget { }
 /// <summary>Native observer whose GC handle sits at +4 (Module.NotifyCallbackObserver).</summary>
-[StructLayout(LayoutKind.Sequential, Size = 8)] public struct ManagedCallbackObserver { }
+[StructLayout(LayoutKind.Sequential, Size = 8)] internal struct ManagedCallbackObserver { }
 
 namespace Rowpro.Realtime.Interop
 {
