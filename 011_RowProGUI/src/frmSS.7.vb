@@ -98,7 +98,7 @@ Partial Public Class frmSS
 
 #Region " RowPro Server Connection "
 
-    Private WithEvents ctlAlertMessage As ctlInternetMessage
+    Private WithEvents ctlAlertMessage As ctlInternetConnectionLabel
 
     ''' <summary>
     ''' Rebuilds the list only when the server's sessions differ from the cached array, so an
