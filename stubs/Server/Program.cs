@@ -1,5 +1,7 @@
 // Starts the stand-in web services (see SoapHost.cs) on 127.0.0.1: the port is the first
-// argument, else the RP_SERVICES_PORT environment variable, else 8731. Runs until it is ended.
+// argument, else the RP_SERVICES_PORT environment variable, else 8731; and the race server
+// (RaceServer.cs) beside them: the port is the second argument, else RP_RACE_PORT, else 8732.
+// Runs until it is ended.
 using System;
 using System.Threading;
 
@@ -14,6 +16,10 @@ namespace StandIn
             var server = new StandInServer(port);
             server.Start();
             Console.WriteLine("Stand-in web services on http://127.0.0.1:" + port + "/ (" + StandInServer.SessionServerPath + ", " + StandInServer.RowFilePath + ", " + StandInServer.LicenseServicePath + ")");
+            string raceText = args.Length > 1 ? args[1] : Environment.GetEnvironmentVariable("RP_RACE_PORT");
+            var race = new RaceServer(server.Sessions, string.IsNullOrEmpty(raceText) ? RaceServer.DefaultPort : int.Parse(raceText));
+            race.Start();
+            Console.WriteLine("Stand-in race server on 127.0.0.1:" + race.Port);
             Thread.Sleep(Timeout.Infinite);
             return 0;
         }

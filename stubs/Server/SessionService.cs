@@ -247,6 +247,26 @@ namespace StandIn
 
         public bool SessionServerUp() => true;
 
+        /// <summary>The race server ("host:port") that clients are sent to; set by its host.</summary>
+        public string RaceServerAddress;
+
+        public string CheckLoadBalancer()
+        {
+            if (string.IsNullOrEmpty(RaceServerAddress)) throw new SoapFaultException("No race server");
+            return RaceServerAddress;
+        }
+
+        /// <summary>Runs action on a session's record under the store's lock (the race server's way in).</summary>
+        internal T Update<T>(int sessionId, Func<SessionRecord, T> action)
+        {
+            lock (gate) return action(Session(sessionId));
+        }
+
+        internal int NewBoatId()
+        {
+            lock (gate) return nextBoatId++;
+        }
+
         // Store helpers (callers hold the lock)
 
         private RowerRecord FindRower(string serialNo, int userId) =>

@@ -781,6 +781,15 @@ Namespace Global.com_solvonixwww
             Return CType(results(0),Boolean)
         End Function
         
+        ''' <summary>
+        ''' The address ("host:port") of the race server this computer is to use.
+        ''' </summary>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.sessionhost.example/service/sessionServer/CheckLoadBalancer", RequestNamespace:="http://www.sessionhost.example/service/sessionServer/", ResponseNamespace:="http://www.sessionhost.example/service/sessionServer/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function CheckLoadBalancer() As String
+            Dim results() As Object = Me.Invoke("CheckLoadBalancer", New Object(-1) {})
+            Return CType(results(0),String)
+        End Function
+        
         Public Function BeginSessionServerUp(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
             Return Me.BeginInvoke("SessionServerUp", New Object(-1) {}, callback, asyncState)
         End Function
