@@ -317,9 +317,12 @@ namespace Rowpro.Realtime.Interop
         eTYPE_ACTIVE = 1,
       }
 
-      // What the GUI's race screens call (RaceServerConnection.vb, clsChat.vb, Internet.vb,
-      // frmCheckIn.vb). The client side of the race server is joined to the race-server
-      // stand-in; until a connection is made these members answer from the local state.
+      // What the GUI's race screens call (RaceServerConnection.vb, frmCheckIn.vb), as a stand-in
+      // for the engine's race client: the race messages go over NetClientM's connection to the
+      // race server stand-in (RACE.* lines of stubs/Race/RaceLine.cs), and the engine stand-in
+      // (stubs/native) is told when the race starts, asked for the local boat's progress, shown
+      // the other boats and told when the race ends. The old computer chat (Connect,
+      // SendChatMessageToComputer, used by clsChat and Internet) answers from the local state.
 
       private static RaceClientM m_instance;
 
@@ -329,18 +332,23 @@ namespace Rowpro.Realtime.Interop
       public static RaceClientM Instance()
       {
         if (m_instance == null)
+        {
           m_instance = new RaceClientM();
+          NetClientM.Instance().RaceMessage += m_instance.OnRaceMessage;
+        }
         return m_instance;
       }
 
       protected bool m_connected;
-      protected int m_localBoatOwnerID;
       protected bool m_suppressChatWindow;
       protected StartFormContext m_context;
       protected HostStateM m_localHostState = new HostStateM();
       protected Hashtable m_boatPresence = new Hashtable();
       protected Hashtable m_boatSplits = new Hashtable();
       protected Hashtable m_laneOfBoat = new Hashtable();
+      protected Hashtable m_ownerOfBoat = new Hashtable();
+      protected bool m_resultsShown;
+      private System.Threading.Timer m_progress;
 
       /// <summary>
       /// Connects this computer (its name) to the race server at server:port; true once
@@ -411,51 +419,53 @@ namespace Rowpro.Realtime.Interop
       }
 
       /// <summary>
-      /// Enters the start form (check-in) in the given context.
+      /// Enters the start form (check-in) in the given context: this computer checks in to the
+      /// race of the session its boats were entered in, and hears its state, boats and starter.
       /// </summary>
       public virtual void Initialise(StartFormContext context)
       {
         m_context = context;
+        Send("RACE.JOIN");
       }
 
+      /// <summary>The start form is left: what this client knew of the race is forgotten.</summary>
       public virtual void Finalise()
       {
         m_boatPresence.Clear();
         m_boatSplits.Clear();
         m_laneOfBoat.Clear();
+        m_ownerOfBoat.Clear();
       }
 
+      /// <summary>The race is over for this computer: it leaves the race and the engine ends the session.</summary>
       public virtual void EndSession()
       {
-        raise_OnSessionState(RaceStateM.Closed);
+        StopProgress();
+        Send("RACE.END");
+        RaceClient_End();
       }
 
+      /// <summary>The id the race server knows this user by; its boats carry it as their owner.</summary>
       public virtual int GetLocalBoatOwnerID()
       {
-        return m_localBoatOwnerID;
+        return NetClientM.Instance().UserID;
       }
 
-      public virtual void Withdraw() { SetLocalPresence(BoatPresenceState.BoatPresence_Withdrawn); }
-      public virtual void PrepareToStart() { SetLocalPresence(BoatPresenceState.BoatPresence_PrepareToStart); }
-      public virtual void StartCountdown() { raise_OnSessionState(RaceStateM.Starting); }
-      public virtual void Ready() { m_localHostState.userReadyState = HostReadyStateM.HostReadyState_Ready; SetLocalPresence(BoatPresenceState.BoatPresence_Ready); }
-      public virtual void NotReady() { m_localHostState.userReadyState = HostReadyStateM.HostReadyState_NotReady; SetLocalPresence(BoatPresenceState.BoatPresence_NotReady); }
-      public virtual void Typing() { SetLocalTypeState(ERowTypeState.TypeStateTyping); }
-      public virtual void NotTyping() { SetLocalTypeState(ERowTypeState.TypeStateNotTyping); }
+      public virtual void Withdraw() { StopProgress(); Send("RACE.WITHDRAW"); }
+      public virtual void PrepareToStart() { Send("RACE.PREPARE"); }
+      public virtual void StartCountdown() { Send("RACE.START"); }
+      public virtual void Ready() { Send("RACE.READY"); }
+      public virtual void NotReady() { Send("RACE.NOTREADY"); }
+      public virtual void Typing() { Send("RACE.TYPING"); }
+      public virtual void NotTyping() { Send("RACE.NOTTYPING"); }
 
       /// <summary>
-      /// Asks the server for the session's details; they arrive through OnSessionInfo.
+      /// Asks the server for the session's details; they arrive through OnSessionInfo, followed by
+      /// each boat's presence.
       /// </summary>
       public virtual void GetSessionInfo()
       {
-      }
-
-      protected void SetLocalPresence(BoatPresenceState state)
-      {
-        BoatPresenceM presence = GetBoatPresence(m_localBoatOwnerID);
-        presence.presenceState = state;
-        m_boatPresence[presence.boatID] = presence;
-        raise_OnBoatPresence(presence);
+        Send("RACE.INFO");
       }
 
       public virtual BoatSplitM GetBoatSplit(int boatID)
@@ -481,6 +491,7 @@ namespace Rowpro.Realtime.Interop
         return lanes;
       }
 
+      /// <summary>The lane of a boat as the session details last listed it (0: none).</summary>
       public virtual int GetLaneFromBoatID(int boatID)
       {
         return m_laneOfBoat.ContainsKey(boatID) ? (int)m_laneOfBoat[boatID] : 0;
@@ -499,6 +510,114 @@ namespace Rowpro.Realtime.Interop
       {
         return m_localHostState;
       }
+
+      private static void Send(params object[] fields)
+      {
+        NetClientM.Instance().Send(fields);
+      }
+
+      /// <summary>What the race server says of the race this computer is in.</summary>
+      private void OnRaceMessage(string[] f)
+      {
+        switch (f[0])
+        {
+          case "RACE.STATE":
+            RaceStateM state = (RaceStateM)Enum.Parse(typeof(RaceStateM), f[1]);
+            if (state == RaceStateM.Closed) StopProgress();
+            raise_OnSessionState(state);
+            break;
+          case "RACE.HOST":
+            m_localHostState.starterState = (HostStarterStateM)Enum.Parse(typeof(HostStarterStateM), f[1]);
+            m_localHostState.userReadyState = (HostReadyStateM)Enum.Parse(typeof(HostReadyStateM), f[2]);
+            raise_OnHostState(m_localHostState);
+            break;
+          case "RACE.INFO":
+            com_solvonixwww.InternetSession session = RaceLine.FromXml<com_solvonixwww.InternetSession>(f[1]);
+            // The lanes are the ones the screens already hold while they handle the new list.
+            raise_OnSessionInfo(session);
+            m_laneOfBoat.Clear();
+            m_ownerOfBoat.Clear();
+            foreach (com_solvonixwww.InternetBoat boat in session.boats ?? new com_solvonixwww.InternetBoat[0])
+            {
+              m_laneOfBoat[boat.Id] = boat.Lane;
+              m_ownerOfBoat[boat.Id] = boat.OwnerUserId;
+            }
+            break;
+          case "RACE.PRESENCE":
+            BoatPresenceM presence = new BoatPresenceM { boatID = RaceLine.Int(f[1]), presenceState = (BoatPresenceState)Enum.Parse(typeof(BoatPresenceState), f[3]) };
+            presence.result.place = RaceLine.Int(f[4]);
+            presence.result.time = RaceLine.Long(f[5]);
+            presence.result.distance = RaceLine.Double(f[6]);
+            m_boatPresence[presence.boatID] = presence;
+            raise_OnBoatPresence(presence);
+            bool local = LocalBoat(presence.boatID);
+            // A local boat asked to prepare to start comes through at once.
+            if (local && presence.presenceState == BoatPresenceState.BoatPresence_PrepareToStart)
+              Send("RACE.PREPARED");
+            // The local boat's place is known: the display shows the results.
+            if (local && presence.presenceState == BoatPresenceState.BoatPresence_Finished && presence.result.place > 0 && !m_resultsShown)
+            {
+              m_resultsShown = true;
+              ShowStartForm(true, StartFormContext.CHAMPIONSHIP_COMPLETE);
+            }
+            break;
+          case "RACE.COUNTDOWN":
+            // The start form gives way to the display, which counts down and starts the race.
+            m_resultsShown = false;
+            ShowStartForm(false, StartFormContext.Finish);
+            RaceClient_Start(RaceLine.Int(f[1]) / 1000.0);
+            StartProgress();
+            break;
+          case "RACE.SPLIT":
+            BoatSplitM split = new BoatSplitM { boatID = RaceLine.Int(f[1]), time = RaceLine.Long(f[3]), distance = RaceLine.Double(f[4]), pace = RaceLine.Double(f[5]), strokeRate = RaceLine.Int(f[6]) };
+            m_boatSplits[split.boatID] = split;
+            RaceClient_SetPeerDistance(split.boatID, split.distance);
+            break;
+        }
+      }
+
+      private bool LocalBoat(int boatID)
+      {
+        return m_ownerOfBoat.ContainsKey(boatID) && (int)m_ownerOfBoat[boatID] == GetLocalBoatOwnerID();
+      }
+
+      /// <summary>Every half second while the race runs, the local boat's time and distance go to the server, and its finish.</summary>
+      private void StartProgress()
+      {
+        StopProgress();
+        m_progress = new System.Threading.Timer(_ =>
+        {
+          double ms, metres;
+          int done = RaceClient_Progress(out ms, out metres);
+          if (done < 0) return;
+          double pace = metres > 0 ? ms / 1000.0 / metres * 500.0 : 0;
+          Send("RACE.SPLIT", (long)ms, metres, pace, 0);
+          if (done == 1)
+          {
+            Send("RACE.FINISH", (long)ms, metres);
+            StopProgress();
+          }
+        }, null, 500, 500);
+      }
+
+      private void StopProgress()
+      {
+        System.Threading.Timer timer = m_progress;
+        m_progress = null;
+        if (timer != null) timer.Dispose();
+      }
+
+      /// <summary>Shows or hides the start form through the engine, which raises it on the display's thread.</summary>
+      private static unsafe void ShowStartForm(bool show, StartFormContext context)
+      {
+        Mediator_StartForm(Module.alf(), show ? 1 : 0, (int)context);
+      }
+
+      [DllImport(Module.Lib)] private static extern unsafe void Mediator_StartForm(void* mediator, int show, int context);
+      [DllImport(Module.Lib)] private static extern void RaceClient_Start(double seconds);
+      [DllImport(Module.Lib)] private static extern int RaceClient_Progress(out double ms, out double metres);
+      [DllImport(Module.Lib)] private static extern void RaceClient_End();
+      [DllImport(Module.Lib)] private static extern void RaceClient_SetPeerDistance(int boatID, double metres);
 
       public delegate void BoatPresenceEventHandler(BoatPresenceM boatPresence);
       public delegate void SessionInfoEventHandler(com_solvonixwww.InternetSession sessionInfo);

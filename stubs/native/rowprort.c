@@ -12,6 +12,9 @@
  * RP_ERG_SPEED (default 1). No file, no PM.
  * Smart card: RP_CARD_IMAGE names the card image file the reader reads and writes; unset, no
  * reader is found.
+ * Online race: a session whose first segment is an internet race shows the start form and waits
+ * for the race client (RaceClientM over the race server stand-in) to start it; the client reads the
+ * local boat's progress, places the other boats and ends the session.
  *
  * Native blocks sit below 2 GB (one MAP_32BIT arena), because the wrappers keep pointers in
  * 32-bit ints. Managed code runs what the engine produces (commands to execute, observers to
@@ -524,6 +527,7 @@ struct session {
     double t0;                   /* engine time at start */
     double now;                  /* session time of the last tick (s) */
     int rowingStarted;
+    int held;                    /* online race: waits for the race client's start */
 };
 
 static session_t *current;
@@ -847,6 +851,8 @@ EXPORT void ShowSession(void *p, void *sessionBlock)
     for (int i = 0; i < s->runCount; i++) s->runs[i].pm = pm_for(s->runs[i].ergNo);
     int coaching = s->segCount && s->segs[0]->kind == K_COACH;
     set_help(coaching ? HC_COACHINGCLINIC : HC_INROW);
+    s->held = s->segCount && s->segs[0]->kind == K_INTERNET;
+    if (s->held) { set_help(HC_INTERNETSTART); post(EV_STARTFORM, 1, 0, NULL, NULL); }  /* SINGLES_MODE */
 }
 
 static double clock_now(void)
@@ -858,9 +864,10 @@ static double clock_now(void)
 
 static void run_session(session_t *s)
 {
+    if (s->held) s->t0 = engine_time;
     double t = engine_time - s->t0 - s->countdown;
     s->now = t;
-    if (t < 0 || !s->segCount) return;
+    if (t < 0 || !s->segCount || s->held) return;
     int allDone = 1, anyPm = 0;
     for (int i = 0; i < s->runCount; i++) {
         ergrun_t *r = &s->runs[i];
@@ -877,7 +884,7 @@ static void run_session(session_t *s)
         }
         if (!r->done) allDone = 0;
     }
-    if (anyPm && allDone) finish(s, S_FINISHED);
+    if (anyPm && allDone && s->segs[0]->kind != K_INTERNET) finish(s, S_FINISHED);  /* online: the race client ends it */
 }
 
 /* What DisplayMediatorM.ProcessCommands runs (ajx): the engine's work since the last call. */
@@ -900,6 +907,45 @@ EXPORT void MediatorProcessCommands(void *p)
 }
 EXPORT void DestroyDisplayMediator(void *p) { MediatorProcessCommands(p); }
 
+/* ---------------------------------------------------------------- online race (RaceClientM) */
+
+static struct { int boatId; double metres; } peers[16];
+static double peer_distance(int boatId)
+{
+    for (int i = 0; i < 16; i++) if (peers[i].boatId == boatId) return peers[i].metres;
+    return 0;
+}
+/* the distance another boat of the race has reported */
+EXPORT void RaceClient_SetPeerDistance(int boatId, double metres)
+{
+    int at = -1;
+    for (int i = 0; i < 16 && at < 0; i++) if (peers[i].boatId == boatId || !peers[i].boatId) at = i;
+    if (at >= 0) { peers[at].boatId = boatId; peers[at].metres = metres; }
+}
+static session_t *online(void) { return current && current->segCount && current->segs[0]->kind == K_INTERNET ? current : NULL; }
+/* the race starts in `seconds`: the held session counts down from then */
+EXPORT void RaceClient_Start(double seconds)
+{
+    session_t *s = online();
+    if (s && s->held) { s->held = 0; s->t0 = engine_time + seconds - s->countdown; memset(peers, 0, sizeof peers); }
+}
+/* the local boat's time (ms) and distance in the race: -1 no race rowing, 0 on the way, 1 done */
+EXPORT int RaceClient_Progress(double *ms, double *metres)
+{
+    session_t *s = online();
+    if (!s || s->held || s->status != S_RUNNING || !s->runCount) return -1;
+    ergres_t *e = erg_results(s->segs[0], s->runs[0].ergNo, 0);
+    *ms = e ? (double)e->r->totals.time : 0;
+    *metres = e ? e->r->totals.distance : 0;
+    return s->runs[0].done;
+}
+/* the race is over for this computer: finished when its boat got home, else stopped */
+EXPORT void RaceClient_End(void)
+{
+    session_t *s = online();
+    if (s) finish(s, s->runCount && s->runs[0].done ? S_FINISHED : S_ABORTED);
+}
+
 /* distance of a boat that no erg drives, at session time t */
 static double model_distance(session_t *s, model_t *m, double t)
 {
@@ -920,6 +966,7 @@ static double model_distance(session_t *s, model_t *m, double t)
         double pace = (g->paceLo + g->paceHi) / 2;
         return pace > 0 ? t / pace : (s->runCount ? s->runs[0].d : 0);
     }
+    if (m->kind == MM_PEER) return peer_distance(m->peerId);
     if (m->kind == MM_STROKE && m->strokeVector) {
         vec_t *v = m->strokeVector;
         sstroke_t *first = get32(&v->first), *last = get32(&v->last);
