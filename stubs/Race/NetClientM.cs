@@ -299,6 +299,10 @@ namespace Rowpro.Realtime.Interop
                 {
                     return false;
                 }
+                catch (SocketException)
+                {
+                    return false;
+                }
                 catch (ObjectDisposedException)
                 {
                     return false;
@@ -316,6 +320,7 @@ namespace Rowpro.Realtime.Interop
                     Dispatch(RaceLine.Split(line));
             }
             catch (IOException) { }
+            catch (SocketException) { }
             catch (ObjectDisposedException) { }
             catch (InvalidOperationException) { }
             bool lost;

@@ -88,6 +88,9 @@ namespace StandIn
 
         public int Port { get; }
 
+        /// <summary>How many users are signed in.</summary>
+        public int SignedIn { get { lock (gate) return clients.Count(c => c.Id != 0); } }
+
         public RaceServer(SessionService sessions, int port)
         {
             this.sessions = sessions;
@@ -151,6 +154,7 @@ namespace StandIn
                 }
             }
             catch (IOException) { }
+            catch (SocketException) { }
             catch (ObjectDisposedException) { }
             lock (gate)
             {
@@ -575,6 +579,7 @@ namespace StandIn
         {
             try { c.Writer.WriteLine(RaceLine.Join(fields)); }
             catch (IOException) { }
+            catch (SocketException) { }
             catch (ObjectDisposedException) { }
         }
     }

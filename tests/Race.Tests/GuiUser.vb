@@ -1,0 +1,80 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RowPro.GUI
+
+''' <summary>
+''' What the program's start gives the race screens (settings, a signed-in user), read and set
+''' through the program's globals, and what the tests wait with.
+''' </summary>
+Friend Module GuiUser
+
+    ''' <summary>
+    ''' The program's folder ends with a separator when it runs; under the test runner it does not,
+    ''' and the GUI appends file names to it directly.
+    ''' </summary>
+    Public Sub Prepare(ByVal raceServer As String)
+        Dim appBase As String = AppDomain.CurrentDomain.BaseDirectory
+        If Not appBase.EndsWith(IO.Path.DirectorySeparatorChar) Then
+            Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
+            setup.ApplicationBase = appBase & IO.Path.DirectorySeparatorChar
+        End If
+        If Globals("Config") Is Nothing Then SetGlobal("Config", New clsConfig)
+        CType(Globals("Config"), clsConfig).RaceServer = raceServer
+        If Globals("clsUser") Is Nothing Then SetGlobal("clsUser", New User)
+        SignIn(7, "Ann", "Rower")
+    End Sub
+
+    ''' <summary>The user of this computer, as the user list sets it when one is picked.</summary>
+    Public Sub SignIn(ByVal userID As Integer, ByVal firstNames As String, ByVal surname As String)
+        Dim user As User = CType(Globals("clsUser"), User)
+        user.UserID = 0
+        user.FirstNames = firstNames
+        user.Surname = surname
+        user.UserID = userID
+    End Sub
+
+    ''' <summary>The program's globals (modInit, modGlobal).</summary>
+    Public Function Globals(ByVal name As String) As Object
+        Return GlobalField(name).GetValue(Nothing)
+    End Function
+
+    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
+        GlobalField(name).SetValue(Nothing, value)
+    End Sub
+
+    Private Function GlobalField(ByVal name As String) As FieldInfo
+        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
+            Dim f As FieldInfo = GetType(frmMain).Assembly.GetType(moduleName).GetField(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If f IsNot Nothing Then Return f
+        Next
+        Throw New MissingFieldException(name)
+    End Function
+
+    ''' <summary>The line of frmMain_Load that shows the race server's status in the tray.</summary>
+    Public Sub HookTray(ByVal main As frmMain)
+        Dim handler As [Delegate] = [Delegate].CreateDelegate(GetType(NetServerConnection.Status_ChangedEventHandler), main, "NetServerConnection_Status_Changed")
+        AddHandler NetServerConnection.Status_Changed, CType(handler, NetServerConnection.Status_ChangedEventHandler)
+        AddHandler main.Disposed, Sub() RemoveHandler NetServerConnection.Status_Changed, CType(handler, NetServerConnection.Status_ChangedEventHandler)
+    End Sub
+
+    ''' <summary>A control of a form by its name.</summary>
+    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim p As PropertyInfo = owner.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
+        Return CType(owner.GetType().GetField(name, flags).GetValue(owner), T)
+    End Function
+
+End Module
+
+Friend Module Wait
+    ''' <summary>Pumps this thread's messages until the condition holds (or fails after 20 s).</summary>
+    Public Sub [Until](ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+        Dim started As DateTime = Now
+        Do Until condition()
+            If (Now - started).TotalSeconds > seconds Then Throw New TimeoutException("Waited " & seconds & " s in vain")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+End Module
