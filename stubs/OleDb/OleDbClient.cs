@@ -153,7 +153,8 @@ namespace RowPro.OleDb
         {
             this.connection = connection;
             this.level = level;
-            try { Inner = connection.Inner.BeginTransaction(); }
+            // Deferred, as Jet's: no lock is taken before the transaction's first write.
+            try { Inner = connection.Inner.BeginTransaction(true); }
             catch (SqliteException e) { throw new OleDbException(e.Message, e); }
         }
 

@@ -36,26 +36,28 @@ CREATE TABLE UserTrainingPlanDefaults (UserID LONG NOT NULL PRIMARY KEY, YearsRo
 
 -- Colours are ARGB integers; Oar names an image file.
 CREATE TABLE Visual (VisualID LONG NOT NULL PRIMARY KEY, Hair LONG, Skin LONG, Shirt LONG, Shorts LONG, Boat LONG,
-  Oar TEXT(255) COLLATE NOCASE);
+  Oar TEXT(255) COLLATE NOCASE DEFAULT '');
 CREATE TABLE VisualTheme (VisualThemeID LONG NOT NULL PRIMARY KEY, Description TEXT(255) COLLATE NOCASE, VisualID LONG);
 
 -- A workout: times in milliseconds, distances in metres, pace in seconds per 500 m.
 CREATE TABLE "Row" (RowID LONG NOT NULL PRIMARY KEY, RowerTypeID LONG, SessionOriginID LONG, EventTypeID LONG,
   SessionTypeID LONG, Format TEXT(255) COLLATE NOCASE, Name TEXT(255) COLLATE NOCASE, DOB DATETIME,
   Gender TEXT(1) COLLATE NOCASE, Weight SINGLE DEFAULT 0, HairColour LONG, SkinColour LONG, ShirtColour LONG,
-  ShortsColour LONG, BoatColour LONG, OarImage TEXT(255) COLLATE NOCASE, UploadStatusID LONG DEFAULT 0,
+  ShortsColour LONG, BoatColour LONG, OarImage TEXT(255) COLLATE NOCASE DEFAULT '', UploadStatusID LONG DEFAULT 0,
   RowPermissionID LONG DEFAULT 1, RowDate DATETIME, TotalDistance DOUBLE DEFAULT 0, TotalTime LONG DEFAULT 0,
   AveragePace DOUBLE DEFAULT 0, AverageWatts DOUBLE DEFAULT 0, TotalCalories DOUBLE DEFAULT 0, AverageHR LONG DEFAULT 0,
   LastHR LONG DEFAULT 0, DutyCycle DOUBLE DEFAULT 0);
 CREATE INDEX RowDate ON "Row" (RowDate);
 CREATE TABLE UserRow (UserID LONG NOT NULL, RowID LONG NOT NULL, PRIMARY KEY (UserID, RowID));
 CREATE INDEX UserRowRowID ON UserRow (RowID);
--- SplitID 0 is the warm-up, -1 the warm-down; SplitTypeID 1 active, 0 recovery.
+-- SplitID 0 is the warm-up, -1 the warm-down; SplitTypeID 1 active, 0 recovery, 2 warm-up/down.
+-- A row file brings both warm-up and warm-down back as SplitID 0, so SplitID is not unique.
 CREATE TABLE Split (RowID LONG NOT NULL, SplitID LONG NOT NULL, SplitTypeID LONG, "Time" DOUBLE, Distance DOUBLE,
-  StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE, AverageHR LONG DEFAULT 0,
-  PRIMARY KEY (RowID, SplitID));
+  StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE, AverageHR LONG DEFAULT 0);
+CREATE INDEX SplitRowID ON Split (RowID, SplitID);
 CREATE TABLE SplitTarget (RowID LONG NOT NULL, SplitID LONG NOT NULL, SRUpper LONG, SRLower LONG, HRUpper LONG,
-  HRLower LONG, PaceUpper DOUBLE, PaceLower DOUBLE, PRIMARY KEY (RowID, SplitID));
+  HRLower LONG, PaceUpper DOUBLE, PaceLower DOUBLE);
+CREATE INDEX SplitTargetRowID ON SplitTarget (RowID, SplitID);
 CREATE TABLE Stroke (RowID LONG NOT NULL, StrokeID LONG NOT NULL, StrokeTime DOUBLE, StrokeDistance DOUBLE,
   DutyCycle DOUBLE, StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE, PRIMARY KEY (RowID, StrokeID));
 -- TypeID 0 notes, 1 lactate, 2 temperature, 3 humidity, 4 slide, 5 reference.

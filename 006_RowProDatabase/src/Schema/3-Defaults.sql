@@ -26,8 +26,13 @@ INSERT INTO WorkLevel (WorkLevelID, UserID, Description, Color) VALUES
  (6, 0, 'Very Hard', 0xFFFF8000 - 0x100000000), (7, 0, 'Maximum', 0xFFE02020 - 0x100000000);
 
 -- Session 1: pace in seconds per 500 m, HR in beats per minute; level -1 holds the +/- ranges.
+-- Intervals is the split length; the interval rows are what a new interval session starts from
+-- (4 x 500 m at level 5, 120 s rest).
 INSERT INTO "Session" (SessionID, UserID, Name, TypeID, Duration, UnitID, Pace, HR, SPM, PaceTypeID, Intervals, Modified)
- VALUES (1, 0, 'Default', 0, 2000, 1, -1, -1, -1, 1, 0, '2008-01-01 00:00:00');
+ VALUES (1, 0, 'Default', 0, 2000, 1, -1, -1, -1, 1, 500, '2008-01-01 00:00:00');
+INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, "Level") VALUES
+ (1, 1, 1, 500, 5), (1, 1, 0, 120, 0), (1, 2, 1, 500, 5), (1, 2, 0, 120, 0),
+ (1, 3, 1, 500, 5), (1, 3, 0, 120, 0), (1, 4, 1, 500, 5), (1, 4, 0, 120, 0);
 INSERT INTO SessionWorkLevel (SessionID, WorkLevelID, Pace, HR, SPM) VALUES
  (1, -1, 5, 5, 2), (1, 0, 0, 100, 0), (1, 1, 165, 120, 18), (1, 2, 155, 130, 20), (1, 3, 145, 140, 22),
  (1, 4, 135, 150, 24), (1, 5, 125, 160, 26), (1, 6, 118, 170, 30), (1, 7, 110, 185, 34);
@@ -40,6 +45,9 @@ INSERT INTO "Session" (UserID, Name, TypeID, Duration, UnitID, Modified) VALUES
  (0, 'Half Marathon', 6, 21097, 1, '2008-01-01 00:00:00'), (0, 'Marathon', 6, 42195, 1, '2008-01-01 00:00:00'),
  (0, '1 minute', 6, 60, 2, '2008-01-01 00:00:00'), (0, '4 minutes', 6, 240, 2, '2008-01-01 00:00:00'),
  (0, '30 minutes', 6, 1800, 2, '2008-01-01 00:00:00'), (0, '60 minutes', 6, 3600, 2, '2008-01-01 00:00:00');
+
+-- Set pieces split every quarter of the piece, at most every 500 m or 5 minutes.
+UPDATE "Session" SET Intervals = CASE WHEN UnitID = 1 THEN min(500, Duration / 4) ELSE min(300, Duration / 4) END WHERE TypeID = 6;
 
 -- Tests (Partial Conconi 5, Full Conconi 7): level 1's Pace is the starting load in watts,
 -- 100 for men under 60 and 60 for everyone else; level -1's Pace is the step per 200 m interval.

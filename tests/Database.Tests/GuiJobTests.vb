@@ -1,0 +1,328 @@
+Imports System.Windows.Forms
+Imports RowPro.GUI
+
+''' <summary>
+''' The database jobs of the Control Centre and the Logbook, through the program's own forms and
+''' classes, each on a fresh copy of the blank database.
+''' </summary>
+<Collection("GUI")>
+Public Class GuiJobTests
+
+    Public Sub New()
+        GuiHost.Fresh()
+    End Sub
+
+    Private Function NewUser(ByVal firstNames As String, ByVal surname As String) As Integer
+        Dim frm As New frmNewUser
+        frm.Show()
+        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
+        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
+        Field(Of TextBox)(frm, "txtSurname").Text = surname
+        frm.CreateUser()
+        frm.Dispose()
+        Return CurrentUser().UserID
+    End Function
+
+    <Fact>
+    Public Sub CreateAUserProfileAndEditIt()
+        Dim id As Integer = NewUser("Ann", "Lee")
+        Assert.Equal(1, id)
+        Assert.Equal("Ann Lee", CurrentUser().Fullname())
+        Assert.Equal(2, Db.GetInteger("SELECT NextUserID FROM RowProGeneral"))
+
+        CurrentUser().City = "York"
+        CurrentUser().Weight = 71.5
+        CurrentUser().SetCurrentUser(0)
+        CurrentUser().SetCurrentUser(1)
+        Assert.Equal("York", CurrentUser().City)
+        Assert.Equal(71.5F, CurrentUser().Weight)
+    End Sub
+
+    <Fact>
+    Public Sub AUserWithNoNameIsRefused()
+        Using answer As New DialogAnswerer("OK")
+            NewUser("", "")
+            Assert.Contains("You must enter either a Surname or a FirstName.", answer.Texts.Single())
+        End Using
+        Assert.Equal(1L, Db.GetTableCount("User"))
+    End Sub
+
+    ''' <summary>A row in the current user's log, as the manual entry form stores one.</summary>
+    Private Sub ManualRow(ByVal day As Date, ByVal metres As Integer, ByVal minutes As Integer, ByVal format As String)
+        Dim frm As New frmRowingLogManual
+        frm.Show()
+        Field(Of DateTimePicker)(frm, "dtpRowDate").Value = day
+        Field(Of TextBox)(frm, "txtMetres").Text = metres.ToString()
+        Field(Of TextBox)(frm, "txtMetres").Tag = metres.ToString()
+        Field(Of TextBox)(frm, "txtTimeHH").Text = "0"
+        Field(Of TextBox)(frm, "txtTimeMM").Text = minutes.ToString()
+        Field(Of TextBox)(frm, "txtTimeSS").Text = "0"
+        Field(Of TextBox)(frm, "txtTimeD").Text = "0"
+        Field(Of TextBox)(frm, "txtPaceM").Text = "2"
+        Field(Of TextBox)(frm, "txtPaceSS").Text = "0"
+        Field(Of TextBox)(frm, "txtPaceD").Text = "0"
+        Field(Of TextBox)(frm, "TxtFormat").Text = format
+        Invoke(frm, "btnAdd_Click", frm, EventArgs.Empty)
+        frm.Dispose()
+    End Sub
+
+    Private Function RowingLog() As uclRowingLog
+        Dim host As New Form
+        Dim log As New uclRowingLog
+        log.User = CurrentUser()
+        host.Controls.Add(log)
+        host.Show()
+        log.DisplayRowingLog()
+        Return log
+    End Function
+
+    Private Function LogItems(ByVal log As uclRowingLog) As List(Of ListViewItem)
+        Return Field(Of ListView)(log, "LsvRowLog").Items.Cast(Of ListViewItem).ToList()
+    End Function
+
+    <Fact>
+    Public Sub AManualLogEntryShowsInTheRowingLog()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "2000m test")
+
+        Dim items As List(Of ListViewItem) = LogItems(RowingLog())
+        Assert.Equal(1, items.Count)
+        Assert.Equal("2000m test", items(0).SubItems(4).Text)
+        Assert.Equal("2,000", items(0).SubItems(6).Text)
+        Assert.Equal("Manual", items(0).SubItems(2).Text)
+    End Sub
+
+    <Fact>
+    Public Sub RowsAreFilteredSortedAndDeleted()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        ManualRow(#3/2/2008#, 5000, 20, "B")
+        ManualRow(#3/3/2008#, 1000, 4, "C")
+        Dim log As uclRowingLog = RowingLog()
+        Dim list As ListView = Field(Of ListView)(log, "LsvRowLog")
+
+        ' Filter: distances from 1,500 m to 6,000 m.
+        Dim filter As RowingLogFilter = CType(Globals("clsRowingLogFilter"), RowingLogFilter)
+        filter.UseFilter = True
+        filter.FilterByDistance = True
+        filter.DistanceFrom = 1500
+        filter.DistanceTo = 6000
+        log.DisplayRowingLog()
+        Assert.Equal({"A", "B"}, LogItems(log).Select(Function(i) i.SubItems(4).Text).ToArray())
+        filter.UseFilter = False
+        log.DisplayRowingLog()
+
+        ' Sort by distance: first click ascending, second descending.
+        Invoke(log, "LsvRowLog_ColumnClick", list, New ColumnClickEventArgs(6))
+        Invoke(log, "LsvRowLog_ColumnClick", list, New ColumnClickEventArgs(6))
+        Assert.Equal({"B", "A", "C"}, LogItems(log).Select(Function(i) i.SubItems(4).Text).ToArray())
+
+        ' Delete the selected row after the confirmation.
+        list.SelectedItems.Clear()
+        Dim row As ListViewItem = list.Items(0)
+        row.Selected = True
+        Invoke(log, "GetRecordType", CStr(row.Tag))
+        Using answer As New DialogAnswerer("Yes")
+            Invoke(log, "DeleteRow")
+        End Using
+        Assert.Equal({"A", "C"}, LogItems(log).Select(Function(i) i.SubItems(4).Text).ToArray())
+        Assert.Equal(2L, Db.GetTableCount("Row"))
+    End Sub
+
+    <Fact>
+    Public Sub RowNotesAreSavedAndShown()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        Dim rowID As Integer = Db.GetInteger("SELECT MAX(RowID) FROM [Row]")
+
+        Dim notes As New frmNotes
+        SetField(notes, "gvintRowId", rowID)
+        notes.SetNote(0, "Felt strong")
+        notes.SetNote(1, "2.4")
+        notes.Dispose()
+
+        notes = New frmNotes
+        SetField(notes, "gvintRowId", rowID)
+        notes.Show()
+        Assert.Equal("Felt strong", Field(Of TextBox)(notes, "TxtNotes").Text)
+        Assert.Equal("2.4", Field(Of TextBox)(notes, "TxtItem1").Text)
+        notes.Dispose()
+        Assert.Contains("NOTES: Felt strong", LogItems(RowingLog())(0).ToolTipText)
+    End Sub
+
+    <Fact>
+    Public Sub RowsAreTransferredToAnotherUser()
+        NewUser("Bob", "Day")
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        Dim log As uclRowingLog = RowingLog()
+        Dim list As ListView = Field(Of ListView)(log, "LsvRowLog")
+        list.Items(0).Selected = True
+
+        Dim frm As New frmTransfer
+        Using answer As New DialogAnswerer("Transfer")
+            AddHandler frm.Shown, Sub() Field(Of ComboBox)(frm, "comUserList").SelectedValue = 1
+            frm.ShowDialog(list.SelectedItems, frmTransfer.TransferType.Move)
+        End Using
+        Assert.Equal(1, Db.GetInteger("SELECT UserID FROM UserRow"))
+        Assert.Equal(0, LogItems(RowingLog()).Count)
+    End Sub
+
+    <Fact>
+    Public Sub ARowIsExportedAsRowAndCsvAndImportedBack()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        Dim rowID As Integer = Db.GetInteger("SELECT MAX(RowID) FROM [Row]")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "rowpro-files-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim rowFile As New RowFile
+
+        Assert.True(rowFile.WriteXMLRowfile(rowID, Path.Combine(dir, "a.row"), "", False))
+        Assert.True(rowFile.WriteCSVRowfile(rowID, Path.Combine(dir, "a.csv"), "", False))
+        Assert.Contains("2000", File.ReadAllText(Path.Combine(dir, "a.csv")))
+
+        Using answer As New DialogAnswerer("OK")
+            rowFile.OpenRowfile(Path.Combine(dir, "a.row"))
+        End Using
+        Assert.Equal(2L, Db.GetTableCount("Row", "WHERE TotalDistance = 2000 AND Format = 'A'"))
+        Directory.Delete(dir, True)
+    End Sub
+
+    <Fact>
+    Public Sub AnERowWorkoutSummaryIsImported()
+        NewUser("Ann", "Lee")
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllLines(file, {"title=Test", "date=" & #3/1/2008 10:00:00 AM#.ToString(), "version=400", "interval=1",
+            "duration=distance", "rower=Ann Lee",
+            "split=120" & vbTab & "500" & vbTab & "120" & vbTab & "500" & vbTab & "120" & vbTab & "24" & vbTab & "150",
+            "split=240" & vbTab & "1000" & vbTab & "120" & vbTab & "500" & vbTab & "120" & vbTab & "25" & vbTab & "155",
+            "final=240" & vbTab & "1000" & vbTab & "120" & vbTab & "25" & vbTab & "155"})
+        Using answer As New DialogAnswerer("OK")
+            Assert.Equal("Ann Lee", New RowFile().OpenERowFile(file))
+        End Using
+        IO.File.Delete(file)
+
+        Dim items As List(Of ListViewItem) = LogItems(RowingLog())
+        Assert.Equal(1, items.Count)
+        Assert.Equal("e-Row", items(0).SubItems(4).Text)
+        Assert.Equal("1,000", items(0).SubItems(6).Text)
+        Assert.Equal(2L, Db.GetTableCount("Split"))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomSessionIsSavedAndListed()
+        NewUser("Ann", "Lee")
+        Dim studio As New frmCustomSessionStudio
+        studio.Show()
+        Field(Of TextBox)(studio, "TxtName").Text = "Pyramid"
+        Click(studio, "btnSave")
+        Dim list As New FrmSessionList
+        list.Show()
+        Assert.Contains("Pyramid", Field(Of ListView)(list, "LsvSessions").Items.Cast(Of ListViewItem).SelectMany(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)).Select(Function(s) s.Text))
+        list.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub APaceBoatIsSavedAndListed()
+        NewUser("Ann", "Lee")
+        Dim studio As New frmPaceBoatStudio
+        studio.Show()
+        Field(Of TextBox)(studio, "TxtName").Text = "Steady 2k"
+        Click(studio, "btnSave")
+        Dim list As New FrmBoatList
+        list.Show()
+        Assert.Contains("Steady 2k", Field(Of ListView)(list, "LsvBoats").Items.Cast(Of ListViewItem).SelectMany(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)).Select(Function(s) s.Text))
+        list.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheTrainingPlanWizardCreatesAPlanThatThePlanViewShows()
+        NewUser("Ann", "Lee")
+        Dim wizard As New frmTrainingPlanWizard
+        wizard.Show()
+        Field(Of RadioButton)(wizard, "btnFitness").Checked = True
+        Field(Of RadioButton)(wizard, "btnCardio").Checked = True
+        SetField(wizard, "intAge", 40)
+        SetField(wizard, "intUserScore", 10)
+        wizard.TemplateSelection()
+        Dim template As Integer = Field(Of Integer)(wizard, "intTemplateID")
+        Assert.Equal(502, template)
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {template, "Get fit", Date.Today})
+        wizard.Dispose()
+
+        Assert.Equal(1, Db.GetInteger("SELECT CurrentTrainingPlanID FROM [User] WHERE UserID = 1"))
+        Dim view As New frmTrainingPlanView
+        view.Tag = 1
+        view.Show()
+        Dim texts As String = String.Join("|", AllText(view))
+        Assert.Contains("Ann Lee (" & Format(Date.Today, "d MMM yyyy"), texts)
+        ' Day 1 of the cardio plan, level 2: 25 minutes of aerobic rowing; day 4 holds intervals.
+        Assert.Contains("|25min|UT|", texts)
+        Assert.Contains("Threshold intervals", texts)
+        view.Dispose()
+    End Sub
+
+    Private Iterator Function AllText(ByVal c As Control) As IEnumerable(Of String)
+        If c.Text <> "" Then Yield c.Text
+        For Each child As Control In c.Controls
+            For Each t As String In AllText(child)
+                Yield t
+            Next
+        Next
+    End Function
+
+    ''' <summary>Types a file name into the program's file dialog when it opens and presses Open/Save.</summary>
+    Private Class FileDialogAnswerer
+        Implements IDisposable
+        Private WithEvents Ticker As New Timer With {.Interval = 100}
+        Private ReadOnly dialog As FileDialog
+        Private ReadOnly fileName As String
+
+        Public Sub New(ByVal dialog As FileDialog, ByVal fileName As String)
+            Me.dialog = dialog
+            Me.fileName = fileName
+            Ticker.Start()
+        End Sub
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+            Dim button As Button = Field(Of Button)(dialog, "openSaveButton")
+            If button Is Nothing OrElse Not button.Visible Then Return
+            Ticker.Stop()
+            Field(Of ComboBox)(dialog, "fileNameComboBox").Text = fileName
+            button.PerformClick()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Ticker.Stop()
+            Ticker.Dispose()
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub TheDatabaseIsBackedUpAndRestored()
+        ' The start sequence's display mediator, which stops and restarts ergometer discovery.
+        SetGlobal("frmDisplayMediator", Rowpro.Realtime.Interop.DisplayMediatorM.Instance())
+        NewUser("Ann", "Lee")
+        Dim settings As New uclSystemSettingsTab
+        Dim host As New Form
+        host.Controls.Add(settings)
+        host.Show()
+        Dim backup As String = Path.Combine(Path.GetTempPath(), "rowpro-backup-" & Guid.NewGuid().ToString("N") & ".rpb")
+
+        Using files As New FileDialogAnswerer(Field(Of FileDialog)(settings, "dlgExport"), backup), answer As New DialogAnswerer("OK")
+            Click(settings, "BtnBackupDB")
+            Assert.StartsWith("Database Backup", answer.Texts.Single())
+            Assert.True(File.Exists(backup))
+        End Using
+        NewUser("Bob", "Day")
+
+        Using files As New FileDialogAnswerer(Field(Of FileDialog)(settings, "dlgImport"), backup), answer As New DialogAnswerer("OK", "OK")
+            Click(settings, "BtnRestoreDB")
+            Assert.StartsWith("Restore Database Successful", answer.Texts.Last())
+        End Using
+        Assert.Equal(1L, Db.GetTableCount("User", "WHERE FirstNames = 'Ann'"))
+        Assert.Equal(0L, Db.GetTableCount("User", "WHERE FirstNames = 'Bob'"))
+        File.Delete(backup)
+        host.Dispose()
+    End Sub
+End Class
