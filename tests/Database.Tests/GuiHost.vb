@@ -25,6 +25,8 @@ Friend Module GuiHost
         If Globals("Config") Is Nothing Then SetGlobal("Config", New clsConfig)
         If Globals("clsUser") Is Nothing Then SetGlobal("clsUser", New User) Else CurrentUser().LogOutCurrentUser()
         SetGlobal("clsRowingLogFilter", New RowingLogFilter)
+        ' The start sequence's display mediator, which stops and restarts ergometer discovery.
+        SetGlobal("frmDisplayMediator", Rowpro.Realtime.Interop.DisplayMediatorM.Instance())
     End Sub
 
     Public Function Db() As clsDatabase

@@ -30,12 +30,32 @@ Public Class GuiJobTests
         Assert.Equal("Ann Lee", CurrentUser().Fullname())
         Assert.Equal(2, Db.GetInteger("SELECT NextUserID FROM RowProGeneral"))
 
-        CurrentUser().City = "York"
-        CurrentUser().Weight = 71.5
+        ' The Control Centre's User Profile tab: each box is stored as it is left.
+        Dim host As New Form
+        Dim profile As New uclUserProfileTab
+        host.Controls.Add(profile)
+        host.Show()
+        profile.DisplayUserDetails()
+        Field(Of TextBox)(profile, "txtCity").Text = "York"
+        Invoke(profile, "txtCity_Leave", profile, EventArgs.Empty)
+        Field(Of RadioButton)(profile, "rdbKg").Checked = True
+        Field(Of NumericUpDown)(profile, "nudWeight").Value = 71
+        Field(Of RadioButton)(profile, "rdbFemale").Checked = True
+        ' Both names blank: the first name left last is put back.
+        Field(Of TextBox)(profile, "txtSurname").Text = ""
+        Invoke(profile, "txtSurname_Leave", profile, EventArgs.Empty)
+        Field(Of TextBox)(profile, "txtFirstNames").Text = ""
+        Invoke(profile, "txtFirstNames_Leave", profile, EventArgs.Empty)
+        Assert.Equal("Ann", Field(Of TextBox)(profile, "txtFirstNames").Text)
+        host.Dispose()
+
         CurrentUser().SetCurrentUser(0)
         CurrentUser().SetCurrentUser(1)
         Assert.Equal("York", CurrentUser().City)
-        Assert.Equal(71.5F, CurrentUser().Weight)
+        Assert.Equal("KG", CurrentUser().WeightUnit)
+        Assert.Equal(71.0F, CurrentUser().Weight)
+        Assert.Equal("F", CurrentUser().Gender)
+        Assert.Equal("Ann", CurrentUser().Fullname().Trim())
     End Sub
 
     <Fact>
@@ -168,6 +188,21 @@ Public Class GuiJobTests
         Assert.Equal(0, LogItems(RowingLog()).Count)
     End Sub
 
+    ''' <summary>Runs a form's button in a dialog of its own, choosing one option and answering its file dialog.</summary>
+    Private Function RunFileForm(ByVal frm As Form, ByVal optionName As String, ByVal dialogName As String, ByVal button As String, ByVal file As String) As String
+        Dim texts As String = ""
+        AddHandler frm.Shown, Sub()
+                                  Field(Of RadioButton)(frm, optionName).Checked = True
+                                  Using files As New FileDialogAnswerer(Field(Of FileDialog)(frm, dialogName), file), answer As New DialogAnswerer("OK")
+                                      Click(frm, button)
+                                      texts = String.Join(" / ", answer.Texts)
+                                  End Using
+                                  frm.Close()
+                              End Sub
+        frm.ShowDialog()
+        Return texts
+    End Function
+
     <Fact>
     Public Sub ARowIsExportedAsRowAndCsvAndImportedBack()
         NewUser("Ann", "Lee")
@@ -175,15 +210,16 @@ Public Class GuiJobTests
         Dim rowID As Integer = Db.GetInteger("SELECT MAX(RowID) FROM [Row]")
         Dim dir As String = Path.Combine(Path.GetTempPath(), "rowpro-files-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        Dim rowFile As New RowFile
 
-        Assert.True(rowFile.WriteXMLRowfile(rowID, Path.Combine(dir, "a.row"), "", False))
-        Assert.True(rowFile.WriteCSVRowfile(rowID, Path.Combine(dir, "a.csv"), "", False))
-        Assert.Contains("2000", File.ReadAllText(Path.Combine(dir, "a.csv")))
+        Dim export As New frmExport
+        SetField(export, "gvintRowId", rowID)
+        Assert.StartsWith("Export Successful", RunFileForm(export, "optMe", "dlgExport", "btnExport", Path.Combine(dir, "a.row")))
+        export = New frmExport
+        SetField(export, "gvintRowId", rowID)
+        Assert.StartsWith("Export Successful", RunFileForm(export, "optCSVFile", "dlgExport", "btnExport", Path.Combine(dir, "a.csv")))
+        Assert.Contains(",480000,2000,", File.ReadAllText(Path.Combine(dir, "a.csv")))
 
-        Using answer As New DialogAnswerer("OK")
-            rowFile.OpenRowfile(Path.Combine(dir, "a.row"))
-        End Using
+        Assert.StartsWith("Row Imported", RunFileForm(New frmImport, "optRowFile", "dlgImport", "btnImport", Path.Combine(dir, "a.row")))
         Assert.Equal(2L, Db.GetTableCount("Row", "WHERE TotalDistance = 2000 AND Format = 'A'"))
         Directory.Delete(dir, True)
     End Sub
@@ -300,8 +336,6 @@ Public Class GuiJobTests
 
     <Fact>
     Public Sub TheDatabaseIsBackedUpAndRestored()
-        ' The start sequence's display mediator, which stops and restarts ergometer discovery.
-        SetGlobal("frmDisplayMediator", Rowpro.Realtime.Interop.DisplayMediatorM.Instance())
         NewUser("Ann", "Lee")
         Dim settings As New uclSystemSettingsTab
         Dim host As New Form
