@@ -127,7 +127,7 @@ Public Class frmRowerStudio
             For intNextOar = 1 To strOars.Length - 1
                 ' Strips the folder prefix so the list and the saved OarEmblem hold just the file
                 ' name.
-                strOars(intNextOar) = Replace(strOars(intNextOar), modInit.dirMedia & "\oar emblems\", "")
+                strOars(intNextOar) = System.IO.Path.GetFileName(strOars(intNextOar))
             Next intNextOar
         End If
         Me.comOarList.Items.AddRange(strOars)
@@ -285,8 +285,8 @@ Public Class frmRowerStudio
 
             imgx_Saved = imgx_Original
             gvobjVisual.SaveRowerImage(imgx_Saved, 4, True)
-            gvobjVisual.SaveBoatImage(imgx_Saved, 4, True)
-            gvobjVisual.SaveOarImage(imgx_Saved, 4, True)
+            gvobjVisual.SaveBoatImage(imgx_Boat, 4, True)
+            gvobjVisual.SaveOarImage(imgx_Oar, 4, True)
             DialogResult = Windows.Forms.DialogResult.OK
         Else
             ' Trim means a name of only spaces is refused. DialogResult stays unset, so the form
