@@ -25,7 +25,7 @@ Public Class frmConnection
     End Function
 
     Private Sub bgwConnection_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwConnection.DoWork
-
+        objConnectionMessage = modInit.Connection.GetConnectionMessage(objConnectionType)
     End Sub
 
     Private Sub bgwConnection_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwConnection.RunWorkerCompleted

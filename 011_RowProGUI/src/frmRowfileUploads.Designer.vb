@@ -58,7 +58,7 @@ Partial Class frmRowfileUploads
         resources.ApplyResources(Me.WebBrowser3, "WebBrowser3")
         Me.WebBrowser3.MinimumSize = New System.Drawing.Size(20, 20)
         Me.WebBrowser3.Name = "WebBrowser3"
-        Me.WebBrowser3.Url = New System.Uri("http://www.solvonix.com/neotekweb/content/downloads/upload_form_info.htm", System.UriKind.Absolute)
+        Me.WebBrowser3.Url = New System.Uri(My.MySettings.Default.RPEngine_SolvoNix_RowFile, System.UriKind.Absolute)
         '
         'WebBrowser2
         '
@@ -68,8 +68,7 @@ Partial Class frmRowfileUploads
         Me.WebBrowser2.MinimumSize = New System.Drawing.Size(20, 20)
         Me.WebBrowser2.Name = "WebBrowser2"
         Me.WebBrowser2.ScrollBarsEnabled = False
-        Me.WebBrowser2.Url = New System.Uri("http://www.solvonix.com/neotekweb/content/downloads/upload_form_banner_image.ht" & _
-                "m", System.UriKind.Absolute)
+        Me.WebBrowser2.Url = New System.Uri(My.MySettings.Default.RPEngine_SolvoNix_RowFile, System.UriKind.Absolute)
         '
         'lblUploadHeader
         '
@@ -128,7 +127,7 @@ Partial Class frmRowfileUploads
         resources.ApplyResources(Me.webC2Logbook, "webC2Logbook")
         Me.webC2Logbook.MinimumSize = New System.Drawing.Size(20, 20)
         Me.webC2Logbook.Name = "webC2Logbook"
-        Me.webC2Logbook.Url = New System.Uri("http://www.concept2.com/sranking03/log.asp", System.UriKind.Absolute)
+        Me.webC2Logbook.Url = New System.Uri(My.MySettings.Default.RPEngine_SolvoNix_RowFile, System.UriKind.Absolute)
         '
         'lblSpacer
         '
