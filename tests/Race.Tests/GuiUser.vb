@@ -69,10 +69,10 @@ End Module
 
 Friend Module Wait
     ''' <summary>Pumps this thread's messages until the condition holds (or fails after 20 s).</summary>
-    Public Sub [Until](ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+    Public Sub [Until](ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20, <Runtime.CompilerServices.CallerLineNumber> Optional ByVal line As Integer = 0)
         Dim started As DateTime = Now
         Do Until condition()
-            If (Now - started).TotalSeconds > seconds Then Throw New TimeoutException("Waited " & seconds & " s in vain")
+            If (Now - started).TotalSeconds > seconds Then Throw New TimeoutException("Waited " & seconds & " s in vain (line " & line & ")")
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
