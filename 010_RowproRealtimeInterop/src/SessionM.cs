@@ -144,10 +144,10 @@ namespace Rowpro.Realtime.Interop
 		}
 
 		/// <summary>
-		/// The names after the native ones are those the GUI's ended-commands test, each set to
-		/// the native code it acts on: a session stopped by Abort or Stop Row ends as
-		/// RP_SESSION_ABORTED (Ended, FINISHED, scsDeleted); one whose playlist is done as
-		/// RP_SESSION_FINISHED (CANCELLED_BY_USER, scsComplete); one closed with the display as
+		/// The names after the native ones are those the GUI's ended-commands test, each on the
+		/// native code it names: a session stopped by Abort or Stop Row ends as
+		/// RP_SESSION_ABORTED (Ended, CANCELLED_BY_USER, scsDeleted); one whose playlist is done as
+		/// RP_SESSION_FINISHED (FINISHED, scsComplete); one closed with the display as
 		/// RP_SESSION_SHUTDOWN (Aborted, USER_TERMINATED, scsAborted).
 		/// </summary>
 		public enum SessionStatusCode
@@ -163,9 +163,9 @@ namespace Rowpro.Realtime.Interop
 			Running = RP_SESSION_RUNNING,
 			InProgress = RP_SESSION_RUNNING,
 			Ended = RP_SESSION_ABORTED,
-			FINISHED = RP_SESSION_ABORTED,
+			CANCELLED_BY_USER = RP_SESSION_ABORTED,
 			scsDeleted = RP_SESSION_ABORTED,
-			CANCELLED_BY_USER = RP_SESSION_FINISHED,
+			FINISHED = RP_SESSION_FINISHED,
 			scsComplete = RP_SESSION_FINISHED,
 			Aborted = RP_SESSION_SHUTDOWN,
 			USER_TERMINATED = RP_SESSION_SHUTDOWN,

@@ -176,13 +176,13 @@ public enum DriverState
 }
 
 /// <summary>
-/// The card states under the GUI's names: its callers (frmPm3LoadRow.vb) take no_card for the
-/// state in which the card is in the reader and can be read.
+/// The card states under the GUI's names, on the native values.
 /// </summary>
 public enum LogcardState
 {
     NotPresent = 0,
-    no_card = 1,
+    no_card = NotPresent,
+    Present = 1,
     Invalid = 2
 }
 

@@ -146,12 +146,12 @@ Public Class uclCoachingClinicEnded
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
 
-        ' Only Finished disposes the session and resumes free rowing; Aborted and the running
-        ' states do nothing here.
+        ' A clinic ends when it is stopped (Ended) or finished: that disposes the session and
+        ' resumes free rowing; Aborted and the running states do nothing here.
         Select Case CoachingClinicSession.GetInstance.StartSession.GetStatusCode
             Case SessionM.SessionStatusCode.Aborted
 
-            Case SessionM.SessionStatusCode.Finished
+            Case SessionM.SessionStatusCode.Finished, SessionM.SessionStatusCode.Ended
 
                 'When a CoachingClinic ends
                 'Redisplay the prompts and resume the JustRowSession()

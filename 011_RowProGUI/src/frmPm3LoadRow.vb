@@ -241,7 +241,7 @@ Public Class frmPm3LoadRow
 
             Case driverState.Initialised
 
-                If Pm3SmartCard.SmartCard.GetCardState = LogcardState.no_card Then
+                If Pm3SmartCard.SmartCard.GetCardState = LogcardState.Present Then
                     EnableReadWriteClear(True)
                     ChangeStatus(StatusType.Active, ml_string(1215, "LogCard found."))
                 Else
@@ -272,7 +272,7 @@ Public Class frmPm3LoadRow
     Private Sub PollForCard()
 
         ' Checks every 250 ms and stops when blnPollForCard is cleared on closing.
-        Do While blnPollForCard AndAlso Pm3SmartCard.SmartCard.GetCardState <> LogcardState.no_card
+        Do While blnPollForCard AndAlso Pm3SmartCard.SmartCard.GetCardState <> LogcardState.Present
             ChangeStatus(StatusType.Inactive, ml_string(1216, "LogCard Reader found. LogCard not present."))
             System.Threading.Thread.Sleep(250)
         Loop

@@ -24,14 +24,14 @@ Partial Public Class frmSS
             'SET DISPLAY MEDIATOR BACK TO SINGLES MODE
             frmDisplayMediator.SetChallengeMode(DisplayMediatorM.ChallengeModeM.SINGLES_MODE)
 
-            ' Only CANCELLED_BY_USER clears blnFinished; FINISHED, MODEL_ERROR, USER_TERMINATED
-            ' and any other status leave it True, which shows the end-of-row prompt and closes the
+            ' Only FINISHED clears blnFinished; CANCELLED_BY_USER, MODEL_ERROR, USER_TERMINATED
+            ' and any other status leave it True, which shows the stopped prompt and closes the
             ' screen without a warm down.
             Select Case objMainSession.GetStatusCode
                 Case SessionM.SessionStatusCode.CANCELLED_BY_USER
-                    blnFinished = False
-                Case SessionM.SessionStatusCode.FINISHED
                     blnFinished = True
+                Case SessionM.SessionStatusCode.FINISHED
+                    blnFinished = False
                 Case SessionM.SessionStatusCode.MODEL_ERROR
                 Case SessionM.SessionStatusCode.USER_TERMINATED
             End Select
@@ -185,13 +185,13 @@ Partial Public Class frmSS
 
         If clsSession.WarmDown > 0 Then
 
-            ' Here blnFinished defaults to False and only FINISHED sets it; when WarmDown is 0 no
-            ' status is checked, so it stays False and the FinishedSession prompt is shown.
+            ' Here blnFinished defaults to False and only CANCELLED_BY_USER sets it; when WarmDown
+            ' is 0 no status is checked, so it stays False and the FinishedSession prompt is shown.
             Select Case objWarmDownSession.GetStatusCode
                 Case SessionM.SessionStatusCode.CANCELLED_BY_USER
-                    blnFinished = False
-                Case SessionM.SessionStatusCode.FINISHED
                     blnFinished = True
+                Case SessionM.SessionStatusCode.FINISHED
+                    blnFinished = False
                 Case SessionM.SessionStatusCode.MODEL_ERROR
                 Case SessionM.SessionStatusCode.USER_TERMINATED
             End Select
@@ -342,14 +342,14 @@ Partial Public Class frmSS
         Dim blnFinished As Boolean = True
         Select Case objMainSession.GetStatusCode
             Case SessionM.SessionStatusCode.CANCELLED_BY_USER
-                blnFinished = False
-            Case SessionM.SessionStatusCode.FINISHED
                 blnFinished = True
+            Case SessionM.SessionStatusCode.FINISHED
+                blnFinished = False
             Case SessionM.SessionStatusCode.MODEL_ERROR
             Case SessionM.SessionStatusCode.USER_TERMINATED
         End Select
 
-        ' Results are written only when the status was CANCELLED_BY_USER and Repeats is 1;
+        ' Results are written only when the status was FINISHED and Repeats is 1;
         ' otherwise the abort prompt is shown and nothing is saved.
         If blnFinished = False And objVenueRace.Repeats = 1 Then
 

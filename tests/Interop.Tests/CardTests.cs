@@ -21,7 +21,7 @@ namespace Interop.Tests
             Engine.Pump(() => states.Contains(DriverState.Initialised), 1000);
 
             Assert.Equal(new[] { DriverState.Initialising, DriverState.Initialised }, states.ToArray());
-            Assert.Equal(LogcardState.no_card, card.GetCardState());
+            Assert.Equal(LogcardState.Present, card.GetCardState());
             byte[] data = { 1, 2, 3, 4 };
             int count = 0;
             Assert.Equal(0, card.Write(10, 13, data, ref count));

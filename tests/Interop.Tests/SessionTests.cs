@@ -70,7 +70,7 @@ namespace Interop.Tests
             session.Start();
 
             Assert.True(Engine.Pump(() => finished.Runs == 1));
-            Assert.Equal(SessionM.SessionStatusCode.CANCELLED_BY_USER, session.GetStatusCode());
+            Assert.Equal(SessionM.SessionStatusCode.FINISHED, session.GetStatusCode());
             SegmentM.SegmentResults distance = ((SegmentM)session.GetPlaylist()[0]).GetResults(0);
             // the sample's first stroke past 200 m is its 20th: 210.1 m at 53.95 s
             Assert.Equal(210.1, distance.Distance, 1);

@@ -1,0 +1,266 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RowPro.GUI
+Imports Rowpro.Realtime.Interop
+Imports RowPro.Database
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program as its start (frmMain_Load) leaves it for the rowing jobs: settings, no user signed
+''' in, the session, the display mediator and the main window, over a fresh copy of the blank
+''' database, with the sample stroke file as the PM. No InRowControl runs, so the tests drive the
+''' engine by pumping the mediator's commands.
+''' </summary>
+Friend Module Program
+    Private config As String
+
+    Public ReadOnly Property Folder As String
+        Get
+            Return AppDomain.CurrentDomain.BaseDirectory
+        End Get
+    End Property
+
+    Public Sub Start(Optional ByVal strokeFiles As String = Nothing)
+        ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
+        If Not Folder.EndsWith(Path.DirectorySeparatorChar) Then
+            Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
+            setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
+        End If
+        Environment.SetEnvironmentVariable("RP_ERG_STROKES", If(strokeFiles, Folder & "sample_strokes.csv"))
+        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "100")
+
+        ' settings, database and folders as a new installation has them
+        Directory.CreateDirectory(Folder & "Media" & Path.DirectorySeparatorChar & "hires")
+        If config Is Nothing Then config = File.ReadAllText(Folder & "RowPro.config")
+        File.WriteAllText(Folder & "RowPro.config", config)
+        File.Delete(Db.GetFullDBPath & "Rowing.mdb")
+        Db.GetFullDBName()
+
+        SetGlobal("Config", New clsConfig)
+        SetGlobal("clsUser", New User)
+        User.SetCurrentUser(0)
+        SetGlobal("clsSession", New clsSessionA)
+        SetGlobal("frmDisplayMediator", DisplayMediatorM.Instance())
+        If Main Is Nothing Then
+            ' the program's main window (My.Forms.frmMain): its constructor makes it MainForm
+            Dim forms As Object = GetType(frmMain).Assembly.GetType("RowPro.GUI.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing, Nothing)
+            forms.GetType().GetProperty("frmMain").GetValue(forms, Nothing)
+        End If
+        Pump(Function() False, 100)
+    End Sub
+
+    Public Function Db() As clsDatabase
+        Return CType(Globals("db"), clsDatabase)
+    End Function
+
+    Public Function User() As User
+        Return CType(Globals("clsUser"), User)
+    End Function
+
+    Public Function Session() As clsSessionA
+        Return CType(Globals("clsSession"), clsSessionA)
+    End Function
+
+    Public Function Main() As frmMain
+        Return CType(Globals("MainForm"), frmMain)
+    End Function
+
+    ''' <summary>A new user of this computer, signed in, made as the user list makes one.</summary>
+    Public Function NewUser(ByVal firstNames As String, ByVal surname As String) As Integer
+        Dim frm As New frmNewUser
+        frm.Show()
+        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
+        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
+        Field(Of TextBox)(frm, "txtSurname").Text = surname
+        frm.CreateUser()
+        frm.Dispose()
+        Return User.UserID
+    End Function
+
+    ''' <summary>
+    ''' Runs the engine's work (what InRowControl's timer does) and the window messages until the
+    ''' condition holds; fails after the time is up.
+    ''' </summary>
+    Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 20000)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do
+            DisplayMediatorM.Instance().ProcessCommands()
+            Application.DoEvents()
+            If done() Then Return
+            Threading.Thread.Sleep(10)
+        Loop While watch.ElapsedMilliseconds < milliseconds
+        If milliseconds > 100 Then Throw New TimeoutException("Waited " & milliseconds & " ms in vain; windows: " &
+            String.Join(" || ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name & If(f.Modal, " (modal)", "") & ": " & Dialogs.AllText(f))))
+    End Sub
+
+    ''' <summary>The program's globals (modInit, modGlobal).</summary>
+    Public Function Globals(ByVal name As String) As Object
+        Return GlobalMember(name).GetValue(Nothing, Nothing)
+    End Function
+
+    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
+        GlobalMember(name).SetValue(Nothing, value, Nothing)
+    End Sub
+
+    Private Function GlobalMember(ByVal name As String) As PropertyOrField
+        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
+            Dim t As Type = GetType(frmMain).Assembly.GetType(moduleName)
+            ' WithEvents globals are properties over a hidden field
+            Dim p As PropertyInfo = t.GetProperty(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If p IsNot Nothing Then Return New PropertyOrField(p)
+            Dim f As FieldInfo = t.GetField(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+            If f IsNot Nothing Then Return New PropertyOrField(f)
+        Next
+        Throw New MissingFieldException(name)
+    End Function
+
+    Private Class PropertyOrField
+        Private ReadOnly p As PropertyInfo
+        Private ReadOnly f As FieldInfo
+        Sub New(ByVal p As PropertyInfo)
+            Me.p = p
+        End Sub
+        Sub New(ByVal f As FieldInfo)
+            Me.f = f
+        End Sub
+        Function GetValue(ByVal owner As Object, ByVal index() As Object) As Object
+            Return If(p IsNot Nothing, p.GetValue(owner, index), f.GetValue(owner))
+        End Function
+        Sub SetValue(ByVal owner As Object, ByVal value As Object, ByVal index() As Object)
+            If p IsNot Nothing Then p.SetValue(owner, value, index) Else f.SetValue(owner, value)
+        End Sub
+    End Class
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>A control or field of a form by its name.</summary>
+    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
+        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
+        Return CType(owner.GetType().GetField(name, Flags).GetValue(owner), T)
+    End Function
+
+    ''' <summary>Runs a method of an object (a private step, a handler) by its name.</summary>
+    Public Function Invoke(ByVal owner As Object, ByVal name As String, ParamArray args() As Object) As Object
+        For Each m As MethodInfo In owner.GetType().GetMethods(Flags)
+            If m.Name = name AndAlso m.GetParameters().Length = args.Length Then Return m.Invoke(owner, args)
+        Next
+        Throw New MissingMethodException(owner.GetType().Name, name)
+    End Function
+
+    Public Sub Click(ByVal owner As Object, ByVal button As String)
+        Field(Of Button)(owner, button).PerformClick()
+    End Sub
+
+    ''' <summary>Selects the item of a list whose first column has the text.</summary>
+    Public Sub SelectItem(ByVal list As ListView, ByVal text As String)
+        Dim item As ListViewItem = list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = text)
+        item.Selected = True
+    End Sub
+End Module
+
+''' <summary>
+''' Answers the modal dialogs the code under test opens: each new modal window goes to the first
+''' waiting handler, which acts on it and returns True when it was the one it waited for. The text
+''' of every modal window seen is kept.
+''' </summary>
+Friend Class Dialogs
+    Implements IDisposable
+
+    Private ReadOnly handlers As New List(Of Func(Of Form, Boolean))
+    ''' <summary>The dialogs answered while they are up; one shown again (the session screen's prompt is) is new.</summary>
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private WithEvents ticker As New Timer With {.Interval = 50}
+    Public ReadOnly Texts As New List(Of String)
+
+    Public Sub New(ParamArray answers() As Func(Of Form, Boolean))
+        For Each a As Func(Of Form, Boolean) In answers
+            handlers.Add(a)
+        Next
+        ticker.Start()
+    End Sub
+
+    Public ReadOnly Property Done As Boolean
+        Get
+            Return handlers.Count = 0
+        End Get
+    End Property
+
+    ''' <summary>Clicks the button with this text on the next dialog that has one.</summary>
+    Public Shared Function Press(ByVal button As String) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "").Trim() = button)
+                   If b Is Nothing Then Return False
+                   b.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Iterator Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        For Each child As Control In c.Controls
+            If TypeOf child Is Button Then Yield CType(child, Button)
+            For Each b As Button In Buttons(child)
+                Yield b
+            Next
+        Next
+    End Function
+
+    Public Shared Function AllText(ByVal c As Control) As String
+        Dim texts As New List(Of String)
+        If c.Visible AndAlso c.Text <> "" Then texts.Add(c.Text)
+        For Each child As Control In c.Controls
+            Dim t As String = AllText(child)
+            If t <> "" Then texts.Add(t)
+        Next
+        Return String.Join(" | ", texts)
+    End Function
+
+    ''' <summary>
+    ''' The handler runs from the message queue, not in the tick: a handler that opens the next
+    ''' dialog holds its message loop, and the timer does not tick while its handler runs.
+    ''' </summary>
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
+        If busy Then Return
+        seen.RemoveWhere(Function(f) f.IsDisposed)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) OrElse handlers.Count = 0 Then Continue For
+            busy = True
+            f.BeginInvoke(New Action(Sub() Answer(f)))
+            Return
+        Next
+    End Sub
+
+    Private busy As Boolean
+
+    ''' <summary>The first waiting handler takes the dialog, or is put back if it is not its one.</summary>
+    Private Sub Answer(ByVal f As Form)
+        busy = False
+        ' not while a window is still being set up (its Load or VisibleChanged pumps messages)
+        If New StackTrace().GetFrames().Any(Function(fr) fr.GetMethod().Name = "OnVisibleChanged" OrElse fr.GetMethod().Name = "OnLoad") Then Return
+        If f.IsDisposed OrElse Not f.Visible OrElse seen.Contains(f) OrElse handlers.Count = 0 Then Return
+        Dim handler As Func(Of Form, Boolean) = handlers(0)
+        handlers.RemoveAt(0)
+        seen.Add(f)
+        Dim hidden As EventHandler = Nothing
+        hidden = Sub()
+                     If f.Visible Then Return
+                     seen.Remove(f)
+                     RemoveHandler f.VisibleChanged, hidden
+                 End Sub
+        AddHandler f.VisibleChanged, hidden
+        Texts.Add(AllText(f))
+        If Not handler(f) Then
+            handlers.Insert(0, handler)
+            RemoveHandler f.VisibleChanged, hidden
+            seen.Remove(f)
+            Texts.RemoveAt(Texts.Count - 1)
+        End If
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ticker.Stop()
+        ticker.Dispose()
+    End Sub
+End Class
