@@ -595,7 +595,8 @@ Public Class uclJustRowEnded
                     'Don't save if there is no user
                     If JustRowSession.GetInstance.UserID > 0 AndAlso JustRowSession.GetInstance.SaveJustRow = True Then
                         ' CreateRow has to run before SaveRow so that clsSession.RowID holds
-                        ' the new row's id when the row is saved.
+                        ' the new row's id when the row is saved; the splits go to the same user.
+                        clsSession.UserID = JustRowSession.GetInstance.UserID
                         clsSession.RowID = JustRowSession.GetInstance.CreateRow 'Original Row
                         clsSession.SaveRow(JustRowSession.GetInstance.StartSession, 0, 0, PromptForm.chkSaveStrokes.Checked, clsUser.Fullname, PromptForm.chkSlide.Checked)
                     End If

@@ -28,6 +28,12 @@ Friend Module Program
             Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
             setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
         End If
+        ' the Just Row an earlier test left running ends as a session screen ends it
+        If JustRowSession.GetInstance().SessionState = JustRowSession.State.Started Then
+            JustRowSession.GetInstance().RunNextJustRow = False
+            JustRowSession.GetInstance().SuppressPrompt = True
+            JustRowSession.GetInstance().AbortJustRow()
+        End If
         Environment.SetEnvironmentVariable("RP_ERG_STROKES", If(strokeFiles, Folder & "sample_strokes.csv"))
         Environment.SetEnvironmentVariable("RP_ERG_SPEED", "100")
 
@@ -218,8 +224,8 @@ Friend Class Dialogs
     End Function
 
     ''' <summary>
-    ''' The handler runs from the message queue, not in the tick: a handler that opens the next
-    ''' dialog holds its message loop, and the timer does not tick while its handler runs.
+    ''' The handler runs from a timer of its own, not in this tick: a handler that opens the next
+    ''' dialog holds its message loop, and a timer does not tick while its handler runs.
     ''' </summary>
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
         If busy Then Return
@@ -227,7 +233,12 @@ Friend Class Dialogs
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) OrElse handlers.Count = 0 Then Continue For
             busy = True
-            f.BeginInvoke(New Action(Sub() Answer(f)))
+            Dim later As New Timer With {.Interval = 1}
+            AddHandler later.Tick, Sub()
+                                       later.Dispose()
+                                       Answer(f)
+                                   End Sub
+            later.Start()
             Return
         Next
     End Sub

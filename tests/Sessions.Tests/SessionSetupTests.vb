@@ -14,11 +14,15 @@ Public Class SessionSetupTests
         Program.Start()
     End Sub
 
+    ''' <summary>The session screen as the toolbar opened it.</summary>
+    Private screen As frmSS
+
     ''' <summary>Session Setup from the toolbar, with the dialogs answered by the handlers.</summary>
     Private Function SessionSetup(ByVal choose As Action(Of frmSS), ParamArray more() As Func(Of Form, Boolean)) As Dialogs
         Dim answers As New List(Of Func(Of Form, Boolean))
         answers.Add(Function(f As Form)
                         If TypeOf f IsNot frmSS Then Return False
+                        screen = CType(f, frmSS)
                         ' no warm up or down: the sample file is one 614 m piece
                         Field(Of NumericUpDown)(f, "nudWarmUp").Value = 0
                         Field(Of NumericUpDown)(f, "nudWarmDn").Value = 0
@@ -31,6 +35,10 @@ Public Class SessionSetupTests
         JustRowSession.GetInstance().RunJustRow()
         Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
         Return dialogs
+    End Function
+
+    Private Function MainSession() As SessionM
+        Return Field(Of SessionM)(screen, "objMainSession")
     End Function
 
     Private Function RowOf(ByVal userID As Integer) As DataRow
@@ -56,6 +64,33 @@ Public Class SessionSetupTests
         Assert.Equal("500m", row("Format"))
         Assert.InRange(CDbl(row("TotalDistance")), 500, 520)
         Assert.Equal(5L, Db.GetTableCount("Split", " WHERE RowID = " & CStr(row("RowID")) & " AND SplitTypeID = 1"))
+        Pump(Function() JustRowSession.GetInstance().StartSession.IsRunning())
+    End Sub
+
+    ''' <summary>Stop Row during a set piece ends it as stopped; what was rowed is logged.</summary>
+    <Fact>
+    Public Sub StopRowStopsTheSetPieceAndLogsWhatWasRowed()
+        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim rowed As Double
+        Using dialogs As Dialogs = SessionSetup(
+            Sub(ss) SelectItem(Field(Of ListView)(ss, "LsvSession"), "500m"),
+            Dialogs.Press("OK"),
+            Function(f As Form)
+                rowed = CType(MainSession.GetPlaylist()(0), SegmentM).GetResults(0).Distance
+                Click(f, "btnOK")
+                Return True
+            End Function)
+            Pump(Function() MainSession() IsNot Nothing AndAlso MainSession.IsRunning() AndAlso CType(MainSession.GetPlaylist()(0), SegmentM).GetResults(0).Distance > 200)
+            Field(Of ToolStripButton)(Main, "tsbStopRow").PerformClick()
+            Pump(Function() dialogs.Done)
+            Assert.StartsWith("Session Stopped", dialogs.Texts(2))
+            Assert.Contains("Your rowing Session has been stopped.", dialogs.Texts(2))
+            Assert.Contains("Main Row | Stopped", dialogs.Texts(2))
+        End Using
+
+        Dim row As DataRow = RowOf(id)
+        Assert.InRange(rowed, 200, 300)
+        Assert.Equal(Math.Round(rowed), CDbl(row("TotalDistance")))
         Pump(Function() JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
