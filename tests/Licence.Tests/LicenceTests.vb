@@ -1,0 +1,277 @@
+Imports System.Data
+Imports System.IO
+Imports System.Windows.Forms
+Imports RowPro.GUI
+Imports PPP_Definitions
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The licence as the program holds it: a first start's licence file, what the activation
+''' manager, the activation wizard, the About box and the certificate show of it, the activation
+''' paths against the stand-in licence service (which refuses them all), and the limits the code
+''' puts on an unlicensed copy. Each test starts from a fresh licence file and a fresh copy of the
+''' blank database.
+''' </summary>
+Public Class LicenceTests
+    Implements IDisposable
+
+    Private ReadOnly server As StandIn.StandInServer
+
+    Public Sub New()
+        TestHost.FreshDatabase()
+        TestHost.FreshLicence()
+        server = TestHost.StartServer()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        server.Stop()
+    End Sub
+
+    Private Shared ReadOnly Property Licence As RowProLicense
+        Get
+            Return RowProLicense.GetInstance()
+        End Get
+    End Property
+
+    ''' <summary>The activation manager as the menu opens it (not modal, so the test can press its buttons).</summary>
+    Private Shared Function Manager() As frmActivationManager
+        Dim frm As New frmActivationManager
+        frm.Show()
+        Return frm
+    End Function
+
+    Private Shared Sub AssertLocked()
+        Assert.Equal(RowProLicense.LicenseTypeOf.NewLocked, Licence.LicenseType)
+        Assert.False(Licence.IsPurchasedEdition)
+    End Sub
+
+    <Fact>
+    Public Sub FreshLicenceFileIsALockedCopy()
+        AssertLocked()
+        Assert.Equal("A key is required", Licence.WindowTitle)
+        Assert.Equal(RowProLicense.ExpiryTypeOf.None, Licence.ExpiryType)
+        Assert.Equal("Never expires", Licence.ExpiryText)
+        Assert.Equal("Evaluation Copy", TestHost.LfText(CharacterField.VAR_NAME))
+        Assert.Equal(1, TestHost.LfNumber(NumberField.NoUsers))
+        Assert.Equal("16", TestHost.LfText(CharacterField.NoErgs))
+        Assert.Equal(2, TestHost.LfNumber(NumberField.MaxTPRuns))
+        ' The code entry number is made once and kept.
+        Dim code As String = Licence.CodeEntryNumber
+        Assert.True(IsNumeric(code))
+        Assert.Equal(code, Licence.CodeEntryNumber)
+
+        ' Read again as on the next start: the same locked copy, also in its second copy.
+        Licence.UpdateBeforeExit()
+        TestHost.ReopenLicence()
+        AssertLocked()
+        Assert.Equal(code, Licence.CodeEntryNumber)
+        Assert.Single(Directory.GetFiles(TestHost.SecondCopyFolder))
+    End Sub
+
+    <Fact>
+    Public Sub StartShowsTheActivationManagerToAnUnlicensedCopy()
+        Using d As New Dialogs(Dialogs.Press("Continue"))
+            Assert.Equal(DialogResult.OK, New frmActivationManager().ShowDialog(frmActivationManager.Source.Startup))
+            Dim shown As String = d.Seen.Single()
+            Assert.Contains("| Edition: | A key is required |", shown)
+            Assert.Contains("| Expiry: | Never expires |", shown)
+            Assert.Contains("| Registered To: | Evaluation Copy |", shown)
+            Assert.DoesNotContain("Exit RowPro", shown)
+        End Using
+        Dim frm As frmActivationManager = Manager()
+        ' Nothing to give back: both deactivations are off, the menu's manager offers Exit.
+        Assert.False(TestHost.Field(Of Button)(frm, "btnDeactivate").Enabled)
+        Assert.False(TestHost.Field(Of Button)(frm, "btnDeactivateManually").Enabled)
+        Assert.True(TestHost.Field(Of Button)(frm, "btnExit").Visible)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ActivateOnlineReportsTheServiceRefusal()
+        Dim frm As frmActivationManager = Manager()
+        Using d As New Dialogs(Dialogs.Fill("OK", "txtLicenseNo", "RP-1234"), Dialogs.Press("Close"))
+            TestHost.Click(frm, "btnActivate")
+            ' NO_LICENSE: the problem dialog's page for a number that holds no key.
+            Assert.Contains("| No Product Key | RP-1234 | Purchase Row Pro |", d.Seen(1))
+        End Using
+        AssertLocked()
+        Assert.Equal("RP-1234", TestHost.Field(Of Label)(frm, "lblLicenseNo").Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EvaluateOnlineReportsTheServiceRefusal()
+        Dim frm As frmActivationManager = Manager()
+        Using d As New Dialogs(Dialogs.Press("OK"), Dialogs.Press("Close"))
+            TestHost.Click(frm, "btnTryout")
+            Assert.StartsWith("Required Fields |", d.Seen(0))
+            TestHost.Field(Of TextBox)(frm, "txtLogin").Text = "ann@example.org"
+            TestHost.Field(Of TextBox)(frm, "txtPassword").Text = "secret"
+            TestHost.Field(Of ComboBox)(frm, "CountryLookup").SelectedItem = "Canada"
+            TestHost.Click(frm, "btnTryout")
+            ' INVALID_LOGIN: the problem dialog's page for a login with no key.
+            Assert.StartsWith("Activation Problem |", d.Seen(1))
+            Assert.Contains("| No Product Key |", d.Seen(1))
+        End Using
+        AssertLocked()
+        Assert.Equal("A key is required", TestHost.Field(Of Label)(frm, "lblEdition").Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ActivationWizardReportsTheServiceRefusals()
+        Assert.Equal("You do not have a license to update.  Please purchase RowPro and try again.", RunWizard("rdbActivate"))
+        Assert.Equal("Your have entered some incorrect login information.  Please try again.", RunWizard("rdbEvaluate"))
+        AssertLocked()
+    End Sub
+
+    ''' <summary>The wizard's Activate or Evaluate, online, to the Execute button; returns the error it shows.</summary>
+    Private Shared Function RunWizard(ByVal action As String) As String
+        Dim wiz As New frmActivationWizard
+        wiz.Show()
+        TestHost.Field(Of RadioButton)(wiz, action).Checked = True
+        TestHost.Click(wiz, "btnNext")
+        TestHost.Field(Of RadioButton)(wiz, "rdbOnline").Checked = True
+        TestHost.Click(wiz, "btnNext")
+        TestHost.Field(Of TextBox)(wiz, "txtEmailAddress").Text = "ann@example.org"
+        TestHost.Field(Of TextBox)(wiz, "txtPassword").Text = "secret"
+        ' The connection check (frmConnection) closes itself once it has reached the service.
+        TestHost.Click(wiz, "btnExecute")
+        Dim shown As String = TestHost.Field(Of Label)(wiz, "lblError").Text
+        wiz.Dispose()
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub TypedProductKeyIsRejected()
+        Dim frm As frmActivationManager = Manager()
+        Using d As New Dialogs(Dialogs.Press("OK"))
+            TestHost.Field(Of TextBox)(frm, "txtProductKey").Text = "ABCDE-FGHJK-LMNPQ-RSTUV-WXYZ2-34567"
+            TestHost.Click(frm, "btnActivateManually")
+            Assert.DoesNotContain("successfully activated", d.Seen.Single())
+        End Using
+        AssertLocked()
+        Assert.Equal(RowProLicense.ExpiryTypeOf.None, Licence.ExpiryType)
+        Assert.Equal(1, TestHost.LfNumber(NumberField.NoUsers))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeactivateHasNothingToGiveBack()
+        ' The manager offers no deactivation (see the start test); behind it, the online path is
+        ' refused by the service and the manual one makes no code.
+        Using d As New Dialogs(Dialogs.Fill("OK", "txtLicenseNo", "RP-1234"), Dialogs.Press("OK"))
+            AddHandler RowProLicense.Message_Returned, AddressOf frmActivationManager.DisplayMessage
+            Try
+                Licence.DeactivateOnline()
+            Finally
+                RemoveHandler RowProLicense.Message_Returned, AddressOf frmActivationManager.DisplayMessage
+            End Try
+            Assert.StartsWith("No License | You do not have a license to update.", d.Seen(1))
+        End Using
+        Assert.Throws(Of InvalidCastException)(Function() Licence.DeactivateManually("1234", "5678"))
+        AssertLocked()
+        Assert.Equal(RowProLicense.ExpiryTypeOf.None, Licence.ExpiryType)
+    End Sub
+
+    <Fact>
+    Public Sub ActivationWithTheServiceStoppedReportsTheFailure()
+        server.Stop()
+        Dim frm As frmActivationManager = Manager()
+        Using d As New Dialogs(Dialogs.Press("Cancel"), Dialogs.Press("OK"), Dialogs.Fill("OK", "txtLicenseNo", "RP-1234"), Dialogs.Press("OK"))
+            TestHost.Click(frm, "btnActivate")
+            Assert.StartsWith("Activation Cancelled |", d.Seen(1))
+            TestHost.Click(frm, "btnActivate")
+            Assert.StartsWith("Unknown Issue | The following error has occured with this process.", d.Seen(3))
+        End Using
+        AssertLocked()
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AboutBoxAndCertificateShowTheLicence()
+        Dim about As New frmAbout
+        about.Show()
+        Assert.Equal("A key is required 1-User 16-Erg", TestHost.Field(Of Label)(about, "lblEdition").Text)
+        Assert.Equal("License: ", TestHost.Field(Of Label)(about, "lblLicence").Text)
+        about.Close()
+
+        Dim certificate As New ucLicenseCertificate
+        certificate.ShowLicenseInfo()
+        Assert.Equal("A key is required", TestHost.Field(Of Label)(certificate, "lblEdition").Text)
+        Assert.Equal("Never expires", TestHost.Field(Of Label)(certificate, "lblExpires").Text)
+        Assert.Equal("1", TestHost.Field(Of Label)(certificate, "lbUsers").Text)
+    End Sub
+
+    <Fact>
+    Public Sub TenRowsFillTheLog()
+        For id As Integer = 1 To 9
+            TestHost.AddRow(id)
+        Next
+        Assert.True(Licence.CanAddToLog)
+        TestHost.AddRow(10)
+        Assert.False(Licence.CanAddToLog)
+
+        ' Session setup says so on opening, and the prompt after a row offers no saving.
+        Using d As New Dialogs(Dialogs.Press("OK"))
+            Dim ss As New frmSS
+            ss.Show()
+            Assert.StartsWith("Please Purchase RowPro! | You have reached the maximum number of rows", d.Seen.Single())
+            Assert.False(TestHost.Field(Of frmPrompt)(ss, "frmPrompt").CanAddToLog)
+            ss.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PlanWizardRunsTwice()
+        Dim host As New Form
+        Dim tab As New uclTrainingPlanTab
+        host.Controls.Add(tab)
+        host.Show()
+        Assert.False(TestHost.Field(Of Button)(tab, "btnDeleteTrainingPlan").Enabled)
+        Using d As New Dialogs(Dialogs.Press("OK"), Dialogs.Press("Cancel"), Dialogs.Press("OK"), Dialogs.Press("Cancel"), Dialogs.Press("OK"))
+            For i As Integer = 1 To 3
+                TestHost.Click(tab, "btnTrainingPlanWizard")
+            Next
+            Assert.Contains("you may run the Training Plan Wizard 1 more time(s).", d.Seen(0))
+            Assert.Contains("you may run the Training Plan Wizard 0 more time(s).", d.Seen(2))
+            Assert.StartsWith("Maximum Training Plan Wizard Runs Exceeded |", d.Seen(4))
+        End Using
+        Assert.Equal(2, TestHost.LfNumber(NumberField.TPRuns))
+        Assert.False(Licence.CanRunTPWizard)
+        host.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SessionSetupOffersShortSetPiecesAndNoUserChange()
+        Dim ss As New frmSS
+        ss.Show()
+        Assert.False(TestHost.Field(Of Button)(ss, "btnUsers").Enabled)
+        Assert.False(TestHost.Field(Of ComboBox)(ss, "comCurrentUser").Enabled)
+        ss.SelectRow(TestHost.Field(Of RadioButton)(ss, "ubtnSetPiece"), True)
+        Dim offered As String() = TestHost.Field(Of ListView)(ss, "LsvSession").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+        ss.Close()
+        ' Those under 1,000 m or 1,000 s of all the set pieces.
+        Dim all As DataTable = TestHost.Db().GetDataSet(New DataSet, TestHost.Db().sqlGetSetPiece).Tables(0)
+        Assert.Equal(all.Rows.Cast(Of DataRow).Where(Function(r) CInt(r("Length")) < 1000).Select(Function(r) CStr(r("Name"))).ToArray(), offered)
+        Assert.True(offered.Length > 0 AndAlso offered.Length < all.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CoachingClinicAndASecondUserAreRefused()
+        Using d As New Dialogs(Dialogs.Press("OK"), Dialogs.Press("OK"))
+            CoachingClinicSession.GetInstance.RunCoachingClinic()
+            Assert.StartsWith("Coaching Clinic Unavailable |", d.Seen(0))
+
+            TestHost.NewUser("Ann", "Lee")
+            Dim users As New frmUsers
+            users.Show()
+            TestHost.Click(users, "btnAdd")
+            Assert.StartsWith("Maximum User Limit Reached | RowPro cannot add any more users to your current license, which is limited to 1 user(s).", d.Seen(1))
+            users.Close()
+        End Using
+        Assert.Equal(1L, TestHost.Db().GetTableCount("User", " WHERE UserID <> 0 "))
+    End Sub
+
+End Class
