@@ -7,8 +7,8 @@ Public Class frmRowingLog
 
     Private Log As New uclRowingLog
     Private Sub frmRowingLog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing this screen ends the whole application.
-        Windows.Forms.Application.Exit()
+        ' Closing this screen ends the whole application; Application.Exit closes this screen again.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Windows.Forms.Application.Exit()
     End Sub
 
     Private Sub frmRowingLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

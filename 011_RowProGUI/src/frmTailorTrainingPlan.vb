@@ -54,16 +54,16 @@ Public Class frmTailorTrainingPlan
 
       dstRows = db.GetDataSet(dstRows, db.sqlGetUserTests, args)
 
-      comTestSelector.DataSource = dstRows.Tables("Row")
+      comTestSelector.DataSource = dstRows.Tables(0)
       comTestSelector.DisplayMember = "Description"
       comTestSelector.ValueMember = "RowID"
       ' Falls back to the first test when TestRowID is not listed; an empty list makes this
       ' assignment throw.
       comTestSelector.SelectedIndex = 0
 
-      For i = 0 To dstRows.Tables("Row").Rows.Count - 1
+      For i = 0 To dstRows.Tables(0).Rows.Count - 1
 
-         If dstRows.Tables("Row").Rows(i)("RowID") = intTestRowID Then
+         If dstRows.Tables(0).Rows(i)("RowID") = intTestRowID Then
             comTestSelector.SelectedIndex = i
          End If
 

@@ -1,0 +1,67 @@
+Imports System.Reflection
+Imports RowPro.GUI
+Imports RowPro.Controls
+
+''' <summary>
+''' The base form, the message boxes and the forms and classes that RowPro.Controls and the GUI's
+''' added files give the program, each through the route the program takes to it.
+''' </summary>
+Public Class ControlsTests
+
+    Public Sub New()
+        Host.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Each form built on Template opens as its caller opens it: most with a
+    ''' plain Show; three on the data their caller gives them (a visual to colour, a training plan).
+    ''' Windows that a form's Load opens over it are closed.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryTemplateFormOpens()
+        Dim user As User = NewUser("Ann", "Lee")
+        Gui.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {502, "Get fit", Date.Today})
+        Dim plan As Integer = Db.GetInteger("SELECT MAX(TrainingPlanID) FROM TrainingPlan")
+        Dim openers As New Dictionary(Of Type, Action(Of Form)) From {
+            {GetType(frmRowerStudio), Sub(f) CType(f, frmRowerStudio).ShowDialog(user.Visual)},
+            {GetType(frmTailorTrainingPlan), Sub(f) CType(f, frmTailorTrainingPlan).ShowDialog(plan, 0)},
+            {GetType(frmTrainingPlanView), Sub(f)
+                                                 f.Tag = plan
+                                                 f.ShowDialog()
+                                             End Sub}}
+
+        Dim failures As New List(Of String)
+        Dim opened As New List(Of String)
+        Dim current As Form = Nothing
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(current.Name & ": " & e.Exception.ToString())
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                                        If f Is current Then opened.Add(f.GetType().Name)
+                                        f.Close()
+                                    Next
+                                End Sub
+        AddHandler Application.ThreadException, onError
+        closer.Start()
+        Dim types As List(Of Type) = Gui.GetTypes().Where(Function(t) GetType(Template).IsAssignableFrom(t) AndAlso t IsNot GetType(frmMain) AndAlso t.GetConstructor(Type.EmptyTypes) IsNot Nothing).ToList()
+        For Each t As Type In types
+            current = CType(Activator.CreateInstance(t), Form)
+            If openers.ContainsKey(t) Then
+                openers(t)(current)
+            Else
+                current.Show()
+                Application.DoEvents()
+                If current.Visible Then opened.Add(t.Name)
+                current.Close()
+            End If
+            current.Dispose()
+        Next
+        closer.Dispose()
+        RemoveHandler Application.ThreadException, onError
+
+        Assert.Empty(failures)
+        Assert.Equal(types.Select(Function(t) t.Name).OrderBy(Function(n) n), opened.OrderBy(Function(n) n))
+        Assert.True(types.Count > 40)
+    End Sub
+
+End Class

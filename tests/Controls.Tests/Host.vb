@@ -1,0 +1,179 @@
+Imports System.IO
+Imports System.Reflection
+Imports RowPro.GUI
+Imports Rowpro.Realtime.Interop
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the program's start (frmMain_Load) sets up before its screens are used: settings, a fresh
+''' copy of the blank database, no user signed in, the session and the main window. The engine is
+''' driven by pumping the display mediator, as InRowControl's timer does.
+''' </summary>
+Friend Module Host
+
+    Public ReadOnly Property Folder As String
+        Get
+            Return AppDomain.CurrentDomain.BaseDirectory
+        End Get
+    End Property
+
+    Public Sub Start(Optional ByVal strokeFile As String = Nothing)
+        ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
+        If Not Folder.EndsWith(Path.DirectorySeparatorChar) Then
+            Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
+            setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
+        End If
+        Environment.SetEnvironmentVariable("RP_ERG_STROKES", strokeFile)
+        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "200")
+        Directory.CreateDirectory(Path.Combine(Folder, "Media", "hires"))
+        File.Delete(Db.GetFullDBPath & "Rowing.mdb")
+        Db.GetFullDBName()
+        SetGlobal("Config", New clsConfig)
+        SetGlobal("clsUser", New User)
+        CType(Globals("clsUser"), User).SetCurrentUser(0)
+        SetGlobal("clsSession", New clsSessionA)
+        SetGlobal("frmDisplayMediator", DisplayMediatorM.Instance())
+        If Globals("MainForm") Is Nothing Then
+            ' My.Forms.frmMain: its constructor makes it the program's MainForm
+            Dim forms As Object = Gui.GetType("RowPro.GUI.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)
+            forms.GetType().GetProperty("frmMain").GetValue(forms, Nothing)
+        End If
+    End Sub
+
+    Public ReadOnly Gui As Assembly = GetType(frmMain).Assembly
+
+    Public Function Db() As RowPro.Database.clsDatabase
+        Return CType(Globals("db"), RowPro.Database.clsDatabase)
+    End Function
+
+    Public Function Main() As frmMain
+        Return CType(Globals("MainForm"), frmMain)
+    End Function
+
+    ''' <summary>A new user, signed in, made as the user list makes one.</summary>
+    Public Function NewUser(ByVal firstNames As String, ByVal surname As String) As User
+        Dim frm As New frmNewUser
+        frm.Show()
+        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
+        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
+        Field(Of TextBox)(frm, "txtSurname").Text = surname
+        frm.CreateUser()
+        frm.Dispose()
+        Return CType(Globals("clsUser"), User)
+    End Function
+
+    ''' <summary>Runs the engine's work and the window messages until the condition holds.</summary>
+    Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 30000)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do
+            DisplayMediatorM.Instance().ProcessCommands()
+            Application.DoEvents()
+            If done() Then Return
+            Threading.Thread.Sleep(10)
+        Loop While watch.ElapsedMilliseconds < milliseconds
+        Throw New TimeoutException("Windows open: " & String.Join(" || ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name & ": " & AllText(f))))
+    End Sub
+
+    ''' <summary>A global of the program's modules (modInit, modGlobal); WithEvents globals are properties.</summary>
+    Public Function Globals(ByVal name As String) As Object
+        Dim m As MemberInfo = GlobalMember(name)
+        Return If(TypeOf m Is PropertyInfo, CType(m, PropertyInfo).GetValue(Nothing, Nothing), CType(m, FieldInfo).GetValue(Nothing))
+    End Function
+
+    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
+        Dim m As MemberInfo = GlobalMember(name)
+        If TypeOf m Is PropertyInfo Then CType(m, PropertyInfo).SetValue(Nothing, value, Nothing) Else CType(m, FieldInfo).SetValue(Nothing, value)
+    End Sub
+
+    Private Function GlobalMember(ByVal name As String) As MemberInfo
+        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
+            Dim m As MemberInfo = Gui.GetType(moduleName).GetMember(name, MemberTypes.Field Or MemberTypes.Property, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).FirstOrDefault()
+            If m IsNot Nothing Then Return m
+        Next
+        Throw New MissingMemberException(name)
+    End Function
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>A control or field of a form by its name.</summary>
+    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
+        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
+        Return CType(owner.GetType().GetField(name, Flags).GetValue(owner), T)
+    End Function
+
+    Public Sub Click(ByVal owner As Object, ByVal button As String)
+        Field(Of Button)(owner, button).PerformClick()
+    End Sub
+
+    ''' <summary>The texts of a window's visible controls.</summary>
+    Public Function AllText(ByVal c As Control) As String
+        Dim texts As New List(Of String)
+        If c.Visible AndAlso c.Text <> "" Then texts.Add(c.Text)
+        For Each child As Control In c.Controls
+            Dim t As String = AllText(child)
+            If t <> "" Then texts.Add(t)
+        Next
+        Return String.Join(" | ", texts)
+    End Function
+
+    Public Iterator Function Descendants(ByVal c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each d As Control In Descendants(child)
+                Yield d
+            Next
+        Next
+    End Function
+End Module
+
+''' <summary>
+''' Answers the modal windows that the code under test opens, in turn: each handler gets the next
+''' new modal window and acts on it. The texts of the windows answered are kept.
+''' </summary>
+Friend Class Dialogs
+    Implements IDisposable
+
+    Private ReadOnly handlers As New Queue(Of Action(Of Form))
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private WithEvents ticker As New Timer With {.Interval = 50}
+    Public ReadOnly Texts As New List(Of String)
+
+    Public Sub New(ParamArray answers() As Action(Of Form))
+        For Each a As Action(Of Form) In answers
+            handlers.Enqueue(a)
+        Next
+        ticker.Start()
+    End Sub
+
+    Public ReadOnly Property Done As Boolean
+        Get
+            Return handlers.Count = 0
+        End Get
+    End Property
+
+    ''' <summary>Clicks the button with this text.</summary>
+    Public Shared Function Press(ByVal text As String) As Action(Of Form)
+        Return Sub(f) Descendants(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
+        seen.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible OrElse seen.Contains(f) OrElse handlers.Count = 0 Then Continue For
+            seen.Add(f)
+            ' answered from the message queue: the handler may open the next modal window
+            f.BeginInvoke(New Action(Sub()
+                                         Texts.Add(f.Text & ": " & AllText(f))
+                                         handlers.Dequeue()(f)
+                                     End Sub))
+            Return
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ticker.Stop()
+        ticker.Dispose()
+    End Sub
+End Class
