@@ -85,6 +85,18 @@ Friend Module Program
         Return User.UserID
     End Function
 
+    ''' <summary>Test data: a statement on the program's database, its values as parameters.</summary>
+    Public Sub Sql(ByVal statement As String, ParamArray values() As Object)
+        Using connection As New RowPro.OleDb.OleDbConnection(Db.DBConnectionString)
+            connection.Open()
+            Dim command As New RowPro.OleDb.OleDbCommand(statement, connection)
+            For Each v As Object In values
+                command.Parameters.AddWithValue("p" & command.Parameters.Count, v)
+            Next
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Runs the engine's work (what InRowControl's timer does) and the window messages until the
     ''' condition holds; fails after the time is up.
@@ -98,8 +110,19 @@ Friend Module Program
             Threading.Thread.Sleep(10)
         Loop While watch.ElapsedMilliseconds < milliseconds
         If milliseconds > 100 Then Throw New TimeoutException("Waited " & milliseconds & " ms in vain; windows: " &
-            String.Join(" || ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name & If(f.Modal, " (modal)", "") & ": " & Dialogs.AllText(f))))
+            String.Join(" || ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name & If(f.Modal, " (modal)", "") & ": " & Dialogs.AllText(f))) &
+            "; dialogs answered: " & If(Dialogs.Current Is Nothing, "", String.Join(" || ", Dialogs.Current.Texts)) &
+            "; display: " & Display())
     End Sub
+
+    ''' <summary>What the engine stand-in's display shows.</summary>
+    <Runtime.InteropServices.DllImport("rowprort")>
+    Private Function Display_Describe() As IntPtr
+    End Function
+
+    Public Function Display() As String
+        Return Runtime.InteropServices.Marshal.PtrToStringAnsi(Display_Describe())
+    End Function
 
     ''' <summary>The program's globals (modInit, modGlobal).</summary>
     Public Function Globals(ByVal name As String) As Object
@@ -181,7 +204,10 @@ Friend Class Dialogs
     Private WithEvents ticker As New Timer With {.Interval = 50}
     Public ReadOnly Texts As New List(Of String)
 
+    Public Shared Current As Dialogs
+
     Public Sub New(ParamArray answers() As Func(Of Form, Boolean))
+        Current = Me
         For Each a As Func(Of Form, Boolean) In answers
             handlers.Add(a)
         Next

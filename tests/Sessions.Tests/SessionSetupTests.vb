@@ -23,10 +23,10 @@ Public Class SessionSetupTests
         answers.Add(Function(f As Form)
                         If TypeOf f IsNot frmSS Then Return False
                         screen = CType(f, frmSS)
+                        choose(CType(f, frmSS))
                         ' no warm up or down: the sample file is one 614 m piece
                         Field(Of NumericUpDown)(f, "nudWarmUp").Value = 0
                         Field(Of NumericUpDown)(f, "nudWarmDn").Value = 0
-                        choose(CType(f, frmSS))
                         Click(f, "ubtnRow")
                         Return True
                     End Function)
@@ -65,6 +65,81 @@ Public Class SessionSetupTests
         Assert.InRange(CDbl(row("TotalDistance")), 500, 520)
         Assert.Equal(5L, Db.GetTableCount("Split", " WHERE RowID = " & CStr(row("RowID")) & " AND SplitTypeID = 1"))
         Pump(Function() JustRowSession.GetInstance().StartSession.IsRunning())
+    End Sub
+
+    ''' <summary>
+    ''' A custom session of the user's (as the Custom Session Studio stores one): two pieces without
+    ''' rest at work levels 2 and 4, each one segment with its own split and targets in the log.
+    ''' </summary>
+    <Fact>
+    Public Sub CustomSessionIsRowedPieceByPieceAndLogged()
+        Dim id As Integer = NewUser("Ann", "Lee")
+        Sql("INSERT INTO [Session] (UserID, Name, TypeID, Duration, UnitID, Pace, HR, SPM, PaceTypeID, Intervals) VALUES (?, 'Two pieces', 4, 500, 1, True, False, True, 1, 2)", id)
+        Dim sessionID As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session]")
+        Sql("INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, [Level]) VALUES (?, 1, 1, 200, 2)", sessionID)
+        Sql("INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, [Level]) VALUES (?, 2, 1, 300, 4)", sessionID)
+        Sql("INSERT INTO SessionWorkLevel (SessionID, WorkLevelID, Pace, HR, SPM) SELECT ?, WorkLevelID, Pace, HR, SPM FROM SessionWorkLevel WHERE SessionID = 1", sessionID)
+
+        Using dialogs As Dialogs = SessionSetup(
+            Sub(ss)
+                Field(Of RadioButton)(ss, "ubtnCustom").Checked = True
+                SelectItem(Field(Of ListView)(ss, "LsvSession"), "Two pieces")
+                Field(Of RadioButton)(ss, "ubtnWorkout").Checked = True
+            End Sub,
+            Dialogs.Press("OK"), Dialogs.Press("OK"), Dialogs.Press("OK"))
+            Pump(Function() dialogs.Done)
+            Assert.Contains("Session Finished", dialogs.Texts(3))
+        End Using
+
+        Dim row As DataRow = RowOf(id)
+        Assert.Equal("Two pieces", row("Format"))
+        Dim splits As DataTable = Db.GetDataSet(New DataSet, "SELECT * FROM Split WHERE RowID = " & CStr(row("RowID")) & " AND SplitID > 0 ORDER BY SplitID").Tables(0)
+        Assert.Equal(2, splits.Rows.Count)
+        Assert.InRange(CDbl(splits.Rows(0)("Distance")), 200, 215)
+        Assert.InRange(CDbl(splits.Rows(1)("Distance")), 300, 315)
+        Assert.Equal(2L, Db.GetTableCount("SplitTarget", " WHERE RowID = " & CStr(row("RowID"))))
+    End Sub
+
+    ''' <summary>
+    ''' A 500 m race against a pace boat of the user's (as the Pace Boat Studio stores one) in
+    ''' lane 3, picked with the lane's button: the display rows both boats, the pace boat at its
+    ''' 2:10/500m, and the user's row is logged.
+    ''' </summary>
+    <Fact>
+    Public Sub RaceAgainstAPaceBoatIsRowedAndLogged()
+        Dim id As Integer = NewUser("Ann", "Lee")
+        Sql("INSERT INTO Boat (BoatID, UserID, Name, Type, Duration, UnitID, VisualID, Split, Gender) VALUES (2, ?, 'Even 2:10', 0, 500, 1, 2, 100, 'F')", id)
+        For split As Integer = 1 To 5
+            Sql("INSERT INTO BoatSplit (BoatID, SplitNo, Pace, SPM, DutyCycle) VALUES (2, ?, 130, 24, 40)", split)
+        Next
+        Dim shown As String = Nothing
+
+        Using dialogs As Dialogs = SessionSetup(
+            Sub(ss)
+                Field(Of RadioButton)(ss, "ubtnRace").Checked = True
+                Field(Of Button)(Field(Of uclLaneButton)(ss, "uclLane3"), "btnLane").PerformClick()
+            End Sub,
+            Function(f As Form)
+                If TypeOf f IsNot frmLaneOption Then Return False
+                Field(Of RadioButton)(f, "rdbPaceBoat").Checked = True
+                Click(f, "btnSelect")
+                Return True
+            End Function,
+            Dialogs.Press("OK"),
+            Function(f As Form)
+                shown = Display()
+                Click(f, "btnOK")
+                Return True
+            End Function,
+            Dialogs.Press("OK"))
+            Pump(Function() dialogs.Done)
+        End Using
+
+        ' the user's 500 m took the sample's 127 s; the pace boat needs 130 s and is short of home
+        Dim row As DataRow = RowOf(id)
+        Assert.InRange(CDbl(row("TotalTime")), 126000, 129000)
+        Assert.InRange(CDbl(row("TotalDistance")), 500, 520)
+        Assert.Matches("Lane 3  Even 2:10  pace boat: 4[89]\d m", shown)
     End Sub
 
     ''' <summary>Stop Row during a set piece ends it as stopped; what was rowed is logged.</summary>
