@@ -64,4 +64,61 @@ Public Class ControlsTests
         Assert.True(types.Count > 40)
     End Sub
 
+    ''' <summary>A message box of Messaging answers with the value of the button clicked.</summary>
+    <Fact>
+    Public Sub MessageBoxAnswersWithTheButtonClicked()
+        Using dialogs As New Dialogs(Dialogs.Press("No"), Dialogs.Press("Cancel"), Dialogs.Press("OK"))
+            Assert.Equal("No", Messaging.MessageBox("Save Row", "Save this row?", Messaging.MessageBoxStyle.YesNoCancel))
+            Assert.Equal("Cancel", Messaging.MessageBox("Delete", "Delete the row?", Messaging.MessageBoxStyle.OKCancel))
+            Assert.Equal("Ok", Messaging.MessageBox("It failed."))
+            Assert.Equal({"Save Row | Save this row? | Yes | No | Cancel", "Delete | Delete the row? | OK | Cancel", "Error | It failed. | OK"}, dialogs.Texts)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Help, Activation Manager: the licence as the file holds it, an evaluation copy with no key,
+    ''' nothing to deactivate; Close goes back to the program.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivationManagerFromTheHelpMenuShowsTheUnlicensedCopy()
+        Dim manager As frmActivationManager = Nothing
+        Dim exitOffered As Boolean
+        Using dialogs As New Dialogs(Sub(f)
+                                         manager = CType(f, frmActivationManager)
+                                         exitOffered = Field(Of Button)(f, "btnExit").Visible
+                                         Dialogs.Press("Close")(f)
+                                     End Sub)
+            Field(Of ToolStripMenuItem)(Main, "tsmActivationManager").PerformClick()
+            Assert.True(dialogs.Done)
+        End Using
+        Assert.False(RowProLicense.GetInstance.IsPurchasedEdition)
+        Assert.Equal(RowProLicense.GetInstance.WindowTitle, Field(Of Label)(manager, "lblEdition").Text)
+        Assert.Equal(RowProLicense.GetInstance.SerialNumber, Field(Of Label)(manager, "lblSerialNo").Text.Split("-"c).Last())
+        Assert.False(Field(Of Button)(manager, "btnDeactivate").Enabled)
+        Assert.True(exitOffered)
+        Assert.NotEqual(DialogResult.Abort, manager.DialogResult)
+        Assert.False(Main.IsDisposed)
+    End Sub
+
+    ''' <summary>Help, System Info: the computer's facts as clsWMI reads them, then the program's.</summary>
+    <Fact>
+    Public Sub SystemInfoListsWhatClsWmiGathers()
+        Dim info As String = Nothing
+        Using dialogs As New Dialogs(Sub(f)
+                                         info = Field(Of TextBox)(f, "txtSystemInfo").Text
+                                         Dialogs.Press("OK")(f)
+                                     End Sub)
+            Field(Of ToolStripMenuItem)(Main, "tsmSystemInfo").PerformClick()
+            Assert.True(dialogs.Done)
+        End Using
+        Dim wmi As New clsWMI
+        Assert.StartsWith("COMPUTER SETTINGS" & vbCrLf, info)
+        Assert.Contains("Computer Name:      " & Environment.MachineName & vbCrLf, info)
+        Assert.Contains("OS Name:            " & wmi.OSName & vbCrLf, info)
+        Assert.Contains("Physical Memory:    " & (wmi.TotalPhysicalMemory \ 1024) & "KB" & vbCrLf, info)
+        Assert.Contains("CPU:                " & wmi.CPUName & vbCrLf, info)
+        Assert.Contains("Clock Speed:        " & wmi.CPUClockSpeed & "Mhz", info)
+        Assert.Contains("ROWPRO SETTINGS", info)
+    End Sub
+
 End Class

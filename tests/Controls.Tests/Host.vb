@@ -165,7 +165,7 @@ Friend Class Dialogs
             seen.Add(f)
             ' answered from the message queue: the handler may open the next modal window
             f.BeginInvoke(New Action(Sub()
-                                         Texts.Add(f.Text & ": " & AllText(f))
+                                         Texts.Add(AllText(f))
                                          handlers.Dequeue()(f)
                                      End Sub))
             Return
