@@ -184,13 +184,11 @@ Public Class frmTrainingPlanDayDetails
         ' Used for intervals and simple templates
         Select Case Type
             Case "ST"
-                ' Image.FromFile throws if the bitmap for this rep count is not in the Profiles
-                ' folder.
-                PicPattern.Image = Image.FromFile(Application.StartupPath & _
-                            "\Profiles\ProfileST" & reps & ".bmp")
+                ' The pattern stays empty when the Profiles folder has no bitmap for this rep
+                ' count.
+                PicPattern.Image = If(IO.File.Exists(IO.Path.Combine(dirProfiles, "ProfileST" & reps & ".bmp")), Image.FromFile(IO.Path.Combine(dirProfiles, "ProfileST" & reps & ".bmp")), Nothing)
             Case Else
-                PicPattern.Image = Image.FromFile(Application.StartupPath & _
-                                "\Profiles\Profile" & reps & ".bmp")
+                PicPattern.Image = If(IO.File.Exists(IO.Path.Combine(dirProfiles, "Profile" & reps & ".bmp")), Image.FromFile(IO.Path.Combine(dirProfiles, "Profile" & reps & ".bmp")), Nothing)
         End Select
     End Sub
 

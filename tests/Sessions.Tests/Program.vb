@@ -22,7 +22,7 @@ Friend Module Program
         End Get
     End Property
 
-    Public Sub Start(Optional ByVal strokeFiles As String = Nothing)
+    Public Sub Start(Optional ByVal strokeFiles As String = Nothing, Optional ByVal speed As Integer = 100)
         ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
         If Not Folder.EndsWith(Path.DirectorySeparatorChar) Then
             Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
@@ -35,7 +35,7 @@ Friend Module Program
             JustRowSession.GetInstance().AbortJustRow()
         End If
         Environment.SetEnvironmentVariable("RP_ERG_STROKES", If(strokeFiles, Folder & "sample_strokes.csv"))
-        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "100")
+        Environment.SetEnvironmentVariable("RP_ERG_SPEED", CStr(speed))
 
         ' settings, database and folders as a new installation has them
         Directory.CreateDirectory(Folder & "Media" & Path.DirectorySeparatorChar & "hires")
@@ -83,6 +83,20 @@ Friend Module Program
         frm.CreateUser()
         frm.Dispose()
         Return User.UserID
+    End Function
+
+    ''' <summary>
+    ''' A PM's stroke file for longer sessions than the sample's: a steady row of the given
+    ''' minutes, a stroke each 2.5 s at 24 spm and 2:00/500m.
+    ''' </summary>
+    Public Function SteadyRow(ByVal minutes As Integer) As String
+        Dim file As String = Folder & "steady_" & minutes & ".csv"
+        Dim lines As New List(Of String) From {"# label=PM3; serial=430000001; firmware=PM3 Firmware99.012"}
+        For stroke As Integer = 1 To minutes * 24
+            lines.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0:0.00},{1:0.0},24,203,140", stroke * 2.5, stroke * 2.5 * 500 / 120))
+        Next
+        IO.File.WriteAllLines(file, lines)
+        Return file
     End Function
 
     ''' <summary>Test data: a statement on the program's database, its values as parameters.</summary>
@@ -220,10 +234,10 @@ Friend Class Dialogs
         End Get
     End Property
 
-    ''' <summary>Clicks the button with this text on the next dialog that has one.</summary>
-    Public Shared Function Press(ByVal button As String) As Func(Of Form, Boolean)
+    ''' <summary>Clicks the button with (one of) these texts on the next dialog that has one.</summary>
+    Public Shared Function Press(ParamArray button() As String) As Func(Of Form, Boolean)
         Return Function(f As Form)
-                   Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "").Trim() = button)
+                   Dim b As Button = Buttons(f).FirstOrDefault(Function(x) button.Contains(x.Text.Replace("&", "").Trim()))
                    If b Is Nothing Then Return False
                    b.PerformClick()
                    Return True

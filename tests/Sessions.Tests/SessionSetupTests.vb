@@ -24,9 +24,9 @@ Public Class SessionSetupTests
                         If TypeOf f IsNot frmSS Then Return False
                         screen = CType(f, frmSS)
                         choose(CType(f, frmSS))
-                        ' no warm up or down: the sample file is one 614 m piece
-                        Field(Of NumericUpDown)(f, "nudWarmUp").Value = 0
-                        Field(Of NumericUpDown)(f, "nudWarmDn").Value = 0
+                        ' no warm up or down (the sample file is one 614 m piece) but what a plan asks for
+                        Field(Of NumericUpDown)(f, "nudWarmUp").Value = Field(Of NumericUpDown)(f, "nudWarmUp").Minimum
+                        Field(Of NumericUpDown)(f, "nudWarmDn").Value = Field(Of NumericUpDown)(f, "nudWarmDn").Minimum
                         Click(f, "ubtnRow")
                         Return True
                     End Function)
@@ -140,6 +140,31 @@ Public Class SessionSetupTests
         Assert.InRange(CDbl(row("TotalTime")), 126000, 129000)
         Assert.InRange(CDbl(row("TotalDistance")), 500, 520)
         Assert.Matches("Lane 3  Even 2:10  pace boat: 4[89]\d m", shown)
+    End Sub
+
+    ''' <summary>
+    ''' Today's session of a training plan made from a template (as the plan wizard's last step
+    ''' makes it), with the plan's warm up and down: the row is logged as the plan's session.
+    ''' </summary>
+    <Fact>
+    Public Sub TrainingPlanDayIsRowedAndLoggedAgainstThePlan()
+        Program.Start(SteadyRow(20), 2000)
+        Dim id As Integer = NewUser("Ann", "Lee")
+        ' template 101 rows a 15 minute aerobic row on day 3
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {101, "Keep fit", Today.AddDays(-2)})
+        Dim planSession As Integer = Db.GetInteger("SELECT TrainingPlanSessionID FROM TrainingPlanSession WHERE [Day] = 3")
+
+        Using dialogs As Dialogs = SessionSetup(
+            Sub(ss) Field(Of RadioButton)(ss, "ubtnTrainingPlan").Checked = True,
+            Dialogs.Press("OK", "Close"), Dialogs.Press("OK"), Dialogs.Press("OK"))
+            Pump(Function() dialogs.Done)
+            Assert.Contains("Session Finished", dialogs.Texts(3))
+        End Using
+
+        Dim row As DataRow = RowOf(id)
+        Assert.Equal("Aerobic row", row("Format"))
+        Assert.InRange(CDbl(row("TotalTime")), 900000, 903000)
+        Assert.Equal(CInt(row("RowID")), Db.GetInteger("SELECT RowID FROM TrainingPlanSessionRow WHERE TrainingPlanSessionID = " & planSession))
     End Sub
 
     ''' <summary>Stop Row during a set piece ends it as stopped; what was rowed is logged.</summary>
