@@ -16,15 +16,16 @@ Imports RowPro.Database
 Friend Module Program
     Private config As String
 
+    ''' <summary>The test's (the program's) folder, with a separator at its end.</summary>
     Public ReadOnly Property Folder As String
         Get
-            Return AppDomain.CurrentDomain.BaseDirectory
+            Return AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
         End Get
     End Property
 
     Public Sub Start(Optional ByVal strokeFiles As String = Nothing, Optional ByVal speed As Integer = 100)
         ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
-        If Not Folder.EndsWith(Path.DirectorySeparatorChar) Then
+        If Not AppDomain.CurrentDomain.BaseDirectory.EndsWith(Path.DirectorySeparatorChar) Then
             Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
             setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
         End If
@@ -89,9 +90,9 @@ Friend Module Program
     ''' A PM's stroke file for longer sessions than the sample's: a steady row of the given
     ''' minutes, a stroke each 2.5 s at 24 spm and 2:00/500m.
     ''' </summary>
-    Public Function SteadyRow(ByVal minutes As Integer) As String
-        Dim file As String = Folder & "steady_" & minutes & ".csv"
-        Dim lines As New List(Of String) From {"# label=PM3; serial=430000001; firmware=PM3 Firmware99.012"}
+    Public Function SteadyRow(ByVal minutes As Integer, Optional ByVal serial As String = "430000001", Optional ByVal label As String = "PM3") As String
+        Dim file As String = Folder & "steady_" & minutes & "_" & serial & ".csv"
+        Dim lines As New List(Of String) From {String.Format("# label={0}; serial={1}; firmware={0} Firmware{2}", label, serial, If(label = "PM4", "19.012", "99.012"))}
         For stroke As Integer = 1 To minutes * 24
             lines.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0:0.00},{1:0.0},24,203,140", stroke * 2.5, stroke * 2.5 * 500 / 120))
         Next

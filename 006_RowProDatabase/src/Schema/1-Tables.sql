@@ -75,7 +75,7 @@ CREATE TABLE VenueRaceBoat (VenueRaceID LONG NOT NULL, VenueRaceBoatID LONG NOT 
 CREATE TABLE VenueRaceErg (VenueRaceID LONG NOT NULL, VenueRaceBoatID LONG NOT NULL, VenueRaceErgID LONG NOT NULL,
   Name TEXT(255) COLLATE NOCASE, Gender TEXT(1) COLLATE NOCASE, VisualThemeID LONG,
   PRIMARY KEY (VenueRaceID, VenueRaceBoatID, VenueRaceErgID));
-CREATE TABLE ErgAssignment (ErgFloorPlanID LONG NOT NULL, ErgAssignmentID LONG NOT NULL, ErgNo LONG, PMType LONG,
+CREATE TABLE ErgAssignment (ErgFloorPlanID LONG NOT NULL, ErgAssignmentID LONG NOT NULL, ErgNo LONG, PMType TEXT(50) COLLATE NOCASE,
   SerialNo TEXT(50) COLLATE NOCASE, PRIMARY KEY (ErgFloorPlanID, ErgAssignmentID));
 
 -- Custom sessions, set pieces and tests; session 1 holds the default work levels.
