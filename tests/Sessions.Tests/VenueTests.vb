@@ -52,4 +52,45 @@ Public Class VenueTests
         Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
+    ''' <summary>
+    ''' A quick venue race over 500 m from Session Setup, one sculler on each of the two ergs of
+    ''' the layout: the race, each crew and each erg reach the race log; erg 2's steady 2:00/500m
+    ''' beats the sample's 2:07.
+    ''' </summary>
+    <Fact>
+    Public Sub VenueRaceAcrossTheErgsIsRowedAndLogged()
+        ' the layout as Indoor Rower Layout's OK saves it
+        Dim config As clsConfig = CType(Globals("Config"), clsConfig)
+        config.ErgFloorPlan.SaveAssignments(config.ActiveRowerLayout, New ArrayList From {
+            New clsErgAssignment(1, "1", "PM3", "430000001", ""), New clsErgAssignment(2, "2", "PM4", "430000002", "")})
+        Main.SetMode(frmMain.ErgMode.MultiErg)
+        JustRowSession.GetInstance().RunJustRow()
+
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmSS Then Return False
+                Assert.True(Field(Of RadioButton)(f, "ubtnVenue").Checked)
+                Click(f, "ubtnQuickRace")
+                Field(Of TextBox)(f, "txtVRName").Text = "Club race"
+                Field(Of NumericUpDown)(f, "nudVRDurationDistance").Value = 500
+                Assert.Equal(2, Field(Of ComboBox)(f, "comVRErgs").SelectedItem)
+                Click(f, "ubtnRow")
+                Return True
+            End Function,
+            Dialogs.Press("OK"))
+            Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
+            Pump(Function() dialogs.Done)
+            Assert.Contains("Your Venue Race session has finished.", dialogs.Texts(1))
+        End Using
+
+        Assert.Equal("Club race", Db.GetDataSet(New DataSet, "SELECT Description FROM Race ").Tables(0).Rows(0)(0))
+        Dim rows As Dictionary(Of String, DataRow) = Db.GetDataSet(New DataSet, "SELECT Row.* FROM [Row] INNER JOIN RaceRow ON Row.RowID = RaceRow.RowID").Tables(0).Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("Name")))
+        Assert.Equal({"Crew A", "Crew B", "Erg No 1", "Erg No 2"}, rows.Keys.OrderBy(Function(k) k))
+        Assert.Equal(rows("Crew A")("TotalTime"), rows("Erg No 1")("TotalTime"))
+        Assert.InRange(CDbl(rows("Erg No 1")("TotalTime")), 126000, 129000)
+        Assert.InRange(CDbl(rows("Erg No 2")("TotalTime")), 120000, 123000)
+        Assert.InRange(CDbl(rows("Erg No 2")("TotalDistance")), 500, 511)
+        Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
+    End Sub
+
 End Class
