@@ -14,8 +14,10 @@ Partial Public Class DKEncode
 End Class
 
 Partial Public Class regKey
-    ''' <summary>The codec's seeded constructor; the tables it would load are not here.</summary>
+    ''' <summary>The codec's seeded constructor; the tables it would load are not here. The characters
+    ''' default to the set LicenseChars documents.</summary>
     Public Sub New(ByVal seed As Integer, ByVal chars As Object)
+        LICENSE_CHARS = If(chars, "ABCDEFGHJKLMNPQRSTUVWXYZ23456789")
     End Sub
 
     ''' <summary>The key codec is not here: decoding always fails.</summary>
