@@ -45,6 +45,8 @@ Public Class CoachingClinicSession
                     .ShowDialog()
                     Application.DoEvents()
                 End With
+                ' The Just Row goes on, so the toolbar that the clinic button disabled comes back.
+                MainForm.EnableRowingButtons(True, False)
 
             Case Else
                 'Display Loading form
