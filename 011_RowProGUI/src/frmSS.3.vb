@@ -151,6 +151,9 @@ Inherits RowPro.Controls.Template
 
             If Config.StartUpMode = frmMain.ErgMode.SingleErg.ToString Then
 
+                ' The field gets the live rower first, so SelectRow does not take an empty field
+                ' for a playback.
+                RefreshField(True)
                 ubtnSetPiece.Checked = True
                 SelectRow(ubtnSetPiece, True)
 
@@ -158,7 +161,6 @@ Inherits RowPro.Controls.Template
                 LsvSession.Items(0).Selected = True
 
                 ubtnWorkout.Checked = True
-                RefreshField(True)
                 ChangeSelectedIndex()
 
             Else

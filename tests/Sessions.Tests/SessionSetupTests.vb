@@ -167,6 +167,22 @@ Public Class SessionSetupTests
         Assert.Equal(CInt(row("RowID")), Db.GetInteger("SELECT RowID FROM TrainingPlanSessionRow WHERE TrainingPlanSessionID = " & planSession))
     End Sub
 
+    ''' <summary>
+    ''' With no user (a new installation) the set piece is rowed as one, and the closing prompt
+    ''' says it could not be saved to a log; nothing is logged.
+    ''' </summary>
+    <Fact>
+    Public Sub GuestRowsASetPieceThatIsNotLogged()
+        Using dialogs As Dialogs = SessionSetup(
+            Sub(ss) Assert.True(Field(Of Panel)(ss, "pnlWarmUpDn").Enabled),
+            Dialogs.Press("OK"), Dialogs.Press("OK"), Dialogs.Press("OK"))
+            Pump(Function() dialogs.Done)
+            Assert.Contains("Start Main Row", dialogs.Texts(1))
+            Assert.Contains("As this session could not be saved to your log", dialogs.Texts(3))
+        End Using
+        Assert.Equal(0L, Db.GetTableCount("Row", " "))
+    End Sub
+
     ''' <summary>Stop Row during a set piece ends it as stopped; what was rowed is logged.</summary>
     <Fact>
     Public Sub StopRowStopsTheSetPieceAndLogsWhatWasRowed()
