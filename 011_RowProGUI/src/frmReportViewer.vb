@@ -67,12 +67,13 @@ Public Class frmReportViewer
     ''' <summary>
     ''' Copies the pattern for the type and repetition count onto the fixed name Profile.bmp,
     ''' overwriting it. Type ST with 4 reps copies ProfileST4.bmp; any other type copies
-    ''' Profile4.bmp. A missing source throws FileNotFoundException.
+    ''' Profile4.bmp. With no source (none ship) Profile.bmp is left as it is.
     ''' </summary>
     Private Sub setPatternImage(ByVal Type As String, ByVal reps As Integer)
         Dim lvstrPath As String
         Dim imagePath As String
         lvstrPath = Application.StartupPath & "\Profiles\"
+        If Not File.Exists(lvstrPath & "Profile" & IIf(Type = "ST", "ST", "") & CStr(reps) & ".bmp") Then Exit Sub
         Select Case Type
             Case "ST"
                 'copy correct ST strokepattern
@@ -313,7 +314,7 @@ Public Class frmReportViewer
             Testreport.OpenSubreport("rptSessionData.rpt").Database.Tables("Session").SetDataSource(Session.Tables("Session"))
             Testreport.OpenSubreport("rptTestChart.rpt").Database.Tables("Chart").SetDataSource(Session.Tables("Chart"))
             Testreport.OpenSubreport("rptTestChart.rpt").Database.Tables("Header").SetDataSource(Session.Tables("Header"))
-            Testreport.OpenSubreport("rptTestRanges.rpt").Database.Tables("Ranges").SetDataSource(Session.Tables("Ranges"))
+            Testreport.OpenSubreport("rptTestRanges.rpt").Database.Tables("Ranges").SetDataSource(ds.Tables("Ranges"))
             CRPrinter.ReportSource = Testreport
         Else
             Report = New rptSession
@@ -354,7 +355,9 @@ Public Class frmReportViewer
         Else
             Row = Ds.Tables(0).NewRow
             Row.Item(0) = ml_string(1110, "Ranges cannot be calculated")
+            Ds.Tables(0).Rows.Add(Row)
         End If
+        Return Ds
     End Function
     '---------------------------------------------------------
     ' Name: SetRowlogReportDataset

@@ -37,6 +37,9 @@ Friend Class TestApp
         SetGlobal("clsRowingLogFilter", New RowingLogFilter)
         SetGlobal("clsUser", New User)
         SetGlobal("clsSession", New clsSessionA)
+        ' The start's forms, made on this test's thread: a form's messages go to the thread that made it.
+        SetGlobal("frmLoading", New frmLoading)
+        SetGlobal("ReportViewer", New frmReportViewer)
     End Sub
 
     Public ReadOnly Property CurrentUser() As User
@@ -64,6 +67,8 @@ Friend Class TestApp
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        CType(GetGlobal("frmLoading"), Form).Dispose()
+        CType(GetGlobal("ReportViewer"), Form).Dispose()
         Try
             Directory.Delete(Folder, True)
         Catch ex As Exception
@@ -117,10 +122,20 @@ Friend Class TestApp
         Dim shown As Boolean = False
         Dim failure As Exception = Nothing
         Dim ticker As New Timer With {.Interval = 50}
+        Dim started As DateTime = Now
         AddHandler ticker.Tick,
             Sub()
                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
-                If f Is Nothing Then Return
+                If f Is Nothing Then
+                    ' Something else is in the way (an error message): close it and say what it was.
+                    If (Now - started).TotalSeconds > 30 Then
+                        ticker.Stop()
+                        Dim others As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                        failure = New TimeoutException("Instead: " & String.Join(" / ", others.Select(Function(x) x.Text & ": " & String.Join(" ", x.Controls.Cast(Of Control).Select(Function(c) c.Text)))))
+                        others.ForEach(Sub(x) x.Close())
+                    End If
+                    Return
+                End If
                 ' A form's Load may pump messages (DoEvents); wait until it has finished.
                 If New Diagnostics.StackTrace().GetFrames().Any(Function(fr) fr.GetMethod().Name = "OnLoad") Then Return
                 ticker.Stop()
