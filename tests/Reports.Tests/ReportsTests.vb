@@ -155,6 +155,31 @@ Public Class ReportsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The custom session studio builds a session's profile for its report (GetProfile), but no
+    ''' button or menu of this version calls it, so the test calls it on a session the user saved
+    ''' in the studio: a 2500 m row at level 2.
+    ''' </summary>
+    <Fact>
+    Public Sub ACustomSessionsProfileIsMadeForItsReport()
+        Using app As New TestApp, studio As New frmCustomSessionStudio
+            app.NewUser("Ann", "Lee")
+            studio.Show()
+            Field(Of TextBox)(studio, "TxtName").Text = "Pyramid"
+            ' The distance is typed in the box the distance label opens.
+            Invoke(studio, "lblActiveX_Click", studio, EventArgs.Empty)
+            Field(Of NumericUpDown)(studio, "NumericUpDown").Value = 2500
+            Invoke(studio, "LeaveNumericUpDown")
+            Field(Of Button)(studio, "btnSave").PerformClick()
+            Dim sessionID As Integer = app.Db.GetInteger("SELECT MAX(SessionID) FROM [Session]")
+
+            Invoke(studio, "GetProfile", sessionID)
+            Dim profile As DataTable = Field(Of DataSet)(studio, "gvobjSessionDS").Tables("Profile")
+            Assert.Equal({2}, profile.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Level"))).ToArray())
+            Assert.Equal({2500}, profile.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Duration"))).ToArray())
+        End Using
+    End Sub
+
     ''' <summary>The user's plan from a template, as the training plan wizard makes it.</summary>
     Private Shared Function NewPlan(ByVal template As Integer, ByVal description As String, ByVal start As Date) As Integer
         Dim create As Reflection.MethodInfo = GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan")
