@@ -26,15 +26,15 @@ Public Class ReportsTests
             cn.Open()
             Run(cn, db.sqlCreateRow, rowID, 1, 3, 1, 0, "2000m", user.Weight, 0, 0, 0, 0, 0, "", user.UserID)
             For i As Integer = 0 To splitWatts.Length - 1
-                Dim pace As Double = (2.8 / splitWatts(i)) ^ (1 / 3) * 1000       ' ms per metre
-                time += CInt(pace * 500)
+                Dim pace As Double = (2.8 / splitWatts(i)) ^ (1 / 3)       ' seconds per metre
+                time += CInt(pace * 500 * 1000)
                 Run(cn, db.sqlCreateSplit, rowID, i + 1, 1, time, 500 * (i + 1), 24 + i, pace, 150 + i, 30, splitWatts(i), 0)
             Next
             For i As Integer = 0 To strokeWatts.Length - 1
                 Run(cn, db.sqlCreateStroke, rowID, i + 1, i * 2500, i * 10, 0.4, 24, 240, 140, 1, strokeWatts(i))
             Next
             Run(cn, db.sqlCreateUserRow, user.UserID, rowID)
-            Run(cn, db.sqlUpdateRowStats, day, time, 500 * splitWatts.Length, time / (500 * splitWatts.Length), 30 * splitWatts.Length, 150, 150, 0.4, rowID)
+            Run(cn, db.sqlUpdateRowStats, day, time, 500 * splitWatts.Length, time / 1000 / (500 * splitWatts.Length), 30 * splitWatts.Length, 150, 150, 0.4, rowID)
         End Using
         Return rowID
     End Function
