@@ -13,6 +13,7 @@ Friend Module GuiUser
     ''' and the GUI appends file names to it directly.
     ''' </summary>
     Public Sub Prepare(ByVal raceServer As String)
+        UiThread()
         Dim appBase As String = AppDomain.CurrentDomain.BaseDirectory
         If Not appBase.EndsWith(IO.Path.DirectorySeparatorChar) Then
             Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
@@ -22,6 +23,16 @@ Friend Module GuiUser
         CType(Globals("Config"), clsConfig).RaceServer = raceServer
         If Globals("clsUser") Is Nothing Then SetGlobal("clsUser", New User)
         SignIn(7, "Ann", "Rower")
+    End Sub
+
+    ''' <summary>
+    ''' This thread is the GUI's thread: what is posted to it runs in order while it pumps messages,
+    ''' as the program's window thread does.
+    ''' </summary>
+    Public Sub UiThread()
+        If TypeOf Threading.SynchronizationContext.Current IsNot WindowsFormsSynchronizationContext Then
+            Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        End If
     End Sub
 
     ''' <summary>The user of this computer, as the user list sets it when one is picked.</summary>
@@ -39,7 +50,8 @@ Friend Module GuiUser
     End Function
 
     Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        GlobalField(name).SetValue(Nothing, value)
+        Dim p As PropertyInfo = GetType(frmMain).Assembly.GetType("RowPro.GUI.modGlobal").GetProperty(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+        If p IsNot Nothing Then p.SetValue(Nothing, value, Nothing) Else GlobalField(name).SetValue(Nothing, value)
     End Sub
 
     Private Function GlobalField(ByVal name As String) As FieldInfo
@@ -55,6 +67,16 @@ Friend Module GuiUser
         Dim handler As [Delegate] = [Delegate].CreateDelegate(GetType(NetServerConnection.Status_ChangedEventHandler), main, "NetServerConnection_Status_Changed")
         AddHandler NetServerConnection.Status_Changed, CType(handler, NetServerConnection.Status_ChangedEventHandler)
         AddHandler main.Disposed, Sub() RemoveHandler NetServerConnection.Status_Changed, CType(handler, NetServerConnection.Status_ChangedEventHandler)
+    End Sub
+
+    ''' <summary>Runs a (private) method of the GUI, as its button or event would.</summary>
+    Public Function Run(ByVal owner As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(owner, args)
+    End Function
+
+    ''' <summary>Sets a (friend) property of the GUI.</summary>
+    Public Sub SetMember(ByVal owner As Object, ByVal name As String, ByVal value As Object)
+        owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(owner, value, Nothing)
     End Sub
 
     ''' <summary>A control of a form by its name.</summary>

@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 Imports RowPro.GUI
 Imports Rowpro.Realtime.Interop
+Imports com_solvonixwww
 
 ''' <summary>
 ''' Online rowing through the GUI's own classes against the race server stand-in, started by each
@@ -28,6 +29,7 @@ Public Class RaceTests
 
     <Fact>
     Public Sub TrayMenuConnectsAndDisconnects()
+        GuiUser.UiThread()
         Dim main As New frmMain
         ' frmMain_Load hooks the tray icon to the connection's status; that is all of it used here.
         GuiUser.HookTray(main)
@@ -94,8 +96,86 @@ Public Class RaceTests
         chat.Invoke(Sub() chat.Close())
     End Sub
 
+    <Fact>
+    Public Sub QuickRaceChecksInCountsDownRacesAndShowsResults()
+        Environment.SetEnvironmentVariable("RP_ERG_STROKES", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample_strokes.csv"))
+        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "20")
+        ' The rower images of the race are drawn into the program's Media\hires folder.
+        IO.Directory.CreateDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Media", "hires"))
+        ConnectGui()
+        Using bob As New OtherRower(race.Port, 8, "Bob Sculler")
+            Dim mediator As DisplayMediatorM = DisplayMediatorM.Instance()
+            Dim states As New List(Of RaceClientM.RaceStateM)
+            Dim onState As RaceServerConnection.SessionStatus_ChangedEventHandler = Sub(st) states.Add(st)
+            AddHandler RaceServerConnection.SessionStatus_Changed, onState
+            GuiUser.SetGlobal("frmDisplayMediator", mediator)
+            Dim session As New clsSessionA
+            GuiUser.SetGlobal("clsSession", session)
+            ' Session setup: Online, Quick Row, its name and distance, then Row
+            GuiUser.SetMember(session, "Origin", [Enum].Parse(GetType(frmMain).Assembly.GetType("RowPro.GUI.modInit+SessionOrigin"), "Internet"))
+            session.SessionRaceType = clsSessionA.RaceType.Quick
+            Dim ss As New frmSS
+            GuiUser.Run(ss, "CreateHandlers")
+            GuiUser.Field(Of TextBox)(ss, "txtRaceName").Text = "Lunch 500"
+            GuiUser.Field(Of NumericUpDown)(ss, "nudDuration").Value = 500
+            GuiUser.Run(ss, "RunInternetRow")
+
+            ' The display shows the check-in form for the session the server made
+            Dim checkIn As frmCheckIn = CheckInForm.GetInstance()
+            Pump(mediator, Function() checkIn.Visible)
+            Dim sessionID As Integer = server.Sessions.Sessions.Single().Session.Id
+            Dim bobLane As Integer = bob.EnterBoat(sessionID, "Bob Sculler")
+            bob.Send("RACE.JOIN")
+            bob.Send("RACE.READY")
+            Dim laneText As Func(Of Integer, String) = Function(lane) checkIn.Controls.Find("lblLaneText" & lane, True)(0).Text
+            Pump(mediator, Function() laneText(bobLane) = "Bob Sculler")
+            Assert.Equal("Ann Rower", laneText(1))
+
+            ' Ann starts the race: ready, prepare to start, start
+            Dim button As Func(Of String, Button) = Function(name) CType(checkIn.Controls.Find(name, True)(0), Button)
+            button("btnReady").PerformClick()
+            Pump(mediator, Function() button("btnPrepareToStart").Enabled)
+            button("btnPrepareToStart").PerformClick()
+            Pump(mediator, Function() RaceServerConnection.GetInstance().BoatsInPrepareToStartMode())
+            bob.WaitFor("RACE.PRESENCE", "2", bobLane.ToString(), "BoatPresence_PrepareToStart")
+            bob.Send("RACE.PREPARED")
+            Pump(mediator, Function() Not RaceServerConnection.GetInstance().BoatsInPrepareToStartMode())
+            button("btnStart").PerformClick()
+            bob.WaitFor("RACE.COUNTDOWN")
+            Pump(mediator, Function() Not checkIn.Visible)
+            bob.WaitFor("RACE.STATE", "Racing")
+            bob.Send("RACE.SPLIT", 60000, 240.5, 124.7, 26)
+            bob.Send("RACE.FINISH", 140000, 500)
+
+            ' Ann's erg rows the sample strokes to 500 m; the results follow
+            Pump(mediator, Function() checkIn.Visible AndAlso checkIn.Text = "Session Results", 60)
+            Pump(mediator, Function() checkIn.Controls.Find("lblResultText" & bobLane, True)(0).Text.EndsWith("2"))
+            Dim annResult As String = checkIn.Controls.Find("lblResultText1", True)(0).Text
+            Assert.EndsWith("     1", annResult)
+            Dim results As internetSessionResult() = server.Sessions.SessionResults("", sessionID)
+            Assert.Equal({"Ann Rower", "Bob Sculler"}, results.Select(Function(r) r.RowerName).ToArray())
+            Assert.True(results(0).Time < 140D AndAlso results(0).Distance >= 500D)
+
+            ' Finish ends the race and the session on the display
+            button("btnClose").PerformClick()
+            Assert.Equal(SessionM.SessionStatusCode.FINISHED, GuiUser.Field(Of SessionM)(ss, "objMainSession").GetStatusCode())
+            Wait.Until(Function() states.LastOrDefault() = RaceClientM.RaceStateM.Closed)
+            Assert.Equal({RaceClientM.RaceStateM.Waiting, RaceClientM.RaceStateM.ReadyToStart, RaceClientM.RaceStateM.Starting, RaceClientM.RaceStateM.Racing,
+                          RaceClientM.RaceStateM.Finishing, RaceClientM.RaceStateM.Stopped, RaceClientM.RaceStateM.Closed}, states.Distinct().ToArray())
+            RemoveHandler RaceServerConnection.SessionStatus_Changed, onState
+        End Using
+    End Sub
+
+    Private Shared Sub Pump(ByVal mediator As DisplayMediatorM, ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20, <Runtime.CompilerServices.CallerLineNumber> Optional ByVal line As Integer = 0)
+        Wait.Until(Function()
+                       mediator.ProcessCommands()
+                       Return condition()
+                   End Function, seconds, line)
+    End Sub
+
     ''' <summary>What the tray's Connect item does, to the end: the user is signed in.</summary>
     Private Sub ConnectGui()
+        GuiUser.UiThread()
         NetServerConnection.Connect()
         Wait.Until(Function() NetServerConnection.GetConnectionState() = NetClientM.ConnectState.Registered)
     End Sub
