@@ -751,6 +751,16 @@ static unsigned char *dm_block;
 static mediator_t dm;
 static double engine_time, last_clock;
 
+static double clock_now(void);
+/* The engine's time moves on by the real time since it last looked, times RP_ERG_SPEED (not
+ * while erg data is suppressed). */
+static void advance_clock(void)
+{
+    double now = clock_now();
+    if (last_clock > 0 && !(devmgr && devmgr->suppressed)) engine_time += (now - last_clock) * speed;
+    last_clock = now;
+}
+
 enum { HC_HELPBUTTON, HC_INROW, HC_COACHINGCLINIC, HC_INTERNETSTART };
 static void set_help(int context) { if (dm_block) *(int *)(dm_block + DM_HELP_CONTEXT) = context; }
 
@@ -828,6 +838,7 @@ EXPORT void ShowSession(void *p, void *sessionBlock)
     if (current && current != s) finish(current, S_SHUTDOWN);
     current = s;
     s->status = S_RUNNING;
+    advance_clock();               /* the time before the start (a prompt that held the display) is not rowed */
     s->t0 = engine_time;
     s->now = 0;
     s->rowingStarted = 0;
@@ -890,9 +901,8 @@ static void run_session(session_t *s)
 /* What DisplayMediatorM.ProcessCommands runs (ajx): the engine's work since the last call. */
 EXPORT void MediatorProcessCommands(void *p)
 {
-    double now = clock_now();
-    if (last_clock > 0 && !(devmgr && devmgr->suppressed)) engine_time += (now - last_clock) * speed;
-    last_clock = now;
+    advance_clock();
+    double now = last_clock;
     dm.frames++;
     if (now - dm.fpsSince >= 1.0) { dm.fps = (int)(dm.frames / (now - dm.fpsSince)); dm.frames = 0; dm.fpsSince = now; }
     if (dm.visible && !dm.setupSent) { dm.setupSent = 1; post(EV_MEDIATOR, 0, CB_SETUP_FINISHED, NULL, NULL); }
