@@ -166,6 +166,96 @@ Public Class RaceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TrayTellsWhyThereIsNoConnection()
+        GuiUser.UiThread()
+        Dim main As New frmMain
+        GuiUser.HookTray(main)
+        Dim icon As NotifyIcon = GuiUser.Field(Of NotifyIcon)(main, "nfiRS_Connection")
+        Dim lost As Integer = 0
+        Dim onLost As NetServerConnection.LostConnectionEventHandler = Sub() lost += 1
+        AddHandler NetServerConnection.LostConnection, onLost
+
+        ' The guest is no online rower
+        GuiUser.SignIn(0, "", "")
+        NetServerConnection.Connect()
+        Wait.Until(Function() icon.Text.EndsWith("Unregistered"))
+        NetServerConnection.Disconnect()
+
+        ' The server goes away under a signed-in user
+        GuiUser.SignIn(7, "Ann", "Rower")
+        ConnectGui()
+        race.Stop()
+        Wait.Until(Function() icon.Text.EndsWith("Lost Connection") AndAlso lost = 1)
+
+        ' No server to be reached
+        NetServerConnection.Connect()
+        Wait.Until(Function() icon.Text.EndsWith("Unable to Connect"))
+        Assert.Equal(NetClientM.ConnectState.Disconnected, NetServerConnection.GetConnectionState())
+        RemoveHandler NetServerConnection.LostConnection, onLost
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SessionListAndServerTimeComeFromTheServer()
+        ConnectGui()
+        Using bob As New OtherRower(race.Port, 8, "Bob Sculler")
+            bob.Send("QUICK", "Bob's 2k", 2000, "0")
+            bob.WaitFor("QUICKSESSION", "0")
+            Dim listed As InternetSession() = Nothing
+            Dim onList As NetServerConnection.SessionList_RetreivedEventHandler = Sub(list) listed = list
+            AddHandler NetServerConnection.SessionList_Retreived, onList
+            Dim time As Date = Nothing
+            Dim onTime As NetServerConnection.OnServerTimeEventHandler = Sub(result As Integer, ByRef t As Date) time = t
+            AddHandler NetServerConnection.OnServerTime, onTime
+
+            NetServerConnection.GetSessionList()
+            NetServerConnection.GetServerTime()
+            Wait.Until(Function() listed IsNot Nothing AndAlso time <> Nothing)
+            Assert.Equal("Bob's 2k", listed.Single().Name)
+            Assert.Equal(2000, listed.Single().Duration.value)
+            Assert.True(Math.Abs((time - Date.UtcNow).TotalMinutes) < 1)
+            RemoveHandler NetServerConnection.SessionList_Retreived, onList
+            RemoveHandler NetServerConnection.OnServerTime, onTime
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RefusedQuickRowOrEntryIsReported()
+        ConnectGui()
+        Dim failures As New List(Of String)
+        Dim onQuickError As NetServerConnection.QuickRace_Created_ErrorEventHandler = Sub() failures.Add("quick row")
+        Dim onEntryError As NetServerConnection.LocalErg_LaneAssignment_ErrorEventHandler = Sub() failures.Add("entry")
+        Dim lanes As Collection = Nothing
+        Dim onLanes As NetServerConnection.LocalErg_LanesAssignedEventHandler = Sub(s, c) lanes = c
+        AddHandler NetServerConnection.QuickRace_Created_Error, onQuickError
+        AddHandler NetServerConnection.LocalErg_LaneAssignment_Error, onEntryError
+        AddHandler NetServerConnection.LocalErg_LanesAssigned, onLanes
+        Using bob As New OtherRower(race.Port, 8, "Bob Sculler")
+            Using answers As New DialogAnswerer("OK", "OK")
+                NetServerConnection.GetInstance().CreateQuickRace("No distance", 0)
+                Wait.Until(Function() failures.Count = 1)
+
+                bob.Send("QUICK", "Bob's 500", 500, "0")
+                bob.WaitFor("QUICKSESSION", "0")
+                Dim session As InternetSession = server.Sessions.SessionGet("", server.Sessions.Sessions.Single().Session.Id, "", 0)
+                NetServerConnection.EnterBoats(session, False)
+                Wait.Until(Function() lanes IsNot Nothing)
+                Assert.Equal(1, CType(lanes(1), LocalErgLaneAssignment).LaneNo)
+                NetServerConnection.EnterBoats(session, False)
+                Wait.Until(Function() failures.Count = 2)
+
+                Assert.Equal({"quick row", "entry"}, failures.ToArray())
+                Assert.Contains("The distance must be more than 0 m", answers.Texts(0))
+                Assert.Contains("has a boat in this session already", answers.Texts(1))
+                Assert.Equal(0, NetServerConnection.LocalErgLaneAssignments.Count)
+            End Using
+        End Using
+        RemoveHandler NetServerConnection.QuickRace_Created_Error, onQuickError
+        RemoveHandler NetServerConnection.LocalErg_LaneAssignment_Error, onEntryError
+        RemoveHandler NetServerConnection.LocalErg_LanesAssigned, onLanes
+    End Sub
+
     Private Shared Sub Pump(ByVal mediator As DisplayMediatorM, ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20, <Runtime.CompilerServices.CallerLineNumber> Optional ByVal line As Integer = 0)
         Wait.Until(Function()
                        mediator.ProcessCommands()
