@@ -216,6 +216,9 @@ Partial Public Class frmMain
         If blnRowingLog = True Then
             Dim frm As New frmRowingLog
             Me.Hide()
+            ' Closing the Logbook ends the program while this Load is still running; Mono can end
+            ' it then only for a window that is not minimized, as the designer starts this one.
+            Me.WindowState = Windows.Forms.FormWindowState.Normal
             Config = New clsConfig
             ml_UpdateControls()
             CloseSplashScreen()
