@@ -79,6 +79,16 @@ Friend Module GuiUser
         owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).SetValue(owner, value, Nothing)
     End Sub
 
+    ''' <summary>
+    ''' Closes a main window of the tests. Its tray icons are hidden first: Mono leaves an icon that
+    ''' showed a balloon to its finalizer, which fails once the display connection is gone.
+    ''' </summary>
+    Public Sub CloseMain(ByVal main As frmMain)
+        Field(Of NotifyIcon)(main, "nfiRS_Connection").Visible = False
+        Field(Of NotifyIcon)(main, "nfiWS_Connection").Visible = False
+        main.Dispose()
+    End Sub
+
     ''' <summary>A control of a form by its name.</summary>
     Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic

@@ -45,7 +45,7 @@ Public Class RaceTests
         rsItem.PerformClick()
         Wait.Until(Function() CStr(rsItem.Tag) = "Not Connected" AndAlso icon.Text.EndsWith("Not Connected"))
         Wait.Until(Function() race.SignedIn = 0)
-        main.Dispose()
+        GuiUser.CloseMain(main)
     End Sub
 
     <Fact>
@@ -193,7 +193,7 @@ Public Class RaceTests
         Wait.Until(Function() icon.Text.EndsWith("Unable to Connect"))
         Assert.Equal(NetClientM.ConnectState.Disconnected, NetServerConnection.GetConnectionState())
         RemoveHandler NetServerConnection.LostConnection, onLost
-        main.Dispose()
+        GuiUser.CloseMain(main)
     End Sub
 
     <Fact>
