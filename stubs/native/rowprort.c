@@ -937,7 +937,7 @@ static session_t *online(void) { return current && current->segCount && current-
 EXPORT void RaceClient_Start(double seconds)
 {
     session_t *s = online();
-    if (s && s->held) { s->held = 0; s->t0 = engine_time + seconds - s->countdown; memset(peers, 0, sizeof peers); }
+    if (s && s->held) { advance_clock(); s->held = 0; s->t0 = engine_time + seconds - s->countdown; memset(peers, 0, sizeof peers); }
 }
 /* the local boat's time (ms) and distance in the race: -1 no race rowing, 0 on the way, 1 done */
 EXPORT int RaceClient_Progress(double *ms, double *metres)
