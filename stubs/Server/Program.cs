@@ -18,8 +18,15 @@ namespace StandIn
             Console.WriteLine("Stand-in web services on http://127.0.0.1:" + port + "/ (" + StandInServer.SessionServerPath + ", " + StandInServer.RowFilePath + ", " + StandInServer.LicenseServicePath + ")");
             string raceText = args.Length > 1 ? args[1] : Environment.GetEnvironmentVariable("RP_RACE_PORT");
             var race = new RaceServer(server.Sessions, string.IsNullOrEmpty(raceText) ? RaceServer.DefaultPort : int.Parse(raceText));
-            race.Start();
-            Console.WriteLine("Stand-in race server on 127.0.0.1:" + race.Port);
+            try
+            {
+                race.Start();
+                Console.WriteLine("Stand-in race server on 127.0.0.1:" + race.Port);
+            }
+            catch (System.Net.Sockets.SocketException ex)
+            {
+                Console.WriteLine("No race server on 127.0.0.1:" + race.Port + ": " + ex.Message);
+            }
             Thread.Sleep(Timeout.Infinite);
             return 0;
         }
