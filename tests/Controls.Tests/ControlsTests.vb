@@ -121,4 +121,100 @@ Public Class ControlsTests
         Assert.Contains("ROWPRO SETTINGS", info)
     End Sub
 
+    ''' <summary>
+    ''' Export a row for oneself with a password: the Password button asks for it twice (a slip is
+    ''' refused), and the row file carries it.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportWithAPasswordAsksForIt()
+        NewUser("Ann", "Lee")
+        Dim manual As New frmRowingLogManual
+        manual.Show()
+        Field(Of TextBox)(manual, "txtMetres").Text = "2000"
+        Field(Of TextBox)(manual, "txtMetres").Tag = "2000"
+        For Each box As String In {"txtTimeHH", "txtTimeSS", "txtTimeD", "txtPaceSS", "txtPaceD"}
+            Field(Of TextBox)(manual, box).Text = "0"
+        Next
+        Field(Of TextBox)(manual, "txtTimeMM").Text = "8"
+        Field(Of TextBox)(manual, "txtPaceM").Text = "2"
+        Field(Of TextBox)(manual, "TxtFormat").Text = "2k"
+        manual.GetType().GetMethod("btnAdd_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(manual, {manual, EventArgs.Empty})
+        manual.Dispose()
+        Dim rowFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "rowpro-" & Guid.NewGuid().ToString("N") & ".row")
+
+        Dim export As New frmExport
+        Using dialogs As New Dialogs(
+            Sub(f)
+                Field(Of RadioButton)(f, "optMe").Checked = True
+                Click(f, "btnPassword")
+                Click(f, "btnExport")
+            End Sub,
+            Sub(f)
+                Field(Of TextBox)(f, "txtPassword").Text = "oar"
+                Field(Of TextBox)(f, "txtConfirm").Text = "ore"
+                Click(f, "btnOK")
+                Assert.True(f.Visible)
+                Field(Of TextBox)(f, "txtConfirm").Text = "oar"
+                Click(f, "btnOK")
+            End Sub,
+            Dialogs.Press("OK"),
+            Sub(f)
+                Dim save As SaveFileDialog = Field(Of SaveFileDialog)(export, "dlgExport")
+                Field(Of ComboBox)(save, "fileNameComboBox").Text = rowFile
+                Field(Of Button)(save, "openSaveButton").PerformClick()
+            End Sub,
+            Dialogs.Press("OK"))
+            export.ShowDialog(Db.GetInteger("SELECT MAX(RowID) FROM [Row]"))
+            Assert.True(dialogs.Done)
+            Assert.Equal("Password | Enter the Rowfile password | Retype the password | OK | Cancel", dialogs.Texts(1))
+            Assert.StartsWith("Passwords Not Matched", dialogs.Texts(2))
+            Assert.StartsWith("Export Successful", dialogs.Texts(4))
+        End Using
+        Dim ds As New Data.DataSet
+        ds.ReadXml(rowFile)
+        IO.File.Delete(rowFile)
+        Assert.Equal("oar", ds.Tables("RowFile").Rows(0)("Password"))
+    End Sub
+
+    ''' <summary>
+    ''' A Partial Conconi test rowed from Session Setup: when the row is saved, clsSessionA asks how
+    ''' hard the test felt and then stores the test's result.
+    ''' </summary>
+    <Fact>
+    Public Sub TestEndAsksForPerceivedMaxHR()
+        ' 2600 m at 10 m a stroke, the heart rate rising a beat every 2 strokes
+        Dim strokes As String = IO.Path.Combine(IO.Path.GetTempPath(), "rowpro-conconi-" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllLines(strokes, Enumerable.Range(1, 260).Select(Function(i) String.Format(Globalization.CultureInfo.InvariantCulture, "{0:0.00},{1},24,200,{2}", i * 2.5, i * 10, 120 + i \ 2)))
+        Host.Start(strokes)
+        Dim user As User = NewUser("Ann", "Lee")
+        Dim answers As New List(Of Action(Of Form))
+        answers.Add(Sub(f)
+                        Field(Of NumericUpDown)(f, "nudWarmUp").Value = 0
+                        Field(Of NumericUpDown)(f, "nudWarmDn").Value = 0
+                        Field(Of RadioButton)(f, "ubtnTest").Checked = True
+                        ' a user with no gender or age is offered the light tests
+                        Field(Of ListView)(f, "LsvSession").Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Partial Conconi Test (Light)").Selected = True
+                        Click(f, "ubtnRow")
+                    End Sub)
+        For i As Integer = 1 To 5
+            answers.Add(Sub(f)
+                            If TypeOf f Is frmPerceivedMaxHR Then Field(Of NumericUpDown)(f, "nudPerceivedMaxHR").Value = 90
+                            For Each saveStrokes As CheckBox In Descendants(f).OfType(Of CheckBox).Where(Function(c) c.Text = "Save strokes?")
+                                saveStrokes.Checked = False
+                            Next
+                            Dialogs.Press("OK")(f)
+                        End Sub)
+        Next
+        Using dialogs As New Dialogs(answers.ToArray())
+            JustRowSession.GetInstance().RunJustRow()
+            Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
+            Pump(Function() dialogs.Texts.Any(Function(t) t.StartsWith("Session Finished")), 60000)
+            Dim asked As Integer = dialogs.Texts.FindIndex(Function(t) t.StartsWith("Perceived Maximum Heart Rate | How hard did this test feel?"))
+            Assert.InRange(asked, 2, dialogs.Texts.Count - 2)
+        End Using
+        IO.File.Delete(strokes)
+        Assert.Equal(1L, Db.GetTableCount("RowTestResult", "WHERE RowID IN (SELECT RowID FROM UserRow WHERE UserID = " & user.UserID & ")"))
+        Assert.Equal(1L, Db.GetTableCount("Row", "WHERE SessionOriginID = 4 AND TotalDistance >= 2400"))
+    End Sub
+
 End Class

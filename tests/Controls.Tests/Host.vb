@@ -96,11 +96,15 @@ Friend Module Host
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>A control or field of a form by its name.</summary>
+    ''' <summary>A control or field of a form (or of a class it inherits) by its name.</summary>
     Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
         Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
         If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
-        Return CType(owner.GetType().GetField(name, Flags).GetValue(owner), T)
+        Dim owning As Type = owner.GetType()
+        Do While owning.GetField(name, Flags) Is Nothing
+            owning = owning.BaseType
+        Loop
+        Return CType(owning.GetField(name, Flags).GetValue(owner), T)
     End Function
 
     Public Sub Click(ByVal owner As Object, ByVal button As String)
@@ -155,7 +159,7 @@ Friend Class Dialogs
 
     ''' <summary>Clicks the button with this text.</summary>
     Public Shared Function Press(ByVal text As String) As Action(Of Form)
-        Return Sub(f) Descendants(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+        Return Sub(f) Descendants(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "").Trim() = text).PerformClick()
     End Function
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
@@ -165,8 +169,13 @@ Friend Class Dialogs
             seen.Add(f)
             ' answered from the message queue: the handler may open the next modal window
             f.BeginInvoke(New Action(Sub()
+                                         ' not while the window is still being set up (its Load or VisibleChanged pumps messages)
+                                         If New StackTrace().GetFrames().Any(Function(fr) fr.GetMethod().Name = "OnVisibleChanged" OrElse fr.GetMethod().Name = "OnLoad") Then
+                                             seen.Remove(f)
+                                             Return
+                                         End If
                                          Texts.Add(AllText(f))
-                                         handlers.Dequeue()(f)
+                                         Try : handlers.Dequeue()(f) : Catch ex As Exception : Console.WriteLine("Dialog handler failed on " & AllText(f) & ": " & ex.ToString()) : f.Close() : End Try
                                      End Sub))
             Return
         Next
