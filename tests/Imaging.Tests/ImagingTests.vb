@@ -25,7 +25,7 @@ Public Class ImagingTests
     ''' Rower masks, one quarter each: hair top left, skin top right, shirt bottom left, shorts
     ''' bottom right; a white blade and one oar emblem, Flag.jpg, in red.
     ''' </summary>
-    Friend Shared Sub RowerMasks(ByVal app As TestApp)
+    Private Shared Sub RowerMasks(ByVal app As TestApp)
         Dim masks As String = app.Folder & "Media/masks/"
         For Each gender As String In {"Male", "Female"}
             WriteJpeg(masks & "rower_" & gender & "_base.jpg", 64, 64, Grey)
@@ -170,6 +170,67 @@ Public Class ImagingTests
                 AssertColour(boat, saved.GetPixel(saved.Width \ 2, saved.Height \ 2), where:="boat")
             End Using
             AssertOar(hires & "oar_lane_4.jpg", Color.Red)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A lane's boat takes the boat colour of the row it replays or of its crew's theme, and the
+    ''' user's own where the row has none.
+    ''' </summary>
+    <Fact>
+    Public Sub BoatPicturesTakeTheColourOfTheirRowOrTheme()
+        Using app As New TestApp
+            Dim user As User = app.NewUser("Ann", "Lee")
+            user.Visual.Boat = Color.FromArgb(0, 150, 0).ToArgb()
+            Dim theme As New VisualTheme(0)
+            theme.Description = "Blues"
+            theme.Visual.Boat = Color.Blue.ToArgb()
+            theme.Save()
+            Using cn As New RowPro.OleDb.OleDbConnection(app.Db.DBConnectionString),
+                  cmd As New RowPro.OleDb.OleDbCommand("INSERT INTO [Row] (RowID, BoatColour) VALUES (@RowID, @BoatColour)", cn)
+                cn.Open()
+                For Each row As Object() In {New Object() {1, Color.Red.ToArgb()}, New Object() {2, DBNull.Value}}
+                    cmd.Parameters.Clear()
+                    cmd.Parameters.AddWithValue("@RowID", row(0))
+                    cmd.Parameters.AddWithValue("@BoatColour", row(1))
+                    cmd.ExecuteNonQuery()
+                Next
+            End Using
+
+            AssertBoat(user.Visual.GetBoatImage(1, 3, 1), Color.Red, "past row")
+            AssertBoat(user.Visual.GetBoatImage(1, 3, 2), Color.FromArgb(0, 150, 0), "row without a boat colour")
+            AssertBoat(user.Visual.GetBoatImage(8, 3, theme.VisualThemeID), Color.Blue, "crew theme")
+        End Using
+    End Sub
+
+    Private Shared Sub AssertBoat(ByVal boat As Atalasoft.ImgX6Net.ImgX, ByVal colour As Color, ByVal lane As String)
+        Using picture As Bitmap = boat.DotNet.ExportBitmap()
+            AssertColour(colour, picture.GetPixel(10, 10), tolerance:=0, where:=lane)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An oar emblem whose file is missing leaves the blade plain; at aerial resolution no emblem
+    ''' is drawn and the blade's area around its top left corner is painted white.
+    ''' </summary>
+    <Fact>
+    Public Sub MissingEmblemsAndAerialViewsLeaveTheBladeWithoutEmblem()
+        Using app As New TestApp
+            RowerMasks(app)
+            WriteJpeg(app.Folder & "Media/masks/oarblade_base.jpg", 256, 256, Color.FromArgb(200, 200, 200), Area(0, 100, 256, 20, Color.Black))
+            Dim visual As New Visual
+            visual.OarEmblem = "Missing.jpg"
+            Using oar As Bitmap = visual.GetOarImage(5).DotNet.ExportBitmap()
+                AssertColour(Color.FromArgb(200, 200, 200), oar.GetPixel(128, 169), where:="missing emblem")
+            End Using
+
+            visual.OarEmblem = "Flag.jpg"
+            CType(GetGlobal("Config"), clsConfig).Resolution = "6"
+            Using oar As Bitmap = visual.GetOarImage(5).DotNet.ExportBitmap()
+                AssertColour(Color.White, oar.GetPixel(128, 30), where:="filled top")
+                AssertColour(Color.Black, oar.GetPixel(128, 110), where:="band")
+                AssertColour(Color.FromArgb(200, 200, 200), oar.GetPixel(128, 169), where:="no emblem")
+            End Using
         End Using
     End Sub
 

@@ -33,7 +33,7 @@ Friend Class TestApp
         File.Copy(AppDomain.CurrentDomain.BaseDirectory & "Backups/Blank.rpb", Folder & "Backups/Blank.rpb")
         SetGlobal("db", New RowPro.Database.clsDatabase(Folder, "", False))
         SetGlobal("dirMedia", Folder & "Media")
-        If GetGlobal("Config") Is Nothing Then SetGlobal("Config", New clsConfig)
+        SetGlobal("Config", New clsConfig)
         SetGlobal("clsRowingLogFilter", New RowingLogFilter)
         SetGlobal("clsUser", New User)
         SetGlobal("clsSession", New clsSessionA)

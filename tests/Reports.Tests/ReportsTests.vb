@@ -17,14 +17,14 @@ Public Class ReportsTests
     ''' A row in the user's log as a session stores it (the program's row, split, stroke and user-row
     ''' SQL): one 500 m split per watts value, a stroke per stroke watts value.
     ''' </summary>
-    Private Shared Function LogRow(ByVal app As TestApp, ByVal day As Date, ByVal splitWatts() As Integer, ByVal strokeWatts() As Integer) As Integer
+    Private Shared Function LogRow(ByVal app As TestApp, ByVal day As Date, ByVal splitWatts() As Integer, ByVal strokeWatts() As Integer, Optional ByVal sessionType As Integer = 0) As Integer
         Dim db As RowPro.Database.clsDatabase = app.Db
         Dim user As User = app.CurrentUser
         Dim rowID As Integer = db.GetNextID("Row", "RowID")
         Dim time As Integer = 0
         Using cn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
             cn.Open()
-            Run(cn, db.sqlCreateRow, rowID, 1, 3, 1, 0, "2000m", user.Weight, 0, 0, 0, 0, 0, "", user.UserID)
+            Run(cn, db.sqlCreateRow, rowID, 1, 3, 1, sessionType, "2000m", user.Weight, 0, 0, 0, 0, 0, "", user.UserID)
             For i As Integer = 0 To splitWatts.Length - 1
                 Dim pace As Double = (2.8 / splitWatts(i)) ^ (1 / 3)       ' seconds per metre
                 time += CInt(pace * 500 * 1000)
@@ -38,6 +38,14 @@ Public Class ReportsTests
         End Using
         Return rowID
     End Function
+
+    ''' <summary>One more split of a logged row: its own time (ms) and distance, and its watts.</summary>
+    Private Shared Sub AddSplit(ByVal app As TestApp, ByVal rowID As Integer, ByVal splitID As Integer, ByVal type As Integer, ByVal time As Integer, ByVal distance As Integer, ByVal watts As Integer)
+        Using cn As New RowPro.OleDb.OleDbConnection(app.Db.DBConnectionString)
+            cn.Open()
+            Run(cn, app.Db.sqlCreateSplit, rowID, splitID, type, time, distance, 20, time / 1000 / Math.Max(distance, 1), 140, 10, watts, 0)
+        End Using
+    End Sub
 
     Private Shared Sub Run(ByVal cn As RowPro.OleDb.OleDbConnection, ByVal sql As String, ParamArray values() As Object)
         Using cmd As New RowPro.OleDb.OleDbCommand(sql, cn)
@@ -151,6 +159,79 @@ Public Class ReportsTests
                     Assert.Equal({#3/1/2008#, #3/8/2008#}, Column(report, "Log", "Date").Select(Function(d) CDate(d)).ToArray())
                     Assert.Equal({2000.0, 1000.0}, Column(report, "Log", "Distance").Select(Function(d) CDbl(d)).ToArray())
                     Assert.Equal({2000.0, 3000.0}, Column(report, "Log", "CumDist").Select(Function(d) CDbl(d)).ToArray())
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An interval session lists each work piece with its own time and distance, then the sums of
+    ''' the work and of the rests, the totals, the warm up and down, and the whole.
+    ''' </summary>
+    <Fact>
+    Public Sub AnIntervalSessionsDetailsSumItsWorkAndRests()
+        Using app As New TestApp
+            app.NewUser("Ann", "Lee")
+            Dim rowID As Integer = LogRow(app, #3/1/2008#, {}, {}, 1)
+            AddSplit(app, rowID, 0, 2, 120000, 400, 100)
+            AddSplit(app, rowID, 1, 1, 100000, 500, 220)
+            AddSplit(app, rowID, 2, 0, 60000, 150, 90)
+            AddSplit(app, rowID, 3, 1, 110000, 500, 200)
+            Dim viewer As frmReportViewer = CType(GetGlobal("ReportViewer"), frmReportViewer)
+            viewer.ShowSession(rowID, True)
+
+            Dim data As ReportDocument = Bound("CRViewer", viewer)
+            Assert.Equal({"1", "2", "Sum Active", "Sum Rest", "Totals", "Sum Warm Up/Dn", "Overall"}, Column(data, "Session", "Split").Select(Function(v) CStr(v)).ToArray())
+            Assert.Equal({500.0, 500.0, 1000.0, 150.0, 1150.0, 400.0, 1550.0}, Column(data, "Session", "Distance").Select(Function(v) CDbl(v)).ToArray())
+            Assert.Equal({220.0, 200.0}, Column(Bound("CRPrinter", viewer).OpenSubreport("rptSessionChart.rpt"), "Chart", "Value").Select(Function(v) CDbl(v)).ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The printed log's running total starts at the user's start distance and counts the warm ups
+    ''' and downs when asked.
+    ''' </summary>
+    <Fact>
+    Public Sub TheRowingLogsRunningTotalStartsAtTheStartDistanceAndCountsWarmUps()
+        Using app As New TestApp, host As New Form
+            app.NewUser("Ann", "Lee").StartMetres = 10000
+            Dim first As Integer = LogRow(app, #3/1/2008#, {200, 200, 200, 200}, {})
+            AddSplit(app, first, 0, 2, 120000, 500, 100)
+            AddSplit(app, first, -1, 3, 60000, 300, 80)
+            LogRow(app, #3/8/2008#, {210, 210}, {})
+            Dim log As uclRowingLog = RowingLog(app, host)
+            Field(Of CheckBox)(log, "chkIncludeWarmUpDn").Checked = True
+
+            WhileShown(Of frmReportViewer)(
+                Sub() Field(Of Button)(log, "btnPrint").PerformClick(),
+                Sub(viewer)
+                    Dim report As ReportDocument = Bound("CRViewer", viewer)
+                    Assert.Equal({"500/300", "0/0"}, Column(report, "Log", "WarmUpDown").Select(Function(v) CStr(v)).ToArray())
+                    Assert.Equal({12800.0, 13800.0}, Column(report, "Log", "CumDist").Select(Function(v) CDbl(v)).ToArray())
+                    Assert.Equal("Warm Up/Dn in Cu. Meters", Column(report, "LogOwner", "IncludeWarmUpDown").Single())
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>With a filter on, the printed log lists the matching rows and no running total.</summary>
+    <Fact>
+    Public Sub AFilteredRowingLogPrintsOnlyItsRowsWithoutARunningTotal()
+        Using app As New TestApp, host As New Form
+            app.NewUser("Ann", "Lee")
+            LogRow(app, #3/1/2008#, {200, 200, 200, 200}, {})
+            LogRow(app, #3/8/2008#, {210, 210}, {})
+            Dim filter As RowingLogFilter = CType(GetGlobal("clsRowingLogFilter"), RowingLogFilter)
+            filter.UseFilter = True
+            filter.FilterByDistance = True
+            filter.DistanceTo = 1500
+            Dim log As uclRowingLog = RowingLog(app, host)
+
+            WhileShown(Of frmReportViewer)(
+                Sub() Field(Of Button)(log, "btnPrint").PerformClick(),
+                Sub(viewer)
+                    Dim report As ReportDocument = Bound("CRViewer", viewer)
+                    Assert.Equal({1000.0}, Column(report, "Log", "Distance").Select(Function(v) CDbl(v)).ToArray())
+                    Assert.Equal({0.0}, Column(report, "Log", "CumDist").Select(Function(v) CDbl(v)).ToArray())
+                    Assert.Equal("Meters ", Column(report, "LogOwner", "Filter").Single())
                 End Sub)
         End Using
     End Sub
