@@ -64,24 +64,29 @@ Public Class ImagingTests
     Public Sub ThemeListAndComboShowEachThemesShirtAndBoatColours()
         Using app As New TestApp
             ThemeMasks(app)
+            RowerMasks(app)
             Dim user As User = app.NewUser("Ann", "Lee")
             user.Visual.Shirt = Color.Lime.ToArgb()
             user.Visual.Boat = Color.Yellow.ToArgb()
 
-            ' A theme as the rower studio saves one.
-            Dim theme As New VisualTheme(0)
-            theme.Description = "Reds"
-            theme.Visual.Shirt = Color.Red.ToArgb()
-            theme.Visual.Boat = Color.Blue.ToArgb()
-            theme.Save()
-
+            ' A new theme made in the theme list with the rower studio: a red shirt, a blue boat.
+            Dim boat As Color = Color.FromArgb(0, 0, 207)
             Using list As New frmThemeList
                 list.Show()
-                Dim icons As ImageList = Field(Of ListView)(list, "LsvThemes").SmallImageList
-                Assert.Equal(1, icons.Images.Count)
-                Using swatch As New Bitmap(icons.Images(0))
+                WhileShown(Of frmRowerStudio)(
+                    Sub() Field(Of Button)(list, "btnNew").PerformClick(),
+                    Sub(studio)
+                        Assert.Equal(Color.Red.ToArgb(), PickColour(studio, "btnShirtColour", "frmShirtList", 8).ToArgb())
+                        Assert.Equal(boat.ToArgb(), PickColour(studio, "btnBoatColour", "frmBoatList", 12).ToArgb())
+                        Field(Of TextBox)(studio, "txtThemeName").Text = "Reds"
+                        Field(Of Button)(studio, "btnSave").PerformClick()
+                    End Sub)
+
+                Dim themes As ListView = Field(Of ListView)(list, "LsvThemes")
+                Assert.Equal("Reds", themes.Items.Cast(Of ListViewItem).Single().Text)
+                Using swatch As New Bitmap(themes.SmallImageList.Images(0))
                     AssertColour(Color.Red, swatch.GetPixel(8, 3), where:="list shirt")
-                    AssertColour(Color.Blue, swatch.GetPixel(8, 12), where:="list boat")
+                    AssertColour(boat, swatch.GetPixel(8, 12), where:="list boat")
                 End Using
             End Using
 
@@ -96,7 +101,7 @@ Public Class ImagingTests
                     AssertColour(Color.Lime, mine.GetPixel(8, 3), where:="combo own shirt")
                     AssertColour(Color.Yellow, mine.GetPixel(8, 12), where:="combo own boat")
                     AssertColour(Color.Red, reds.GetPixel(8, 3), where:="combo theme shirt")
-                    AssertColour(Color.Blue, reds.GetPixel(8, 12), where:="combo theme boat")
+                    AssertColour(boat, reds.GetPixel(8, 12), where:="combo theme boat")
                 End Using
             End Using
         End Using
