@@ -626,8 +626,9 @@ Partial Class frmTrainingPlanWizard
         Me.lblAdultSegment.Text = "Plans for distance focuses up to medium (2000m)."
         Me.lblAdultSegment.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'datBirthday
+        'datBirthday, in front of the old date box and its button that pnlUserProfile also holds
         '
+        Me.pnlUserProfile.Controls.Add(Me.datBirthday)
         Me.datBirthday.Format = System.Windows.Forms.DateTimePickerFormat.Short
         Me.datBirthday.Location = New System.Drawing.Point(232, 152)
         Me.datBirthday.Name = "datBirthday"
