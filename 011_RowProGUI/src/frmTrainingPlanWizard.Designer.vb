@@ -309,6 +309,7 @@ Partial Class frmTrainingPlanWizard
         Me.lblHoursPerWeek = New System.Windows.Forms.Label
         Me.txtDateOfBirth = New System.Windows.Forms.TextBox
         Me.imgLevelIndicator = New System.Windows.Forms.ImageList
+        Me.imgLevelIndicator.ImageStream = CType(New System.ComponentModel.ComponentResourceManager(GetType(frmTrainingPlanWizard)).GetObject("imgLevelIndicator.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.lblEventDistance = New System.Windows.Forms.Label
         Me.lblTrainingPurpose = New System.Windows.Forms.Label
         Me.lblFitnessPurpose = New System.Windows.Forms.Label

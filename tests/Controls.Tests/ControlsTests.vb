@@ -217,4 +217,54 @@ Public Class ControlsTests
         Assert.Equal(1L, Db.GetTableCount("Row", "WHERE SessionOriginID = 4 AND TotalDistance >= 2400"))
     End Sub
 
+    ''' <summary>
+    ''' The Training Plans tab's wizard button: the evaluation copy counts the run, then the wizard
+    ''' opens on its welcome page and Next leads through the pages of its questions.
+    ''' </summary>
+    <Fact>
+    Public Sub TrainingPlanWizardOpensWithItsControls()
+        NewUser("Ann", "Lee")
+        Dim host As New Form
+        Dim tab As New uclTrainingPlanTab
+        host.Controls.Add(tab)
+        host.Show()
+        Dim pages As New List(Of String)
+        Dim indicator As Drawing.Image = Nothing
+        Using dialogs As New Dialogs(Dialogs.Press("OK"),
+                                     Sub(wizard)
+                                         For i As Integer = 1 To 7
+                                             Dim page As Panel = wizard.Controls.OfType(Of Panel).Single(Function(p) p.Visible)
+                                             pages.Add(page.Name & ": " & AllText(page))
+                                             If page.Name = "pnlUserProfile" Then Field(Of DateTimePicker)(wizard, "datBirthday").Value = #6/1/1980#
+                                             Dim options As List(Of RadioButton) = Descendants(page).OfType(Of RadioButton).Where(Function(r) r.Visible).ToList()
+                                             If options.Count > 0 AndAlso Not options.Any(Function(r) r.Checked) Then options(0).Checked = True
+                                             Click(wizard, "btnNext")
+                                         Next
+                                         ' the level indicators on the last page: cleared (image 0) or above the user's level (1)
+                                         indicator = Field(Of Label)(wizard, "picFBeginner").Image
+                                         Click(wizard, "btnCancel")
+                                     End Sub)
+            Click(tab, "btnTrainingPlanWizard")
+            Assert.True(dialogs.Done)
+            Assert.StartsWith("Training Plan Wizard Runs | After this run, you may run the Training Plan Wizard", dialogs.Texts(0))
+        End Using
+        host.Dispose()
+        Assert.NotNull(indicator)
+        Dim expected As String()() = {
+            New String() {"pnlWelcome", "Welcome to the Training Plan Wizard", "Don't show this Welcome page again"},
+            New String() {"pnlUserProfile", "Confirm your User Profile settings", "Date of Birth:", "Gender:", "Male", "Female", "Weight:", "kg", "Height:", "cm"},
+            New String() {"pnlAdultLevel", "What length of training plan do you want?", "Full", "Short", "Segment"},
+            New String() {"pnlIntentions", "What is your reason for training?", "Fitness"},
+            New String() {"pnlHistory", "Your Rowing and Training History", "Number of years rowing:", "Main training sport:", "Longest workout (minutes):"},
+            New String() {"pnlFitnessType", "What type of fitness training do you want?", "Cardio", "Tone Up"},
+            New String() {"pnlFitness", "Beginner", "Casual"}}
+        Assert.Equal(expected.Length, pages.Count)
+        For i As Integer = 0 To expected.Length - 1
+            Assert.StartsWith(expected(i)(0) & ": ", pages(i))
+            For Each text As String In expected(i).Skip(1)
+                Assert.Contains(" " & text & " |", " " & pages(i).Substring(pages(i).IndexOf(": ") + 2) & " |")
+            Next
+        Next
+    End Sub
+
 End Class

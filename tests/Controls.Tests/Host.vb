@@ -18,11 +18,19 @@ Friend Module Host
         End Get
     End Property
 
+    Private started As Boolean
+
     Public Sub Start(Optional ByVal strokeFile As String = Nothing)
         ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
         If Not Folder.EndsWith(Path.DirectorySeparatorChar) Then
             Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
             setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
+        End If
+        If Not started Then
+            ' a new installation: the licence file and its second copy are made afresh (an evaluation copy)
+            File.Delete(Path.Combine(Folder, "rowpro.lf"))
+            File.Delete(Path.Combine(Folder, "X2CUEPSR.rpx"))
+            started = True
         End If
         Environment.SetEnvironmentVariable("RP_ERG_STROKES", strokeFile)
         Environment.SetEnvironmentVariable("RP_ERG_SPEED", "200")
