@@ -161,7 +161,7 @@ Partial Public Class frmTrainingPlanWizard
         End If
       End If
 
-      If btnAdultShort.Checked Then
+      If btnAdultFull.Checked Then
 
         FindUserFocus = Me.intTrainingFocus
 

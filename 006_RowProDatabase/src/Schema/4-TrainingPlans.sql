@@ -1,6 +1,7 @@
 -- Training plans: training types with their heart-rate (HRBand) and stroke-rate (SRBand) bands,
 -- the purposes and focuses the wizard chooses between (frmTrainingPlanWizard: adults 1-11, the
--- segment plans 35-45 = focus + 34, juniors 12-26), and one template per focus and level
+-- short plans 27-34 = focus + 26, the segment plans 35-45 = focus + 34, juniors 12-26; a short plan
+-- of focus 9-11 shares its id with a segment plan), and one template per focus and level
 -- (adults 1-4 or 1-5, juniors 15-16). A template is a weekly pattern of sessions that grows with
 -- the level and from week to week. Time sessions last Duration minutes, distance sessions
 -- Duration metres; interval lengths are seconds or metres, rests seconds.
@@ -31,16 +32,16 @@ INSERT INTO TrainingPurposeType (TrainingPurposeID, TrainingType, "Order") VALUE
 INSERT INTO TrainingFocus (TrainingFocusID, TrainingPurposeID, Description)
  WITH RECURSIVE f(id) AS (VALUES (1) UNION ALL SELECT id + 1 FROM f WHERE id < 45)
  SELECT id, CASE WHEN id BETWEEN 12 AND 26 THEN 4
-                 WHEN id - (CASE WHEN id > 34 THEN 34 ELSE 0 END) <= 3 THEN 1
-                 WHEN id - (CASE WHEN id > 34 THEN 34 ELSE 0 END) <= 5 THEN 2 ELSE 3 END,
-        CASE id - (CASE WHEN id > 34 THEN 34 ELSE 0 END)
+                 WHEN id - (CASE WHEN id > 34 THEN 34 WHEN id > 26 THEN 26 ELSE 0 END) <= 3 THEN 1
+                 WHEN id - (CASE WHEN id > 34 THEN 34 WHEN id > 26 THEN 26 ELSE 0 END) <= 5 THEN 2 ELSE 3 END,
+        CASE id - (CASE WHEN id > 34 THEN 34 WHEN id > 26 THEN 26 ELSE 0 END)
           WHEN 1 THEN 'Weight maintenance' WHEN 2 THEN 'Weight loss' WHEN 3 THEN 'Weight loss (extended)'
           WHEN 4 THEN 'Tone up' WHEN 5 THEN 'Cardio fitness' WHEN 6 THEN 'Short distance (500m, 1000m)'
           WHEN 7 THEN 'Medium distance (2000m)' WHEN 8 THEN 'Medium long distance (5000m, 6000m)'
           WHEN 9 THEN 'Long distance (30 min)' WHEN 10 THEN 'Very long distance (10,000m, 60 min, half marathon)'
           WHEN 11 THEN 'Marathon' ELSE 'Junior plan' END
-          || CASE WHEN id > 34 THEN ' (segments)' ELSE '' END
- FROM f WHERE id <= 26 OR id >= 35;
+          || CASE WHEN id > 34 THEN ' (segments)' WHEN id > 26 THEN ' (short)' ELSE '' END
+ FROM f;
 
 -- Stroke-rate bands for every focus: L low, M moderate, H high, R race.
 INSERT INTO SRBand (SRBand, TrainingFocusID, SRLower, SRUpper)
@@ -66,7 +67,7 @@ CREATE TEMP TABLE Plan (Focus LONG, Purpose LONG, Level LONG, Weeks LONG);
 INSERT INTO Plan
  WITH RECURSIVE f(id) AS (VALUES (1) UNION ALL SELECT id + 1 FROM f WHERE id < 45),
       l(n) AS (VALUES (1) UNION ALL SELECT n + 1 FROM l WHERE n < 16)
- SELECT f.id, tf.TrainingPurposeID, l.n, CASE WHEN tf.TrainingPurposeID = 4 THEN 6 ELSE 4 + l.n END
+ SELECT f.id, tf.TrainingPurposeID, l.n, CASE WHEN tf.TrainingPurposeID = 4 THEN 6 WHEN f.id BETWEEN 27 AND 34 THEN 2 + l.n ELSE 4 + l.n END
  FROM f JOIN TrainingFocus tf ON tf.TrainingFocusID = f.id, l
  WHERE (tf.TrainingPurposeID = 1 AND l.n <= 4) OR (tf.TrainingPurposeID IN (2, 3) AND l.n <= 5)
     OR (tf.TrainingPurposeID = 4 AND l.n IN (15, 16));
