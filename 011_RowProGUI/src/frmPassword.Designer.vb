@@ -37,13 +37,13 @@ Partial Class frmPassword
         '
         Me.lblPassword.Location = New System.Drawing.Point(12, 15)
         Me.lblPassword.Name = "lblPassword"
-        Me.lblPassword.Size = New System.Drawing.Size(150, 18)
+        Me.lblPassword.Size = New System.Drawing.Size(164, 18)
         '
         'txtPassword
         '
-        Me.txtPassword.Location = New System.Drawing.Point(166, 12)
+        Me.txtPassword.Location = New System.Drawing.Point(180, 12)
         Me.txtPassword.Name = "txtPassword"
-        Me.txtPassword.Size = New System.Drawing.Size(160, 20)
+        Me.txtPassword.Size = New System.Drawing.Size(146, 20)
         Me.txtPassword.TabIndex = 0
         Me.txtPassword.UseSystemPasswordChar = True
         '
@@ -51,13 +51,13 @@ Partial Class frmPassword
         '
         Me.lblConfirm.Location = New System.Drawing.Point(12, 45)
         Me.lblConfirm.Name = "lblConfirm"
-        Me.lblConfirm.Size = New System.Drawing.Size(150, 18)
+        Me.lblConfirm.Size = New System.Drawing.Size(164, 18)
         '
         'txtConfirm
         '
-        Me.txtConfirm.Location = New System.Drawing.Point(166, 42)
+        Me.txtConfirm.Location = New System.Drawing.Point(180, 42)
         Me.txtConfirm.Name = "txtConfirm"
-        Me.txtConfirm.Size = New System.Drawing.Size(160, 20)
+        Me.txtConfirm.Size = New System.Drawing.Size(146, 20)
         Me.txtConfirm.TabIndex = 1
         Me.txtConfirm.UseSystemPasswordChar = True
         '

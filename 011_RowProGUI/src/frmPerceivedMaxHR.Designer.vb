@@ -64,7 +64,7 @@ Partial Class frmPerceivedMaxHR
         'frmPerceivedMaxHR
         '
         Me.AcceptButton = Me.btnOK
-        Me.ClientSize = New System.Drawing.Size(340, 101)
+        Me.ClientSize = New System.Drawing.Size(340, 112)
         Me.ControlBox = False
         Me.Controls.Add(Me.lblPrompt)
         Me.Controls.Add(Me.nudPerceivedMaxHR)
