@@ -259,16 +259,14 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
-    Public Sub CoachingClinicAndASecondUserAreRefused()
-        Using d As New Dialogs(Dialogs.Press("OK"), Dialogs.Press("OK"))
-            CoachingClinicSession.GetInstance.RunCoachingClinic()
-            Assert.StartsWith("Coaching Clinic Unavailable |", d.Seen(0))
-
+    Public Sub ASecondUserIsRefused()
+        ' The Coaching Clinic's answer to an unlicensed copy is tested in Sessions.Tests.
+        Using d As New Dialogs(Dialogs.Press("OK"))
             TestHost.NewUser("Ann", "Lee")
             Dim users As New frmUsers
             users.Show()
             TestHost.Click(users, "btnAdd")
-            Assert.StartsWith("Maximum User Limit Reached | RowPro cannot add any more users to your current license, which is limited to 1 user(s).", d.Seen(1))
+            Assert.StartsWith("Maximum User Limit Reached | RowPro cannot add any more users to your current license, which is limited to 1 user(s).", d.Seen(0))
             users.Close()
         End Using
         Assert.Equal(1L, TestHost.Db().GetTableCount("User", " WHERE UserID <> 0 "))
