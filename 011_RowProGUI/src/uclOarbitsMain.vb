@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The Control Center's Internet tab: registers the current user with the Oarbits session
 ''' server (Oarbits.Logon) and lists the scheduled online sessions, where the user can register
-''' for one or withdraw. frmCC calls Refresh each time the tab is shown.
+''' for one or withdraw, or host a scheduled race of their own (Oarbits.SaveSession). frmCC
+''' calls Refresh each time the tab is shown.
 ''' </summary>
 Public Class uclOarbitsMain
 
@@ -77,6 +78,17 @@ Public Class uclOarbitsMain
         RegisterSelected(False)
     End Sub
 
+    Private Sub btnHost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHost.Click
+        Try
+            Dim objOarbits As New Oarbits
+            ' The unit list holds meters then seconds, in the order of SessionServer.UnitType.
+            objOarbits.SaveSession(0, txtHostName.Text, txtHostDescription.Text, CType(cboHostUnit.SelectedIndex, SessionServer.UnitType), CInt(nudHostDuration.Value), dtpHostScheduled.Value, chkHostRestricted.Checked)
+        Catch ex As Exception
+            Messaging.MessageBox(ml_string(278, "Internet Connection"), ex.Message, Messaging.MessageBoxStyle.Exclamation)
+        End Try
+        Refresh()
+    End Sub
+
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Refresh()
     End Sub
@@ -89,6 +101,15 @@ Public Class uclOarbitsMain
         btnRegister.Text = ml_string(2129, "Register")
         btnWithdraw.Text = ml_string(2130, "Withdraw")
         btnRefresh.Text = ml_string(2131, "Refresh")
+        grpHost.Text = ml_string(2132, "Host a Scheduled Race")
+        lblHostName.Text = ml_string(2125, "Session")
+        lblHostDescription.Text = ml_string(2128, "Description")
+        lblHostDuration.Text = ml_string(2133, "Duration")
+        lblHostScheduled.Text = ml_string(2126, "Scheduled")
+        chkHostRestricted.Text = ml_string(2134, "Restricted")
+        btnHost.Text = ml_string(2135, "Host")
+        cboHostUnit.Items.AddRange(New String() {ml_string(2136, "Meters"), ml_string(2137, "Seconds")})
+        cboHostUnit.SelectedIndex = 0
     End Sub
 
 End Class

@@ -214,12 +214,17 @@ Public Class NetworkTests
         CType(TestHost.Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & race.Port
         WaitForConnection()
 
-        ' Hosting: the session server keeps the race and gives it an id.
-        Dim id As Integer = New Oarbits().SaveSession(0, "Evening 2k", "All welcome", com_solvonixwww.UnitType.meters, 2000, Now.AddHours(2), False)
+        ' Hosting, from the Control Centre's Internet tab: the session server keeps the race.
+        Dim tab As uclOarbitsMain = Shown(New uclOarbitsMain)
+        tab.Refresh()
+        TestHost.Field(Of TextBox)(tab, "txtHostName").Text = "Evening 2k"
+        TestHost.Field(Of NumericUpDown)(tab, "nudHostDuration").Value = 2000
+        TestHost.Field(Of DateTimePicker)(tab, "dtpHostScheduled").Value = Now.AddHours(2)
+        TestHost.Click(tab, "btnHost")
         Dim stored As com_solvonixwww.InternetSession = server.Sessions.Sessions.Single().Session
-        Assert.Equal(id, stored.Id)
-        Assert.Equal("Evening 2k", stored.Name)
-        Assert.Equal(com_solvonixwww.SessionType.ScheduledRace, stored.Type)
+        Dim id As Integer = stored.Id
+        Assert.Equal({"Evening 2k", "2000", "ScheduledRace"}, {stored.Name, CStr(stored.Duration.value), stored.Type.ToString()})
+        Assert.Equal("Evening 2k", TestHost.Field(Of ListView)(tab, "lsvSessions").Items(0).Text)
 
         Dim ss As New frmSS
         hosts.Add(ss)
