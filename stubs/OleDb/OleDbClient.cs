@@ -46,6 +46,13 @@ namespace RowPro.OleDb
         internal SqliteConnection Inner;
         internal OleDbTransaction Pending;
 
+        // Connections by file whose transaction is open. Jet let another connection write while
+        // a transaction was open; SQLite takes one writer at a time and would make it wait. So
+        // while one connection's transaction is open, another connection to the same file (with
+        // no transaction of its own) runs its commands on the first one's SQLite connection,
+        // within that transaction.
+        internal static readonly Dictionary<string, OleDbConnection> Transactions = new Dictionary<string, OleDbConnection>();
+
         static OleDbConnection() { JetFunctions.Register(); }
 
         public OleDbConnection() { }
@@ -99,6 +106,17 @@ namespace RowPro.OleDb
             return current;
         }
 
+        // The connection whose SQLite connection and transaction run this one's commands.
+        internal OleDbConnection Runner()
+        {
+            if (Pending != null) return this;
+            lock (Transactions)
+            {
+                OleDbConnection owner;
+                return Transactions.TryGetValue(DataSourcePath(), out owner) ? owner : this;
+            }
+        }
+
         public override void Open()
         {
             if (state == ConnectionState.Open) throw new InvalidOperationException("The connection is already open.");
@@ -135,6 +153,7 @@ namespace RowPro.OleDb
             if (state != ConnectionState.Open) throw new InvalidOperationException("BeginTransaction requires an open and available Connection.");
             if (Pending != null) throw new InvalidOperationException("OleDbConnection does not support parallel transactions.");
             Pending = new OleDbTransaction(this, isolationLevel);
+            lock (Transactions) { if (!Transactions.ContainsKey(DataSourcePath())) Transactions.Add(DataSourcePath(), this); }
             return Pending;
         }
         protected override DbTransaction BeginDbTransaction(IsolationLevel isolationLevel) { return BeginTransaction(isolationLevel); }
@@ -179,6 +198,11 @@ namespace RowPro.OleDb
 
         void End()
         {
+            lock (OleDbConnection.Transactions)
+            {
+                OleDbConnection owner;
+                if (OleDbConnection.Transactions.TryGetValue(connection.DataSourcePath(), out owner) && owner == connection) OleDbConnection.Transactions.Remove(connection.DataSourcePath());
+            }
             connection.Pending = null;
             connection = null;
             Inner.Dispose();
@@ -425,9 +449,10 @@ namespace RowPro.OleDb
             if (CommandType != CommandType.Text) throw new NotSupportedException("CommandType " + CommandType);
             JetTranslation tr = JetSql.Translate(text);
             if (tr.ParameterCount > parameters.Count) throw new OleDbException("No value given for one or more required parameters.");
-            var cmd = new SqliteCommand(tr.Sql, connection.Inner);
+            OleDbConnection runner = connection.Runner();
+            var cmd = new SqliteCommand(tr.Sql, runner.Inner);
             cmd.CommandTimeout = CommandTimeout;
-            if (connection.Pending != null) cmd.Transaction = connection.Pending.Inner;
+            if (runner.Pending != null) cmd.Transaction = runner.Pending.Inner;
             for (int i = 0; i < tr.ParameterCount; i++)
                 cmd.Parameters.Add(new SqliteParameter("@p" + (i + 1), parameters[i].ToSqlite()));
             return cmd;

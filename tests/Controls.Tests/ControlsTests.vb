@@ -178,7 +178,7 @@ Public Class ControlsTests
 
     ''' <summary>
     ''' A Partial Conconi test rowed from Session Setup: when the row is saved, clsSessionA asks how
-    ''' hard the test felt and then stores the test's result.
+    ''' hard the test felt and stores the last step's heart rate scaled by it as the maximum.
     ''' </summary>
     <Fact>
     Public Sub TestEndAsksForPerceivedMaxHR()
@@ -199,9 +199,6 @@ Public Class ControlsTests
         For i As Integer = 1 To 5
             answers.Add(Sub(f)
                             If TypeOf f Is frmPerceivedMaxHR Then Field(Of NumericUpDown)(f, "nudPerceivedMaxHR").Value = 90
-                            For Each saveStrokes As CheckBox In Descendants(f).OfType(Of CheckBox).Where(Function(c) c.Text = "Save strokes?")
-                                saveStrokes.Checked = False
-                            Next
                             Dialogs.Press("OK")(f)
                         End Sub)
         Next
@@ -213,7 +210,8 @@ Public Class ControlsTests
             Assert.InRange(asked, 2, dialogs.Texts.Count - 2)
         End Using
         IO.File.Delete(strokes)
-        Assert.Equal(1L, Db.GetTableCount("RowTestResult", "WHERE RowID IN (SELECT RowID FROM UserRow WHERE UserID = " & user.UserID & ")"))
+        ' the last 200 m step averages 235 beats, felt as 90 %: CInt(235 / 100 * 90)
+        Assert.Equal(212, Db.GetInteger("SELECT MaxHR FROM RowTestResult WHERE RowID IN (SELECT RowID FROM UserRow WHERE UserID = " & user.UserID & ")"))
         Assert.Equal(1L, Db.GetTableCount("Row", "WHERE SessionOriginID = 4 AND TotalDistance >= 2400"))
     End Sub
 

@@ -169,4 +169,29 @@ Public Class SqlTranslationTests
         ' Pace AND SPM in a select list gives Jet's -1.
         Assert.Equal(-1, t.Db.GetInteger("SELECT Pace AND SPM as HasTargets FROM [Session] WHERE SessionID = 1"))
     End Sub
+
+    <Fact>
+    Public Sub AnotherConnectionWritesAtOnceWhileATransactionIsOpen()
+        ' clsSessionA.SaveRow, segment by segment: CreateSplit writes the split on a connection of
+        ' its own while the row's transaction, which holds the strokes, is open; Jet let it in at
+        ' once. Each segment numbers its strokes from 1. All stand after the commit.
+        Using conRow As New OleDbConnection(t.Db.DBConnectionString)
+            conRow.Open()
+            Dim tscRow As OleDbTransaction = conRow.BeginTransaction(IsolationLevel.ReadCommitted)
+            Dim cmdRow As New OleDbCommand(t.Db.sqlCreateStroke, conRow, tscRow)
+            For segment As Integer = 1 To 2
+                Dim watch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                t.Execute(t.Db.sqlCreateSplit, 9, 1, 1, 60000, 250, 24, 2.1, 150, 50, 200, 0)
+                Assert.InRange(watch.ElapsedMilliseconds, 0, 5000)
+                cmdRow.Parameters.Clear()
+                For Each v As Object In New Object() {9, 1, 2500, 10.5, 40, 24, 2.1, 150, 1, 200}
+                    cmdRow.Parameters.AddWithValue("@p", v)
+                Next
+                cmdRow.ExecuteNonQuery()
+            Next
+            tscRow.Commit()
+        End Using
+        Assert.Equal(2, t.Db.GetInteger("SELECT COUNT(*) FROM Stroke WHERE RowID = 9"))
+        Assert.Equal(2, t.Db.GetInteger("SELECT COUNT(*) FROM Split WHERE RowID = 9"))
+    End Sub
 End Class

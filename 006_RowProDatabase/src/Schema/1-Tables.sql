@@ -58,8 +58,10 @@ CREATE INDEX SplitRowID ON Split (RowID, SplitID);
 CREATE TABLE SplitTarget (RowID LONG NOT NULL, SplitID LONG NOT NULL, SRUpper LONG, SRLower LONG, HRUpper LONG,
   HRLower LONG, PaceUpper DOUBLE, PaceLower DOUBLE);
 CREATE INDEX SplitTargetRowID ON SplitTarget (RowID, SplitID);
+-- clsSessionA.SaveRow numbers a row's strokes afresh in each segment, so StrokeID is not unique.
 CREATE TABLE Stroke (RowID LONG NOT NULL, StrokeID LONG NOT NULL, StrokeTime DOUBLE, StrokeDistance DOUBLE,
-  DutyCycle DOUBLE, StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE, PRIMARY KEY (RowID, StrokeID));
+  DutyCycle DOUBLE, StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE);
+CREATE INDEX StrokeRowID ON Stroke (RowID, StrokeID);
 -- TypeID 0 notes, 1 lactate, 2 temperature, 3 humidity, 4 slide, 5 reference.
 CREATE TABLE RowNote (RowID LONG NOT NULL, TypeID LONG NOT NULL, "Value" MEMO COLLATE NOCASE, PRIMARY KEY (RowID, TypeID));
 CREATE TABLE RowTestResult (RowID LONG NOT NULL PRIMARY KEY, MaxHR LONG);

@@ -1,15 +1,17 @@
 -- Lookup rows that the code refers to by id (modInit's enumerations, PaceBoat.BoatType,
 -- UserSettings.SettingType, the custom session studio's session types).
 
+-- IntervalTypeID (clsSessionA.IntervalType): 1 one piece, split as the rower chose, can be raced;
+-- 2 a row of several segments (intervals, test steps), saved one split per segment.
 INSERT INTO SessionType (SessionTypeID, Name, Title, Description, ShortName, IntervalTypeID) VALUES
  (0, 'Continuous', 'Continuous', 'One continuous piece', 'CONT', 1),
  (1, 'Fixed Intervals', 'Fixed Intervals', 'Repeated work intervals with rest between them', 'FI', 2),
  (2, 'Variable Intervals', 'Variable Intervals (Stop)', 'Intervals of varying length, stopping to rest', 'VI', 2),
  (3, 'Variable Intervals Easy', 'Variable Intervals (Easy)', 'Intervals of varying length, rowing easy between them', 'VIE', 2),
  (4, 'Variable Intervals None', 'Variable Intervals (No Rest)', 'Intervals of varying length without rest', 'VIN', 2),
- (5, 'Partial Conconi', 'Partial Conconi Test', 'Step test up to the deflection point', 'PCT', 1),
+ (5, 'Partial Conconi', 'Partial Conconi Test', 'Step test up to the deflection point', 'PCT', 2),
  (6, 'Set Piece', 'Set Piece', 'A standard distance or time', 'SP', 1),
- (7, 'Full Conconi', 'Full Conconi Test', 'Step test to exhaustion', 'FCT', 1),
+ (7, 'Full Conconi', 'Full Conconi Test', 'Step test to exhaustion', 'FCT', 2),
  (8, 'Just Row', 'Just Row', 'Free rowing', 'JR', 1),
  (9, 'Manual', 'Manual Entry', 'A workout entered by hand', 'MAN', 1),
  (10, 'Imported', 'Imported', 'A workout imported from a file', 'IMP', 1),
