@@ -1,5 +1,5 @@
 Imports System.Data
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 Public Class HRBand
     Private gvintUserDOB As Date = DateSerial(1950, 1, 1)

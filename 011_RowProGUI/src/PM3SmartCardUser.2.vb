@@ -1,6 +1,6 @@
 Option Explicit On 
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports System.Collections.Generic
 
 Public Class PM3SmartCardUser

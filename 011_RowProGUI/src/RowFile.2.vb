@@ -1,7 +1,7 @@
 Option Explicit On
 
 Imports System.Runtime.InteropServices
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports System.Globalization
 Imports System.IO
 Imports System.Text

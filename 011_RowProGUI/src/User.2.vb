@@ -356,13 +356,13 @@ Public Class User
     'Set Current User
     Public Sub SetCurrentUser(ByVal CurrentUserID As Int32)
         LoadingUser = True
-        Dim cmdGetUserDetails As RowPro.OleDb.OleDbCommand
-        Dim rdrGetUserDetails As RowPro.OleDb.OleDbDataReader
-        Dim cnnGetUserDeatils As New RowPro.OleDb.OleDbConnection(DBConnectionString)
-        cmdGetUserDetails = New RowPro.OleDb.OleDbCommand(db.sqlGetUserDetails, cnnGetUserDeatils)
+        Dim cmdGetUserDetails As System.Data.OleDb.OleDbCommand
+        Dim rdrGetUserDetails As System.Data.OleDb.OleDbDataReader
+        Dim cnnGetUserDeatils As New System.Data.OleDb.OleDbConnection(DBConnectionString)
+        cmdGetUserDetails = New System.Data.OleDb.OleDbCommand(db.sqlGetUserDetails, cnnGetUserDeatils)
         cnnGetUserDeatils.Open()
         cmdGetUserDetails.Parameters.Clear()
-        cmdGetUserDetails.Parameters.Add("@UserID", OleDb.OleDbType.Integer).Value = CurrentUserID
+        cmdGetUserDetails.Parameters.Add("@UserID", Data.OleDb.OleDbType.Integer).Value = CurrentUserID
         rdrGetUserDetails = cmdGetUserDetails.ExecuteReader
         ' From here on, any failed read or conversion is skipped and the next statement runs, so a
         ' bad or null column leaves that field at whatever value it held before this call instead
@@ -444,10 +444,10 @@ Public Class User
         ' Nothing is written while a profile is being loaded or reset, or for the guest (UserID
         ' 0), so guest changes live only in memory.
         If Not LoadingUser And UserID > 0 Then
-            Dim cnnUpdateUser As New RowPro.OleDb.OleDbConnection(DBConnectionString)
+            Dim cnnUpdateUser As New System.Data.OleDb.OleDbConnection(DBConnectionString)
             ' Field is joined into the SQL text as a column name, so callers must pass only fixed
             ' column names, never user input.
-            Dim cmdUpdateUser As New RowPro.OleDb.OleDbCommand("UPDATE [User] Set " & Field & " = @Value Where UserId = @UserId", cnnUpdateUser)
+            Dim cmdUpdateUser As New System.Data.OleDb.OleDbCommand("UPDATE [User] Set " & Field & " = @Value Where UserId = @UserId", cnnUpdateUser)
             cnnUpdateUser.Open()
             ' OleDb parameters bind by position, not by name, so @Value must be added before
             ' @UserID to match their order in the SQL.
@@ -544,9 +544,9 @@ Public Class User
     ''' Null.
     ''' </summary>
     Private Sub UpdateUserTable()
-        Dim cnnUpdateUserTable As New RowPro.OleDb.OleDbConnection(DBConnectionString)
+        Dim cnnUpdateUserTable As New System.Data.OleDb.OleDbConnection(DBConnectionString)
         cnnUpdateUserTable.Open()
-        Dim cmdUpdateUserTable As New RowPro.OleDb.OleDbCommand(db.sqlCreateRow, cnnUpdateUserTable)
+        Dim cmdUpdateUserTable As New System.Data.OleDb.OleDbCommand(db.sqlCreateRow, cnnUpdateUserTable)
         ' The command text set at construction is replaced here before it runs.
         cmdUpdateUserTable.CommandText = "UPDATE [User] SET FirstNames = '' WHERE FirstNames IS NULL "
         cmdUpdateUserTable.ExecuteNonQuery()
@@ -791,11 +791,11 @@ Public Class TrainingPlanDefaults
     ''' UserId 0 reads the template row that new users' defaults are copied from.
     ''' </summary>
     Friend Sub GetTrainingPlanDefaults(Optional ByVal UserId As Integer = 0)
-        Dim oleConn As New RowPro.OleDb.OleDbConnection(DBConnectionString)
-        Dim adptDataAdapter As New RowPro.OleDb.OleDbDataAdapter
+        Dim oleConn As New System.Data.OleDb.OleDbConnection(DBConnectionString)
+        Dim adptDataAdapter As New System.Data.OleDb.OleDbDataAdapter
         Dim dstData As New DataSet
-        adptDataAdapter.SelectCommand = New RowPro.OleDb.OleDbCommand("Select * from UserTrainingPlanDefaults where UserId = @UserID", oleConn)
-        adptDataAdapter.SelectCommand.Parameters.Add("UserId", RowPro.OleDb.OleDbType.Integer).Value = UserId
+        adptDataAdapter.SelectCommand = New System.Data.OleDb.OleDbCommand("Select * from UserTrainingPlanDefaults where UserId = @UserID", oleConn)
+        adptDataAdapter.SelectCommand.Parameters.Add("UserId", System.Data.OleDb.OleDbType.Integer).Value = UserId
         oleConn.Open()
         adptDataAdapter.Fill(dstData, "UserTrainingPlanDefault")
         oleConn.Close()
@@ -823,10 +823,10 @@ Public Class TrainingPlanDefaults
     End Sub
 
     Private Sub SetValue(ByVal Field As String, ByVal Value As Object)
-        Dim cnnUpdateUser As New RowPro.OleDb.OleDbConnection(DBConnectionString)
+        Dim cnnUpdateUser As New System.Data.OleDb.OleDbConnection(DBConnectionString)
         ' Unlike User.SetValue, this writes even when the current user is the guest, so property
         ' changes made as guest update the UserId 0 template that later new users copy.
-        Dim cmdUpdateUser As New RowPro.OleDb.OleDbCommand("Update UserTrainingPlanDefaults Set " & Field & " = @Value Where UserId = @UserId", cnnUpdateUser)
+        Dim cmdUpdateUser As New System.Data.OleDb.OleDbCommand("Update UserTrainingPlanDefaults Set " & Field & " = @Value Where UserId = @UserId", cnnUpdateUser)
         cnnUpdateUser.Open()
         ' Parameters bind by position, so Value must stay ahead of UserID.
         cmdUpdateUser.Parameters.Add("Value", Value)
@@ -838,9 +838,9 @@ Public Class TrainingPlanDefaults
     End Sub
 
     Private Sub CreateTrainingPlanDefaults(ByVal UserId As Integer)
-        Dim cnnUpdateUser As New RowPro.OleDb.OleDbConnection(DBConnectionString)
+        Dim cnnUpdateUser As New System.Data.OleDb.OleDbConnection(DBConnectionString)
         ' UserId is an Integer, so joining it into the SQL text gives only a number.
-        Dim cmdUpdateUser As New RowPro.OleDb.OleDbCommand("Insert into UserTrainingPlanDefaults(UserId, YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance) " & _
+        Dim cmdUpdateUser As New System.Data.OleDb.OleDbCommand("Insert into UserTrainingPlanDefaults(UserId, YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance) " & _
                                                                 "Select " & UserId & ", YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance From UserTrainingPlanDefaults Where UserId = 0", cnnUpdateUser)
         cnnUpdateUser.Open()
         cmdUpdateUser.ExecuteNonQuery()

@@ -2,7 +2,7 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports Atalasoft.ImgX6Net
 
 ''' <summary>

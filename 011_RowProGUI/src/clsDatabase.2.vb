@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports RowPro.RK
 Imports System.Guid
 Imports RowProEngine.clsRtf

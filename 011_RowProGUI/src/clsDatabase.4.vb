@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On 
 
 Imports System.Data.SqlClient
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports Microsoft.VisualBasic.DateAndTime
 Imports Microsoft.Win32
 

@@ -731,7 +731,7 @@ Public Class clsSessionA
     Public Sub CreateRow()
         Dim cnDB As OleDb.OleDbConnection
         Dim cmdCommand As OleDb.OleDbCommand
-        Dim trTransaction As RowPro.OleDb.OleDbTransaction
+        Dim trTransaction As System.Data.OleDb.OleDbTransaction
 
         If UserID > 0 Then
             cnDB = New OleDb.OleDbConnection(DBConnectionString)
@@ -817,8 +817,8 @@ Public Class clsSessionA
     Public Sub CreateSplitTarget(ByVal intSplitID As Integer, ByVal sglSRUpper As Single, ByVal sglSRLower As Single, _
                                     ByVal sglHRUpper As Integer, ByVal sglHRLower As Integer, ByVal sglPaceUpper As Single, _
                                     ByVal sglPaceLower As Single)
-        Dim cnDB As RowPro.OleDb.OleDbConnection
-        Dim cmdCommand As RowPro.OleDb.OleDbCommand
+        Dim cnDB As System.Data.OleDb.OleDbConnection
+        Dim cmdCommand As System.Data.OleDb.OleDbCommand
 
         ' Nothing is written when UserID is 0 or less.
         If Me.UserID > 0 Then
@@ -847,8 +847,8 @@ Public Class clsSessionA
     End Sub
 
     Public Sub CreateRowTestResult(ByVal intMaxHR As Integer)
-        Dim cnDB As RowPro.OleDb.OleDbConnection
-        Dim cmdCommand As RowPro.OleDb.OleDbCommand
+        Dim cnDB As System.Data.OleDb.OleDbConnection
+        Dim cmdCommand As System.Data.OleDb.OleDbCommand
 
         ' Stores intMaxHR as the test's maximum heart rate for the current RowID, only when
         ' UserID is above 0.
@@ -972,8 +972,8 @@ Public Class clsSessionA
     ''' </summary>
     Public Function GetTrainingPlanWorkLevel(ByVal intWorkType As Integer, _
                 ByVal intIntervalType As Integer) As Decimal
-        Dim cnDB As RowPro.OleDb.OleDbConnection
-        Dim daDB As RowPro.OleDb.OleDbDataAdapter
+        Dim cnDB As System.Data.OleDb.OleDbConnection
+        Dim daDB As System.Data.OleDb.OleDbDataAdapter
         Dim dsDB As DataSet
 
         cnDB = New OleDb.OleDbConnection(DBConnectionString)

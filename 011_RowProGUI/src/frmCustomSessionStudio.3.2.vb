@@ -1,7 +1,7 @@
 #Region " Imports "
 
 Imports System.Data
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports CrystalDecisions
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.CrystalReports

@@ -1,5 +1,5 @@
 Imports Rowpro.DAL
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Partial Public Class frmCustomSessionStudio
     Inherits System.Windows.Forms.Form
 

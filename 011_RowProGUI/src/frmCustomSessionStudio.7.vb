@@ -5,7 +5,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.Windows.Forms
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 Partial Public Class frmCustomSessionStudio
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Option Explicit On 
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports System.IO
 
 Public Class frmImport

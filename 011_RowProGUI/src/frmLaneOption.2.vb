@@ -1,5 +1,5 @@
 Option Explicit On
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports RowPro.RK
 
 ''' <summary>

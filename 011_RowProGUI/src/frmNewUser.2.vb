@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 Public Class frmNewUser
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 ''' <summary>
 ''' Edits the notes for one row, with one RowNote record per TypeId: 0 free text, 1 lactate, 2

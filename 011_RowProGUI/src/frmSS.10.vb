@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 Imports System.Data.SqlTypes
 Imports System.Runtime.Remoting
 Imports System.Runtime.Remoting.Lifetime
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports ADOX
 Imports RowProEngine
 Imports CrystalDecisions.CrystalReports.Engine

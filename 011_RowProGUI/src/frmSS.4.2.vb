@@ -289,8 +289,8 @@ Partial Public Class frmSS
         blnLoading = True
         LsvSession.Items.Clear()
 
-        Dim Cn As New RowPro.OleDb.OleDbConnection(DBConnectionString)
-        Dim Cs As New RowPro.OleDb.OleDbCommand("", Cn)
+        Dim Cn As New System.Data.OleDb.OleDbConnection(DBConnectionString)
+        Dim Cs As New System.Data.OleDb.OleDbCommand("", Cn)
 
         ' OleDb parameters are positional, so the order of the Add calls must match the
         ' placeholders in the SQL. Test replaces UserId with Age and then Gender.
@@ -369,15 +369,15 @@ Partial Public Class frmSS
             If LsvSession.Items.Count > 3 Then LsvSession.Items.Item(3).Selected = True
 
         ElseIf SessionType = conSessionOrigin.Custom Then
-            Dim Cr As RowPro.OleDb.OleDbDataReader
+            Dim Cr As System.Data.OleDb.OleDbDataReader
 
             Cn.Open()
             Cr = Cs.ExecuteReader
             Do While Cr.Read
                 ' Each row uses a second connection because the reader keeps Cn busy. In ADO.NET a
                 ' connection with an open DataReader cannot run another command.
-                Dim Ct As New RowPro.OleDb.OleDbConnection(DBConnectionString)
-                Dim Csr As New RowPro.OleDb.OleDbCommand(db.sqlGetCustomRestCount, Ct)
+                Dim Ct As New System.Data.OleDb.OleDbConnection(DBConnectionString)
+                Dim Csr As New System.Data.OleDb.OleDbCommand(db.sqlGetCustomRestCount, Ct)
                 Dim intSessionRestCount As Integer
 
                 Ct.Open()
@@ -407,7 +407,7 @@ Partial Public Class frmSS
                 btnRow.Enabled = True
             End If
         Else
-            Dim Cr As RowPro.OleDb.OleDbDataReader
+            Dim Cr As System.Data.OleDb.OleDbDataReader
 
             Cn.Open()
             Cr = Cs.ExecuteReader

@@ -1,4 +1,4 @@
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 Imports RowPro.Engine
 Public Class frmTailorTrainingPlan

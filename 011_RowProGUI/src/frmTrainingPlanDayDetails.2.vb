@@ -1,4 +1,4 @@
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Public Class frmTrainingPlanDayDetails
 #Region "Declarations"
     Dim objTrainingPlanDay As New uclTrainingPlanDay

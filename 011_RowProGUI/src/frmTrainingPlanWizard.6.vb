@@ -1,6 +1,6 @@
 #Region " Imports "
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 Imports rpTabControl
 Imports RowProEngine.modGlobal
 Imports RowPro.Engine

@@ -1,4 +1,4 @@
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 Public Class uclRowingLog
     Inherits System.Windows.Forms.UserControl

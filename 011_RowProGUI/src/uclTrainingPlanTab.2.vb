@@ -1,6 +1,6 @@
 #Region "Imports"
 
-Imports RowPro.OleDb
+Imports System.Data.OleDb
 
 #End Region
 
