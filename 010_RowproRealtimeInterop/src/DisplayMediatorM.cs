@@ -312,9 +312,12 @@ namespace Rowpro.Realtime.Interop
 			Module.Mediator_StopRow(m_realObj);
 		}
 
+		/// <summary>
+		/// Any mode but SINGLES_MODE sets the challenge (the GUI also passes its Boolean, True as -1).
+		/// </summary>
 		public unsafe void SetChallengeMode(DisplayMediatorM.ChallengeModeM mode)
 		{
-			Module.alb(m_realObj, mode == DisplayMediatorM.ChallengeModeM.CHALLENGE_MODE);
+			Module.alb(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
 		}
 
 		/// <summary>
@@ -491,7 +494,7 @@ namespace Rowpro.Realtime.Interop
 		}
 
 		/// <summary>
-		/// Values are single-bit flags (2 to 64) meant to be combined; value 1 is not used.
+		/// Values are single-bit flags (2 to 1024) meant to be combined; value 1 is not used.
 		/// </summary>
 		public enum ButtonCode
 		{
