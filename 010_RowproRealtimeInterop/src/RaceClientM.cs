@@ -286,7 +286,6 @@ namespace Rowpro.Realtime.Interop
         ChatStateDefault = 0,
         ChatStateEnabled = 0,
         ChatStateDisabled = 1,
-        eCHAT_NONE = 0,
         eCHAT_ACTIVE = 1,
       }
 
@@ -295,7 +294,6 @@ namespace Rowpro.Realtime.Interop
         RaceStateDefault = 0,
         RaceStateNotRacing = 0,
         RaceStateRacing = 1,
-        eRACE_NONE = 0,
         eRACE_ACTIVE = 1,
       }
       
@@ -305,7 +303,6 @@ namespace Rowpro.Realtime.Interop
         IdleStateNotIdle = 0,
         IdleStateIdle = 1,
         eIDLE_NONE = 0,
-        eIDLE = 1,
       }
       
       public enum ERowTypeState
@@ -313,7 +310,6 @@ namespace Rowpro.Realtime.Interop
         TypeStateDefault = 0,
         TypeStateNotTyping = 0,
         TypeStateTyping = 1,
-        eTYPE_NONE = 0,
         eTYPE_ACTIVE = 1,
       }
 
@@ -322,7 +318,7 @@ namespace Rowpro.Realtime.Interop
       // race server stand-in (RACE.* lines of stubs/Race/RaceLine.cs), and the engine stand-in
       // (stubs/native) is told when the race starts, asked for the local boat's progress, shown
       // the other boats and told when the race ends. The old computer chat (Connect,
-      // SendChatMessageToComputer, used by clsChat and Internet) answers from the local state.
+      // SendChatMessageToComputer, used by clsChat and Internet) has no server here: it never connects.
 
       private static RaceClientM m_instance;
 
@@ -339,8 +335,6 @@ namespace Rowpro.Realtime.Interop
         return m_instance;
       }
 
-      protected bool m_connected;
-      protected bool m_suppressChatWindow;
       protected StartFormContext m_context;
       protected HostStateM m_localHostState = new HostStateM();
       protected Hashtable m_boatPresence = new Hashtable();
@@ -351,33 +345,28 @@ namespace Rowpro.Realtime.Interop
       private System.Threading.Timer m_progress;
 
       /// <summary>
-      /// Connects this computer (its name) to the race server at server:port; true once
-      /// connected.
+      /// The old computer chat's connection to the race server at server:port: no server serves
+      /// it here, so it never connects and its messages are not sent.
       /// </summary>
       public virtual bool Connect(string computerName, string server, string port)
       {
-        m_connectLock = m_connected;
-        return m_connected;
+        m_connectLock = false;
+        return false;
       }
 
       public virtual bool SuppressChatWindow
       {
-        get { return m_suppressChatWindow; }
+        get { return false; }
       }
 
       public virtual bool SendChatMessageToComputer(string message, string computerName, bool isPrivate)
       {
-        return m_connected;
+        return false;
       }
 
       unsafe public void SetLocalChatState(ERowChatState state)
       {
         Module.SetRowState(Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance(), (int)state);
-      }
-
-      unsafe public void SetLocalRaceState(ERowRaceState state)
-      {
-        Module.SetRaceStatus1(Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance(), (int)state);
       }
 
       unsafe public void SetLocalIdleState(ERowIdleState state)
@@ -697,9 +686,7 @@ namespace Rowpro.Realtime.Interop
         StarterUnknown,
         IsStarter,
         IsNotStarter,
-        HostStarterState_Unknown = StarterUnknown,
         HostStarterState_IsStarter = IsStarter,
-        HostStarterState_IsNotStarter = IsNotStarter,
       }
 
       public enum HostReadyStateM

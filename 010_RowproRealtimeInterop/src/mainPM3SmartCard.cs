@@ -181,7 +181,6 @@ public enum DriverState
 public enum LogcardState
 {
     NotPresent = 0,
-    no_card = NotPresent,
     Present = 1,
     Invalid = 2
 }
