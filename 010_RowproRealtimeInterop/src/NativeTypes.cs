@@ -6,8 +6,8 @@ using System.Runtime.InteropServices;
 
 /// <summary>Native C++ exception object; internal, so that VB's <c>Exception</c> still finds System.Exception.</summary>
 internal struct exception { }
-/// <summary>Opaque 4-byte native value (008 DeviceManagerM's handle to itself).</summary>
-[StructLayout(LayoutKind.Sequential, Size = 4)] internal struct NativeToken { }
+/// <summary>Opaque native value (008 DeviceManagerM's handle to itself).</summary>
+internal struct NativeToken { }
 public struct HWND__ { }
 public struct HDC__ { }
 public struct HGLRC__ { }
@@ -16,12 +16,12 @@ internal struct _s__ThrowInfo { }
 internal struct bad_cast { }
 internal struct Fl_Widget { }
 /// <summary>Native observer whose GC handle sits at +4 (Module.NotifyCallbackObserver).</summary>
-[StructLayout(LayoutKind.Sequential, Size = 8)] internal struct ManagedCallbackObserver { }
+internal struct ManagedCallbackObserver { }
 
 namespace Rowpro.Realtime.Interop
 {
     /// <summary>Native observer whose GC handle sits at +4 (Module.NotifyVoidCallbackObserver).</summary>
-    [StructLayout(LayoutKind.Sequential, Size = 8)] public struct ManagedVoidCallbackObserver { }
+    public struct ManagedVoidCallbackObserver { }
 }
 
 namespace Rowpro.Realtime.Datasource
@@ -177,8 +177,8 @@ namespace Rowpro.Realtime.Race
 
 namespace statemap
 {
-    [StructLayout(LayoutKind.Sequential, Size = 8)] public struct TransitionUndefinedException { }
-    [StructLayout(LayoutKind.Sequential, Size = 12)] public struct IndexOutOfBoundsException { }
+    public struct TransitionUndefinedException { }
+    public struct IndexOutOfBoundsException { }
 }
 
 namespace boost.signals
@@ -195,7 +195,7 @@ namespace std
 {
     // Strings, streams and locale pieces.
     [StructLayout(LayoutKind.Sequential, Size = 28)] public struct g { }
-    [StructLayout(LayoutKind.Sequential, Size = 28)] public struct ac { }
+    public struct ac { }
     public struct logic_error { }
     public struct u { }
     public struct r { }
@@ -204,17 +204,16 @@ namespace std
     public struct ios_base { }
     public struct j { }
     public struct k { }
-    public struct m { [StructLayout(LayoutKind.Sequential, Size = 8)] public struct sentry { } }
-    public struct n { [StructLayout(LayoutKind.Sequential, Size = 8)] public struct sentry { } }
-    public struct o { [StructLayout(LayoutKind.Sequential, Size = 8)] public struct sentry { } }
-    public struct p { [StructLayout(LayoutKind.Sequential, Size = 8)] public struct sentry { } }
-    [StructLayout(LayoutKind.Sequential, Size = 4)]
+    public struct m { public struct sentry { } }
+    public struct n { public struct sentry { } }
+    public struct o { public struct sentry { } }
+    public struct p { public struct sentry { } }
     public struct locale
     {
         public struct facet { }
         public struct id { }
     }
-    [StructLayout(LayoutKind.Sequential, Size = 4)] public struct _Lockit { }
+    public struct _Lockit { }
     public struct _Scalar_ptr_iterator_tag { }
     public struct _Nonscalar_ptr_iterator_tag { }
     public struct c { }
@@ -223,38 +222,37 @@ namespace std
     public struct ao { }
     public struct ConnectionList { }
 
-    // Vectors: allocator at +0, first/last/end of storage as 32-bit pointers at +4/+8/+12.
-    [StructLayout(LayoutKind.Sequential, Size = 16)]
+    // Vectors: allocator at +0, first/last/end of storage as 32-bit pointers at +4/+8/+12. The
+    // sizes are given where a vector or an iterator is held by value (RaceClientM's computer
+    // list, ToSegmentResults' iterators and its step over the split vector).
     public struct dg
     {
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct const_iterator { }
+        public struct iterator { }
+        public struct const_iterator { }
     }
-    [StructLayout(LayoutKind.Sequential, Size = 16)]
     public struct dl
     {
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct const_iterator { }
+        public struct const_iterator { }
     }
     [StructLayout(LayoutKind.Sequential, Size = 16)]
     public struct ei
     {
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct const_iterator { }
+        public struct const_iterator { }
     }
     [StructLayout(LayoutKind.Sequential, Size = 16)]
     public struct el
     {
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct const_iterator { }
+        public struct const_iterator { }
     }
-    [StructLayout(LayoutKind.Sequential, Size = 16)]
     public struct en
     {
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct const_iterator { }
+        public struct iterator { }
+        public struct const_iterator { }
     }
-    [StructLayout(LayoutKind.Sequential, Size = 16)] public struct SingleStrokeVector { }
+    public struct SingleStrokeVector { }
     public struct dh { }
     public struct di { }
     public struct dk { }
@@ -265,14 +263,13 @@ namespace std
     public struct ep { }
 
     // List: allocator at +0, head node at +4, size at +8; nodes hold next at +0, prev at +4.
-    [StructLayout(LayoutKind.Sequential, Size = 12)]
     public struct dv
     {
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
-        [StructLayout(LayoutKind.Sequential, Size = 4)] public struct const_iterator { }
+        public struct iterator { }
+        public struct const_iterator { }
     }
     public struct dz { }
-    public struct ea { [StructLayout(LayoutKind.Sequential, Size = 40)] public struct _Node { } }
+    public struct ea { public struct _Node { } }
     public struct eb { }
     public struct ed { }
     public struct ee { }
