@@ -21,7 +21,7 @@ Partial Public Class clsDatabase
     ''' True or False literal. Assigning blnUseTests afterwards does not change this query. Types 5
     ''' and 7 are listed only when that literal is True, and type 8 is never listed.
     ''' </summary>
-    Public sqlGetRowTypes As String = _
+    Friend sqlGetRowTypes As String = _
         "SELECT SessionTypeID as ID, Title as Description " & _
         "FROM SessionType " & _
         "WHERE SessionTypeID <> 5 AND SessionTypeID <> 7 AND SessionTypeID <> 8 " & _
@@ -51,7 +51,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' Intervals is returned as Split and UnitID as Type.
     ''' </summary>
-    Public sqlGetDuration As String = _
+    Friend sqlGetDuration As String = _
         "SELECT Duration, UnitID AS Type , Intervals AS Split " & _
         "FROM [Session] " & _
         "WHERE SessionID = @DurationID"
@@ -258,7 +258,7 @@ Partial Public Class clsDatabase
         "WHERE TrainingPlanSession.TrainingPlanSessionID = [@TrainingPlanSessionID]"
     Public sqlGetPaceTypes As String = _
         "SELECT PaceTypeId, Description FROM PaceType ORDER BY PaceTypeId"
-    Public sqlGetPaceBoatVisuals As String = _
+    Friend sqlGetPaceBoatVisuals As String = _
         "SELECT Visual.VisualId, Visual.Hair, Visual.Skin, Visual.Shirt, Visual.Shorts, Visual.Boat, Visual.Oar " & _
         "FROM Visual INNER JOIN Boat ON Visual.VisualId = Boat.VisualId " & _
         "WHERE BoatID = @BoatID"
@@ -353,14 +353,14 @@ Partial Public Class clsDatabase
         "SELECT UserID " & _
         "FROM [User] " & _
         "WHERE Firstnames + ' ' + Surname = @Login AND [Origin] = 0 "
-    Public sqlLoginCheck As String = _
+    Friend sqlLoginCheck As String = _
         "SELECT COUNT(*) " & _
         "FROM [User] " & _
         "WHERE UserID = @Login AND Password = @Password "
     Public sqlGetUserDetails As String = _
         "SELECT * FROM [User] " & _
         "WHERE UserID = @UserID "
-    Public sqlGetAnalysisRows As String = _
+    Friend sqlGetAnalysisRows As String = _
         "SELECT DISTINCT Row.RowID, Row.RowDate, " & _
             "Format(Row.RowDate,'Short Date') AS FormattedDate, " & _
             "SessionOrigin.Description AS Category, " & _
@@ -592,7 +592,7 @@ Partial Public Class clsDatabase
     ''' <summary>
     ''' This is the same as the full plan list, except that sessions of type 'ST' are left out.
     ''' </summary>
-    Public sqlGetAllCurrentPlanSessionsPM3 As String = _
+    Friend sqlGetAllCurrentPlanSessionsPM3 As String = _
         "SELECT TrainingPlanSession.TrainingPlanSessionID, " & _
         "TrainingPlan.Description, TrainingPlanSession.TrainingType, " & _
         "Format(DateAdd('d',[TrainingPlanSession].[Day]-1,[TrainingPlan].[StartDate]),'ddd, d MMM') AS SessionDate, " & _
@@ -636,7 +636,7 @@ Partial Public Class clsDatabase
         "VALUES ( @UserID, '', @Surname, @FirstNames, '', '', DATE(), @VisualID, 'IN', 'LB', '', @Origin) "
     Public sqlChangeUserOrigin As String = _
         "UPDATE [User] SET Origin = @Origin WHERE UserID = @UserID "
-    Public sqlGetSRBand As String = _
+    Friend sqlGetSRBand As String = _
         "SELECT SRLower, SRUpper FROM SRBand " & _
         "WHERE SRCode = @SRCode " & _
         "AND TrainingFocusID = @TrainingFocusID "

@@ -6,7 +6,7 @@ Partial Public Class clsDatabase
     'Private member variables
 
 #Region "Connection and DB Name code"
-    Public Sub GetConnection()
+    Private Sub GetConnection()
         'this function just makes sure the connection string is set.
         If strDBConnectionString = "" Then
             ' The string is built once and then cached, so a later change to strDBName is not
