@@ -1,6 +1,6 @@
-' Licence pieces that RowProLicense.vb names and no file of the first commit holds: the trigger
+' The licence piece that RowProLicense.vb names and no file of the first commit holds: the trigger
 ' codes that the product-key decoder hands back (no decoder is here: Eldator's key codec fails,
-' so no key ever reaches them) and the two-field date read.
+' so no key ever reaches them).
 
 Partial Public Class RowProLicense
 
@@ -15,24 +15,3 @@ Partial Public Class RowProLicense
     End Enum
 
 End Class
-
-Partial Module LicenseInfo
-
-    ''' <summary>
-    ''' Reads the date in Field and, unless TimeField is 0, adds the time of day held in TimeField.
-    ''' A date that was never set (stored as 0/0/0) reads as Date.MinValue.
-    ''' </summary>
-    Public Function GetLFDate(ByVal Field As DateField, ByVal TimeField As DateField) As Date
-        Dim nMonth, nDay, nYear As Integer
-        Dim nHour, nMinute, nSecond As Integer
-        CheckAlias()
-        pp_getvardate(lfhandle, Field, nMonth, nDay, nYear)
-        If nYear = 0 Then Return Date.MinValue
-        GetLFDate = New Date(nYear, nMonth, nDay)
-        If TimeField <> 0 Then
-            pp_getvardate(lfhandle, TimeField, nHour, nMinute, nSecond)
-            GetLFDate = GetLFDate.Add(New TimeSpan(nHour, nMinute, nSecond))
-        End If
-    End Function
-
-End Module

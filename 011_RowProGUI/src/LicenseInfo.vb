@@ -261,17 +261,24 @@ Module LicenseInfo
 
     End Sub
 
-    Public Function GetLFDate(ByVal Field As DateField) As Date
+    Public Function GetLFDate(ByVal Field As DateField, ByVal TimeField As DateField) As Date
         ' PURPOSE: Extracts a date from the license file for the specified field.
-        ' USAGE: GetLFDate(fieldName)
-        ' RETURNS: Date in the date format contained in the License File
+        ' USAGE: GetLFDate(fieldName, timeFieldName), the time of day added unless timeFieldName is 0
+        ' RETURNS: Date in the date format contained in the License File; Date.MinValue for a date
+        ' never set (stored as 0/0/0)
         Dim intDay, nMonth As Integer
         Dim retval As Integer
         Dim nYear As Integer
         Dim GetDate As Date
         CheckAlias()
         retval = pp_getvardate(lfhandle, Field, intDay, nMonth, nYear)
+        If nYear = 0 Then Return Date.MinValue
         GetDate = DateSerial(nYear, intDay, nMonth)
+        If TimeField <> 0 Then
+            Dim nHour, nMinute, nSecond As Integer
+            retval = pp_getvardate(lfhandle, TimeField, nHour, nMinute, nSecond)
+            GetDate = GetDate.Add(New TimeSpan(nHour, nMinute, nSecond))
+        End If
         Return GetDate
     End Function
 
