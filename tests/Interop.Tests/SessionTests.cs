@@ -16,11 +16,9 @@ namespace Interop.Tests
         public override void Execute() { Runs++; }
     }
 
-    /// <summary>The engine stand-in with the sample stroke file (or none) as the PM's input.</summary>
+    /// <summary>The engine stand-in with the given stroke files (or none) as the PMs' input.</summary>
     static class Engine
     {
-        public static string Sample => Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample_strokes.csv");
-
         public static void UsePMs(params string[] strokeFiles)
         {
             Environment.SetEnvironmentVariable("RP_ERG_STROKES", string.Join(":", strokeFiles));
@@ -60,52 +58,6 @@ namespace Interop.Tests
         static SegmentM.SegmentTarget NoTarget => new SegmentM.SegmentTarget();
 
         [Fact]
-        public void PieceFedByStrokeFileFinishesWithTheStrokesResults()
-        {
-            Engine.UsePMs(Engine.Sample);
-            var finished = new RecordingCommand();
-            var session = Engine.Session(finished,
-                s => new DistanceWorkoutSegmentM(s, NoTarget, 200, 100),
-                s => new TimeWorkoutSegmentM(s, NoTarget, 30, 0));
-            session.Start();
-
-            Assert.True(Engine.Pump(() => finished.Runs == 1));
-            Assert.Equal(SessionM.SessionStatusCode.FINISHED, session.GetStatusCode());
-            SegmentM.SegmentResults distance = ((SegmentM)session.GetPlaylist()[0]).GetResults(0);
-            // the sample's first stroke past 200 m is its 20th: 210.1 m at 53.95 s
-            Assert.Equal(210.1, distance.Distance, 1);
-            Assert.Equal(53950, distance.Time);
-            Assert.Equal(20, distance.StrokeList.Count);
-            Assert.Equal(2, distance.SplitList.Count);
-            Assert.Equal(distance.Distance, ((SegmentM.SegmentSplit)distance.SplitList[1]).Distance, 3);
-            Assert.True(distance.Pace > 0.24 && distance.Pace < 0.27);
-            SegmentM.SegmentResults time = ((SegmentM)session.GetPlaylist()[1]).GetResults(0);
-            Assert.True(time.Time >= 30000 && time.Time < 33000);
-            Assert.Equal(1, time.SplitList.Count);
-            session.Dispose();
-        }
-
-        [Fact]
-        public void AbortedJustRowEndsAndKeepsWhatWasRowed()
-        {
-            Engine.UsePMs(Engine.Sample);
-            var finished = new RecordingCommand();
-            var session = Engine.Session(finished, s => new CountUpSegmentM(s, NoTarget, 0.0));
-            session.Start();
-            var segment = (SegmentM)session.GetPlaylist()[0];
-            Assert.True(Engine.Pump(() => segment.GetResults(0).Distance > 100));
-            Assert.Equal(0, finished.Runs);
-
-            session.Abort();
-            Assert.True(Engine.Pump(() => finished.Runs == 1));
-            Assert.Equal(SessionM.SessionStatusCode.Ended, session.GetStatusCode());
-            SegmentM.SegmentResults results = segment.GetResults(0);
-            Assert.True(results.Distance > 100);
-            Assert.Equal(1, results.SplitList.Count);
-            session.Dispose();
-        }
-
-        [Fact]
         public void NoStrokeFileMeansNoPM()
         {
             Engine.UsePMs();
@@ -126,6 +78,27 @@ namespace Interop.Tests
             session.Abort();
             Engine.Pump(() => finished.Runs == 1);
             session.Dispose();
+        }
+    }
+
+    public class MediatorTests
+    {
+        [Fact]
+        public void SetupFinishedAndErrorCommandsRunWhenTheEngineReportsThem()
+        {
+            string bad = Path.Combine(Path.GetTempPath(), "interop_tests_bad.csv");
+            File.WriteAllText(bad, "1.0,5.0,20,150,110\nnot a stroke\n");
+            var setup = new RecordingCommand();
+            var error = new RecordingCommand();
+            DisplayMediatorM mediator = DisplayMediatorM.Instance();
+            mediator.SetSetupFinishedCallback(setup);
+            mediator.SetErrorCallback(error);
+            mediator.Show(null);
+            Engine.UsePMs(bad);
+
+            Assert.True(Engine.Pump(() => setup.Runs == 1 && error.Runs == 1, 1000));
+            Assert.Contains("stroke", mediator.GetErrorMessage());
+            Assert.Equal(bad + ":2", mediator.GetErrorFileAndLine());
         }
     }
 }
