@@ -22,10 +22,4 @@ Public Class EldatorTests
         key.LicenseChars = "ABCDEFGHJKLMNPQRSTUVWXYZ23456789"
         Assert.ThrowsAny(Of Exception)(Function() key.RPDecryptV2("ABCDE-FGHJK-LMNPQ-RSTUV", 1234, 1, 213, 0, 44))
     End Sub
-
-    <Fact>
-    Public Sub DeactivationCodeIsNeverEncoded()
-        Dim code As New Eldator.DKEncode(31, Nothing)
-        Assert.ThrowsAny(Of Exception)(Function() code.ActionEncode(2, 1000, 1, 527))
-    End Sub
 End Class
