@@ -95,6 +95,7 @@ Public Class ControlsTests
         Assert.Equal(RowProLicense.GetInstance.WindowTitle, Field(Of Label)(manager, "lblEdition").Text)
         Assert.Equal(RowProLicense.GetInstance.SerialNumber, Field(Of Label)(manager, "lblSerialNo").Text.Split("-"c).Last())
         Assert.False(Field(Of Button)(manager, "btnDeactivate").Enabled)
+        Assert.False(Field(Of Button)(manager, "btnDeactivateManually").Enabled)
         Assert.True(exitOffered)
         Assert.NotEqual(DialogResult.Abort, manager.DialogResult)
         Assert.False(Main.IsDisposed)

@@ -79,12 +79,6 @@ Public Class LicenceTests
             Assert.Contains("| Registered To: | Evaluation Copy |", shown)
             Assert.DoesNotContain("Exit RowPro", shown)
         End Using
-        Dim frm As frmActivationManager = Manager()
-        ' Nothing to give back: both deactivations are off, the menu's manager offers Exit.
-        Assert.False(TestHost.Field(Of Button)(frm, "btnDeactivate").Enabled)
-        Assert.False(TestHost.Field(Of Button)(frm, "btnDeactivateManually").Enabled)
-        Assert.True(TestHost.Field(Of Button)(frm, "btnExit").Visible)
-        frm.Close()
     End Sub
 
     <Fact>
@@ -159,8 +153,8 @@ Public Class LicenceTests
 
     <Fact>
     Public Sub DeactivateHasNothingToGiveBack()
-        ' The manager offers no deactivation (see the start test); behind it, the online path is
-        ' refused by the service and the manual one makes no code.
+        ' The manager offers no deactivation (Controls.Tests opens it from the Help menu); behind
+        ' it, the online path is refused by the service and the manual one makes no code.
         Using d As New Dialogs(Dialogs.Fill("OK", "txtLicenseNo", "RP-1234"), Dialogs.Press("OK"))
             AddHandler RowProLicense.Message_Returned, AddressOf frmActivationManager.DisplayMessage
             Try
