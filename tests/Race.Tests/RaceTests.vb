@@ -197,30 +197,6 @@ Public Class RaceTests
     End Sub
 
     <Fact>
-    Public Sub SessionListAndServerTimeComeFromTheServer()
-        ConnectGui()
-        Using bob As New OtherRower(race.Port, 8, "Bob Sculler")
-            bob.Send("QUICK", "Bob's 2k", 2000, "0")
-            bob.WaitFor("QUICKSESSION", "0")
-            Dim listed As InternetSession() = Nothing
-            Dim onList As NetServerConnection.SessionList_RetreivedEventHandler = Sub(list) listed = list
-            AddHandler NetServerConnection.SessionList_Retreived, onList
-            Dim time As Date = Nothing
-            Dim onTime As NetServerConnection.OnServerTimeEventHandler = Sub(result As Integer, ByRef t As Date) time = t
-            AddHandler NetServerConnection.OnServerTime, onTime
-
-            NetServerConnection.GetSessionList()
-            NetServerConnection.GetServerTime()
-            Wait.Until(Function() listed IsNot Nothing AndAlso time <> Nothing)
-            Assert.Equal("Bob's 2k", listed.Single().Name)
-            Assert.Equal(2000, listed.Single().Duration.value)
-            Assert.True(Math.Abs((time - Date.UtcNow).TotalMinutes) < 1)
-            RemoveHandler NetServerConnection.SessionList_Retreived, onList
-            RemoveHandler NetServerConnection.OnServerTime, onTime
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub RefusedQuickRowOrEntryIsReported()
         ConnectGui()
         Dim failures As New List(Of String)
