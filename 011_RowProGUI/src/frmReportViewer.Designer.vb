@@ -100,8 +100,8 @@ Partial Class frmReportViewer
         Me.CRViewer.CausesValidation = False
         resources.ApplyResources(Me.CRViewer, "CRViewer")
         Me.CRViewer.Name = "CRViewer"
-        Me.CRViewer.SelectionFormula = MultiLang._1376
-        Me.CRViewer.ViewTimeSelectionFormula = MultiLang._1376
+        Me.CRViewer.SelectionFormula = RPEngine_MultiLang._1376
+        Me.CRViewer.ViewTimeSelectionFormula = RPEngine_MultiLang._1376
         '
         'CRPrinter
         '
@@ -109,8 +109,8 @@ Partial Class frmReportViewer
         Me.CRPrinter.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         resources.ApplyResources(Me.CRPrinter, "CRPrinter")
         Me.CRPrinter.Name = "CRPrinter"
-        Me.CRPrinter.SelectionFormula = MultiLang._1376
-        Me.CRPrinter.ViewTimeSelectionFormula = MultiLang._1376
+        Me.CRPrinter.SelectionFormula = RPEngine_MultiLang._1376
+        Me.CRPrinter.ViewTimeSelectionFormula = RPEngine_MultiLang._1376
         '
         'Button2
         '

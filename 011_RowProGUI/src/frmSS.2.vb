@@ -170,19 +170,19 @@ Partial Public Class frmSS
         '
         'DataGridTextBoxColumn1
         '
-        Me.DataGridTextBoxColumn1.Format = MultiLang._1376
+        Me.DataGridTextBoxColumn1.Format = RPEngine_MultiLang._1376
         Me.DataGridTextBoxColumn1.FormatInfo = Nothing
         resources.ApplyResources(Me.DataGridTextBoxColumn1, "DataGridTextBoxColumn1")
         '
         'DataGridTextBoxColumn2
         '
-        Me.DataGridTextBoxColumn2.Format = MultiLang._1376
+        Me.DataGridTextBoxColumn2.Format = RPEngine_MultiLang._1376
         Me.DataGridTextBoxColumn2.FormatInfo = Nothing
         resources.ApplyResources(Me.DataGridTextBoxColumn2, "DataGridTextBoxColumn2")
         '
         'DataGridTextBoxColumn3
         '
-        Me.DataGridTextBoxColumn3.Format = MultiLang._1376
+        Me.DataGridTextBoxColumn3.Format = RPEngine_MultiLang._1376
         Me.DataGridTextBoxColumn3.FormatInfo = Nothing
         resources.ApplyResources(Me.DataGridTextBoxColumn3, "DataGridTextBoxColumn3")
         '
@@ -749,7 +749,7 @@ Partial Public Class frmSS
         '
         'ColumnHeader1
         '
-        Me.ColumnHeader1.Text = MultiLang._1376
+        Me.ColumnHeader1.Text = RPEngine_MultiLang._1376
         resources.ApplyResources(Me.ColumnHeader1, "ColumnHeader1")
         '
         'ColumnHeader2
@@ -778,7 +778,7 @@ Partial Public Class frmSS
         '
         resources.ApplyResources(Me.btnSaveVenueRace, "btnSaveVenueRace")
         Me.btnSaveVenueRace.Name = "btnSaveVenueRace"
-        Me.btnSaveVenueRace.Tag = MultiLang._1376
+        Me.btnSaveVenueRace.Tag = RPEngine_MultiLang._1376
         '
         'chkShowAllCustom
         '
