@@ -18,7 +18,8 @@ Public Class DialogAnswerer
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Modal OrElse Seen.Contains(f) OrElse Answers.Count = 0 Then Continue For
+            ' A dialog is answered once it shows: a click on a window not yet shown does nothing.
+            If Not f.Modal OrElse Not f.Visible OrElse Seen.Contains(f) OrElse Answers.Count = 0 Then Continue For
             Dim target = FindButton(f, Answers.Peek())
             If target Is Nothing Then Continue For
             Seen.Add(f)
