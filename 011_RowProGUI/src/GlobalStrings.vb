@@ -74,7 +74,7 @@ Public Class GlobalStrings
 
 #Region "Default message"
 
-    ReadOnly Property StartMessage(ByVal Type As String) As String
+    Default ReadOnly Property StartMessage(ByVal Type As String) As String
         Get
             ' Type is appended straight after the looked-up text. The fallback text ends in a
             ' space, so "row" gives "Ready... Pull the handle to start your row".

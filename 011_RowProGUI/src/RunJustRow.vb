@@ -281,7 +281,7 @@ Public Class JustRowSession
 
         With objJustRowSession
             .SetTitle("Just Row")
-            .SetStartMessage(GlobalStrings.GetInstance().StartMessage("Just Row"))
+            .SetStartMessage(GlobalStrings.GetInstance()("Just Row"))
             .SetFinishMessage("")
             .SetPlaylist(objPlaylist)
         End With

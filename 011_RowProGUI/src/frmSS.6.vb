@@ -797,7 +797,7 @@ Partial Public Class frmSS
 
             With objMainSession
                 .SetTitle("Online Row")
-                .SetStartMessage(GlobalStrings.GetInstance.StartMessage("Online Row"))
+                .SetStartMessage(GlobalStrings.GetInstance("Online Row"))
                 .SetFinishMessage("")
                 .SetPlaylist(Playlist)
             End With
