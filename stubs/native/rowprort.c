@@ -79,7 +79,6 @@ EXPORT void delete(void *p)
 
 EXPORT void *NewArray(u32 n) { return new(n); }
 EXPORT void *AllocateBlock(u32 n) { return new(n); }
-EXPORT void ReleaseObject(void *p) { delete(p); }
 
 static char *dup_text(const char *s)
 {
@@ -337,8 +336,6 @@ static void *model(void *block, int kind)
     return block;
 }
 EXPORT void *ConstructLive(void *p, void *predictor) { return model(p, MM_LIVE); }
-EXPORT void *ConstructPredictor8(void *p) { return p; }
-EXPORT void *ConstructErgPredictor2(void *p, void *predictor) { return p; }
 EXPORT void *ConstructPaceBoat(void *p, void *list) { return model(p, MM_PACEBOAT); }
 EXPORT void *ConstructPaceSetter(void *p, double duty) { model(p, MM_PACESETTER); if (p) OBJ(model_t, p)->duty = duty; return p; }
 EXPORT void *ConstructPeer(void *p, int id, int split) { model(p, MM_PEER); if (p) { OBJ(model_t, p)->peerId = id; OBJ(model_t, p)->peerSplit = split; } return p; }
@@ -393,13 +390,12 @@ EXPORT const char *PlayerProfile_GetText(void *p, int which)
     return which >= 0 && which < 6 ? pr->texts[which] : NULL;
 }
 
-enum { G_2D = 1, G_3D, G_CONCONI, G_IMAGE };
+enum { G_2D = 1, G_3D, G_CONCONI };
 typedef struct { int kind, internet, hrMode; void *lanes[17]; void *course, *director; } graphic_t;
 static void *graphic(void *p, int kind) { attach(p, sizeof(graphic_t)); if (p) OBJ(graphic_t, p)->kind = kind; return p; }
 EXPORT void *ConstructC2DPaneManager(void *p, int internet) { graphic(p, G_2D); if (p) OBJ(graphic_t, p)->internet = internet; return p; }
 EXPORT void *ConstructC3DPaneManager(void *p) { return graphic(p, G_3D); }
 EXPORT void *ConstructConconiPaneManager(void *p) { return graphic(p, G_CONCONI); }
-EXPORT void *ConstructImagePaneManager(void *p) { return graphic(p, G_IMAGE); }
 
 EXPORT void Graphic_ClearField(void *p) { graphic_t *g = OBJ(graphic_t, p); if (g) memset(g->lanes, 0, sizeof g->lanes); }
 
@@ -422,7 +418,6 @@ static void *course(void *p) { return attach(p, sizeof(course_t)); }
 EXPORT void *ConstructBlockManagerCourseProfile(void *p) { return course(p); }
 EXPORT void *ConstructMinimalCourseProfile(void *p) { return course(p); }
 EXPORT void *ConstructCoachCourseProfile(void *p) { return course(p); }
-EXPORT void *ConstructIniFileCourseProfile(void *p, const char *file) { return course(p); }
 static void course_text(void *p, int i, const char *t) { course_t *c = OBJ(course_t, p); if (c) { free(c->texts[i]); c->texts[i] = t ? strdup(t) : NULL; } }
 static void course_value(void *p, int i, double v) { course_t *c = OBJ(course_t, p); if (c) c->values[i] = v; }
 EXPORT void SetCourseProfileText(void *p, const char *t) { course_text(p, 0, t); }
@@ -450,7 +445,6 @@ static void *director(void *p, int kind, int internet)
 }
 EXPORT void *ConstructDirectorAerial(void *p, int internet) { return director(p, 1, internet); }
 EXPORT void *ConstructDirectorCoach(void *p) { return director(p, 2, 0); }
-EXPORT void *ConstructDirectorInternet(void *p) { return director(p, 3, 1); }
 EXPORT void *ConstructDirectorOarsman(void *p) { return director(p, 4, 0); }
 EXPORT void *ConstructDirectorInternetAerial(void *p, int internet) { return director(p, 5, internet); }
 EXPORT void *ConstructDirectorBroadcast(void *p, int internet) { return director(p, 6, internet); }
@@ -795,8 +789,6 @@ EXPORT const char *MediatorGetText2(void *p) { return error_place; }
 EXPORT void MediatorSetFlag(void *p, int challenge) { dm.challenge = challenge; }
 EXPORT void *MediatorGetWindow(void *p) { return dm.window; }
 EXPORT void MediatorSetNumber(void *p, double limit) { dm.distanceLimit = limit; }
-EXPORT void MediatorAction7(void *p) {}
-EXPORT void MediatorAction8(void *p) {}
 EXPORT void NativeRoutine1(void) { dm.discovery = 0; dm.foundSent = 0; }  /* stop discovery */
 EXPORT void NativeRoutine2(void) { dm.discovery = 1; }                    /* start discovery */
 EXPORT void NativeRoutine3(void) {}                                        /* unlock */
@@ -827,7 +819,6 @@ EXPORT const char *GetNativeText2(void) { load_pms(); return pm_count ? pms[0].h
 EXPORT const char *GetNativeText3(void) { load_pms(); return pm_count ? pms[0].firmware : ""; }
 EXPORT const char *GetNativeText4(void) { load_pms(); return pm_count ? pms[0].screen : ""; }
 EXPORT const char *GetNativeText5(void) { load_pms(); return pm_count ? pms[0].serial : ""; }
-EXPORT int ProcessBuffer(unsigned char *buffer, int *length) { return 0; }
 
 /* Starts a session: the display shows it and its ergs row from the start of their files. */
 EXPORT void ShowSession(void *p, void *sessionBlock)
@@ -915,7 +906,6 @@ EXPORT void MediatorProcessCommands(void *p)
     if (current && current->status == S_RUNNING) run_session(current);
     if (current && current->status != S_RUNNING) set_help(HC_HELPBUTTON);
 }
-EXPORT void DestroyDisplayMediator(void *p) { MediatorProcessCommands(p); }
 
 /* ---------------------------------------------------------------- online race (RaceClientM) */
 
@@ -1136,16 +1126,10 @@ static void detach_all(void *observer)
 /* The client's memory as RaceClientM and Module's helpers read it; the race stand-in fills it. */
 static void *race_client;
 EXPORT void *CreateRaceClient(void) { if (!race_client) race_client = new(2960); return race_client; }
-EXPORT void DestroyRaceClient(void *p) {}
 EXPORT int RaceClientQuery(void *p) { return 0; }
-EXPORT void RaceClientUpdate(void *p) {}
 EXPORT unsigned char RaceClientCheck1(void *p) { return 0; }
 EXPORT unsigned char RaceClientCheck2(void *p) { return 0; }
-EXPORT unsigned char RaceClientRequest1(void *p, void *a, void *b, void *c) { return 0; }
-EXPORT unsigned char RaceClientRequest2(void *p, void *a, void *b, int c) { return 0; }
-EXPORT void RaceObserverCall1(void *p, int id, void *o) {}
 EXPORT void RaceObserverCall2(void *p, int id, void *o) {}
-EXPORT void RaceObserverCall3(void *p, int id, void *o) {}
 EXPORT void RaceObserverCall4(void *p, int id, void *o) {}
 typedef struct { int chat, race, idle, type; } rowstate_t;
 EXPORT unsigned char NotifyRowState(void *p, rowstate_t state) { return 1; }
@@ -1166,7 +1150,6 @@ EXPORT int wglDeleteContext(void *context) { return 1; }
 EXPORT int SwapBuffers(void *dc) { return 1; }
 EXPORT void *GetActiveView(void) { return NULL; }
 EXPORT void DetachRaceView(void *view) {}
-EXPORT void glClear(u32 mask) {}
 EXPORT void glClearColor(float r, float g, float b, float a) {}
 EXPORT void glCullFace(u32 mode) {}
 EXPORT void glDepthFunc(u32 f) {}
@@ -1174,8 +1157,5 @@ EXPORT void glEnable(u32 cap) {}
 EXPORT void glFinish(void) {}
 EXPORT void glLoadIdentity(void) {}
 EXPORT void glMatrixMode(u32 mode) {}
-EXPORT void glPopMatrix(void) {}
-EXPORT void glPushMatrix(void) {}
-EXPORT void glTranslatef(float x, float y, float z) {}
 EXPORT void glViewport(int x, int y, int w, int h) {}
 EXPORT void gluPerspective(double fovy, double aspect, double zNear, double zFar) {}
