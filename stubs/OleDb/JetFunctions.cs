@@ -191,12 +191,6 @@ namespace RowPro.OleDb
 
         // ------------------------------------------------------------------ text
 
-        [SqliteFunction(Name = "jet_nz", Arguments = 1, FuncType = FunctionType.Scalar)]
-        sealed class Nz : SqliteFunction
-        {
-            public override object Invoke(object[] a) { return IsNull(a[0]) ? "" : a[0]; }
-        }
-
         [SqliteFunction(Name = "jet_str", Arguments = 1, FuncType = FunctionType.Scalar)]
         sealed class Str : SqliteFunction
         {
@@ -240,12 +234,6 @@ namespace RowPro.OleDb
                 int p = s.IndexOf(f, start - 1, binary ? StringComparison.Ordinal : StringComparison.CurrentCultureIgnoreCase);
                 return (long)(p + 1);
             }
-        }
-
-        [SqliteFunction(Name = "jet_val", Arguments = 1, FuncType = FunctionType.Scalar)]
-        sealed class Val : SqliteFunction
-        {
-            public override object Invoke(object[] a) { return IsNull(a[0]) ? (object)DBNull.Value : Number(Conversion.Val(Text(a[0]))); }
         }
 
         // Format(value, format): Jet's named and custom date formats, VB's number formats.
@@ -317,18 +305,6 @@ namespace RowPro.OleDb
 
         // ------------------------------------------------------------------ conversion and numbers
 
-        [SqliteFunction(Name = "jet_clng", Arguments = 1, FuncType = FunctionType.Scalar)]
-        sealed class CLng : SqliteFunction
-        {
-            public override object Invoke(object[] a) { return IsNull(a[0]) ? (object)DBNull.Value : Round(a[0]); }
-        }
-
-        [SqliteFunction(Name = "jet_cdbl", Arguments = 1, FuncType = FunctionType.Scalar)]
-        sealed class CDbl : SqliteFunction
-        {
-            public override object Invoke(object[] a) { return IsNull(a[0]) ? (object)DBNull.Value : ToNumber(a[0]); }
-        }
-
         [SqliteFunction(Name = "jet_cbool", Arguments = 1, FuncType = FunctionType.Scalar)]
         sealed class CBool : SqliteFunction
         {
@@ -370,18 +346,6 @@ namespace RowPro.OleDb
             }
         }
 
-        [SqliteFunction(Name = "jet_round", Arguments = -1, FuncType = FunctionType.Scalar)]
-        sealed class RoundF : SqliteFunction
-        {
-            public override object Invoke(object[] a)
-            {
-                if (IsNull(a[0])) return DBNull.Value;
-                int n = a.Length > 1 && !IsNull(a[1]) ? (int)Round(a[1]) : 0;
-                double v = Math.Round(ToNumber(a[0]), n, MidpointRounding.ToEven);
-                return a[0] is long ? (object)(long)v : v;
-            }
-        }
-
         // ------------------------------------------------------------------ dates
 
         static FirstDayOfWeek Fdw(object[] a, int i)
@@ -413,16 +377,6 @@ namespace RowPro.OleDb
             }
         }
 
-        [SqliteFunction(Name = "jet_datepart", Arguments = -1, FuncType = FunctionType.Scalar)]
-        sealed class DatePartF : SqliteFunction
-        {
-            public override object Invoke(object[] a)
-            {
-                if (IsNull(a[0]) || IsNull(a[1])) return DBNull.Value;
-                return (long)DateAndTime.DatePart(Text(a[0]), ToDate(a[1]), Fdw(a, 2), FirstWeekOfYear.Jan1);
-            }
-        }
-
         [SqliteFunction(Name = "jet_weekday", Arguments = -1, FuncType = FunctionType.Scalar)]
         sealed class WeekdayF : SqliteFunction
         {
@@ -440,16 +394,6 @@ namespace RowPro.OleDb
             {
                 if (IsNull(a[0]) || IsNull(a[1]) || IsNull(a[2])) return DBNull.Value;
                 return DateText(OleZero.AddHours(Round(a[0])).AddMinutes(Round(a[1])).AddSeconds(Round(a[2])));
-            }
-        }
-
-        [SqliteFunction(Name = "jet_dateserial", Arguments = 3, FuncType = FunctionType.Scalar)]
-        sealed class DateSerialF : SqliteFunction
-        {
-            public override object Invoke(object[] a)
-            {
-                if (IsNull(a[0]) || IsNull(a[1]) || IsNull(a[2])) return DBNull.Value;
-                return DateText(DateAndTime.DateSerial((int)Round(a[0]), (int)Round(a[1]), (int)Round(a[2])));
             }
         }
 

@@ -408,7 +408,6 @@ namespace RowPro.OleDb
                 if (AcceptWord("INNER")) join = "INNER JOIN";
                 else if (AcceptWord("LEFT")) { AcceptWord("OUTER"); join = "LEFT JOIN"; }
                 else if (AcceptWord("RIGHT")) { AcceptWord("OUTER"); join = "RIGHT JOIN"; }
-                else if (AcceptWord("FULL")) { AcceptWord("OUTER"); join = "FULL JOIN"; }
                 else if (IsWord(Peek(), "JOIN")) join = "INNER JOIN";
                 if (join == null) break;
                 ExpectWord("JOIN");
@@ -562,24 +561,6 @@ namespace RowPro.OleDb
         string Create()
         {
             ExpectWord("CREATE");
-            bool unique = AcceptWord("UNIQUE");
-            if (AcceptWord("INDEX"))
-            {
-                string idx = Name();
-                ExpectWord("ON");
-                string table = Name();
-                ExpectOp("(");
-                var sb = new StringBuilder();
-                do
-                {
-                    if (sb.Length > 0) sb.Append(", ");
-                    sb.Append(Quote(Name()));
-                    if (AcceptWord("DESC")) sb.Append(" DESC"); else AcceptWord("ASC");
-                } while (AcceptOp(","));
-                ExpectOp(")");
-                if (AcceptWord("WITH")) while (Peek().Kind == TokKind.Word) pos++;
-                return "CREATE " + (unique ? "UNIQUE " : "") + "INDEX " + Quote(idx) + " ON " + Quote(table) + " (" + sb + ")";
-            }
             ExpectWord("TABLE");
             string name = Name();
             ExpectOp("(");
@@ -588,7 +569,6 @@ namespace RowPro.OleDb
             var colTypes = new List<string>();
             List<string> pk = null;
             var counters = new List<string>();
-            var tableConstraints = new List<string>();
             do
             {
                 if (AcceptWord("CONSTRAINT")) Name();
@@ -598,7 +578,6 @@ namespace RowPro.OleDb
                     pk = NameList();
                     continue;
                 }
-                if (AcceptWord("UNIQUE")) { tableConstraints.Add("UNIQUE (" + string.Join(", ", NameList().ConvertAll(Quote)) + ")"); continue; }
                 string col = Name();
                 bool colPk, counter;
                 string def = ColumnDef(out colPk, out counter);
@@ -621,7 +600,6 @@ namespace RowPro.OleDb
             bool pkDone = pk != null && pk.Count == 1 && counters.Exists(c => string.Equals(c, pk[0], StringComparison.OrdinalIgnoreCase));
             if (pk == null && counters.Count > 0) pkDone = true;
             if (pk != null && !pkDone) outDefs.Append(", PRIMARY KEY (" + string.Join(", ", pk.ConvertAll(Quote)) + ")");
-            foreach (var c in tableConstraints) outDefs.Append(", " + c);
             return "CREATE TABLE " + Quote(name) + " (" + outDefs + ")";
         }
 
@@ -673,7 +651,6 @@ namespace RowPro.OleDb
                 if (AcceptWord("NULL")) continue;
                 if (AcceptWord("CONSTRAINT")) { Name(); continue; }
                 if (AcceptWord("PRIMARY")) { ExpectWord("KEY"); primaryKey = true; continue; }
-                if (AcceptWord("UNIQUE")) { sb.Append(" UNIQUE"); continue; }
                 if (AcceptWord("DEFAULT")) { sb.Append(" DEFAULT " + DefaultValue()); continue; }
                 break;
             }
@@ -726,11 +703,8 @@ namespace RowPro.OleDb
         string Drop()
         {
             ExpectWord("DROP");
-            if (AcceptWord("TABLE")) return "DROP TABLE " + Quote(Name());
-            ExpectWord("INDEX");
-            string idx = Name();
-            if (AcceptWord("ON")) Name();
-            return "DROP INDEX " + Quote(idx);
+            ExpectWord("TABLE");
+            return "DROP TABLE " + Quote(Name());
         }
 
         // ---------------------------------------------------------------- expressions
@@ -743,9 +717,6 @@ namespace RowPro.OleDb
             while (true)
             {
                 if (AcceptWord("OR")) { var r = ParseAnd(); l = new Ex("(" + l.Sql + " OR " + r.Sql + ")", JType.Bool); }
-                else if (AcceptWord("XOR")) { var r = ParseAnd(); l = new Ex("((" + l.Sql + ") <> (" + r.Sql + "))", JType.Bool); }
-                else if (AcceptWord("EQV")) { var r = ParseAnd(); l = new Ex("((" + l.Sql + ") = (" + r.Sql + "))", JType.Bool); }
-                else if (AcceptWord("IMP")) { var r = ParseAnd(); l = new Ex("((NOT " + l.Sql + ") OR " + r.Sql + ")", JType.Bool); }
                 else return l;
             }
         }
@@ -925,13 +896,6 @@ namespace RowPro.OleDb
                     if (u == "TRUE") return new Ex("-1", JType.Num);
                     if (u == "FALSE") return new Ex("0", JType.Num);
                     if (u == "NULL") return new Ex("NULL", JType.Unknown);
-                    if (u == "EXISTS" && IsOp(Peek(), "("))
-                    {
-                        pos++;
-                        string sub = Select().Emit();
-                        ExpectOp(")");
-                        return new Ex("EXISTS (" + sub + ")", JType.Bool);
-                    }
                     if (IsOp(Peek(), "(")) { pos++; return Function(k.Text); }
                     if (Reserved.Contains(k.Text)) break;
                     return Column(k.Text);
@@ -996,12 +960,9 @@ namespace RowPro.OleDb
                 case "ISNULL":
                     if (a.Count != 1) throw JetLexer.Syntax("wrong number of arguments used with function 'IsNull' in query expression");
                     return new Ex("(" + a[0].Sql + " IS NULL)", JType.Bool);
-                case "NZ": return a.Count == 2 ? Call("ifnull", a, a[0].Type, 2, 2, name) : Call("jet_nz", a, JType.Unknown, 1, 1, name);
                 case "FORMAT": return Call("jet_format", a, JType.Str, 1, 2, name);
                 case "STR": return Call("jet_str", a, JType.Str, 1, 1, name);
                 case "TRIM": return Call("trim", a, JType.Str, 1, 1, name);
-                case "LTRIM": return Call("ltrim", a, JType.Str, 1, 1, name);
-                case "RTRIM": return Call("rtrim", a, JType.Str, 1, 1, name);
                 case "MID": return Call("substr", a, JType.Str, 2, 3, name);
                 case "LEFT":
                     if (a.Count != 2) throw JetLexer.Syntax("wrong number of arguments used with function 'Left' in query expression");
@@ -1010,30 +971,17 @@ namespace RowPro.OleDb
                 case "LEN": return Call("length", a, JType.Num, 1, 1, name);
                 case "INSTR": return Call("jet_instr", a, JType.Num, 2, 4, name);
                 case "CSTR": return Call("jet_cstr", a, JType.Str, 1, 1, name);
-                case "CINT": case "CLNG": return Call("jet_clng", a, JType.Num, 1, 1, name);
-                case "CDBL": case "CSNG": case "CCUR": case "CDEC": return Call("jet_cdbl", a, JType.Num, 1, 1, name);
                 case "CBOOL": return Call("jet_cbool", a, JType.Num, 1, 1, name);
-                case "CDATE": case "DATEVALUE": return Call("jet_cdate", a, JType.Date, 1, 1, name);
-                case "VAL": return Call("jet_val", a, JType.Num, 1, 1, name);
+                case "CDATE": return Call("jet_cdate", a, JType.Date, 1, 1, name);
                 case "CHR": return Call("char", a, JType.Str, 1, 1, name);
                 case "ASC": return Call("unicode", a, JType.Num, 1, 1, name);
                 case "LCASE": return Call("lower", a, JType.Str, 1, 1, name);
-                case "UCASE": return Call("upper", a, JType.Str, 1, 1, name);
                 case "FIX": return Call("jet_fix", a, JType.Num, 1, 1, name);
                 case "INT": return Call("jet_int", a, JType.Num, 1, 1, name);
-                case "ABS": return Call("abs", a, JType.Num, 1, 1, name);
-                case "ROUND": return Call("jet_round", a, JType.Num, 1, 2, name);
-                case "SGN": return Call("sign", a, JType.Num, 1, 1, name);
                 case "DATEADD": return Call("jet_dateadd", a, JType.Date, 3, 3, name);
                 case "DATEDIFF": return Call("jet_datediff", a, JType.Num, 3, 4, name);
-                case "DATEPART": return Call("jet_datepart", a, JType.Num, 2, 3, name);
                 case "WEEKDAY": return Call("jet_weekday", a, JType.Num, 1, 2, name);
-                case "YEAR": case "MONTH": case "DAY": case "HOUR": case "MINUTE": case "SECOND":
-                    if (a.Count != 1) throw JetLexer.Syntax("wrong number of arguments used with function '" + name + "' in query expression");
-                    string part = u == "YEAR" ? "yyyy" : u == "MONTH" ? "m" : u == "DAY" ? "d" : u == "HOUR" ? "h" : u == "MINUTE" ? "n" : "s";
-                    return new Ex("jet_datepart('" + part + "', " + a[0].Sql + ")", JType.Num);
                 case "TIMESERIAL": return Call("jet_timeserial", a, JType.Date, 3, 3, name);
-                case "DATESERIAL": return Call("jet_dateserial", a, JType.Date, 3, 3, name);
                 case "DATE": return Call("jet_date", a, JType.Date, 0, 0, name);
                 case "NOW": return Call("jet_now", a, JType.Date, 0, 0, name);
                 case "SUM": case "AVG": return Call(u.ToLowerInvariant(), a, JType.Num, 1, 1, name);

@@ -226,7 +226,6 @@ namespace RowPro.OleDb
         public OleDbParameter(string name, object value) { ParameterName = name; Value = value; }
         public OleDbParameter(string name, OleDbType dataType) { ParameterName = name; OleDbType = dataType; }
         public OleDbParameter(string name, OleDbType dataType, int size) : this(name, dataType) { Size = size; }
-        public OleDbParameter(string name, OleDbType dataType, int size, string srcColumn) : this(name, dataType, size) { SourceColumn = srcColumn; }
 
         public OleDbType OleDbType
         {
@@ -365,7 +364,6 @@ namespace RowPro.OleDb
         public OleDbParameter Add(string parameterName, object value) { return Add(new OleDbParameter(parameterName, value)); }
         public OleDbParameter Add(string parameterName, OleDbType oleDbType) { return Add(new OleDbParameter(parameterName, oleDbType)); }
         public OleDbParameter Add(string parameterName, OleDbType oleDbType, int size) { return Add(new OleDbParameter(parameterName, oleDbType, size)); }
-        public OleDbParameter Add(string parameterName, OleDbType oleDbType, int size, string sourceColumn) { return Add(new OleDbParameter(parameterName, oleDbType, size, sourceColumn)); }
         public OleDbParameter AddWithValue(string parameterName, object value) { return Add(new OleDbParameter(parameterName, value)); }
 
         public override int Add(object value) { items.Add((OleDbParameter)value); return items.Count - 1; }
@@ -721,7 +719,6 @@ namespace RowPro.OleDb
         internal event EventHandler<RowUpdatingEventArgs> Updating;
 
         public OleDbDataAdapter() { }
-        public OleDbDataAdapter(OleDbCommand selectCommand) { select = selectCommand; }
         public OleDbDataAdapter(string selectCommandText, OleDbConnection selectConnection) { select = new OleDbCommand(selectCommandText, selectConnection); }
         public OleDbDataAdapter(string selectCommandText, string selectConnectionString) : this(selectCommandText, new OleDbConnection(selectConnectionString)) { }
 
