@@ -22,20 +22,11 @@ namespace CrystalDecisions.CrystalReports.Engine
         /// <summary>The name the viewer and the printed file show: the layout or subreport name.</summary>
         public string Name => (this as ReportClass)?.ResourceName ?? subreportName ?? GetType().Name;
 
-        /// <summary>Binds each table of a DataSet under its own name, or one DataTable under its name.</summary>
+        /// <summary>Binds each table of a DataSet under its own name.</summary>
         public void SetDataSource(object val)
         {
-            switch (val)
-            {
-                case DataSet set:
-                    foreach (DataTable table in set.Tables) Database.Tables[table.TableName].SetDataSource(table);
-                    break;
-                case DataTable table:
-                    Database.Tables[table.TableName].SetDataSource(table);
-                    break;
-                default:
-                    throw new ArgumentException("A DataSet or DataTable is needed.", nameof(val));
-            }
+            if (!(val is DataSet set)) throw new ArgumentException("A DataSet is needed.", nameof(val));
+            foreach (DataTable table in set.Tables) Database.Tables[table.TableName].SetDataSource(table);
         }
 
         /// <summary>The subreport of that name; the same object each time for the same name.</summary>
@@ -85,8 +76,6 @@ namespace CrystalDecisions.CrystalReports.Engine
             }
         }
 
-        public Table this[int index] => tables[index];
-        public int Count => tables.Count;
         public IEnumerator<Table> GetEnumerator() => tables.GetEnumerator();
         System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => GetEnumerator();
     }
@@ -100,32 +89,16 @@ namespace CrystalDecisions.CrystalReports.Engine
         /// <summary>The data bound by SetDataSource; Nothing until then.</summary>
         public DataTable DataSource { get; private set; }
 
-        /// <summary>
-        /// Binds a DataTable, a DataView's rows, or the DataSet table of this table's name (else
-        /// the DataSet's first table).
-        /// </summary>
+        /// <summary>Binds a DataTable.</summary>
         public void SetDataSource(object val)
         {
-            switch (val)
-            {
-                case DataTable table:
-                    DataSource = table;
-                    break;
-                case DataView view:
-                    DataSource = view.ToTable(Name);
-                    break;
-                case DataSet set when set.Tables.Count > 0:
-                    DataSource = set.Tables.Contains(Name) ? set.Tables[Name] : set.Tables[0];
-                    break;
-                default:
-                    throw new ArgumentException("A DataTable, DataView or DataSet is needed.", nameof(val));
-            }
+            DataSource = val as DataTable ?? throw new ArgumentException("A DataTable is needed.", nameof(val));
         }
     }
 
     /// <summary>
-    /// The layout's sections and objects. The stand-in reads no compiled layout, so both are empty
-    /// unless added; an unknown section index throws and an unknown object name gives Nothing.
+    /// The layout's sections and objects. The stand-in reads no compiled layout, so both are empty:
+    /// a section index throws and an object name gives Nothing.
     /// </summary>
     public class ReportDefinition
     {
@@ -135,7 +108,6 @@ namespace CrystalDecisions.CrystalReports.Engine
 
     public class Sections : List<Section>
     {
-        public Section this[string name] => this.FirstOrDefault(s => s.Name == name);
     }
 
     public class ReportObjects : List<ReportObject>
@@ -145,7 +117,6 @@ namespace CrystalDecisions.CrystalReports.Engine
 
     public class Section
     {
-        public string Name { get; set; }
     }
 
     public class ReportObject

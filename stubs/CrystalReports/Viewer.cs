@@ -15,7 +15,6 @@ using System.Net;
 using System.Text;
 using System.Windows.Forms;
 using CrystalDecisions.CrystalReports.Engine;
-using CrystalDecisions.ReportSource;
 
 namespace CrystalDecisions.Windows.Forms
 {
@@ -50,19 +49,16 @@ namespace CrystalDecisions.Windows.Forms
             set => exportButton.Visible = value;
         }
 
-        /// <summary>A ReportDocument, or an ICachedReport whose report is made here.</summary>
+        /// <summary>A ReportDocument.</summary>
         public object ReportSource
         {
             get => reportSource;
             set
             {
-                reportSource = value is ICachedReport cached ? cached.CreateReport() : value;
+                reportSource = value;
                 ShowReport();
             }
         }
-
-        /// <summary>The file the last PrintReport or export wrote.</summary>
-        public string LastPrintFile { get; private set; }
 
         /// <summary>Prints to an HTML file in Documents\Reports, named after the report and the time.</summary>
         public void PrintReport()
@@ -207,7 +203,6 @@ namespace CrystalDecisions.Windows.Forms
             }
             html.Append("</body></html>\n");
             File.WriteAllText(file, html.ToString(), Encoding.UTF8);
-            LastPrintFile = file;
             status.Text = "Written to " + file;
         }
     }
