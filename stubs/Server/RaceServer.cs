@@ -22,7 +22,7 @@ using Rowpro.Realtime.Interop;
 
 namespace StandIn
 {
-    public sealed class RaceServer : IDisposable
+    public sealed class RaceServer
     {
         public const int DefaultPort = 8732;
         public const int LobbyGroup = 0;
@@ -116,8 +116,6 @@ namespace StandIn
             }
             thread?.Join(5000);
         }
-
-        public void Dispose() => Stop();
 
         private void Listen()
         {

@@ -52,7 +52,6 @@ namespace StandIn
 
         public RowerRecord[] Rowers { get { lock (gate) return rowers.ToArray(); } }
         public SessionRecord[] Sessions { get { lock (gate) return sessions.Values.ToArray(); } }
-        public Message[] Messages { get { lock (gate) return messages.ToArray(); } }
 
         // Rowers
 
@@ -244,8 +243,6 @@ namespace StandIn
                 messages.Add(new Message { FromRowerId = from.Rower.Id, ToRowerIds = RowerIds ?? new int[0], Subject = Subject, Body = Body });
             }
         }
-
-        public bool SessionServerUp() => true;
 
         /// <summary>The race server ("host:port") that clients are sent to; set by its host.</summary>
         public string RaceServerAddress;

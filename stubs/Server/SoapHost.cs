@@ -17,7 +17,7 @@ using System.Xml.Serialization;
 
 namespace StandIn
 {
-    public sealed class StandInServer : IDisposable
+    public sealed class StandInServer
     {
         public const int DefaultPort = 8731;
         public const string SessionServerPath = "/SessionServer.asmx";
@@ -55,8 +55,6 @@ namespace StandIn
             listener.Close();
             thread?.Join(5000);
         }
-
-        public void Dispose() => Stop();
 
         private void Listen()
         {
