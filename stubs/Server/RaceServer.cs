@@ -361,7 +361,8 @@ namespace StandIn
                 e.Lane = b.Lane;
                 e.Presence = NotCheckedIn;
             }
-            var answer = new InternetSession { Id = session.Id, Name = session.Name, Description = session.Description, Type = session.Type, Duration = session.Duration, Scheduled = session.Scheduled, State = session.State, UserID = session.UserID, boats = entered.ToArray() };
+            var answer = sessions.SessionGet("race", sessionId, c.Serial, c.LocalUserId);
+            answer.boats = entered.ToArray();
             Send(c, "BOATSENTERED", 0, "", entered[0].Id, RaceLine.ToXml(answer));
             foreach (var o in Joined(race)) SendInfo(o, race);
         }
