@@ -39,8 +39,8 @@ namespace Atalasoft.ImgX6Net
         /// <summary>The JPEG quality (0-100) that Export.ToFile writes with.</summary>
         public int JPGQuality { get; set; } = 75;
 
-        /// <summary>The stand-in needs no registration, so any licensee and code are taken.</summary>
-        public bool Register(string UserName, string RegCode) => true;
+        /// <summary>The stand-in needs no registration: licensee and code are not read.</summary>
+        public void Register(string UserName, string RegCode) { }
 
         public ImgX_DotNet DotNet { get; }
         public ImgX_Channels Channels { get; }
