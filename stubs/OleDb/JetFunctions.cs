@@ -236,7 +236,7 @@ namespace RowPro.OleDb
             }
         }
 
-        // Format(value, format): Jet's named and custom date formats, VB's number formats.
+        // Format(value, format): Short Date and custom date formats (the ones the program uses), VB's number formats.
         [SqliteFunction(Name = "jet_format", Arguments = -1, FuncType = FunctionType.Scalar)]
         sealed class Format : SqliteFunction
         {
@@ -254,17 +254,7 @@ namespace RowPro.OleDb
 
         internal static string FormatDate(DateTime d, string f)
         {
-            switch (f.Trim().ToLowerInvariant())
-            {
-                case "general date": return DateString(d);
-                case "long date": return d.ToString("D");
-                case "medium date": return d.ToString("dd-MMM-yy");
-                case "short date": return d.ToString(CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern);
-                case "long time": return d.ToString("T");
-                case "medium time": return d.ToString("hh:mm tt");
-                case "short time": return d.ToString("HH:mm");
-            }
-            bool ampm = f.IndexOf("am/pm", StringComparison.OrdinalIgnoreCase) >= 0 || f.IndexOf("a/p", StringComparison.OrdinalIgnoreCase) >= 0;
+            if (f.Trim().ToLowerInvariant() == "short date") return d.ToString(CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern);
             var sb = new StringBuilder();
             bool afterHour = false;
             int i = 0;
@@ -283,18 +273,8 @@ namespace RowPro.OleDb
                 else if (lc == 'm' && !afterHour) sb.Append(new string('M', Math.Min(run, 4)));
                 else if (lc == 'm' || lc == 'n') { sb.Append(run >= 2 ? "mm" : "m"); afterHour = false; }
                 else if (lc == 'y') { sb.Append(run >= 3 ? "yyyy" : run == 2 ? "yy" : "\\" + d.DayOfYear.ToString()); afterHour = false; }
-                else if (lc == 'h') { sb.Append(ampm ? (run >= 2 ? "hh" : "h") : (run >= 2 ? "HH" : "H")); afterHour = true; }
+                else if (lc == 'h') { sb.Append(run >= 2 ? "HH" : "H"); afterHour = true; }
                 else if (lc == 's') { sb.Append(run >= 2 ? "ss" : "s"); afterHour = false; }
-                else if (lc == 'a' && string.Compare(f, i, "am/pm", 0, 5, StringComparison.OrdinalIgnoreCase) == 0) { sb.Append("tt"); run = 5; }
-                else if (lc == 'a' && string.Compare(f, i, "a/p", 0, 3, StringComparison.OrdinalIgnoreCase) == 0) { sb.Append("t"); run = 3; }
-                else if (lc == 'q') { sb.Append(((d.Month - 1) / 3 + 1).ToString()); run = 1; }
-                else if (c == '"')
-                {
-                    int end = f.IndexOf('"', i + 1);
-                    if (end < 0) end = f.Length;
-                    foreach (char q in f.Substring(i + 1, Math.Max(0, end - i - 1))) sb.Append('\\').Append(q);
-                    run = end - i + 1;
-                }
                 else if (c == '\\' && i + 1 < f.Length) { sb.Append('\\').Append(f[i + 1]); run = 2; }
                 else if (c == ':' || c == '/') { for (int k = 0; k < run; k++) sb.Append(c); }
                 else { for (int k = 0; k < run; k++) sb.Append('\\').Append(c); }
