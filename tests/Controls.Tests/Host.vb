@@ -21,11 +21,7 @@ Friend Module Host
     Private started As Boolean
 
     Public Sub Start(Optional ByVal strokeFile As String = Nothing)
-        ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
-        If Not Folder.EndsWith(Path.DirectorySeparatorChar) Then
-            Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
-            setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
-        End If
+        EndProgramFolderWithSeparator()
         If Not started Then
             ' a new installation: the licence file and its second copy are made afresh (an evaluation copy)
             File.Delete(Path.Combine(Folder, "rowpro.lf"))
@@ -59,18 +55,6 @@ Friend Module Host
         Return CType(Globals("MainForm"), frmMain)
     End Function
 
-    ''' <summary>A new user, signed in, made as the user list makes one.</summary>
-    Public Function NewUser(ByVal firstNames As String, ByVal surname As String) As User
-        Dim frm As New frmNewUser
-        frm.Show()
-        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
-        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
-        Field(Of TextBox)(frm, "txtSurname").Text = surname
-        frm.CreateUser()
-        frm.Dispose()
-        Return CType(Globals("clsUser"), User)
-    End Function
-
     ''' <summary>Runs the engine's work and the window messages until the condition holds.</summary>
     Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 30000)
         Dim watch As Stopwatch = Stopwatch.StartNew()
@@ -81,42 +65,6 @@ Friend Module Host
             Threading.Thread.Sleep(10)
         Loop While watch.ElapsedMilliseconds < milliseconds
         Throw New TimeoutException("Windows open: " & String.Join(" || ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Name & ": " & AllText(f))))
-    End Sub
-
-    ''' <summary>A global of the program's modules (modInit, modGlobal); WithEvents globals are properties.</summary>
-    Public Function Globals(ByVal name As String) As Object
-        Dim m As MemberInfo = GlobalMember(name)
-        Return If(TypeOf m Is PropertyInfo, CType(m, PropertyInfo).GetValue(Nothing, Nothing), CType(m, FieldInfo).GetValue(Nothing))
-    End Function
-
-    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        Dim m As MemberInfo = GlobalMember(name)
-        If TypeOf m Is PropertyInfo Then CType(m, PropertyInfo).SetValue(Nothing, value, Nothing) Else CType(m, FieldInfo).SetValue(Nothing, value)
-    End Sub
-
-    Private Function GlobalMember(ByVal name As String) As MemberInfo
-        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
-            Dim m As MemberInfo = Gui.GetType(moduleName).GetMember(name, MemberTypes.Field Or MemberTypes.Property, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).FirstOrDefault()
-            If m IsNot Nothing Then Return m
-        Next
-        Throw New MissingMemberException(name)
-    End Function
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ''' <summary>A control or field of a form (or of a class it inherits) by its name.</summary>
-    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
-        Dim owning As Type = owner.GetType()
-        Do While owning.GetField(name, Flags) Is Nothing
-            owning = owning.BaseType
-        Loop
-        Return CType(owning.GetField(name, Flags).GetValue(owner), T)
-    End Function
-
-    Public Sub Click(ByVal owner As Object, ByVal button As String)
-        Field(Of Button)(owner, button).PerformClick()
     End Sub
 
     ''' <summary>The texts of a window's visible controls.</summary>

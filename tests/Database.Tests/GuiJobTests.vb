@@ -12,20 +12,9 @@ Public Class GuiJobTests
         GuiHost.Fresh()
     End Sub
 
-    Private Function NewUser(ByVal firstNames As String, ByVal surname As String) As Integer
-        Dim frm As New frmNewUser
-        frm.Show()
-        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
-        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
-        Field(Of TextBox)(frm, "txtSurname").Text = surname
-        frm.CreateUser()
-        frm.Dispose()
-        Return CurrentUser().UserID
-    End Function
-
     <Fact>
     Public Sub CreateAUserProfileAndEditIt()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         Assert.Equal(1, id)
         Assert.Equal("Ann Lee", CurrentUser().Fullname())
         Assert.Equal(2, Db.GetInteger("SELECT NextUserID FROM RowProGeneral"))

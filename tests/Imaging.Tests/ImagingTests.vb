@@ -65,7 +65,7 @@ Public Class ImagingTests
         Using app As New TestApp
             ThemeMasks(app)
             RowerMasks(app)
-            Dim user As User = app.NewUser("Ann", "Lee")
+            Dim user As User = NewUser("Ann", "Lee")
             user.Visual.Shirt = Color.Lime.ToArgb()
             user.Visual.Boat = Color.Yellow.ToArgb()
 
@@ -111,7 +111,7 @@ Public Class ImagingTests
     Public Sub ASessionWritesEachLanesRowerBoatAndOarPictures()
         Using app As New TestApp
             RowerMasks(app)
-            Dim user As User = app.NewUser("Ann", "Lee")
+            Dim user As User = NewUser("Ann", "Lee")
             With user.Visual
                 .Hair = Color.FromArgb(90, 60, 30).ToArgb()
                 .Skin = Color.FromArgb(230, 190, 160).ToArgb()
@@ -122,7 +122,7 @@ Public Class ImagingTests
             End With
 
             ' The user's own lane and a quick pace boat, as the lane options set them.
-            Dim session As clsSessionA = CType(TestApp.GetGlobal("clsSession"), clsSessionA)
+            Dim session As clsSessionA = CType(Globals("clsSession"), clsSessionA)
             session.Field.ResetMe()
             session.Field.Add(New clsLane_QuickPaceBoat(2, 120D, 24))
             Dim lanes As ArrayList = session.Field.GetFieldArray(4)
@@ -145,7 +145,7 @@ Public Class ImagingTests
     Public Sub TheRowerStudioRecoloursRowerBoatAndOarAndSavesThem()
         Using app As New TestApp
             RowerMasks(app)
-            Dim user As User = app.NewUser("Ann", "Lee")
+            Dim user As User = NewUser("Ann", "Lee")
             Dim hair, shirt, boat As Color
 
             TestApp.WhileShown(Of frmRowerStudio)(
@@ -185,7 +185,7 @@ Public Class ImagingTests
     <Fact>
     Public Sub BoatPicturesTakeTheColourOfTheirRowOrTheme()
         Using app As New TestApp
-            Dim user As User = app.NewUser("Ann", "Lee")
+            Dim user As User = NewUser("Ann", "Lee")
             user.Visual.Boat = Color.FromArgb(0, 150, 0).ToArgb()
             Dim theme As New VisualTheme(0)
             theme.Description = "Blues"
@@ -230,7 +230,7 @@ Public Class ImagingTests
             End Using
 
             visual.OarEmblem = "Flag.jpg"
-            CType(GetGlobal("Config"), clsConfig).Resolution = "6"
+            CType(Globals("Config"), clsConfig).Resolution = "6"
             Using oar As Bitmap = visual.GetOarImage(5).DotNet.ExportBitmap()
                 AssertColour(Color.White, oar.GetPixel(128, 30), where:="filled top")
                 AssertColour(Color.Black, oar.GetPixel(128, 110), where:="band")

@@ -85,12 +85,12 @@ Public Class LicenceTests
     Public Sub ActivateOnlineReportsTheServiceRefusal()
         Dim frm As frmActivationManager = Manager()
         Using d As New Dialogs(Dialogs.Fill("OK", "txtLicenseNo", "RP-1234"), Dialogs.Press("Close"))
-            TestHost.Click(frm, "btnActivate")
+            Click(frm, "btnActivate")
             ' NO_LICENSE: the problem dialog's page for a number that holds no key.
             Assert.Contains("| No Product Key | RP-1234 | Purchase Row Pro |", d.Seen(1))
         End Using
         AssertLocked()
-        Assert.Equal("RP-1234", TestHost.Field(Of Label)(frm, "lblLicenseNo").Text)
+        Assert.Equal("RP-1234", Field(Of Label)(frm, "lblLicenseNo").Text)
         frm.Close()
     End Sub
 
@@ -98,18 +98,18 @@ Public Class LicenceTests
     Public Sub EvaluateOnlineReportsTheServiceRefusal()
         Dim frm As frmActivationManager = Manager()
         Using d As New Dialogs(Dialogs.Press("OK"), Dialogs.Press("Close"))
-            TestHost.Click(frm, "btnTryout")
+            Click(frm, "btnTryout")
             Assert.StartsWith("Required Fields |", d.Seen(0))
-            TestHost.Field(Of TextBox)(frm, "txtLogin").Text = "ann@example.org"
-            TestHost.Field(Of TextBox)(frm, "txtPassword").Text = "secret"
-            TestHost.Field(Of ComboBox)(frm, "CountryLookup").SelectedItem = "Canada"
-            TestHost.Click(frm, "btnTryout")
+            Field(Of TextBox)(frm, "txtLogin").Text = "ann@example.org"
+            Field(Of TextBox)(frm, "txtPassword").Text = "secret"
+            Field(Of ComboBox)(frm, "CountryLookup").SelectedItem = "Canada"
+            Click(frm, "btnTryout")
             ' INVALID_LOGIN: the problem dialog's page for a login with no key.
             Assert.StartsWith("Activation Problem |", d.Seen(1))
             Assert.Contains("| No Product Key |", d.Seen(1))
         End Using
         AssertLocked()
-        Assert.Equal("A key is required", TestHost.Field(Of Label)(frm, "lblEdition").Text)
+        Assert.Equal("A key is required", Field(Of Label)(frm, "lblEdition").Text)
         frm.Close()
     End Sub
 
@@ -124,15 +124,15 @@ Public Class LicenceTests
     Private Shared Function RunWizard(ByVal action As String) As String
         Dim wiz As New frmActivationWizard
         wiz.Show()
-        TestHost.Field(Of RadioButton)(wiz, action).Checked = True
-        TestHost.Click(wiz, "btnNext")
-        TestHost.Field(Of RadioButton)(wiz, "rdbOnline").Checked = True
-        TestHost.Click(wiz, "btnNext")
-        TestHost.Field(Of TextBox)(wiz, "txtEmailAddress").Text = "ann@example.org"
-        TestHost.Field(Of TextBox)(wiz, "txtPassword").Text = "secret"
+        Field(Of RadioButton)(wiz, action).Checked = True
+        Click(wiz, "btnNext")
+        Field(Of RadioButton)(wiz, "rdbOnline").Checked = True
+        Click(wiz, "btnNext")
+        Field(Of TextBox)(wiz, "txtEmailAddress").Text = "ann@example.org"
+        Field(Of TextBox)(wiz, "txtPassword").Text = "secret"
         ' The connection check (frmConnection) closes itself once it has reached the service.
-        TestHost.Click(wiz, "btnExecute")
-        Dim shown As String = TestHost.Field(Of Label)(wiz, "lblError").Text
+        Click(wiz, "btnExecute")
+        Dim shown As String = Field(Of Label)(wiz, "lblError").Text
         wiz.Dispose()
         Return shown
     End Function
@@ -141,8 +141,8 @@ Public Class LicenceTests
     Public Sub TypedProductKeyIsRejected()
         Dim frm As frmActivationManager = Manager()
         Using d As New Dialogs(Dialogs.Press("OK"))
-            TestHost.Field(Of TextBox)(frm, "txtProductKey").Text = "ABCDE-FGHJK-LMNPQ-RSTUV-WXYZ2-34567"
-            TestHost.Click(frm, "btnActivateManually")
+            Field(Of TextBox)(frm, "txtProductKey").Text = "ABCDE-FGHJK-LMNPQ-RSTUV-WXYZ2-34567"
+            Click(frm, "btnActivateManually")
             Assert.DoesNotContain("successfully activated", d.Seen.Single())
         End Using
         AssertLocked()
@@ -174,9 +174,9 @@ Public Class LicenceTests
         server.Stop()
         Dim frm As frmActivationManager = Manager()
         Using d As New Dialogs(Dialogs.Press("Cancel"), Dialogs.Press("OK"), Dialogs.Fill("OK", "txtLicenseNo", "RP-1234"), Dialogs.Press("OK"))
-            TestHost.Click(frm, "btnActivate")
+            Click(frm, "btnActivate")
             Assert.StartsWith("Activation Cancelled |", d.Seen(1))
-            TestHost.Click(frm, "btnActivate")
+            Click(frm, "btnActivate")
             Assert.StartsWith("Unknown Issue | The following error has occured with this process.", d.Seen(3))
         End Using
         AssertLocked()
@@ -187,15 +187,15 @@ Public Class LicenceTests
     Public Sub AboutBoxAndCertificateShowTheLicence()
         Dim about As New frmAbout
         about.Show()
-        Assert.Equal("A key is required 1-User 16-Erg", TestHost.Field(Of Label)(about, "lblEdition").Text)
-        Assert.Equal("License: ", TestHost.Field(Of Label)(about, "lblLicence").Text)
+        Assert.Equal("A key is required 1-User 16-Erg", Field(Of Label)(about, "lblEdition").Text)
+        Assert.Equal("License: ", Field(Of Label)(about, "lblLicence").Text)
         about.Close()
 
         Dim certificate As New ucLicenseCertificate
         certificate.ShowLicenseInfo()
-        Assert.Equal("A key is required", TestHost.Field(Of Label)(certificate, "lblEdition").Text)
-        Assert.Equal("Never expires", TestHost.Field(Of Label)(certificate, "lblExpires").Text)
-        Assert.Equal("1", TestHost.Field(Of Label)(certificate, "lbUsers").Text)
+        Assert.Equal("A key is required", Field(Of Label)(certificate, "lblEdition").Text)
+        Assert.Equal("Never expires", Field(Of Label)(certificate, "lblExpires").Text)
+        Assert.Equal("1", Field(Of Label)(certificate, "lbUsers").Text)
     End Sub
 
     <Fact>
@@ -212,7 +212,7 @@ Public Class LicenceTests
             Dim ss As New frmSS
             ss.Show()
             Assert.StartsWith("Please Purchase RowPro! | You have reached the maximum number of rows", d.Seen.Single())
-            Assert.False(TestHost.Field(Of frmPrompt)(ss, "frmPrompt").CanAddToLog)
+            Assert.False(Field(Of frmPrompt)(ss, "frmPrompt").CanAddToLog)
             ss.Close()
         End Using
     End Sub
@@ -223,10 +223,10 @@ Public Class LicenceTests
         Dim tab As New uclTrainingPlanTab
         host.Controls.Add(tab)
         host.Show()
-        Assert.False(TestHost.Field(Of Button)(tab, "btnDeleteTrainingPlan").Enabled)
+        Assert.False(Field(Of Button)(tab, "btnDeleteTrainingPlan").Enabled)
         Using d As New Dialogs(Dialogs.Press("OK"), Dialogs.Press("Cancel"), Dialogs.Press("OK"), Dialogs.Press("Cancel"), Dialogs.Press("OK"))
             For i As Integer = 1 To 3
-                TestHost.Click(tab, "btnTrainingPlanWizard")
+                Click(tab, "btnTrainingPlanWizard")
             Next
             Assert.Contains("you may run the Training Plan Wizard 1 more time(s).", d.Seen(0))
             Assert.Contains("you may run the Training Plan Wizard 0 more time(s).", d.Seen(2))
@@ -241,10 +241,10 @@ Public Class LicenceTests
     Public Sub SessionSetupOffersShortSetPiecesAndNoUserChange()
         Dim ss As New frmSS
         ss.Show()
-        Assert.False(TestHost.Field(Of Button)(ss, "btnUsers").Enabled)
-        Assert.False(TestHost.Field(Of ComboBox)(ss, "comCurrentUser").Enabled)
-        ss.SelectRow(TestHost.Field(Of RadioButton)(ss, "ubtnSetPiece"), True)
-        Dim offered As String() = TestHost.Field(Of ListView)(ss, "LsvSession").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+        Assert.False(Field(Of Button)(ss, "btnUsers").Enabled)
+        Assert.False(Field(Of ComboBox)(ss, "comCurrentUser").Enabled)
+        ss.SelectRow(Field(Of RadioButton)(ss, "ubtnSetPiece"), True)
+        Dim offered As String() = Field(Of ListView)(ss, "LsvSession").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
         ss.Close()
         ' Those under 1,000 m or 1,000 s of all the set pieces.
         Dim all As DataTable = TestHost.Db().GetDataSet(New DataSet, TestHost.Db().sqlGetSetPiece).Tables(0)
@@ -256,10 +256,10 @@ Public Class LicenceTests
     Public Sub ASecondUserIsRefused()
         ' The Coaching Clinic's answer to an unlicensed copy is tested in Sessions.Tests.
         Using d As New Dialogs(Dialogs.Press("OK"))
-            TestHost.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             Dim users As New frmUsers
             users.Show()
-            TestHost.Click(users, "btnAdd")
+            Click(users, "btnAdd")
             Assert.StartsWith("Maximum User Limit Reached | RowPro cannot add any more users to your current license, which is limited to 1 user(s).", d.Seen(0))
             users.Close()
         End Using

@@ -10,19 +10,13 @@ Imports RowPro.GUI
 ''' </summary>
 Friend Module TestHost
     Private ready As Boolean
-    Private ReadOnly Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase
 
     ''' <summary>Where the licence file's second copy goes (the code puts it under SystemRoot).</summary>
     Public ReadOnly SecondCopyFolder As String = Path.Combine(Path.GetTempPath(), "rp-licence-" & Diagnostics.Process.GetCurrentProcess().Id)
 
     Public Sub Prepare()
         If Not ready Then
-            ' The program's folder ends with a separator when it runs; the GUI appends names to it.
-            Dim appBase As String = AppDomain.CurrentDomain.BaseDirectory
-            If Not appBase.EndsWith(Path.DirectorySeparatorChar) Then
-                Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", Flags).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
-                setup.ApplicationBase = appBase & Path.DirectorySeparatorChar
-            End If
+            EndProgramFolderWithSeparator()
             Directory.CreateDirectory(SecondCopyFolder)
             Environment.SetEnvironmentVariable("SystemRoot", SecondCopyFolder)
             PointServicesAt(Port)
@@ -87,18 +81,6 @@ Friend Module TestHost
         Return value
     End Function
 
-    ''' <summary>A new RowPro user, made as the new-user form makes one; it becomes the current user.</summary>
-    Public Function NewUser(ByVal firstNames As String, ByVal surname As String) As Integer
-        Dim frm As New frmNewUser
-        frm.Show()
-        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
-        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
-        Field(Of TextBox)(frm, "txtSurname").Text = surname
-        frm.CreateUser()
-        frm.Dispose()
-        Return CurrentUser().UserID
-    End Function
-
     ''' <summary>A bare row in the log.</summary>
     Public Sub AddRow(ByVal rowID As Integer)
         Dim cmd As New RowPro.OleDb.OleDbCommand("INSERT INTO [Row] (RowID, RowDate, TotalDistance) VALUES (@RowID, @RowDate, 2000)")
@@ -147,46 +129,6 @@ Friend Module TestHost
     Public Function CurrentUser() As User
         Return CType(Globals("clsUser"), User)
     End Function
-
-    ''' <summary>The program's globals (modInit, modGlobal; a WithEvents global is a property).</summary>
-    Public Function Globals(ByVal name As String) As Object
-        Dim m As MemberInfo = GlobalMember(name)
-        If TypeOf m Is FieldInfo Then Return CType(m, FieldInfo).GetValue(Nothing)
-        Return CType(m, PropertyInfo).GetValue(Nothing, Nothing)
-    End Function
-
-    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        Dim m As MemberInfo = GlobalMember(name)
-        If TypeOf m Is FieldInfo Then CType(m, FieldInfo).SetValue(Nothing, value) Else CType(m, PropertyInfo).SetValue(Nothing, value, Nothing)
-    End Sub
-
-    Private Function GlobalMember(ByVal name As String) As MemberInfo
-        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
-            Dim t As Type = GetType(frmMain).Assembly.GetType(moduleName)
-            Dim m As MemberInfo = If(CType(t.GetField(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic), MemberInfo), t.GetProperty(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic))
-            If m IsNot Nothing Then Return m
-        Next
-        Throw New MissingFieldException(name)
-    End Function
-
-    ''' <summary>A control or field of a form by its name.</summary>
-    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
-        Return CType(owner.GetType().GetField(name, Flags).GetValue(owner), T)
-    End Function
-
-    ''' <summary>Runs a method of a form (a handler, a private step) by its name.</summary>
-    Public Function Invoke(ByVal owner As Object, ByVal name As String, ParamArray args() As Object) As Object
-        For Each m As MethodInfo In owner.GetType().GetMethods(Flags)
-            If m.Name = name AndAlso m.GetParameters().Length = args.Length Then Return m.Invoke(owner, args)
-        Next
-        Throw New MissingMethodException(owner.GetType().Name, name)
-    End Function
-
-    Public Sub Click(ByVal owner As Object, ByVal button As String)
-        Field(Of Button)(owner, button).PerformClick()
-    End Sub
 
     ''' <summary>Pumps this thread's messages until the condition holds (or fails after 20 s).</summary>
     Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)

@@ -22,7 +22,7 @@ Public Class NetworkTests
     Public Sub New()
         TestHost.FreshDatabase()
         TestHost.ResetConnectionMonitor()
-        TestHost.NewUser("Ann", "Lee")
+        NewUser("Ann", "Lee")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -62,12 +62,12 @@ Public Class NetworkTests
         For Each item As ListViewItem In Rows(log).Items
             item.Selected = True
         Next
-        TestHost.Invoke(log, "GetRecordType", CStr(Rows(log).Items(0).Tag))
+        Invoke(log, "GetRecordType", CStr(Rows(log).Items(0).Tag))
         Return log
     End Function
 
     Private Shared Function Rows(ByVal log As uclRowingLog) As ListView
-        Return TestHost.Field(Of ListView)(log, "LsvRowLog")
+        Return Field(Of ListView)(log, "LsvRowLog")
     End Function
 
     ''' <summary>The C2 column of the log's rows.</summary>
@@ -82,16 +82,16 @@ Public Class NetworkTests
     Private Shared Sub ManualRow(ByVal day As Date, ByVal metres As Integer)
         Dim frm As New frmRowingLogManual
         frm.Show()
-        TestHost.Field(Of DateTimePicker)(frm, "dtpRowDate").Value = day
-        TestHost.Field(Of TextBox)(frm, "txtMetres").Text = metres.ToString()
-        TestHost.Field(Of TextBox)(frm, "txtMetres").Tag = metres.ToString()
+        Field(Of DateTimePicker)(frm, "dtpRowDate").Value = day
+        Field(Of TextBox)(frm, "txtMetres").Text = metres.ToString()
+        Field(Of TextBox)(frm, "txtMetres").Tag = metres.ToString()
         For Each box As String In {"txtTimeHH", "txtTimeSS", "txtTimeD", "txtPaceSS", "txtPaceD"}
-            TestHost.Field(Of TextBox)(frm, box).Text = "0"
+            Field(Of TextBox)(frm, box).Text = "0"
         Next
-        TestHost.Field(Of TextBox)(frm, "txtTimeMM").Text = CStr(metres \ 250)
-        TestHost.Field(Of TextBox)(frm, "txtPaceM").Text = "2"
-        TestHost.Field(Of TextBox)(frm, "TxtFormat").Text = metres & "m"
-        TestHost.Invoke(frm, "btnAdd_Click", frm, EventArgs.Empty)
+        Field(Of TextBox)(frm, "txtTimeMM").Text = CStr(metres \ 250)
+        Field(Of TextBox)(frm, "txtPaceM").Text = "2"
+        Field(Of TextBox)(frm, "TxtFormat").Text = metres & "m"
+        Invoke(frm, "btnAdd_Click", frm, EventArgs.Empty)
         frm.Dispose()
     End Sub
 
@@ -100,7 +100,7 @@ Public Class NetworkTests
         Return Sub(f)
                    Dim ticker As New Timer With {.Interval = 100}
                    AddHandler ticker.Tick, Sub()
-                                               If TestHost.Field(Of Label)(f, "lblUploadHeader").Text <> "UPLOAD COMPLETE" Then Exit Sub
+                                               If Field(Of Label)(f, "lblUploadHeader").Text <> "UPLOAD COMPLETE" Then Exit Sub
                                                ticker.Stop()
                                                Dialogs.Button(f, "Close").PerformClick()
                                            End Sub
@@ -115,7 +115,7 @@ Public Class NetworkTests
         Dim log As uclRowingLog = LogWithRows(2000, 5000)
         ' The logbook ID is asked for once and kept with the user.
         Using d As New Dialogs(Dialogs.Fill("OK", "txtUserID", "4711"), CloseWhenComplete())
-            TestHost.Invoke(log, "UploadToC2_Click", log, EventArgs.Empty)
+            Invoke(log, "UploadToC2_Click", log, EventArgs.Empty)
             Assert.StartsWith("Concept2 Ranking ID # |", d.Seen(0))
             Assert.StartsWith("Rowfile Uploads |", d.Seen(1))
         End Using
@@ -134,13 +134,13 @@ Public Class NetworkTests
         WaitForConnection()
         Dim log As uclRowingLog = LogWithRows(2000)
         Dim exportToConcept2 As Action(Of Form) = Sub(f)
-                                                      TestHost.Field(Of RadioButton)(f, "optConcept2").Checked = True
+                                                      Field(Of RadioButton)(f, "optConcept2").Checked = True
                                                       Dialogs.Button(f, "Export").PerformClick()
                                                       ' A newly entered ID leaves the export window open.
                                                       Dialogs.Button(f, "Cancel").PerformClick()
                                                   End Sub
         Using d As New Dialogs(exportToConcept2, Dialogs.Fill("OK", "txtUserID", "4711"))
-            TestHost.Invoke(log, "ExportRow")
+            Invoke(log, "ExportRow")
             Assert.StartsWith("RowPro Export Utility |", d.Seen(0))
         End Using
         Assert.Equal({"C2"}, Marks(log))
@@ -152,7 +152,7 @@ Public Class NetworkTests
     Public Sub UploadWaitsForTheConnectionWhileTheServerIsStopped()
         Dim log As uclRowingLog = LogWithRows(2000)
         Using d As New Dialogs(Dialogs.Fill("OK", "txtUserID", "4711"), CloseWhenComplete())
-            TestHost.Invoke(log, "UploadToC2_Click", log, EventArgs.Empty)
+            Invoke(log, "UploadToC2_Click", log, EventArgs.Empty)
             ' What the tray icon's tip shows of the connection monitor.
             TestHost.WaitUntil(Function() InternetConnection.StatusText = "Unable to Connect")
             Assert.Empty(d.Seen)
@@ -180,21 +180,21 @@ Public Class NetworkTests
         Dim rower As StandIn.SessionService.RowerRecord = server.Sessions.Rowers.Single(Function(r) r.Rower.Name = "Ann Lee")
         Assert.Equal(TestHost.CurrentUser().UserID, rower.UserId)
 
-        Dim sessions As ListView = TestHost.Field(Of ListView)(tab, "lsvSessions")
+        Dim sessions As ListView = Field(Of ListView)(tab, "lsvSessions")
         Assert.Equal("Sunday 5k", sessions.Items.Cast(Of ListViewItem).Single().Text)
         sessions.Items(0).Selected = True
-        TestHost.Click(tab, "btnRegister")
+        Click(tab, "btnRegister")
         Assert.Contains(rower.Rower.Id, server.Sessions.Sessions.Single().Participants)
         Assert.Equal("Registered", sessions.Items(0).SubItems(2).Text)
 
         sessions.Items(0).Selected = True
-        TestHost.Click(tab, "btnWithdraw")
+        Click(tab, "btnWithdraw")
         Assert.DoesNotContain(rower.Rower.Id, server.Sessions.Sessions.Single().Participants)
         Assert.Equal("", sessions.Items(0).SubItems(2).Text)
     End Sub
 
     Private Shared Function Message(ByVal owner As Control, Optional ByVal label As String = "ctlInternetConnectionLabel") As String
-        Return TestHost.Field(Of ctlInternetConnectionLabel)(owner, label).ConnectionMessage.Message
+        Return Field(Of ctlInternetConnectionLabel)(owner, label).ConnectionMessage.Message
     End Function
 
     <Fact>
@@ -203,7 +203,7 @@ Public Class NetworkTests
         Dim tab As uclOarbitsMain = Shown(New uclOarbitsMain)
         tab.Refresh()
         Assert.Equal("Unable to Connect", Message(tab))
-        Assert.Empty(TestHost.Field(Of ListView)(tab, "lsvSessions").Items)
+        Assert.Empty(Field(Of ListView)(tab, "lsvSessions").Items)
     End Sub
 
     <Fact>
@@ -211,41 +211,41 @@ Public Class NetworkTests
         StartServer()
         race = New StandIn.RaceServer(server.Sessions, TestHost.FreePort())
         race.Start()
-        CType(TestHost.Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & race.Port
+        CType(Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & race.Port
         WaitForConnection()
 
         ' Hosting, from the Control Centre's Internet tab: the session server keeps the race.
         Dim tab As uclOarbitsMain = Shown(New uclOarbitsMain)
         tab.Refresh()
-        TestHost.Field(Of TextBox)(tab, "txtHostName").Text = "Evening 2k"
-        TestHost.Field(Of NumericUpDown)(tab, "nudHostDuration").Value = 2000
-        TestHost.Field(Of DateTimePicker)(tab, "dtpHostScheduled").Value = Now.AddHours(2)
-        TestHost.Click(tab, "btnHost")
+        Field(Of TextBox)(tab, "txtHostName").Text = "Evening 2k"
+        Field(Of NumericUpDown)(tab, "nudHostDuration").Value = 2000
+        Field(Of DateTimePicker)(tab, "dtpHostScheduled").Value = Now.AddHours(2)
+        Click(tab, "btnHost")
         Dim stored As com_solvonixwww.InternetSession = server.Sessions.Sessions.Single().Session
         Dim id As Integer = stored.Id
         Assert.Equal({"Evening 2k", "2000", "ScheduledRace"}, {stored.Name, CStr(stored.Duration.value), stored.Type.ToString()})
-        Assert.Equal("Evening 2k", TestHost.Field(Of ListView)(tab, "lsvSessions").Items(0).Text)
+        Assert.Equal("Evening 2k", Field(Of ListView)(tab, "lsvSessions").Items(0).Text)
 
         Dim ss As New frmSS
         hosts.Add(ss)
         ss.Show()
-        TestHost.Field(Of RadioButton)(ss, "ubtnInternet").Checked = True
-        Dim list As ListView = TestHost.Field(Of ListView)(ss, "lsvSession")
+        Field(Of RadioButton)(ss, "ubtnInternet").Checked = True
+        Dim list As ListView = Field(Of ListView)(ss, "LsvSession")
         TestHost.WaitUntil(Function() list.Items.Count = 1 AndAlso list.Items(0).SubItems(2).Text.EndsWith(" GMT"))
         Assert.Equal({"Evening 2k", "2000m", Format(stored.Scheduled.ToUniversalTime, "HH:mm") & " GMT", CStr(id)}, list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(4).Select(Function(s) s.Text).ToArray())
-        Assert.True(TestHost.Field(Of Button)(ss, "ubtnRow").Enabled)
+        Assert.True(Field(Of Button)(ss, "ubtnRow").Enabled)
     End Sub
 
     <Fact>
     Public Sub SessionSetupSaysItCannotConnectWhileTheServerIsStopped()
-        CType(TestHost.Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & TestHost.FreePort()
+        CType(Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & TestHost.FreePort()
         Dim ss As New frmSS
         hosts.Add(ss)
         ss.Show()
-        TestHost.Field(Of RadioButton)(ss, "ubtnInternet").Checked = True
+        Field(Of RadioButton)(ss, "ubtnInternet").Checked = True
         TestHost.WaitUntil(Function() Message(ss, "ctlAlertMessage").StartsWith("RowPro is unable to Connect to the Online Rowing Server."))
-        Assert.False(TestHost.Field(Of Button)(ss, "ubtnRow").Enabled)
-        Assert.False(TestHost.Field(Of ListView)(ss, "lsvSession").Visible)
+        Assert.False(Field(Of Button)(ss, "ubtnRow").Enabled)
+        Assert.False(Field(Of ListView)(ss, "LsvSession").Visible)
     End Sub
 
 End Class

@@ -8,17 +8,9 @@ Imports RowPro.GUI
 ''' </summary>
 Friend Module GuiUser
 
-    ''' <summary>
-    ''' The program's folder ends with a separator when it runs; under the test runner it does not,
-    ''' and the GUI appends file names to it directly.
-    ''' </summary>
     Public Sub Prepare(ByVal raceServer As String)
         UiThread()
-        Dim appBase As String = AppDomain.CurrentDomain.BaseDirectory
-        If Not appBase.EndsWith(IO.Path.DirectorySeparatorChar) Then
-            Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
-            setup.ApplicationBase = appBase & IO.Path.DirectorySeparatorChar
-        End If
+        EndProgramFolderWithSeparator()
         If Globals("Config") Is Nothing Then SetGlobal("Config", New clsConfig)
         CType(Globals("Config"), clsConfig).RaceServer = raceServer
         If Globals("clsUser") Is Nothing Then SetGlobal("clsUser", New User)
@@ -44,35 +36,12 @@ Friend Module GuiUser
         user.UserID = userID
     End Sub
 
-    ''' <summary>The program's globals (modInit, modGlobal).</summary>
-    Public Function Globals(ByVal name As String) As Object
-        Return GlobalField(name).GetValue(Nothing)
-    End Function
-
-    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        Dim p As PropertyInfo = GetType(frmMain).Assembly.GetType("RowPro.GUI.modGlobal").GetProperty(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
-        If p IsNot Nothing Then p.SetValue(Nothing, value, Nothing) Else GlobalField(name).SetValue(Nothing, value)
-    End Sub
-
-    Private Function GlobalField(ByVal name As String) As FieldInfo
-        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
-            Dim f As FieldInfo = GetType(frmMain).Assembly.GetType(moduleName).GetField(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
-            If f IsNot Nothing Then Return f
-        Next
-        Throw New MissingFieldException(name)
-    End Function
-
     ''' <summary>The line of frmMain_Load that shows the race server's status in the tray.</summary>
     Public Sub HookTray(ByVal main As frmMain)
         Dim handler As [Delegate] = [Delegate].CreateDelegate(GetType(NetServerConnection.Status_ChangedEventHandler), main, "NetServerConnection_Status_Changed")
         AddHandler NetServerConnection.Status_Changed, CType(handler, NetServerConnection.Status_ChangedEventHandler)
         AddHandler main.Disposed, Sub() RemoveHandler NetServerConnection.Status_Changed, CType(handler, NetServerConnection.Status_ChangedEventHandler)
     End Sub
-
-    ''' <summary>Runs a (private) method of the GUI, as its button or event would.</summary>
-    Public Function Run(ByVal owner As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(owner, args)
-    End Function
 
     ''' <summary>Sets a (friend) property of the GUI.</summary>
     Public Sub SetMember(ByVal owner As Object, ByVal name As String, ByVal value As Object)
@@ -88,15 +57,6 @@ Friend Module GuiUser
         Field(Of NotifyIcon)(main, "nfiWS_Connection").Visible = False
         main.Dispose()
     End Sub
-
-    ''' <summary>A control of a form by its name.</summary>
-    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim p As PropertyInfo = owner.GetType().GetProperty(name, flags)
-        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
-        Return CType(owner.GetType().GetField(name, flags).GetValue(owner), T)
-    End Function
-
 End Module
 
 Friend Module Wait

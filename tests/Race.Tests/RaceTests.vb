@@ -33,8 +33,8 @@ Public Class RaceTests
         Dim main As New frmMain
         ' frmMain_Load hooks the tray icon to the connection's status; that is all of it used here.
         GuiUser.HookTray(main)
-        Dim rsItem As ToolStripMenuItem = GuiUser.Field(Of ToolStripMenuItem)(main, "tsmRS_Disconnect")
-        Dim icon As NotifyIcon = GuiUser.Field(Of NotifyIcon)(main, "nfiRS_Connection")
+        Dim rsItem As ToolStripMenuItem = Field(Of ToolStripMenuItem)(main, "tsmRS_Disconnect")
+        Dim icon As NotifyIcon = Field(Of NotifyIcon)(main, "nfiRS_Connection")
 
         rsItem.PerformClick()
         Wait.Until(Function() CStr(rsItem.Tag) = "Connected")
@@ -108,17 +108,17 @@ Public Class RaceTests
             Dim states As New List(Of RaceClientM.RaceStateM)
             Dim onState As RaceServerConnection.SessionStatus_ChangedEventHandler = Sub(st) states.Add(st)
             AddHandler RaceServerConnection.SessionStatus_Changed, onState
-            GuiUser.SetGlobal("frmDisplayMediator", mediator)
+            SetGlobal("frmDisplayMediator", mediator)
             Dim session As New clsSessionA
-            GuiUser.SetGlobal("clsSession", session)
+            SetGlobal("clsSession", session)
             ' Session setup: Online, Quick Row, its name and distance, then Row
             GuiUser.SetMember(session, "Origin", [Enum].Parse(GetType(frmMain).Assembly.GetType("RowPro.GUI.modInit+SessionOrigin"), "Internet"))
             session.SessionRaceType = clsSessionA.RaceType.Quick
             Dim ss As New frmSS
-            GuiUser.Run(ss, "CreateHandlers")
-            GuiUser.Field(Of TextBox)(ss, "txtRaceName").Text = "Lunch 500"
-            GuiUser.Field(Of NumericUpDown)(ss, "nudDuration").Value = 500
-            GuiUser.Run(ss, "RunInternetRow")
+            Invoke(ss, "CreateHandlers")
+            Field(Of TextBox)(ss, "txtRaceName").Text = "Lunch 500"
+            Field(Of NumericUpDown)(ss, "nudDuration").Value = 500
+            Invoke(ss, "RunInternetRow")
 
             ' The display shows the check-in form for the session the server made
             Dim checkIn As frmCheckIn = CheckInForm.GetInstance()
@@ -158,7 +158,7 @@ Public Class RaceTests
 
             ' Finish ends the race and the session on the display
             button("btnClose").PerformClick()
-            Assert.Equal(SessionM.SessionStatusCode.FINISHED, GuiUser.Field(Of SessionM)(ss, "objMainSession").GetStatusCode())
+            Assert.Equal(SessionM.SessionStatusCode.FINISHED, Field(Of SessionM)(ss, "objMainSession").GetStatusCode())
             Wait.Until(Function() states.LastOrDefault() = RaceClientM.RaceStateM.Closed)
             Assert.Equal({RaceClientM.RaceStateM.Waiting, RaceClientM.RaceStateM.ReadyToStart, RaceClientM.RaceStateM.Starting, RaceClientM.RaceStateM.Racing,
                           RaceClientM.RaceStateM.Finishing, RaceClientM.RaceStateM.Stopped, RaceClientM.RaceStateM.Closed}, states.Distinct().ToArray())
@@ -171,7 +171,7 @@ Public Class RaceTests
         GuiUser.UiThread()
         Dim main As New frmMain
         GuiUser.HookTray(main)
-        Dim icon As NotifyIcon = GuiUser.Field(Of NotifyIcon)(main, "nfiRS_Connection")
+        Dim icon As NotifyIcon = Field(Of NotifyIcon)(main, "nfiRS_Connection")
         Dim lost As Integer = 0
         Dim onLost As NetServerConnection.LostConnectionEventHandler = Sub() lost += 1
         AddHandler NetServerConnection.LostConnection, onLost

@@ -77,7 +77,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub SessionDetailsOfALoggedRowShowItsDataChartAndStrokes()
         Using app As New TestApp, host As New Form
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             Dim rowID As Integer = LogRow(app, #3/1/2008 9:00:00 AM#, {200, 210, 220, 230}, {190, 195, 205})
             Dim log As uclRowingLog = RowingLog(app, host)
             Field(Of ListView)(log, "LsvRowLog").Items(0).Selected = True
@@ -112,7 +112,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub TwoLoggedRowsAreCompared()
         Using app As New TestApp, host As New Form
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             LogRow(app, #3/8/2008#, {220, 220, 220, 220}, {})
             LogRow(app, #3/1/2008#, {200, 200, 200, 200}, {})
             Dim log As uclRowingLog = RowingLog(app, host)
@@ -145,7 +145,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub TheRowingLogIsPrinted()
         Using app As New TestApp, host As New Form
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             LogRow(app, #3/1/2008#, {200, 200, 200, 200}, {})
             LogRow(app, #3/8/2008#, {210, 210}, {})
             Dim log As uclRowingLog = RowingLog(app, host)
@@ -170,13 +170,13 @@ Public Class ReportsTests
     <Fact>
     Public Sub AnIntervalSessionsDetailsSumItsWorkAndRests()
         Using app As New TestApp
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             Dim rowID As Integer = LogRow(app, #3/1/2008#, {}, {}, 1)
             AddSplit(app, rowID, 0, 2, 120000, 400, 100)
             AddSplit(app, rowID, 1, 1, 100000, 500, 220)
             AddSplit(app, rowID, 2, 0, 60000, 150, 90)
             AddSplit(app, rowID, 3, 1, 110000, 500, 200)
-            Dim viewer As frmReportViewer = CType(GetGlobal("ReportViewer"), frmReportViewer)
+            Dim viewer As frmReportViewer = CType(Globals("ReportViewer"), frmReportViewer)
             viewer.ShowSession(rowID, True)
 
             Dim data As ReportDocument = Bound("CRViewer", viewer)
@@ -193,7 +193,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub TheRowingLogsRunningTotalStartsAtTheStartDistanceAndCountsWarmUps()
         Using app As New TestApp, host As New Form
-            app.NewUser("Ann", "Lee").StartMetres = 10000
+            NewUser("Ann", "Lee").StartMetres = 10000
             Dim first As Integer = LogRow(app, #3/1/2008#, {200, 200, 200, 200}, {})
             AddSplit(app, first, 0, 2, 120000, 500, 100)
             AddSplit(app, first, -1, 3, 60000, 300, 80)
@@ -216,10 +216,10 @@ Public Class ReportsTests
     <Fact>
     Public Sub AFilteredRowingLogPrintsOnlyItsRowsWithoutARunningTotal()
         Using app As New TestApp, host As New Form
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             LogRow(app, #3/1/2008#, {200, 200, 200, 200}, {})
             LogRow(app, #3/8/2008#, {210, 210}, {})
-            Dim filter As RowingLogFilter = CType(GetGlobal("clsRowingLogFilter"), RowingLogFilter)
+            Dim filter As RowingLogFilter = CType(Globals("clsRowingLogFilter"), RowingLogFilter)
             filter.UseFilter = True
             filter.FilterByDistance = True
             filter.DistanceTo = 1500
@@ -244,7 +244,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub ACustomSessionsProfileIsMadeForItsReport()
         Using app As New TestApp, studio As New frmCustomSessionStudio
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             studio.Show()
             Field(Of TextBox)(studio, "TxtName").Text = "Pyramid"
             ' The distance is typed in the box the distance label opens.
@@ -270,7 +270,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub ATrainingPlansWeeksArePrinted()
         Using app As New TestApp, host As New Form
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             Dim planID As Integer = NewPlan(101, "Spring plan", #3/3/2008#)
             Dim plans As New uclTrainingPlanTab
             host.Controls.Add(plans)
@@ -298,7 +298,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub ATrainingPlanDayIsPrinted()
         Using app As New TestApp
-            app.NewUser("Ann", "Lee")
+            NewUser("Ann", "Lee")
             Dim planID As Integer = NewPlan(101, "Spring plan", #3/3/2008#)
 
             WhileShown(Of frmTrainingPlanDayDetails)(

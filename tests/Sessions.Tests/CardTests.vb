@@ -65,7 +65,7 @@ Public Class CardTests
     ''' </summary>
     <Fact>
     Public Sub CardResultsGoIntoTheLogAndWorkoutsOntoTheCard()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         WriteCard()
         Dim listed As New List(Of String)
         Using dialogs As New Dialogs(

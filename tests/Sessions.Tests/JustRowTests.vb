@@ -20,7 +20,7 @@ Public Class JustRowTests
     ''' </summary>
     <Fact>
     Public Sub StopRowEndsJustRowWithTheSavePromptAndJustRowRunsAgain()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         JustRowSession.GetInstance().RunJustRow()
         Dim first As SessionM = JustRowSession.GetInstance().StartSession
         Pump(Function() CType(first.GetPlaylist()(0), SegmentM).GetResults(0).Distance > 100)

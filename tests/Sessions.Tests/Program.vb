@@ -24,11 +24,7 @@ Friend Module Program
     End Property
 
     Public Sub Start(Optional ByVal strokeFiles As String = Nothing, Optional ByVal speed As Integer = 100)
-        ' The program's folder ends with a separator when it runs; the GUI appends file names to it.
-        If Not AppDomain.CurrentDomain.BaseDirectory.EndsWith(Path.DirectorySeparatorChar) Then
-            Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain, Nothing), AppDomainSetup)
-            setup.ApplicationBase = Folder & Path.DirectorySeparatorChar
-        End If
+        EndProgramFolderWithSeparator()
         ' the Just Row an earlier test left running ends as a session screen ends it
         If JustRowSession.GetInstance().SessionState = JustRowSession.State.Started Then
             JustRowSession.GetInstance().RunNextJustRow = False
@@ -72,18 +68,6 @@ Friend Module Program
 
     Public Function Main() As frmMain
         Return CType(Globals("MainForm"), frmMain)
-    End Function
-
-    ''' <summary>A new user of this computer, signed in, made as the user list makes one.</summary>
-    Public Function NewUser(ByVal firstNames As String, ByVal surname As String) As Integer
-        Dim frm As New frmNewUser
-        frm.Show()
-        Field(Of RadioButton)(frm, "rdbNewRowProUser").Checked = True
-        Field(Of TextBox)(frm, "txtFirstNames").Text = firstNames
-        Field(Of TextBox)(frm, "txtSurname").Text = surname
-        frm.CreateUser()
-        frm.Dispose()
-        Return User.UserID
     End Function
 
     ''' <summary>
@@ -138,65 +122,6 @@ Friend Module Program
     Public Function Display() As String
         Return Runtime.InteropServices.Marshal.PtrToStringAnsi(Display_Describe())
     End Function
-
-    ''' <summary>The program's globals (modInit, modGlobal).</summary>
-    Public Function Globals(ByVal name As String) As Object
-        Return GlobalMember(name).GetValue(Nothing, Nothing)
-    End Function
-
-    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        GlobalMember(name).SetValue(Nothing, value, Nothing)
-    End Sub
-
-    Private Function GlobalMember(ByVal name As String) As PropertyOrField
-        For Each moduleName As String In {"RowPro.GUI.modInit", "RowPro.GUI.modGlobal"}
-            Dim t As Type = GetType(frmMain).Assembly.GetType(moduleName)
-            ' WithEvents globals are properties over a hidden field
-            Dim p As PropertyInfo = t.GetProperty(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
-            If p IsNot Nothing Then Return New PropertyOrField(p)
-            Dim f As FieldInfo = t.GetField(name, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
-            If f IsNot Nothing Then Return New PropertyOrField(f)
-        Next
-        Throw New MissingFieldException(name)
-    End Function
-
-    Private Class PropertyOrField
-        Private ReadOnly p As PropertyInfo
-        Private ReadOnly f As FieldInfo
-        Sub New(ByVal p As PropertyInfo)
-            Me.p = p
-        End Sub
-        Sub New(ByVal f As FieldInfo)
-            Me.f = f
-        End Sub
-        Function GetValue(ByVal owner As Object, ByVal index() As Object) As Object
-            Return If(p IsNot Nothing, p.GetValue(owner, index), f.GetValue(owner))
-        End Function
-        Sub SetValue(ByVal owner As Object, ByVal value As Object, ByVal index() As Object)
-            If p IsNot Nothing Then p.SetValue(owner, value, index) Else f.SetValue(owner, value)
-        End Sub
-    End Class
-
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ''' <summary>A control or field of a form by its name.</summary>
-    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
-        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return CType(p.GetValue(owner, Nothing), T)
-        Return CType(owner.GetType().GetField(name, Flags).GetValue(owner), T)
-    End Function
-
-    ''' <summary>Runs a method of an object (a private step, a handler) by its name.</summary>
-    Public Function Invoke(ByVal owner As Object, ByVal name As String, ParamArray args() As Object) As Object
-        For Each m As MethodInfo In owner.GetType().GetMethods(Flags)
-            If m.Name = name AndAlso m.GetParameters().Length = args.Length Then Return m.Invoke(owner, args)
-        Next
-        Throw New MissingMethodException(owner.GetType().Name, name)
-    End Function
-
-    Public Sub Click(ByVal owner As Object, ByVal button As String)
-        Field(Of Button)(owner, button).PerformClick()
-    End Sub
 
     ''' <summary>Selects the item of a list whose first column has the text.</summary>
     Public Sub SelectItem(ByVal list As ListView, ByVal text As String)

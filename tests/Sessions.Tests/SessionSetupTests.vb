@@ -48,7 +48,7 @@ Public Class SessionSetupTests
 
     <Fact>
     Public Sub SetPieceIsRowedAndLogged()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         Using dialogs As Dialogs = SessionSetup(
             Sub(ss)
                 SelectItem(Field(Of ListView)(ss, "LsvSession"), "500m")
@@ -73,7 +73,7 @@ Public Class SessionSetupTests
     ''' </summary>
     <Fact>
     Public Sub CustomSessionIsRowedPieceByPieceAndLogged()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         Sql("INSERT INTO [Session] (UserID, Name, TypeID, Duration, UnitID, Pace, HR, SPM, PaceTypeID, Intervals) VALUES (?, 'Two pieces', 4, 500, 1, True, False, True, 1, 2)", id)
         Dim sessionID As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session]")
         Sql("INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, [Level]) VALUES (?, 1, 1, 200, 2)", sessionID)
@@ -107,7 +107,7 @@ Public Class SessionSetupTests
     ''' </summary>
     <Fact>
     Public Sub RaceAgainstAPaceBoatIsRowedAndLogged()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         Sql("INSERT INTO Boat (BoatID, UserID, Name, Type, Duration, UnitID, VisualID, Split, Gender) VALUES (2, ?, 'Even 2:10', 0, 500, 1, 2, 100, 'F')", id)
         For split As Integer = 1 To 5
             Sql("INSERT INTO BoatSplit (BoatID, SplitNo, Pace, SPM, DutyCycle) VALUES (2, ?, 130, 24, 40)", split)
@@ -149,7 +149,7 @@ Public Class SessionSetupTests
     <Fact>
     Public Sub TrainingPlanDayIsRowedAndLoggedAgainstThePlan()
         Program.Start(SteadyRow(20), 2000)
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         ' template 101 rows a 15 minute aerobic row on day 3
         GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {101, "Keep fit", Today.AddDays(-2)})
         Dim planSession As Integer = Db.GetInteger("SELECT TrainingPlanSessionID FROM TrainingPlanSession WHERE [Day] = 3")
@@ -186,7 +186,7 @@ Public Class SessionSetupTests
     ''' <summary>Stop Row during a set piece ends it as stopped; what was rowed is logged.</summary>
     <Fact>
     Public Sub StopRowStopsTheSetPieceAndLogsWhatWasRowed()
-        Dim id As Integer = NewUser("Ann", "Lee")
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
         Dim rowed As Double
         Using dialogs As Dialogs = SessionSetup(
             Sub(ss) SelectItem(Field(Of ListView)(ss, "LsvSession"), "500m"),
