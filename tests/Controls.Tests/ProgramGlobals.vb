@@ -6,8 +6,8 @@ Imports RowPro.GUI
 
 ''' <summary>
 ''' How the GUI's tests reach the program: its folder as it sees it, its globals (modInit,
-''' modGlobal) and the controls and private steps of its forms, by name. Linked into each GUI
-''' test project.
+''' modGlobal), the controls and private steps of its forms by name, a new user, and a free port
+''' for a stand-in server. Linked into each GUI test project.
 ''' </summary>
 Friend Module ProgramGlobals
 
@@ -78,6 +78,15 @@ Friend Module ProgramGlobals
             frm.CreateUser()
         End Using
         Return CType(Globals("clsUser"), RowPro.GUI.User)
+    End Function
+
+    ''' <summary>A free port of this machine, for a stand-in server.</summary>
+    Public Function FreePort() As Integer
+        Dim l As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, System.Net.IPEndPoint).Port
+        l.Stop()
+        Return port
     End Function
 
 End Module

@@ -114,14 +114,6 @@ Friend Module TestHost
         settings("RPEngine_SolvoNix_RowFile") = "http://127.0.0.1:" & port & "/RowFile.asmx"
     End Sub
 
-    Public Function FreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        Return port
-    End Function
-
     Public Function Db() As RowPro.Database.clsDatabase
         Return CType(Globals("db"), RowPro.Database.clsDatabase)
     End Function

@@ -209,7 +209,7 @@ Public Class NetworkTests
     <Fact>
     Public Sub HostedScheduledRaceIsListedInSessionSetup()
         StartServer()
-        race = New StandIn.RaceServer(server.Sessions, TestHost.FreePort())
+        race = New StandIn.RaceServer(server.Sessions, FreePort())
         race.Start()
         CType(Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & race.Port
         WaitForConnection()
@@ -238,7 +238,7 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub SessionSetupSaysItCannotConnectWhileTheServerIsStopped()
-        CType(Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & TestHost.FreePort()
+        CType(Globals("Config"), clsConfig).RaceServer = "127.0.0.1:" & FreePort()
         Dim ss As New frmSS
         hosts.Add(ss)
         ss.Show()

@@ -245,12 +245,4 @@ Public Class RaceTests
         NetServerConnection.Connect()
         Wait.Until(Function() NetServerConnection.GetConnectionState() = NetClientM.ConnectState.Registered)
     End Sub
-
-    Private Shared Function FreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        Return port
-    End Function
 End Class

@@ -148,12 +148,4 @@ Public Class ResourceTests
                      clients.Select(Function(c) CType(c, Web.Services.Protocols.SoapHttpClientProtocol).Url))
     End Sub
 
-    Private Shared Function FreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        Return port
-    End Function
-
 End Class
