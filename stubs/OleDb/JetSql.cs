@@ -177,7 +177,7 @@ namespace RowPro.OleDb
 
     internal sealed class SelectPart
     {
-        public string Core;          // SELECT ... [GROUP BY/HAVING], no ORDER BY or LIMIT
+        public string Core;          // SELECT ... [GROUP BY], no ORDER BY or LIMIT
         public string Top;
         public SelectStmt Nested;    // a parenthesised statement
     }
@@ -393,7 +393,6 @@ namespace RowPro.OleDb
                 bool f = true;
                 do { if (!f) sb.Append(", "); f = false; sb.Append(Expr().Sql); } while (AcceptOp(","));
             }
-            if (AcceptWord("HAVING")) sb.Append(" HAVING " + Expr().Sql);
             part.Core = sb.ToString();
         }
 
@@ -756,8 +755,8 @@ namespace RowPro.OleDb
                     l = new Ex("(" + l.Sql + (not ? " IS NOT NULL)" : " IS NULL)"), JType.Bool);
                     continue;
                 }
-                bool negate = false;
-                if (IsWord(k, "NOT") && (IsWord(Peek(1), "IN") || IsWord(Peek(1), "LIKE") || IsWord(Peek(1), "BETWEEN"))) { pos++; negate = true; k = Peek(); }
+                bool negate = IsWord(k, "NOT") && IsWord(Peek(1), "IN");
+                if (negate) pos++;
                 string nt = negate ? " NOT" : "";
                 if (AcceptWord("IN"))
                 {
@@ -774,21 +773,6 @@ namespace RowPro.OleDb
                     l = new Ex("(" + l.Sql + nt + " IN (" + list + "))", JType.Bool);
                     continue;
                 }
-                if (AcceptWord("LIKE"))
-                {
-                    var r = ParseConcat();
-                    l = new Ex("(" + l.Sql + nt + " LIKE " + r.Sql + ")", JType.Bool);
-                    continue;
-                }
-                if (AcceptWord("BETWEEN"))
-                {
-                    var a = ParseConcat();
-                    ExpectWord("AND");
-                    var b = ParseConcat();
-                    l = new Ex("(" + l.Sql + nt + " BETWEEN " + a.Sql + " AND " + b.Sql + ")", JType.Bool);
-                    continue;
-                }
-                if (negate) throw Err("expected IN, LIKE or BETWEEN");
                 return l;
             }
         }
