@@ -1,9 +1,7 @@
 // Stand-in for the ADOX (Microsoft ADO Ext. for DDL and Security) and JRO (Jet Replication
-// Objects) COM libraries: the catalog members RowPro.Database uses to list tables, columns, keys
-// and indexes, working on the SQLite file that a Jet connection string names. Dropping a key,
-// index or column and JetEngine.CompactDatabase serve only clsDatabase's DeleteColumn (called
-// from ResizeColumn, which nothing calls) and CompactRepair (which nothing calls): no job reaches
-// them, so they are not done here and fail.
+// Objects) COM libraries: the catalog members RowPro.Database uses to list and drop keys,
+// indexes and columns, and JetEngine.CompactDatabase, working on the SQLite file that a Jet
+// connection string names.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -57,7 +55,16 @@ namespace ADOX
             return rows;
         }
 
-        internal static NotSupportedException Unreached() { return new NotSupportedException("The database stand-in does not change keys, indexes or columns, nor compact: no job of the program does."); }
+        internal void Execute(params string[] sql)
+        {
+            using (var c = Open())
+            using (var tx = c.BeginTransaction())
+            {
+                foreach (var s in sql)
+                    using (var cmd = new SqliteCommand(s, c, tx)) cmd.ExecuteNonQuery();
+                tx.Commit();
+            }
+        }
 
         public Tables Tables { get { return new Tables(this); } }
     }
@@ -74,11 +81,15 @@ namespace ADOX
             return l;
         }
 
+        public int Count { get { return Names().Count; } }
+
         public Table this[object item]
         {
             get
             {
-                foreach (var n in Names()) if (string.Equals(n, Convert.ToString(item), StringComparison.OrdinalIgnoreCase)) return new Table(cat, n);
+                var names = Names();
+                if (item is int) return new Table(cat, names[(int)item]);
+                foreach (var n in names) if (string.Equals(n, Convert.ToString(item), StringComparison.OrdinalIgnoreCase)) return new Table(cat, n);
                 throw new ArgumentException("Item cannot be found in the collection corresponding to the requested name or ordinal.");
             }
         }
@@ -95,6 +106,7 @@ namespace ADOX
         internal Table(Catalog cat, string name) { this.cat = cat; Name = name; }
 
         public string Name { get; private set; }
+        public string Type { get { return "TABLE"; } }
         public Columns Columns { get { return new Columns(this); } }
         public Indexes Indexes { get { return new Indexes(this); } }
         public Keys Keys { get { return new Keys(this); } }
@@ -115,6 +127,53 @@ namespace ADOX
             }
         }
 
+        // Makes the table again without its primary key (dropPrimary), one foreign key (dropForeign),
+        // or one UNIQUE constraint index (dropUnique); rows and other indexes are kept.
+        internal void Rebuild(bool dropPrimary, long dropForeign, string dropUnique)
+        {
+            var cols = Info();
+            var defs = new List<string>();
+            var pk = new SortedDictionary<long, string>();
+            bool auto = AutoIncrement;
+            foreach (var c in cols)
+            {
+                string name = (string)c[1], type = Convert.ToString(c[2]);
+                string d = Quote(name) + " " + type;
+                string u = type.ToUpperInvariant();
+                if (u.StartsWith("TEXT") || u.StartsWith("MEMO")) d += " COLLATE NOCASE";
+                if (Convert.ToInt64(c[3]) != 0) d += " NOT NULL";
+                if (!(c[4] is DBNull)) d += " DEFAULT " + c[4];
+                if (Convert.ToInt64(c[5]) > 0) pk[Convert.ToInt64(c[5])] = name;
+                if (auto && Convert.ToInt64(c[5]) == 1 && !dropPrimary && u == "INTEGER") d += " PRIMARY KEY AUTOINCREMENT";
+                defs.Add(d);
+            }
+            if (!dropPrimary && pk.Count > 0 && !auto) defs.Add("PRIMARY KEY (" + string.Join(", ", new List<string>(pk.Values).ConvertAll(Quote)) + ")");
+            var fks = new Dictionary<long, List<object[]>>();
+            foreach (var f in cat.Query("PRAGMA foreign_key_list(" + Q + ")"))
+            {
+                long id = Convert.ToInt64(f[0]);
+                if (id == dropForeign) continue;
+                if (!fks.ContainsKey(id)) fks[id] = new List<object[]>();
+                fks[id].Add(f);
+            }
+            foreach (var f in fks.Values)
+                defs.Add("FOREIGN KEY (" + string.Join(", ", f.ConvertAll(x => Quote((string)x[3]))) + ") REFERENCES " + Quote((string)f[0][2]) + " (" + string.Join(", ", f.ConvertAll(x => Quote((string)x[4]))) + ")");
+            foreach (var ix in cat.Query("PRAGMA index_list(" + Q + ")"))
+            {
+                if ((string)ix[3] != "u" || (string)ix[1] == dropUnique) continue;
+                var ixCols = cat.Query("PRAGMA index_info(" + Quote((string)ix[1]) + ")").ConvertAll(x => Quote((string)x[2]));
+                defs.Add("UNIQUE (" + string.Join(", ", ixCols) + ")");
+            }
+            var sql = new List<string>();
+            sql.Add("CREATE TABLE \"__rebuild\" (" + string.Join(", ", defs) + ")");
+            string list = string.Join(", ", cols.ConvertAll(x => Quote((string)x[1])));
+            sql.Add("INSERT INTO \"__rebuild\" (" + list + ") SELECT " + list + " FROM " + Q);
+            var indexes = cat.Query("SELECT sql FROM sqlite_master WHERE type = 'index' AND tbl_name = '" + Name.Replace("'", "''") + "' AND sql IS NOT NULL");
+            sql.Add("DROP TABLE " + Q);
+            sql.Add("ALTER TABLE \"__rebuild\" RENAME TO " + Q);
+            foreach (var i in indexes) sql.Add((string)i[0]);
+            cat.Execute(sql.ToArray());
+        }
     }
 
     public class Property
@@ -145,6 +204,7 @@ namespace ADOX
 
     public class Column
     {
+        public Column() { }
         internal Column(string name) { Name = name; }
         public string Name { get; set; }
         public DataTypeEnum Type { get; internal set; }
@@ -199,9 +259,26 @@ namespace ADOX
             return d;
         }
 
+        public int Count { get { return List().Count; } }
+
+        public Column this[object item]
+        {
+            get
+            {
+                var l = List();
+                if (item is int) return l[(int)item];
+                foreach (var c in l) if (string.Equals(c.Name, Convert.ToString(item), StringComparison.OrdinalIgnoreCase)) return c;
+                throw new ArgumentException("Item cannot be found in the collection corresponding to the requested name or ordinal.");
+            }
+        }
+
         public IEnumerator GetEnumerator() { return List().GetEnumerator(); }
 
-        public void Delete(object item) { throw Catalog.Unreached(); }
+        public void Delete(object item)
+        {
+            string name = this[item].Name;
+            table.Catalog.Execute("ALTER TABLE " + table.Q + " DROP COLUMN " + Table.Quote(name));
+        }
     }
 
     public class Index
@@ -209,6 +286,7 @@ namespace ADOX
         public string Name { get; set; }
         public Columns Columns { get { return columns; } }
         internal Columns columns;
+        internal string Origin;
     }
 
     public class Indexes : IEnumerable
@@ -223,14 +301,24 @@ namespace ADOX
             {
                 if ((string)ix[3] == "pk") continue;
                 var cols = new IndexColumns(table, (string)ix[1]);
-                l.Add(new Index { Name = (string)ix[1], columns = cols });
+                l.Add(new Index { Name = (string)ix[1], columns = cols, Origin = (string)ix[3] });
             }
             return l;
         }
 
         public IEnumerator GetEnumerator() { return List().GetEnumerator(); }
 
-        public void Delete(object item) { throw Catalog.Unreached(); }
+        public void Delete(object item)
+        {
+            foreach (var ix in List())
+                if (string.Equals(ix.Name, Convert.ToString(item), StringComparison.OrdinalIgnoreCase))
+                {
+                    if (ix.Origin == "u") table.Rebuild(false, -1, ix.Name);
+                    else table.Catalog.Execute("DROP INDEX " + Table.Quote(ix.Name));
+                    return;
+                }
+            throw new ArgumentException("Item cannot be found in the collection corresponding to the requested name or ordinal.");
+        }
     }
 
     // The columns of an index or key, by name.
@@ -255,6 +343,7 @@ namespace ADOX
         public string RelatedTable { get; set; }
         public Columns Columns { get { return columns; } }
         internal Columns columns;
+        internal long ForeignId = -1;
     }
 
     public class Keys : IEnumerable
@@ -276,13 +365,22 @@ namespace ADOX
                 fks[id].Add(f);
             }
             foreach (var f in fks)
-                l.Add(new Key { Name = (string)f.Value[0][2] + table.Name, Type = KeyTypeEnum.adKeyForeign, RelatedTable = (string)f.Value[0][2], columns = new IndexColumns(table, f.Value.ConvertAll(x => (string)x[3])) });
+                l.Add(new Key { Name = (string)f.Value[0][2] + table.Name, Type = KeyTypeEnum.adKeyForeign, RelatedTable = (string)f.Value[0][2], ForeignId = f.Key, columns = new IndexColumns(table, f.Value.ConvertAll(x => (string)x[3])) });
             return l;
         }
 
         public IEnumerator GetEnumerator() { return List().GetEnumerator(); }
 
-        public void Delete(object item) { throw Catalog.Unreached(); }
+        public void Delete(object item)
+        {
+            foreach (var k in List())
+                if (string.Equals(k.Name, Convert.ToString(item), StringComparison.OrdinalIgnoreCase))
+                {
+                    table.Rebuild(k.Type == KeyTypeEnum.adKeyPrimary, k.ForeignId, null);
+                    return;
+                }
+            throw new ArgumentException("Item cannot be found in the collection corresponding to the requested name or ordinal.");
+        }
     }
 }
 
@@ -290,6 +388,22 @@ namespace JRO
 {
     public class JetEngine
     {
-        public void CompactDatabase(string SourceConnection, string Destconnection) { throw ADOX.Catalog.Unreached(); }
+        // Writes a compacted copy of the source database to the destination, which must not exist.
+        public void CompactDatabase(string SourceConnection, string Destconnection)
+        {
+            string src = new OleDbConnection(SourceConnection).DataSourcePath();
+            string dst = new OleDbConnection(Destconnection).DataSourcePath();
+            if (File.Exists(dst)) throw new IOException("Database already exists.");
+            if (!File.Exists(src)) throw new IOException("Could not find file '" + src + "'.");
+            using (var c = new SqliteConnection("Data Source=" + src + ";Version=3;FailIfMissing=True"))
+            {
+                c.Open();
+                using (var cmd = new SqliteCommand("VACUUM INTO @dst", c))
+                {
+                    cmd.Parameters.Add(new SqliteParameter("@dst", dst));
+                    cmd.ExecuteNonQuery();
+                }
+            }
+        }
     }
 }
