@@ -157,7 +157,7 @@ namespace ADOX
                 fks[id].Add(f);
             }
             foreach (var f in fks.Values)
-                defs.Add("FOREIGN KEY (" + string.Join(", ", f.ConvertAll(x => Quote((string)x[3]))) + ") REFERENCES " + Quote((string)f[0][2]) + " (" + string.Join(", ", f.ConvertAll(x => Quote((string)x[4]))) + ")");
+                defs.Add("FOREIGN KEY (" + string.Join(", ", f.ConvertAll(x => Quote((string)x[3]))) + ") REFERENCES " + Quote((string)f[0][2]) + " (" + string.Join(", ", f.ConvertAll(x => Quote((string)x[4]))) + ") ON DELETE " + f[0][6]);
             foreach (var ix in cat.Query("PRAGMA index_list(" + Q + ")"))
             {
                 if ((string)ix[3] != "u" || (string)ix[1] == dropUnique) continue;

@@ -1,7 +1,7 @@
 // Stand-in for System.Data.OleDb with the Jet 4.0 provider (Mono's OleDb throws in every
 // constructor). The OleDb* types RowPro uses, in namespace RowPro.OleDb, over SQLite: the
 // connection string's Data Source names the SQLite file, CommandText is Jet SQL (see JetSql.cs),
-// parameters bind by position.
+// parameters bind by position. The file's relations are enforced (foreign keys on), as Jet's were.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -125,7 +125,11 @@ namespace RowPro.OleDb
             var b = new SqliteConnectionStringBuilder { DataSource = file, DefaultTimeout = 30, FailIfMissing = true };
             b["Version"] = 3;
             Inner = new SqliteConnection(b.ConnectionString);
-            try { Inner.Open(); }
+            try
+            {
+                Inner.Open();
+                using (var cmd = new SqliteCommand("PRAGMA foreign_keys = ON", Inner)) cmd.ExecuteNonQuery();
+            }
             catch (SqliteException e) { Inner.Dispose(); Inner = null; throw new OleDbException(e.Message, e); }
             state = ConnectionState.Open;
         }

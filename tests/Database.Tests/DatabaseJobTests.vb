@@ -105,7 +105,7 @@ Public Class DatabaseJobTests
 
             Assert.Equal("Club race", target.Db.GetString("SELECT Description FROM Race WHERE RaceID = 1"))
             Assert.Equal(2000, target.Db.GetInteger("SELECT Duration FROM Race WHERE RaceID = 1"))
-            Assert.Equal("Club", target.Db.GetString("SELECT Description FROM VisualTheme WHERE VisualID = 3"))
+            Assert.Equal("Club", target.Db.GetString("SELECT Description FROM VisualTheme WHERE VisualID = 7"))
         End Using
     End Sub
 End Class

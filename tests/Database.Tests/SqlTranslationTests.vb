@@ -132,10 +132,11 @@ Public Class SqlTranslationTests
         t.AddRow(1, 1, #3/1/2008#, 2000, 480000)
         t.AddRow(2, 2, #3/2/2008#, 2000, 490000)
 
-        ' DELETE DistinctRow [Row].* FROM [Row] INNER JOIN UserRow: only user 1's row goes.
+        ' DELETE DistinctRow [Row].* FROM [Row] INNER JOIN UserRow: only user 1's row goes (its
+        ' link and splits with it, by the relations).
         Assert.Equal(1, t.Execute(t.Db.sqlDeleteUserRows, 1))
         Assert.Equal(1L, t.Db.GetTableCount("Row"))
-        Assert.Equal(2L, t.Db.GetTableCount("UserRow"))
+        Assert.Equal(1L, t.Db.GetTableCount("UserRow"))
 
         ' clsSessionA's clean-up: DELETE Split.* FROM Row RIGHT JOIN Split .. WHERE Row.RowID Is Null.
         t.Execute("DELETE Split.* FROM Row RIGHT JOIN Split ON Row.RowID = Split.RowID WHERE Row.RowID Is Null")
@@ -148,6 +149,7 @@ Public Class SqlTranslationTests
         Assert.Equal("Robert Day", t.Db.GetString("SELECT Name FROM [Row] WHERE RowID = 2"))
 
         ' clsSessionA: UPDATE over a LEFT JOIN sets the row's format from its plan session.
+        t.Execute("INSERT INTO TrainingPlan (TrainingPlanID, UserID) VALUES (1, 2)")
         t.Execute("INSERT INTO TrainingPlanSession (TrainingPlanSessionID, TrainingPlanID, [Day], RowDescription) VALUES (5, 1, 1, '4x500m')")
         t.Execute("INSERT INTO TrainingPlanSessionRow (TrainingPlanSessionID, RowID) VALUES(@TrainingPlanSessionID, @RowID)", 5, 2)
         t.Execute("UPDATE TrainingPlanSession LEFT JOIN ([Row] RIGHT JOIN TrainingPlanSessionRow ON Row.RowID = TrainingPlanSessionRow.RowID) ON TrainingPlanSession.TrainingPlanSessionID = TrainingPlanSessionRow.TrainingPlanSessionID SET Row.Format = RowDescription WHERE Row.RowID = @RowID", 2)
@@ -158,7 +160,7 @@ Public Class SqlTranslationTests
     Public Sub NextIdAndYesNoValuesFollowJet()
         ' IIf(IsNull(Max([T]![F])),1,Max([T]![F])+1)
         Assert.Equal(1L, t.Db.GetNextID("TrainingPlan", "TrainingPlanID"))
-        Assert.Equal(2L, t.Db.GetNextID("Boat", "BoatID"))
+        Assert.Equal(11L, t.Db.GetNextID("Boat", "BoatID"))
 
         ' A Yes/No value is stored as -1, compares with True and reads back as a Boolean.
         t.Execute("UPDATE [Session] SET ChallengeMode = @ChallengeMode WHERE SessionID = 1", True)
@@ -175,6 +177,7 @@ Public Class SqlTranslationTests
         ' clsSessionA.SaveRow, segment by segment: CreateSplit writes the split on a connection of
         ' its own while the row's transaction, which holds the strokes, is open; Jet let it in at
         ' once. Each segment numbers its strokes from 1. All stand after the commit.
+        t.Execute("INSERT INTO [Row] (RowID) VALUES (9)")
         Using conRow As New OleDbConnection(t.Db.DBConnectionString)
             conRow.Open()
             Dim tscRow As OleDbTransaction = conRow.BeginTransaction(IsolationLevel.ReadCommitted)

@@ -1,7 +1,8 @@
 -- The RowPro database (Rowing.mdb / Backups\Blank.rpb) as SQLite tables. Column types carry
 -- Jet's names (LONG, TEXT(n), MEMO, DATETIME, BIT, DOUBLE, SINGLE, BYTE), which RowPro.OleDb reads
 -- back as Jet's types; text compares without case, as in Jet. Dates are text 'yyyy-MM-dd HH:mm:ss',
--- Yes/No columns hold -1 and 0.
+-- Yes/No columns hold -1 and 0. The relations delete a row's or a user's records with it, as the
+-- program's deletes expect (a Rowing Log delete removes only the Row, frmUsers only the User).
 
 CREATE TABLE RowProGeneral (DBVersion LONG NOT NULL, NextUserID LONG NOT NULL);
 
@@ -15,18 +16,21 @@ CREATE TABLE "User" (
   Origin LONG DEFAULT 0, CurrentTrainingPlanID LONG DEFAULT 0, TestRowID LONG DEFAULT 0,
   MaxHR LONG DEFAULT 0, ATHR LONG DEFAULT 0, StartMetres LONG DEFAULT 0, PaceTypeId LONG DEFAULT 1);
 
-CREATE TABLE UserSettings (UserID LONG NOT NULL, SettingTypeID LONG NOT NULL, DataValue TEXT(255) COLLATE NOCASE,
+CREATE TABLE UserSettings (UserID LONG NOT NULL REFERENCES "User" (UserID) ON DELETE CASCADE, SettingTypeID LONG NOT NULL,
+  DataValue TEXT(255) COLLATE NOCASE,
   PRIMARY KEY (UserID, SettingTypeID));
 CREATE TABLE SettingType (SettingTypeID LONG NOT NULL PRIMARY KEY, Description TEXT(50) COLLATE NOCASE,
   DataType TEXT(1) COLLATE NOCASE, DefaultValue TEXT(255) COLLATE NOCASE);
 
-CREATE TABLE UserSessionDefaults (UserID LONG NOT NULL PRIMARY KEY, WarmUpTime LONG DEFAULT 0, WarmDownTime LONG DEFAULT 0,
+CREATE TABLE UserSessionDefaults (UserID LONG NOT NULL PRIMARY KEY REFERENCES "User" (UserID) ON DELETE CASCADE,
+  WarmUpTime LONG DEFAULT 0, WarmDownTime LONG DEFAULT 0,
   WarmUpDistance LONG DEFAULT 0, WarmDownDistance LONG DEFAULT 0, HRMType LONG DEFAULT 0, Course TEXT(50) COLLATE NOCASE DEFAULT '',
   SplitNo LONG DEFAULT 0, SplitDistance LONG DEFAULT 0, SplitTime LONG DEFAULT 0, SplitType LONG DEFAULT 0,
   UseChecklist BIT DEFAULT 0, Checklist MEMO COLLATE NOCASE, ShowTrngDetails BIT DEFAULT -1, SaveStrokes BIT DEFAULT -1,
   DutyCycle LONG DEFAULT 0);
 
-CREATE TABLE UserTrainingPlanDefaults (UserID LONG NOT NULL PRIMARY KEY, YearsRowing LONG DEFAULT 0,
+CREATE TABLE UserTrainingPlanDefaults (UserID LONG NOT NULL PRIMARY KEY REFERENCES "User" (UserID) ON DELETE CASCADE,
+  YearsRowing LONG DEFAULT 0,
   LongestWorkoutYear LONG DEFAULT 0, LongestWorkoutEver LONG DEFAULT 0, HoursPerWeekYear LONG DEFAULT 0,
   HoursPerWeekEver LONG DEFAULT 0, HoursPerMonthYear LONG DEFAULT 0, HoursPerMonthEver LONG DEFAULT 0,
   LongestWorkoutYearSport LONG DEFAULT 0, LongestWorkoutEverSport LONG DEFAULT 0, HoursPerWeekYearSport LONG DEFAULT 0,
@@ -44,27 +48,33 @@ CREATE TABLE "Row" (RowID LONG NOT NULL PRIMARY KEY, RowerTypeID LONG, SessionOr
   SessionTypeID LONG, Format TEXT(255) COLLATE NOCASE, Name TEXT(255) COLLATE NOCASE, DOB DATETIME,
   Gender TEXT(1) COLLATE NOCASE, Weight SINGLE DEFAULT 0, HairColour LONG, SkinColour LONG, ShirtColour LONG,
   ShortsColour LONG, BoatColour LONG, OarImage TEXT(255) COLLATE NOCASE DEFAULT '', UploadStatusID LONG DEFAULT 0,
-  RowPermissionID LONG DEFAULT 1, RowDate DATETIME, TotalDistance DOUBLE DEFAULT 0, TotalTime LONG DEFAULT 0,
+  RowPermissionID LONG DEFAULT 1, RowDate DATETIME DEFAULT (datetime('now','localtime')), TotalDistance DOUBLE DEFAULT 0,
+  TotalTime LONG DEFAULT 0,
   AveragePace DOUBLE DEFAULT 0, AverageWatts DOUBLE DEFAULT 0, TotalCalories DOUBLE DEFAULT 0, AverageHR LONG DEFAULT 0,
   LastHR LONG DEFAULT 0, DutyCycle DOUBLE DEFAULT 0);
 CREATE INDEX RowDate ON "Row" (RowDate);
-CREATE TABLE UserRow (UserID LONG NOT NULL, RowID LONG NOT NULL, PRIMARY KEY (UserID, RowID));
+CREATE TABLE UserRow (UserID LONG NOT NULL REFERENCES "User" (UserID) ON DELETE CASCADE,
+  RowID LONG NOT NULL REFERENCES "Row" (RowID) ON DELETE CASCADE, PRIMARY KEY (UserID, RowID));
 CREATE INDEX UserRowRowID ON UserRow (RowID);
 -- SplitID 0 is the warm-up, -1 the warm-down; SplitTypeID 1 active, 0 recovery, 2 warm-up/down.
 -- A row file brings both warm-up and warm-down back as SplitID 0, so SplitID is not unique.
-CREATE TABLE Split (RowID LONG NOT NULL, SplitID LONG NOT NULL, SplitTypeID LONG, "Time" DOUBLE, Distance DOUBLE,
+CREATE TABLE Split (RowID LONG NOT NULL REFERENCES "Row" (RowID) ON DELETE CASCADE, SplitID LONG NOT NULL, SplitTypeID LONG,
+  "Time" DOUBLE, Distance DOUBLE,
   StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE, AverageHR LONG DEFAULT 0);
 CREATE INDEX SplitRowID ON Split (RowID, SplitID);
-CREATE TABLE SplitTarget (RowID LONG NOT NULL, SplitID LONG NOT NULL, SRUpper LONG, SRLower LONG, HRUpper LONG,
+CREATE TABLE SplitTarget (RowID LONG NOT NULL REFERENCES "Row" (RowID) ON DELETE CASCADE, SplitID LONG NOT NULL, SRUpper LONG,
+  SRLower LONG, HRUpper LONG,
   HRLower LONG, PaceUpper DOUBLE, PaceLower DOUBLE);
 CREATE INDEX SplitTargetRowID ON SplitTarget (RowID, SplitID);
 -- clsSessionA.SaveRow numbers a row's strokes afresh in each segment, so StrokeID is not unique.
-CREATE TABLE Stroke (RowID LONG NOT NULL, StrokeID LONG NOT NULL, StrokeTime DOUBLE, StrokeDistance DOUBLE,
+CREATE TABLE Stroke (RowID LONG NOT NULL REFERENCES "Row" (RowID) ON DELETE CASCADE, StrokeID LONG NOT NULL, StrokeTime DOUBLE,
+  StrokeDistance DOUBLE,
   DutyCycle DOUBLE, StrokeRate LONG, Pace DOUBLE, HR LONG, Calories DOUBLE, Watts DOUBLE);
 CREATE INDEX StrokeRowID ON Stroke (RowID, StrokeID);
 -- TypeID 0 notes, 1 lactate, 2 temperature, 3 humidity, 4 slide, 5 reference.
-CREATE TABLE RowNote (RowID LONG NOT NULL, TypeID LONG NOT NULL, "Value" MEMO COLLATE NOCASE, PRIMARY KEY (RowID, TypeID));
-CREATE TABLE RowTestResult (RowID LONG NOT NULL PRIMARY KEY, MaxHR LONG);
+CREATE TABLE RowNote (RowID LONG NOT NULL REFERENCES "Row" (RowID) ON DELETE CASCADE, TypeID LONG NOT NULL,
+  "Value" MEMO COLLATE NOCASE, PRIMARY KEY (RowID, TypeID));
+CREATE TABLE RowTestResult (RowID LONG NOT NULL PRIMARY KEY REFERENCES "Row" (RowID) ON DELETE CASCADE, MaxHR LONG);
 CREATE TABLE SessionRow (RowID LONG NOT NULL, SessionID LONG);
 
 CREATE TABLE Race (RaceID LONG NOT NULL PRIMARY KEY, SessionOriginID LONG, RaceDate DATETIME,
@@ -81,35 +91,46 @@ CREATE TABLE ErgAssignment (ErgFloorPlanID LONG NOT NULL, ErgAssignmentID LONG N
   SerialNo TEXT(50) COLLATE NOCASE, PRIMARY KEY (ErgFloorPlanID, ErgAssignmentID));
 
 -- Custom sessions, set pieces and tests; session 1 holds the default work levels.
-CREATE TABLE "Session" (SessionID INTEGER PRIMARY KEY AUTOINCREMENT, UserID LONG DEFAULT 0, Name TEXT(255) COLLATE NOCASE,
+CREATE TABLE "Session" (SessionID INTEGER PRIMARY KEY AUTOINCREMENT,
+  UserID LONG DEFAULT 0 REFERENCES "User" (UserID) ON DELETE CASCADE, Name TEXT(255) COLLATE NOCASE,
   TypeID LONG DEFAULT 0, Duration LONG DEFAULT 0, UnitID LONG DEFAULT 1, Pace BIT DEFAULT 0, HR BIT DEFAULT 0,
   SPM BIT DEFAULT 0, ChallengeMode BIT DEFAULT 0, PaceTypeID LONG DEFAULT 1, Intervals LONG DEFAULT 0,
   Modified DATETIME DEFAULT (datetime('now','localtime')));
 -- IntervalType 1 active, 0 recovery.
-CREATE TABLE SessionInterval (SessionID LONG NOT NULL, IntervalNo LONG NOT NULL, IntervalType LONG NOT NULL,
+CREATE TABLE SessionInterval (SessionID LONG NOT NULL REFERENCES "Session" (SessionID) ON DELETE CASCADE, IntervalNo LONG NOT NULL,
+  IntervalType LONG NOT NULL,
   Duration LONG, "Level" LONG, PRIMARY KEY (SessionID, IntervalNo, IntervalType));
--- WorkLevelID -1 holds the ranges around each level's targets.
-CREATE TABLE SessionWorkLevel (SessionID LONG NOT NULL, WorkLevelID LONG NOT NULL, Pace DOUBLE, HR LONG, SPM LONG,
-  PRIMARY KEY (SessionID, WorkLevelID));
-CREATE TABLE WorkLevel (WorkLevelID LONG NOT NULL, UserID LONG NOT NULL, Description TEXT(50) COLLATE NOCASE, Color LONG,
+-- WorkLevelID -1 holds the ranges around each level's targets. A level may stand twice: the custom
+-- session studio writes a fixed-interval session's rest level and then levels 1 to 7.
+CREATE TABLE SessionWorkLevel (SessionID LONG NOT NULL REFERENCES "Session" (SessionID) ON DELETE CASCADE,
+  WorkLevelID LONG NOT NULL, Pace DOUBLE, HR LONG, SPM LONG);
+CREATE INDEX SessionWorkLevelID ON SessionWorkLevel (SessionID, WorkLevelID);
+CREATE TABLE WorkLevel (WorkLevelID LONG NOT NULL, UserID LONG NOT NULL REFERENCES "User" (UserID) ON DELETE CASCADE,
+  Description TEXT(50) COLLATE NOCASE, Color LONG,
   PRIMARY KEY (WorkLevelID, UserID));
 
-CREATE TABLE Boat (BoatID LONG NOT NULL PRIMARY KEY, UserID LONG DEFAULT 0, Name TEXT(255) COLLATE NOCASE, Type LONG DEFAULT 0,
+CREATE TABLE Boat (BoatID LONG NOT NULL PRIMARY KEY, UserID LONG DEFAULT 0 REFERENCES "User" (UserID) ON DELETE CASCADE,
+  Name TEXT(255) COLLATE NOCASE, Type LONG DEFAULT 0,
   Duration LONG, UnitID LONG, VisualID LONG, Split LONG, Gender TEXT(1) COLLATE NOCASE,
   Modified DATETIME DEFAULT (datetime('now','localtime')));
-CREATE TABLE BoatSplit (BoatID LONG NOT NULL, SplitNo LONG NOT NULL, Pace DOUBLE, SPM LONG, DutyCycle LONG,
+CREATE TABLE BoatSplit (BoatID LONG NOT NULL REFERENCES Boat (BoatID) ON DELETE CASCADE, SplitNo LONG NOT NULL, Pace DOUBLE,
+  SPM LONG, DutyCycle LONG,
   PRIMARY KEY (BoatID, SplitNo));
 
-CREATE TABLE TrainingPlan (TrainingPlanID LONG NOT NULL PRIMARY KEY, UserID LONG, Description TEXT(255) COLLATE NOCASE,
+-- Tailored holds the day the plan was tailored to a test, as text (frmTailorTrainingPlan).
+CREATE TABLE TrainingPlan (TrainingPlanID LONG NOT NULL PRIMARY KEY, UserID LONG REFERENCES "User" (UserID) ON DELETE CASCADE,
+  Description TEXT(255) COLLATE NOCASE,
   StartDate DATETIME, TotalDays LONG, TrainingLevelID LONG, TrainingFocusID LONG, TrainingPeriods TEXT(255) COLLATE NOCASE,
   MesoCycle TEXT(255) COLLATE NOCASE, MentalFocus TEXT(255) COLLATE NOCASE, OptionalDays TEXT(20) COLLATE NOCASE,
-  Source TEXT(50) COLLATE NOCASE, Tailored BIT DEFAULT 0, TestRowID LONG DEFAULT 0, TrainingPlanStatusID LONG DEFAULT 1,
+  Source TEXT(50) COLLATE NOCASE, Tailored TEXT(50) COLLATE NOCASE, TestRowID LONG DEFAULT 0, TrainingPlanStatusID LONG DEFAULT 1,
   CreationDate DATETIME DEFAULT (datetime('now','localtime')));
-CREATE TABLE TrainingPlanSession (TrainingPlanSessionID LONG NOT NULL PRIMARY KEY, TrainingPlanID LONG, "Day" LONG,
+CREATE TABLE TrainingPlanSession (TrainingPlanSessionID LONG NOT NULL PRIMARY KEY,
+  TrainingPlanID LONG REFERENCES TrainingPlan (TrainingPlanID) ON DELETE CASCADE, "Day" LONG,
   RowDescription TEXT(255) COLLATE NOCASE, TrainingType TEXT(4) COLLATE NOCASE, EventTypeID LONG, Duration LONG,
   IntervalReps LONG DEFAULT 0, IntervalDuration LONG DEFAULT 0, IntervalRest LONG DEFAULT 0);
 CREATE INDEX TrainingPlanSessionPlan ON TrainingPlanSession (TrainingPlanID);
-CREATE TABLE TrainingPlanSessionRow (TrainingPlanSessionID LONG NOT NULL, RowID LONG NOT NULL,
+CREATE TABLE TrainingPlanSessionRow (
+  TrainingPlanSessionID LONG NOT NULL REFERENCES TrainingPlanSession (TrainingPlanSessionID) ON DELETE CASCADE, RowID LONG NOT NULL,
   PRIMARY KEY (TrainingPlanSessionID, RowID));
 CREATE TABLE TrainingPlanStatus (TrainingPlanStatusID LONG NOT NULL PRIMARY KEY, Description TEXT(50) COLLATE NOCASE);
 CREATE TABLE Template (TemplateID LONG NOT NULL PRIMARY KEY, Description TEXT(255) COLLATE NOCASE, TotalDays LONG,

@@ -1,22 +1,28 @@
 -- The rows a fresh database starts with: the version the code expects, user 0 (the guest, whose
 -- rows are the defaults that new users copy), the default work levels, session 1 (the default
--- session and its work-level targets), the set pieces, the tests and pace boat 1 (the default splits).
+-- session and its work-level targets), the set pieces, the tests, pace boat 1 (the default splits)
+-- and the demo's pace boats.
 
 INSERT INTO RowProGeneral (DBVersion, NextUserID) VALUES (2205, 1);
 
 -- Colours as signed ARGB integers.
 INSERT INTO Visual (VisualID, Hair, Skin, Shirt, Shorts, Boat, Oar) VALUES
  (1, 0xFF5A3825 - 0x100000000, 0xFFE0B48C - 0x100000000, 0xFF1E50B4 - 0x100000000, 0xFF202020 - 0x100000000, 0xFFF0F0F0 - 0x100000000, ''),
- (2, 0xFF3C2814 - 0x100000000, 0xFFD2A078 - 0x100000000, 0xFFC81E1E - 0x100000000, 0xFF202020 - 0x100000000, 0xFFFFD700 - 0x100000000, '');
+ (2, 0xFF3C2814 - 0x100000000, 0xFFD2A078 - 0x100000000, 0xFFC81E1E - 0x100000000, 0xFF202020 - 0x100000000, 0xFFFFD700 - 0x100000000, ''),
+ (3, 0xFF3C2814 - 0x100000000, 0xFFE0B48C - 0x100000000, 0xFFE02020 - 0x100000000, 0xFFFFFFFF - 0x100000000, 0xFFE02020 - 0x100000000, ''),
+ (4, 0xFF5A3825 - 0x100000000, 0xFFE0B48C - 0x100000000, 0xFF202020 - 0x100000000, 0xFF202020 - 0x100000000, 0xFFFFD700 - 0x100000000, ''),
+ (5, 0xFF202020 - 0x100000000, 0xFFD2A078 - 0x100000000, 0xFF202020 - 0x100000000, 0xFF202020 - 0x100000000, 0xFFF0F0F0 - 0x100000000, ''),
+ (6, 0xFF5A3825 - 0x100000000, 0xFFE0B48C - 0x100000000, 0xFFE02020 - 0x100000000, 0xFFE02020 - 0x100000000, 0xFFF0F0F0 - 0x100000000, '');
 
 INSERT INTO "User" (UserID, Password, Surname, FirstNames, City, State, Country, Birthday, Gender, Height, HeightUnit,
   Weight, WeightUnit, VisualID, C2Index, Origin)
  VALUES (0, '', '', 'Guest', '', '', '', '1970-01-01 00:00:00', 'M', 70, 'IN', 170, 'LB', 1, '', 0);
 
--- Times in seconds, distances in metres; SplitType 1 splits by distance.
+-- Times in seconds, distances in metres; SplitType 1 splits by distance. The guest saves no strokes:
+-- a guest's session makes no Row (clsSessionA.CreateRow). New users take SaveStrokes' default.
 INSERT INTO UserSessionDefaults (UserID, WarmUpTime, WarmDownTime, WarmUpDistance, WarmDownDistance, HRMType, Course,
   SplitNo, SplitDistance, SplitTime, SplitType, UseChecklist, Checklist, ShowTrngDetails, SaveStrokes, DutyCycle)
- VALUES (0, 300, 300, 1000, 1000, 0, '', 4, 500, 120, 1, 0, '', -1, -1, 40);
+ VALUES (0, 300, 300, 1000, 1000, 0, '', 4, 500, 120, 1, 0, '', -1, 0, 40);
 INSERT INTO UserTrainingPlanDefaults (UserID) VALUES (0);
 
 INSERT INTO WorkLevel (WorkLevelID, UserID, Description, Color) VALUES
@@ -25,7 +31,9 @@ INSERT INTO WorkLevel (WorkLevelID, UserID, Description, Color) VALUES
  (4, 0, 'Moderate', 0xFFC0E040 - 0x100000000), (5, 0, 'Hard', 0xFFFFC000 - 0x100000000),
  (6, 0, 'Very Hard', 0xFFFF8000 - 0x100000000), (7, 0, 'Maximum', 0xFFE02020 - 0x100000000);
 
--- Session 1: pace in seconds per 500 m, HR in beats per minute; level -1 holds the +/- ranges.
+-- Session 1: pace in seconds per 500 m, HR in beats per minute; level -1 holds the +/- ranges. It
+-- has no level 0 (rest): the studio reads a custom session's levels -1, 1..7 by position, filling
+-- those the session lacks from session 1 (sqlGetCustomSessionWorkLevels).
 -- Intervals is the split length; the interval rows are what a new interval session starts from
 -- (4 x 500 m at level 5, 120 s rest).
 INSERT INTO "Session" (SessionID, UserID, Name, TypeID, Duration, UnitID, Pace, HR, SPM, PaceTypeID, Intervals, Modified)
@@ -34,7 +42,7 @@ INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, "Lev
  (1, 1, 1, 500, 5), (1, 1, 0, 120, 0), (1, 2, 1, 500, 5), (1, 2, 0, 120, 0),
  (1, 3, 1, 500, 5), (1, 3, 0, 120, 0), (1, 4, 1, 500, 5), (1, 4, 0, 120, 0);
 INSERT INTO SessionWorkLevel (SessionID, WorkLevelID, Pace, HR, SPM) VALUES
- (1, -1, 5, 5, 2), (1, 0, 0, 100, 0), (1, 1, 165, 120, 18), (1, 2, 155, 130, 20), (1, 3, 145, 140, 22),
+ (1, -1, 5, 5, 2), (1, 1, 165, 120, 18), (1, 2, 155, 130, 20), (1, 3, 145, 140, 22),
  (1, 4, 135, 150, 24), (1, 5, 125, 160, 26), (1, 6, 118, 170, 30), (1, 7, 110, 185, 34);
 
 -- Set pieces (type 6): distances in metres (unit 1), times in seconds (unit 2).
@@ -70,3 +78,13 @@ INSERT INTO Boat (BoatID, UserID, Name, Type, Duration, UnitID, VisualID, Split,
 INSERT INTO BoatSplit (BoatID, SplitNo, Pace, SPM, DutyCycle)
  WITH RECURSIVE n(i) AS (VALUES (1) UNION ALL SELECT i + 1 FROM n WHERE i < 20)
  SELECT 1, i, 120, 26, 40 FROM n;
+
+-- The demo's field (clsField.ResetDemo): four 2000 m boats in lanes 1-4, pace and rate per 500 m.
+INSERT INTO Boat (BoatID, UserID, Name, Type, Duration, UnitID, VisualID, Split, Gender, Modified) VALUES
+ (5, 0, 'X.Muller', 1, 2000, 1, 3, 500, 'M', '2008-01-01 00:00:00'), (8, 0, 'M.Hacker', 1, 2000, 1, 4, 500, 'M', '2008-01-01 00:00:00'),
+ (9, 0, 'R.Waddell', 1, 2000, 1, 5, 500, 'M', '2008-01-01 00:00:00'), (10, 0, 'D.Porter', 1, 2000, 1, 6, 500, 'M', '2008-01-01 00:00:00');
+INSERT INTO BoatSplit (BoatID, SplitNo, Pace, SPM, DutyCycle) VALUES
+ (5, 1, 100, 38, 40), (5, 2, 102.5, 35, 40), (5, 3, 104, 34, 40), (5, 4, 104, 36, 40),
+ (8, 1, 101, 37, 40), (8, 2, 103, 35, 40), (8, 3, 103.5, 35, 40), (8, 4, 103.3, 37, 40),
+ (9, 1, 101.5, 37, 40), (9, 2, 103, 35, 40), (9, 3, 103, 35, 40), (9, 4, 101.5, 38, 40),
+ (10, 1, 101.5, 37, 40), (10, 2, 103.5, 35, 40), (10, 3, 104.5, 34, 40), (10, 4, 104, 35, 40);

@@ -4,7 +4,9 @@
 -- of focus 9-11 shares its id with a segment plan), and one template per focus and level
 -- (adults 1-4 or 1-5, juniors 15-16). A template is a weekly pattern of sessions that grows with
 -- the level and from week to week. Time sessions last Duration minutes, distance sessions
--- Duration metres; interval lengths are seconds or metres, rests seconds.
+-- Duration metres; interval lengths are seconds or metres, rests seconds. MesoCycle and MentalFocus
+-- hold one letter per week (frmTrainingPlanDayDetails): B build or R recovery week, and the mental
+-- effort L low, M medium or H hard; three build weeks come before each recovery week.
 
 INSERT INTO TrainingType (TrainingType, ShortName, Description, FocusDescription, Detail, Tip, HRBand, SRBand, Color,
   WarmUpDistance, WarmDownDistance, WarmUpTime, WarmDownTime) VALUES
@@ -75,7 +77,8 @@ INSERT INTO Plan
 INSERT INTO Template (TemplateID, Description, TotalDays, TrainingLevelID, TrainingFocusID, TrainingPeriods, MesoCycle,
   MentalFocus, OptionalDays)
  SELECT p.Focus * 100 + p.Level, tf.Description || ' - level ' || CASE WHEN p.Level > 10 THEN p.Level - 14 ELSE p.Level END,
-  p.Weeks * 7, p.Level, p.Focus, p.Weeks || ' weeks', 'Base and build', 'Consistency: row every planned session', '7'
+  p.Weeks * 7, p.Level, p.Focus, p.Weeks || ' weeks', substr('BBBRBBBRBBBRBBBR', 1, p.Weeks),
+  substr('MMHLMHHLMHHLMHHL', 1, p.Weeks), '7'
  FROM Plan p JOIN TrainingFocus tf ON tf.TrainingFocusID = p.Focus;
 
 INSERT INTO TemplateSession (TemplateSessionID, TemplateID, "Day", RowDescription, TrainingType, EventTypeID, Duration,
