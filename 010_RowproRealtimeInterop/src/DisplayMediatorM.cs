@@ -73,6 +73,7 @@ namespace Rowpro.Realtime.Interop
 			if (m_instance == null)
 			{
 				Module.__crt_dll_initialize();
+				Module.StartDelivery();
 				m_instance = new DisplayMediatorM();
 			}
 			return m_instance;

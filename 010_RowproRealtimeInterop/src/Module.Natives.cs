@@ -10,8 +10,8 @@ using Rowpro.Realtime.Session;
 /// <summary>
 /// The rest of Module: the short names the classes call, bound to the entry points of the
 /// descriptive externs they stand for (in Module.cs order), the native entry points the lost
-/// members call, the template helpers Module.cs calls, and the pump that runs what the native
-/// engine hands back (commands, observer notifications, enumerated ergs).
+/// members call, the template helpers Module.cs calls, and the engine's delivery that runs what the
+/// native engine hands back (commands, observer notifications, enumerated ergs).
 /// </summary>
 internal partial class Module
 {
@@ -135,6 +135,39 @@ internal partial class Module
     }
 
     internal const int EventCommand = 1, EventObserver = 2, EventDeviceEnumerated = 3, EventMediator = 4, EventStartForm = 5;
+
+    static System.Windows.Forms.Control deliveryThread;
+    static System.Threading.Timer deliveryTimer;
+    static int deliveryWaiting;
+
+    /// <summary>
+    /// The engine's own delivery, started by the first wrapper that reaches it (the mediator, a card
+    /// reader) on the program's UI thread: every 20 ms the engine's worker has its work run and its
+    /// events handed on through that thread's message loop (BeginInvoke), as the program's handlers
+    /// need, whatever window is modal and with or without a display control. One delivery waits at
+    /// a time; one that runs a modal dialog lets the next ones run within it.
+    /// </summary>
+    internal static void StartDelivery()
+    {
+        if (deliveryThread != null)
+            return;
+        deliveryThread = new System.Windows.Forms.Control();
+        _ = deliveryThread.Handle;   // made on this thread: BeginInvoke runs there
+        deliveryTimer = new System.Threading.Timer(delegate
+        {
+            if (System.Threading.Interlocked.Exchange(ref deliveryWaiting, 1) == 0)
+                deliveryThread.BeginInvoke(new System.Windows.Forms.MethodInvoker(Deliver));
+        }, null, 20, 20);
+    }
+
+    static unsafe void Deliver()
+    {
+        deliveryWaiting = 0;
+        ajy();
+        ajx(null);
+        ajw();
+        RunEngineEvents();
+    }
 
     /// <summary>
     /// Runs what the native engine queued while it worked: session and mediator commands (through

@@ -35,6 +35,7 @@ public unsafe class PM3SmartCardM
   /// (1); the reader is polled once Initialise runs.
   /// </summary>
   public PM3SmartCardM() {
+   Module.StartDelivery();
    this.m_realObj = Module.ConstructPM3SmartCard((Rowpro.Realtime.PM.PM3SmartCard*) Module.@new(48u), 0u);
    this.m_driverGCH = GCHandle.Alloc(new VoidCallback(this.UpdateDriverState));
    this.m_driverStateObserver = NewObserver(this.m_driverGCH);

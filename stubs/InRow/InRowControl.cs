@@ -1,7 +1,7 @@
 // Stand-in for InRow.InRowControl, the native engine's 3D display control that frmMain docks
 // into pnlInRow. It shows the engine's state as text (the session, its status and clock, and
-// each lane: who rows it, distance, pace, rate and heart rate), drives the engine's work from
-// a timer through DisplayMediatorM.ProcessCommands, and passes F1 to the display's help button.
+// each lane: who rows it, distance, pace, rate and heart rate), redrawn from a timer (the engine works
+// and delivers its events on its own), and passes F1 to the display's help button.
 using System;
 using System.Drawing;
 using System.Runtime.InteropServices;
@@ -71,8 +71,6 @@ namespace InRow
 
         void Tick()
         {
-            if (!Enabled) return;
-            DisplayMediatorM.Instance().ProcessCommands();
             Invalidate();
         }
 

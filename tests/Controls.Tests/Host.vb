@@ -7,8 +7,8 @@ Imports Rowpro.Realtime.Interop
 
 ''' <summary>
 ''' What the program's start (frmMain_Load) sets up before its screens are used: settings, a fresh
-''' copy of the blank database, no user signed in, the session and the main window. The engine is
-''' driven by pumping the display mediator, as InRowControl's timer does.
+''' copy of the blank database, no user signed in, the session and the main window. The engine
+''' delivers its events through the message loop.
 ''' </summary>
 Friend Module Host
 
@@ -55,11 +55,10 @@ Friend Module Host
         Return CType(Globals("MainForm"), frmMain)
     End Function
 
-    ''' <summary>Runs the engine's work and the window messages until the condition holds.</summary>
+    ''' <summary>Runs the window messages until the condition holds.</summary>
     Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 30000)
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do
-            DisplayMediatorM.Instance().ProcessCommands()
             Application.DoEvents()
             If done() Then Return
             Threading.Thread.Sleep(10)

@@ -10,8 +10,8 @@ Imports RowPro.Database
 ''' <summary>
 ''' The program as its start (frmMain_Load) leaves it for the rowing jobs: settings, no user signed
 ''' in, the session, the display mediator and the main window, over a fresh copy of the blank
-''' database, with the sample stroke file as the PM. No InRowControl runs, so the tests drive the
-''' engine by pumping the mediator's commands.
+''' database, with the sample stroke file as the PM. No InRowControl runs: the engine delivers its
+''' events through the message loop.
 ''' </summary>
 Friend Module Program
     Private config As String
@@ -97,13 +97,12 @@ Friend Module Program
     End Sub
 
     ''' <summary>
-    ''' Runs the engine's work (what InRowControl's timer does) and the window messages until the
-    ''' condition holds; fails after the time is up.
+    ''' Runs the window messages (the engine's events among them) until the condition holds; fails
+    ''' after the time is up.
     ''' </summary>
     Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 20000)
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do
-            DisplayMediatorM.Instance().ProcessCommands()
             Application.DoEvents()
             If done() Then Return
             Threading.Thread.Sleep(10)
