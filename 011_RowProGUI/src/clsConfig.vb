@@ -303,7 +303,7 @@ Public Class clsConfig
             Return intActiveRowerLayout
         End Get
         Set(ByVal Value As Integer)
-            intActiveRowerLayout = Value
+            SetValue(intActiveRowerLayout, Value)
         End Set
     End Property
 
@@ -346,6 +346,7 @@ Public Class clsConfig
             GetElementStr(strStartUpMode, "StartUpMode", "SingleErg")
             GetElementInt(intActiveRowerLayout, "ActiveRowerLayout", 1, 0, 999999)
             SetCulture(strLanguage)
+            If blnModified Then SaveConfigFile()
         End Try
     End Sub
 
@@ -461,11 +462,46 @@ Public Class clsConfig
         Return "|" & Value & "|"
     End Function
 
-    Private Sub SetValue(ByRef Value As Object, ByVal NewValue As Object)
-        If Value <> NewValue Then
+    Private Sub SetValue(Of T)(ByRef Value As T, ByVal NewValue As T)
+        If CObj(Value) <> CObj(NewValue) Then
             Value = NewValue
             blnModified = True
+            SaveConfigFile()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes every setting New reads back to RowPro.config, keeping the other elements of the file.
+    ''' </summary>
+    Private Sub SaveConfigFile()
+        If ConfigFile.DocumentElement Is Nothing Then ConfigFile.LoadXml("<General></General>")
+        SaveElement("Alarm", intAlarm)
+        SaveElement("ComPort", intComPort)
+        SaveElement("Course", strCourse)
+        SaveElement("Login", intLogin)
+        SaveElement("LastLogin", strLastLogin)
+        SaveElement("Resolution", strResolution)
+        SaveElement("UseBroadcastCamerawork", intUseBroadcastCamerawork)
+        SaveElement("UseProxy", intUseProxy)
+        SaveElement("ProxyAddress", strProxyAddress)
+        SaveElement("ProxyPort", strProxyPort)
+        SaveElement("ProxyUsername", strProxyUsername)
+        SaveElement("ProxyPassword", strProxyPassword)
+        SaveElement("RowProDB", strRowProDB)
+        SaveElement("Version", strVersion)
+        SaveElement("BuildVersion", strBuildVersion)
+        SaveElement("Language", strLanguage)
+        SaveElement("RaceServer", strRaceServer)
+        SaveElement("NetServerConnection", intNSConnection)
+        SaveElement("StartUpMode", strStartUpMode)
+        SaveElement("ActiveRowerLayout", intActiveRowerLayout)
+        ConfigFile.Save(ConfigFileName)
+        blnModified = False
+    End Sub
+
+    Private Sub SaveElement(ByVal Name As String, ByVal Text As String)
+        If ConfigFile.DocumentElement(Name) Is Nothing Then CreateElement(Name, Text, ConfigFile)
+        ConfigFile.DocumentElement(Name).InnerText = Text
     End Sub
 
     Public Shared Function EncryptText(ByVal strText As String) As String

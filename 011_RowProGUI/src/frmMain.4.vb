@@ -255,6 +255,8 @@ Partial Public Class frmMain
             AddHandler NetServerConnection.Change_Connecting_Icon, AddressOf NetServerConnection_Change_Connecting_Icon
 
             db.UpgradeDatabase(True)
+            ' Free Tryout in the activation manager reads the PM's label through the mediator.
+            frmDisplayMediator = Rowpro.Realtime.Interop.DisplayMediatorM.Instance()
             ' Checking the version number for each fix or version upgrade. Also checks license type etc
             If Not RunOnceCode(RunActivWizard) Then
                 Me.Close() 'RowPro advised to close.
@@ -318,8 +320,6 @@ Partial Public Class frmMain
             If Not Config.NSConnection = clsConfig.ConnectionType.Demand Then
                 Config.NSConnection = clsConfig.ConnectionType.Demand
             End If
-
-            frmDisplayMediator = Rowpro.Realtime.Interop.DisplayMediatorM.Instance()
 
             ' These menu items appear only when AvailableFromVersion("2.2") returns True.
             tsmIndoorRowerLayout.Visible = modGlobal.AvailableFromVersion("2.2")

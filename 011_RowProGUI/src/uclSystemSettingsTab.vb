@@ -296,7 +296,7 @@ Public Class uclSystemSettingsTab
     Private Sub chkUseProxy_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUseProxy.CheckedChanged
         txtProxyAddress.Enabled = chkUseProxy.Checked
         txtProxyPort.Enabled = chkUseProxy.Checked
-        Config.UseProxy = chkUseProxy.Checked
+        Config.UseProxy = IIf(chkUseProxy.Checked, clsConfig.ProxyType.Manual, clsConfig.ProxyType.Automatic)
     End Sub
 
 End Class
