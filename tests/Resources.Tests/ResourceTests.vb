@@ -120,6 +120,55 @@ Public Class ResourceTests
         Assert.NotEqual(Centre(checkedIn), Centre(lbl.Image))
     End Sub
 
+    ''' <summary>
+    ''' Rowing Log > Manual Entry: the boxes start as the old designer set them ("0"/"00" and a
+    ''' date), so tabbing out of one converts its text; two rows with their own times and
+    ''' distances reach the log, and an emptied distance leaves Add Row off.
+    ''' </summary>
+    <Fact>
+    Public Sub ManualEntryLogsRowsAndRefusesAnEmptyDistance()
+        Dim log As New uclRowingLog With {.User = NewUser("Anna", "Rower")}
+        Using host As New Form
+            host.Controls.Add(log)
+            host.Show()
+            log.DisplayRowingLog()
+            Dim refuse As Action(Of Form) = Sub(f)
+                                                Field(Of TextBox)(f, "txtMetres").Select()
+                                                TypeAndTab(f, "")
+                                                Assert.False(Field(Of Button)(f, "btnAdd").Enabled)
+                                                Dialogs.Press("Close")(f)
+                                            End Sub
+            Using d As New Dialogs(ManualRow("07", "2000"), ManualRow("20", "5000"), refuse)
+                For i As Integer = 1 To 3
+                    Click(log, "btnManualRow")
+                Next
+                Assert.True(d.Done)
+            End Using
+        End Using
+        Assert.Equal(2, Db.GetInteger("SELECT COUNT(*) FROM [Row]"))
+        Assert.Equal(7 * 60000 + 30000, Db.GetInteger("SELECT TotalTime FROM [Row] WHERE TotalDistance = 2000"))
+        Assert.Equal(20 * 60000 + 30000, Db.GetInteger("SELECT TotalTime FROM [Row] WHERE TotalDistance = 5000"))
+    End Sub
+
+    ''' <summary>Enters minutes, 30 seconds and metres by typing and Tab, and adds the row.</summary>
+    Private Shared Function ManualRow(ByVal minutes As String, ByVal metres As String) As Action(Of Form)
+        Return Sub(f)
+                   Assert.NotEqual("", Field(Of DateTimePicker)(f, "dtpRowDate").Text)
+                   Field(Of TextBox)(f, "txtTimeMM").Select()
+                   TypeAndTab(f, minutes)
+                   TypeAndTab(f, "30")
+                   TypeAndTab(f, f.ActiveControl.Text)
+                   Assert.Same(Field(Of TextBox)(f, "txtMetres"), f.ActiveControl)
+                   TypeAndTab(f, metres)
+                   Dialogs.Press("Add Row")(f)
+               End Sub
+    End Function
+
+    Private Shared Sub TypeAndTab(ByVal f As Form, ByVal text As String)
+        f.ActiveControl.Text = text
+        f.SelectNextControl(f.ActiveControl, True, True, True, True)
+    End Sub
+
     <Fact>
     Public Sub MlStringReadsTheResourceAndFallsBackToTheCallsText()
         ' _1376 is in MultiLang.resx (the empty text); a key that the file lacks gives the call's text.
