@@ -175,8 +175,8 @@ Public Class frmCC
 		'Only change user if we select another user from the drop down, not
 		'just by updating the list in setcurrentuser.
         If comCurrentUser.SelectedValue <> clsUser.UserID Then
-            ' Reached only for a real selection change; refilling the list leaves SelectedValue
-            ' equal to the current user and is ignored.
+            ' Reached only for a real selection change; the list is refilled with this handler
+            ' removed (Mono raises SelectedIndexChanged with the first user while refilling).
             JustRowSession.GetInstance().AllowAbort()
             'Change the current user
             clsUser.SetCurrentUser(CInt(sender.SelectedValue))
@@ -220,7 +220,7 @@ Public Class frmCC
 			Case conCCTab.RowingLog
                 ' The loading window is shown before the log is built, since building it can take
                 ' a while.
-                modInit.frmLoading.ShowForm(frmLoading.conLoadingImage.RowingLog, "")
+                frmLoading.ShowForm(frmLoading.conLoadingImage.RowingLog, "")
 				
 				Call DisplayRowingLog()
 				
@@ -478,7 +478,9 @@ Public Class frmCC
 		'add a new user
         If clsUser.AddUserPopup Then
             'Load new User  list (if updated)
+            RemoveHandler comCurrentUser.SelectedIndexChanged, AddressOf NewUserSelected
             clsUser.LoadUserList(comCurrentUser)
+            AddHandler comCurrentUser.SelectedIndexChanged, AddressOf NewUserSelected
         End If
 
 	End Sub

@@ -77,7 +77,7 @@ Partial Public Class frmCustomSessionStudio
                 Inter2Lev = 2
                 SessionTime = CalcDuration(1, "Active")
 
-            Case Type.Just_Row_Intervals, Type.VariableIntervalEasy
+            Case Type.Just_Row_Intervals
                 '---------------------------------------------------------------
                 '   Just Row Intervals (Total time = (active + recovery) * Reps, active and recovery levels)
                 '---------------------------------------------------------------
@@ -101,9 +101,9 @@ Partial Public Class frmCustomSessionStudio
                 Inter2Lev = 3
                 SessionTime = Interval * CalcDuration(1, "Active")
 
-            Case Type.FixedInterval, Type.FixedIntervalNone
+            Case Type.VariableInterval, Type.FlexibleInterval
                 '---------------------------------------------------------------
-                '   Fixed Intervals / Fixed Interval No Recovery (Total time = interval list)
+                '   Variable Intervals / Variable Intervals No Recovery (Total time = interval list)
                 '---------------------------------------------------------------
                 Interval = gvobjSessionDS.Tables("SessionInterval").Rows.Count
 
@@ -215,11 +215,11 @@ Partial Public Class frmCustomSessionStudio
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("ActiveDuration")
                         cmdOle.Parameters.Item("Level").Value = 2
 
-                    Case Type.Just_Row_Intervals, Type.VariableIntervalEasy, Type.Just_Row_Intervals_Active
+                    Case Type.Just_Row_Intervals, Type.Just_Row_Intervals_Active
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("ActiveDuration")
                         cmdOle.Parameters.Item("Level").Value = 3
 
-                    Case Type.FixedInterval
+                    Case Type.VariableInterval
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(i - 1)("ActiveDuration")
                         cmdOle.Parameters.Item("Level").Value = gvobjSessionDS.Tables("SessionInterval").Rows(i - 1)("ActiveLevel")
 
@@ -228,7 +228,7 @@ Partial Public Class frmCustomSessionStudio
                         cmdOle.Parameters.Item("Level").Value = gvobjSessionDS.Tables("SessionInterval").Rows(i - 1)("ActiveLevel")
 
 
-                    Case Type.FixedIntervalNone
+                    Case Type.FlexibleInterval
                         'NEW OCT09 CHALLENGE MODE
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(i - 1)("ActiveDuration")
                         cmdOle.Parameters.Item("Level").Value = gvobjSessionDS.Tables("SessionInterval").Rows(i - 1)("ActiveLevel")
@@ -237,18 +237,18 @@ Partial Public Class frmCustomSessionStudio
                 cmdOle.ExecuteNonQuery()
 
 
-                ' Recovery rows are written only for Just_Row_Intervals, FixedInterval and
+                ' Recovery rows are written only for Just_Row_Intervals, VariableInterval and
                 ' FixedDistance. IntervalType is set back to Active at the top of each pass.
                 cmdOle.Parameters.Item("IntervalType").Value = 0 ' Recovery
 
                 Select Case CType(gvobjSessionDS.Tables("[Session]").Rows(0)("TypeId"), Type)
 
-                    Case Type.Just_Row_Intervals, Type.VariableIntervalEasy
+                    Case Type.Just_Row_Intervals
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("RecoveryDuration")
                         cmdOle.Parameters.Item("Level").Value = gvobjSessionDS.Tables("SessionInterval").Rows(0)("RecoveryLevel")
                         cmdOle.ExecuteNonQuery()
 
-                    Case Type.FixedInterval
+                    Case Type.VariableInterval
                         cmdOle.Parameters.Item("Duration").Value = gvobjSessionDS.Tables("SessionInterval").Rows(i - 1)("RecoveryDuration")
                         cmdOle.Parameters.Item("Level").Value = 0
                         cmdOle.ExecuteNonQuery()

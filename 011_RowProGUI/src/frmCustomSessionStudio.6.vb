@@ -19,10 +19,10 @@ Partial Public Class frmCustomSessionStudio
         ' Names the load and save code (frmCustomSessionStudio.3.vb, .5.vb) uses for the same types.
         Just_Row = Continuous
         VariableInterval = VariableIntervalStop
-        Just_Row_Intervals = VariableIntervalStop
+        Just_Row_Intervals = FixedInterval
         FlexibleInterval = VariableIntervalNone
-        Just_Row_Intervals_Active = VariableIntervalNone
-        FixedDistance = FixedInterval
+        Just_Row_Intervals_Active = FixedIntervalNone
+        FixedDistance = VariableIntervalEasy
     End Enum
     ''' <summary>
     ''' Grid columns of the active and recovery durations, as SetSessionIntervalValue reads them.

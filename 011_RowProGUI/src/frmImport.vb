@@ -91,9 +91,9 @@ Public Class frmImport
 
                         Beep()
 
-                        ' Any answer other than "Ok" skips this file and leaves the current
+                        ' Any answer other than "Yes" skips this file and leaves the current
                         ' database untouched.
-                        If Messaging.MessageBox(MLString.ml_string(928, "Restore Database"), String.Format(MLString.ml_string(1346, "WARNING: this will replace the current database with the database you have selected.{0}You will lose any information contained within the current database. Are you sure?{0}{0}Click Yes to proceed."), vbCrLf), Messaging.MessageBoxStyle.YesNo) <> "Ok" Then Continue For
+                        If Messaging.MessageBox(MLString.ml_string(928, "Restore Database"), String.Format(MLString.ml_string(1346, "WARNING: this will replace the current database with the database you have selected.{0}You will lose any information contained within the current database. Are you sure?{0}{0}Click Yes to proceed."), vbCrLf), Messaging.MessageBoxStyle.YesNo) <> "Yes" Then Continue For
 
                         ' Order matters: the live database is moved to Temp.rpb before the copy,
                         ' so the Catch block can move it back if a later step fails.

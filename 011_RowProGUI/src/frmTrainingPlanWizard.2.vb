@@ -764,7 +764,7 @@ Partial Public Class frmTrainingPlanWizard
         End If
     End Sub
 
-    Private Sub rdbAccept_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rdbAccept_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbAccept.CheckedChanged
         If rdbAccept.Checked Then
 
             btnNext.Enabled = True
@@ -772,7 +772,7 @@ Partial Public Class frmTrainingPlanWizard
         End If
     End Sub
 
-    Private Sub rdbDecline_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rdbDecline_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbDecline.CheckedChanged
         If rdbDecline.Checked Then
             btnNext.Enabled = False
         End If

@@ -216,10 +216,7 @@ Partial Public Class frmTrainingPlanWizard
         End If
     End Sub
 
-    ''' <summary>
-    ''' No Handles clause, so this runs only if attached with AddHandler.
-    ''' </summary>
-    Private Sub btnWM_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnWM_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWMBurn.CheckedChanged, btnWMMedium.CheckedChanged, btnWMLight.CheckedChanged, btnWMBeginner.CheckedChanged
         ChangeLevelforWeight()
     End Sub
 
@@ -270,10 +267,7 @@ Partial Public Class frmTrainingPlanWizard
         Next
     End Sub
 
-    ''' <summary>
-    ''' No Handles clause, so this runs only if attached with AddHandler.
-    ''' </summary>
-    Private Sub btnFitnessLevel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFitnessLevel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFCasual.CheckedChanged, btnFFit.CheckedChanged, btnFmFit.CheckedChanged, btnFvFit.CheckedChanged, btnFBeginner.CheckedChanged
         ChangeLevelforFitness()
     End Sub
 

@@ -289,7 +289,7 @@ Partial Public Class frmTrainingPlanWizard
 
   End Sub
 
-  Private Sub comStartDate_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub comStartDate_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles comStartDate.SelectedIndexChanged
     ' Uses intTotalDays from the last TemplateSelection, with the same inclusive end-date rule.
     txtEndDate.Text = Format(DateAdd(DateInterval.Day, intTotalDays - 1, CDate(comStartDate.Text)), "dd MMM yyyy")
   End Sub

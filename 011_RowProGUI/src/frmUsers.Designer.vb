@@ -69,13 +69,11 @@ Partial Class frmUsers
         '
         'btnAdd
         '
-        Me.btnAdd.DialogResult = System.Windows.Forms.DialogResult.OK
         resources.ApplyResources(Me.btnAdd, "btnAdd")
         Me.btnAdd.Name = "btnAdd"
         '
         'btnDelete
         '
-        Me.btnDelete.DialogResult = System.Windows.Forms.DialogResult.OK
         resources.ApplyResources(Me.btnDelete, "btnDelete")
         Me.btnDelete.Name = "btnDelete"
         '

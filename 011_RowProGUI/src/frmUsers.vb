@@ -71,8 +71,6 @@ Public Class frmUsers
             ' such users, adding is refused.
             If db.GetTableCount("User", " WHERE UserID <> 0 AND Origin = 1 ") >= 5 Then
                 Messaging.MessageBox(MLString.ml_string(1138, "Maximum User Limit Reached"), MLString.ml_string(1140, "The maximum number of Concept2 Logbook users is 5, plus any RowPro users you have."), Messaging.MessageBoxStyle.OKOnly)
-                ' In the designer btnAdd has DialogResult OK, which would close this window.
-                ' Resetting it to None keeps the window open.
                 Me.DialogResult = Windows.Forms.DialogResult.None
                 Exit Sub
             End If
@@ -143,8 +141,6 @@ Public Class frmUsers
                 Call SetReloadUserList()
             End If
         Next
-        ' btnDelete also carries DialogResult OK in the designer, so it is reset here to keep the
-        ' window open.
         Me.DialogResult = Windows.Forms.DialogResult.None
         Me.btnClose.Select()
     End Sub

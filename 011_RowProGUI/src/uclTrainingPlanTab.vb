@@ -288,7 +288,7 @@ Public Class uclTrainingPlanTab
     End Sub
 
     Public Sub PrintTrainingPlan()
-        modInit.frmLoading.ShowForm(frmLoading.conLoadingImage.TrainingPlan, "")
+        frmLoading.ShowForm(frmLoading.conLoadingImage.TrainingPlan, "")
 
         If LsvTrainingPlans.SelectedItems.Count = 0 Then Exit Sub
 
@@ -361,7 +361,7 @@ Public Class uclTrainingPlanTab
     End Sub
 
     Private Sub ViewTrainingPlan()
-        modInit.frmLoading.ShowForm(frmLoading.conLoadingImage.TrainingPlan, "")
+        frmLoading.ShowForm(frmLoading.conLoadingImage.TrainingPlan, "")
 
 
         Dim frmView As New frmTrainingPlanView

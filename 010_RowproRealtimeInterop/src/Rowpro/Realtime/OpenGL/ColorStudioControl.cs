@@ -98,7 +98,7 @@ namespace Rowpro.Realtime.OpenGL
           }
           string lane = ProfileText(6);
           string[] textures = new string[] {
-            ProfileText(2) != "" ? ProfileText(2) : "rower_lane_" + lane, ProfileText(3), ProfileText(4) };
+            "rower_lane_" + lane, ProfileText(3), ProfileText(4) };
           int width = this.Width / textures.Length;
           for (int i = 0; i < textures.Length; i++)
           {
