@@ -440,7 +440,8 @@ namespace Rowpro.Realtime.Interop
         return NetClientM.Instance().UserID;
       }
 
-      public virtual void Withdraw() { StopProgress(); Send("RACE.WITHDRAW"); }
+      /// <summary>This computer's boats leave the race: as after EndSession, the engine ends the session.</summary>
+      public virtual void Withdraw() { StopProgress(); Send("RACE.WITHDRAW"); RaceClient_End(); }
       public virtual void PrepareToStart() { Send("RACE.PREPARE"); }
       public virtual void StartCountdown() { Send("RACE.START"); }
       public virtual void Ready() { Send("RACE.READY"); }
@@ -535,7 +536,7 @@ namespace Rowpro.Realtime.Interop
           case "RACE.PRESENCE":
             BoatPresenceM presence = new BoatPresenceM { boatID = RaceLine.Int(f[1]), presenceState = (BoatPresenceState)Enum.Parse(typeof(BoatPresenceState), f[3]) };
             presence.result.place = RaceLine.Int(f[4]);
-            presence.result.time = RaceLine.Long(f[5]);
+            presence.result.time = RaceLine.Long(f[5]) / 1000.0;
             presence.result.distance = RaceLine.Double(f[6]);
             m_boatPresence[presence.boatID] = presence;
             raise_OnBoatPresence(presence);
@@ -704,13 +705,13 @@ namespace Rowpro.Realtime.Interop
       }
 
       /// <summary>
-      /// A boat's result once it has finished: place, time (milliseconds) and distance (metres).
+      /// A boat's result once it has finished: place, time (seconds, as the results show it) and distance (metres).
       /// </summary>
       public class BoatResultM
       {
         public int place;
 
-        public long time;
+        public double time;
 
         public double distance;
       }

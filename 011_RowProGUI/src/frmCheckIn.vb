@@ -683,9 +683,9 @@ Partial Public Class frmCheckIn
             Dim lblResultText As New Label
             lblResultText.Name = "lblResultText" & LaneNo
             lblResultText.TextAlign = ContentAlignment.BottomRight
-            ' The result label is as wide as the results offset, 100 pixels, and starts at 133 +
-            ' 196 + 8 = 337.
-            lblResultText.Size = New Size(intResultsOffset, 18)
+            ' The result label starts at 133 + 196 + 8 = 337 and ends within the lane, which the
+            ' results offset widens to 432 pixels.
+            lblResultText.Size = New Size(intResultsOffset - 8, 18)
             lblResultText.Location = New Point(lblLaneText.Left + lblLaneText.Width + 8, 2)
             pnlLane.Controls.Add(lblResultText)
 
