@@ -1,6 +1,8 @@
 Imports System.IO
 Imports System.Reflection
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class RowPro2DConfigTests
     Private Shared Function RunConfig(folder As String, ParamArray answers() As String) As List(Of String)
         Dim old = Environment.CurrentDirectory
@@ -23,12 +25,24 @@ Public Class RowPro2DConfigTests
         Return folder
     End Function
 
+    ''' <summary>
+    ''' The file a new user has once RowPro has started: the shipped RowPro.config as the program's
+    ''' clsConfig writes it back. Yes sets 2D there, and the program's next start reads it.
+    ''' </summary>
     <Fact>
-    Public Sub YesSetsResolutionTo2D()
-        Dim folder = NewFolder(True)
+    Public Sub YesSetsTheProgramsResolutionTo2D()
+        Dim folder = NewFolder(False)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RowPro.config"), Path.Combine(folder, "RowPro.config"))
+        EndProgramFolderWithSeparator()
+        SetGlobal("dirAppPath", folder & Path.DirectorySeparatorChar)
+        Dim firstStart As New RowPro.GUI.clsConfig
+
         Dim texts = RunConfig(folder, "Yes", "OK")
-        Assert.Contains("<Resolution>7</Resolution>", File.ReadAllText(Path.Combine(folder, "RowPro.config")))
+
         Assert.StartsWith("RowPro Configuration Changed", texts(1))
+        Dim nextStart As New RowPro.GUI.clsConfig
+        Assert.Equal(RowPro.GUI.clsConfig.ResolutionLevelType.Res2D, nextStart.ResolutionLevel)
+        Assert.Equal("127.0.0.1:8732", nextStart.RaceServer)
     End Sub
 
     <Fact>

@@ -11,19 +11,53 @@ Public Class StartTests
 
     ''' <summary>
     ''' Runs the program's entry point in this process, in an application domain whose base is the
-    ''' program's folder, as when the exe is started there.
+    ''' program's folder, as when the exe is started there. The stand-in licence service refuses the
+    ''' activation manager's Free Tryout, and the start goes on unlicensed.
     ''' </summary>
     <Fact>
-    Public Sub StartReachesMainWindowUnlicensed()
+    Public Sub StartReachesMainWindowUnlicensedAfterARefusedFreeTryout()
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
         Dim setup As New AppDomainSetup With {.ApplicationBase = folder, .ConfigurationFile = folder & "RowProGUI.exe.config"}
         Dim domain As AppDomain = AppDomain.CreateDomain("RowProGUI", Nothing, setup)
         Dim probe = CType(domain.CreateInstanceAndUnwrap(GetType(StartProbe).Assembly.FullName, GetType(StartProbe).FullName), StartProbe)
+        Dim server As New StandIn.StandInServer(FreePort())
+        server.Start()
 
-        Dim purchased As Boolean? = probe.RunToMainWindow()
+        Dim purchased As Boolean? = probe.RunToMainWindow(server.Port)
 
+        server.Stop()
         Assert.True(purchased.HasValue, "the start did not reach the main window")
         Assert.False(purchased.Value)
+        Assert.StartsWith("Activation Problem |", probe.TryoutShowed.Single())
+    End Sub
+
+    ''' <summary>
+    ''' Settings changed in the program are written to RowPro.config beside it, where the next
+    ''' start's clsConfig reads them; the race server that the shipped file names stays.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsAreKeptOverARestart()
+        EndProgramFolderWithSeparator()
+        Dim file As String = AppDomain.CurrentDomain.BaseDirectory & "RowPro.config"
+        Dim shipped As String = IO.File.ReadAllText(file)
+        Try
+            Dim config As New clsConfig
+            config.Login = clsConfig.LoginType.LastUser
+            config.LastLogin = "Ann Lee"
+            config.Resolution = "4x"
+            config.UseProxy = clsConfig.ProxyType.Manual
+            config.ProxyPort = "8080"
+
+            Dim restarted As New clsConfig
+            Assert.Equal(clsConfig.LoginType.LastUser, restarted.Login)
+            Assert.Equal("Ann Lee", restarted.LastLogin)
+            Assert.Equal(clsConfig.ResolutionLevelType.NoTrees, restarted.ResolutionLevel)
+            Assert.Equal(clsConfig.ProxyType.Manual, restarted.UseProxy)
+            Assert.Equal("8080", restarted.ProxyPort)
+            Assert.Equal("127.0.0.1:8732", restarted.RaceServer)
+        Finally
+            IO.File.WriteAllText(file, shipped)
+        End Try
     End Sub
 
     ''' <summary>
@@ -51,23 +85,44 @@ Public Class StartTests
 End Class
 
 ''' <summary>
-''' Runs in the program's application domain: answers the activation manager that the start shows
-''' to an unlicensed copy with Continue and, once the start sequence has started Just Row with the
-''' main window up, reads the licence and closes the window; the evaluation feedback that closing
-''' shows is answered with OK, and the program ends.
+''' Runs in the program's application domain: in the activation manager that the start shows to an
+''' unlicensed copy, fills in a login, password and country and presses Free Tryout, closes the
+''' Activation Problem dialog that the refusal opens and answers Continue; once the start sequence
+''' has started Just Row with the main window up, reads the licence and closes the window; the
+''' evaluation feedback that closing shows is answered with OK, and the program ends.
 ''' </summary>
 Public Class StartProbe
     Inherits MarshalByRefObject
 
+    ''' <summary>What Free Tryout showed: the dialogs answered, each as its title and texts, or the exception it threw.</summary>
+    Public ReadOnly Property TryoutShowed As New List(Of String)
+
     ''' <summary>Whether the licence is a purchased edition, or Nothing if the main window was not reached.</summary>
-    Public Function RunToMainWindow() As Boolean?
+    Public Function RunToMainWindow(ByVal licencePort As Integer) As Boolean?
+        Dim settings = CType(GetType(frmMain).Assembly.GetType("RowPro.GUI.My.MySettings").GetProperty("Default").GetValue(Nothing, Nothing), Configuration.ApplicationSettingsBase)
+        settings("RPEngine_License_LicenseService") = "http://127.0.0.1:" & licencePort & "/LicenseService.asmx"
         Dim purchased As Boolean? = Nothing
+        Dim answerer As DialogAnswerer = Nothing
         Dim started As DateTime = Now
         Dim ticker As New Timer With {.Interval = 250}
         AddHandler ticker.Tick,
             Sub()
+                Dim manager As frmActivationManager = Application.OpenForms.OfType(Of frmActivationManager)().FirstOrDefault()
                 Dim main As frmMain = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
-                If main IsNot Nothing AndAlso main.Visible AndAlso JustRowSession.GetInstance.SessionState = JustRowSession.State.Started _
+                If answerer Is Nothing AndAlso manager IsNot Nothing AndAlso manager.Visible Then
+                    manager.Controls.Find("txtLogin", True)(0).Text = "ann@example.org"
+                    manager.Controls.Find("txtPassword", True)(0).Text = "secret"
+                    CType(manager.Controls.Find("CountryLookup", True)(0), ComboBox).SelectedItem = "Canada"
+                    Using problem As New DialogAnswerer("Close")
+                        Try
+                            CType(manager.Controls.Find("btnTryout", True)(0), Button).PerformClick()
+                        Catch ex As Exception
+                            TryoutShowed.Add(ex.GetType().Name & ": " & ex.Message)
+                        End Try
+                        TryoutShowed.AddRange(problem.Texts)
+                    End Using
+                    answerer = New DialogAnswerer("Continue", "OK ")
+                ElseIf main IsNot Nothing AndAlso main.Visible AndAlso JustRowSession.GetInstance.SessionState = JustRowSession.State.Started _
                    AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then
                     ticker.Stop()
                     purchased = RowProLicense.GetInstance.IsPurchasedEdition
@@ -79,10 +134,9 @@ Public Class StartProbe
                     Next
                 End If
             End Sub
-        Using New DialogAnswerer("Continue", "OK ")
-            ticker.Start()
-            GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
-        End Using
+        ticker.Start()
+        GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
+        If answerer IsNot Nothing Then answerer.Dispose()
         Return purchased
     End Function
 
