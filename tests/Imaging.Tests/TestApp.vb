@@ -13,6 +13,9 @@ Friend Class TestApp
 
     Public ReadOnly Folder As String
 
+    ''' <summary>The settings file beside the program as the build puts it there: each test starts from it.</summary>
+    Private Shared ReadOnly Settings As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RowPro.config"))
+
     Shared Sub New()
         EndProgramFolderWithSeparator()
     End Sub
@@ -25,6 +28,7 @@ Friend Class TestApp
         File.Copy(AppDomain.CurrentDomain.BaseDirectory & "Backups/Blank.rpb", Folder & "Backups/Blank.rpb")
         SetGlobal("db", New RowPro.Database.clsDatabase(Folder, "", False))
         SetGlobal("dirMedia", Folder & "Media")
+        File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RowPro.config"), Settings)
         SetGlobal("Config", New clsConfig)
         SetGlobal("clsRowingLogFilter", New RowingLogFilter)
         SetGlobal("clsUser", New User)
