@@ -129,6 +129,7 @@ Public Class GuiJobTests
         ' Delete the selected row after the confirmation.
         list.SelectedItems.Clear()
         Dim row As ListViewItem = list.Items(0)
+        Dim deleted As String = CStr(row.Tag)
         row.Selected = True
         Invoke(log, "GetRecordType", CStr(row.Tag))
         Using answer As New DialogAnswerer("Yes")
@@ -136,6 +137,110 @@ Public Class GuiJobTests
         End Using
         Assert.Equal({"A", "C"}, LogItems(log).Select(Function(i) i.SubItems(4).Text).ToArray())
         Assert.Equal(2L, Db.GetTableCount("Row"))
+        ' The row's link and splits go with it, so Print Log lists the two rows that are left.
+        Assert.Equal(0L, Db.GetTableCount("UserRow", "WHERE RowID = " & deleted))
+        Assert.Equal(0L, Db.GetTableCount("Split", "WHERE RowID = " & deleted))
+        Using answer As New DialogAnswerer("Close")
+            Click(log, "btnPrint")
+            Assert.Contains("rptRowingLog", answer.Texts.Single())
+        End Using
+    End Sub
+
+    ''' <summary>Runs one of the program's statements with its parameters in order.</summary>
+    Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDbConnection(Db.DBConnectionString)
+            Dim cmd As New OleDbCommand(sql, cn)
+            For i As Integer = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>The session the program's start makes, as the rowing screens use it.</summary>
+    Private Function Session() As clsSessionA
+        SetGlobal("clsSession", New clsSessionA With {.UserID = CurrentUser().UserID})
+        Return CType(Globals("clsSession"), clsSessionA)
+    End Function
+
+    <Fact>
+    Public Sub ASessionStoppedBeforeItsFirstStrokeMakesWayForTheNext()
+        NewUser("Ann", "Lee")
+        Dim s As clsSessionA = Session()
+        ' Session Setup's Row makes the row; the Just Row that follows the stop clears it.
+        s.GetNextRowID()
+        s.CreateRow()
+        s.CleanUpRowingLog()
+        Assert.Equal(0L, Db.GetTableCount("UserRow"))
+        s.GetNextRowID()
+        s.CreateRow()
+        Assert.Equal(1L, Db.GetTableCount("UserRow", "WHERE RowID = " & s.RowID))
+    End Sub
+
+    <Fact>
+    Public Sub ARaceResultCopiedIntoTheLogShowsTheDayItWasRowed()
+        NewUser("Ann", "Lee")
+        ' A venue race as Session Setup records it: the race, then a crew's row before it is rowed.
+        Dim s As clsSessionA = Session()
+        Dim origin As Reflection.PropertyInfo = GetType(clsSessionA).GetProperty("Origin", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        origin.SetValue(s, [Enum].ToObject(origin.PropertyType, 21), Nothing)
+        s.EventType = 1
+        s.Format = "500m"
+        Dim raceID As Integer = s.CreateRace("Club race", 500)
+        s.CreateRaceRow(raceID, "Crew A", "M", CurrentUser().Visual, 0)
+
+        Dim log As uclRowingLog = RowingLog()
+        Field(Of ComboBox)(log, "comLogType").SelectedIndex = 2
+        Dim races As TreeView = Field(Of TreeView)(log, "trvRaceLog")
+        races.SelectedNode = races.Nodes.Find("RACE" & raceID, True).Single()
+        Field(Of ListView)(log, "lsvRaceLog").Items(0).Selected = True
+        Using answer As New DialogAnswerer("Copy")
+            Invoke(log, "CopyToUserLog_Click", log, EventArgs.Empty)
+        End Using
+
+        Dim items As List(Of ListViewItem) = LogItems(RowingLog())
+        Assert.Equal(Date.Today, CDate(items.Single().SubItems(1).Text))
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAUserLeavesNothingOfTheirs()
+        NewUser("Bob", "Day")
+        Dim ann As Integer = NewUser("Ann", "Lee").UserID
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        Dim notes As New frmNotes
+        SetField(notes, "gvintRowId", Db.GetInteger("SELECT MAX(RowID) FROM [Row]"))
+        notes.SetNote(0, "Felt strong")
+        notes.Dispose()
+        Dim studio As New frmCustomSessionStudio
+        studio.Show()
+        Field(Of TextBox)(studio, "TxtName").Text = "Pyramid"
+        Click(studio, "btnSave")
+        Dim boats As New frmPaceBoatStudio
+        boats.Show()
+        Field(Of TextBox)(boats, "TxtName").Text = "Steady 2k"
+        Click(boats, "btnSave")
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {502, "Get fit", Date.Today})
+
+        Dim users As New frmUsers
+        users.Show()
+        Dim list As ListView = Field(Of ListView)(users, "lsvUsers")
+        list.SelectedItems.Clear()
+        list.Items.Cast(Of ListViewItem).Single(Function(i) i.ImageKey = CStr(ann)).Selected = True
+        Using answer As New DialogAnswerer("Yes")
+            Click(users, "btnDelete")
+        End Using
+        users.Dispose()
+
+        For Each table As String In {"User", "UserRow", "UserSettings", "UserSessionDefaults", "UserTrainingPlanDefaults", "TrainingPlan", "Session", "Boat", "WorkLevel"}
+            Assert.Equal(0L, Db.GetTableCount(table, "WHERE UserID = " & ann))
+        Next
+        For Each table As String In {"Row", "Split", "RowNote", "TrainingPlanSession"}
+            Assert.Equal(0L, Db.GetTableCount(table))
+        Next
+        Assert.Equal(0L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID NOT IN (SELECT SessionID FROM [Session])"))
+        Assert.Equal(0L, Db.GetTableCount("BoatSplit", "WHERE BoatID NOT IN (SELECT BoatID FROM Boat)"))
+        Assert.Equal(1L, Db.GetTableCount("User", "WHERE FirstNames = 'Bob'"))
     End Sub
 
     <Fact>
@@ -248,6 +353,53 @@ Public Class GuiJobTests
     End Sub
 
     <Fact>
+    Public Sub FixedIntervalsWithAnEasyRestAreSaved()
+        NewUser("Ann", "Lee")
+        Dim studio As New frmCustomSessionStudio
+        studio.Show()
+        Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 1
+        Field(Of RadioButton)(studio, "OptEasy").Checked = True
+        Field(Of TextBox)(studio, "TxtName").Text = "Easy rest"
+        Click(studio, "btnSave")
+        Dim id As Integer = Db.GetInteger("SELECT SessionID FROM [Session] WHERE Name = 'Easy rest'")
+        ' The rest's level, 2, and then levels 1 to 7.
+        Assert.Equal(2L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID = " & id & " AND WorkLevelID = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub EditingACustomSessionShowsAndKeepsItsTargets()
+        Dim user As Integer = NewUser("Ann", "Lee").UserID
+        ' A continuous row as the studio stores one: its ranges (level -1) and its targets (level 2).
+        Run(Db.sqlInsertSession, user, "Steady", 0, 500, 1, True, True, True, False, 1, 100)
+        Dim id As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session]")
+        Run(Db.sqlInsertSessionInterval, id, 1, 1, 500, 2)
+        Run(Db.sqlInsertSessionWorkLevel, id, -1, 5, 5, 2)
+        Run(Db.sqlInsertSessionWorkLevel, id, 2, 150, 150, 24)
+
+        Dim studio As New frmCustomSessionStudio
+        SetField(studio, "gvintSessionId", id)
+        studio.Show()
+        Assert.Equal("150", Field(Of TextBox)(studio, "TxtHR9").Text)
+        Assert.Equal("24", Field(Of TextBox)(studio, "TxtSPM9").Text)
+        Using answer As New DialogAnswerer("Yes")
+            Click(studio, "btnSave")
+        End Using
+        Assert.Equal(150, Db.GetInteger("SELECT SessionWorkLevel.HR FROM SessionWorkLevel INNER JOIN [Session] ON SessionWorkLevel.SessionID = [Session].SessionID WHERE Name = 'Steady' AND WorkLevelID = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub TheDemosPaceBoatsAreThere()
+        Dim field As clsField = Session().Field
+        field.ResetDemo()
+        For Each lane As clsLane_PaceBoat In field
+            Dim boat As New PaceBoat(lane.ID)
+            Assert.Equal(2000, boat.Duration)
+            Assert.Equal(4, boat.SplitCount)
+            Assert.InRange(boat.SplitPace(4), 90.0, 120.0)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub APaceBoatIsSavedAndListed()
         NewUser("Ann", "Lee")
         Dim studio As New frmPaceBoatStudio
@@ -285,6 +437,44 @@ Public Class GuiJobTests
         Assert.Contains("|25min|UT|", texts)
         Assert.Contains("Threshold intervals", texts)
         view.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub APlanDaysDetailsShowTheWeekAndTheMentalEffort()
+        NewUser("Ann", "Lee")
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {502, "Get fit", Date.Today})
+        Dim details As New frmTrainingPlanDayDetails
+        Dim shown As String = ""
+        AddHandler details.Shown, Sub()
+                                      shown = Field(Of Label)(details, "LblWeek").Text & " " & Field(Of Label)(details, "lblMentalEffort").Text
+                                      details.Close()
+                                  End Sub
+        ' Day 22 begins week 4, the recovery week of the cardio plan.
+        details.ShowDialog(1, 22)
+        Assert.Equal("Recovery Low", shown)
+    End Sub
+
+    <Fact>
+    Public Sub APlanTailoredToATestShowsTheDay()
+        Dim user As Integer = NewUser("Ann", "Lee").UserID
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {502, "Get fit", Date.Today})
+        ' A test in the user's log (origin 4), as a session makes its row.
+        Run(Db.sqlCreateRow, 1, 1, 4, 1, 5, "Test", 60, 0, 0, 0, 0, 0, "", user)
+        Run(Db.sqlCreateUserRow, user, 1)
+
+        Dim tailor As New frmTailorTrainingPlan
+        AddHandler tailor.Shown, Sub()
+                                     Field(Of ComboBox)(tailor, "comTestSelector").SelectedIndex = 1
+                                     Click(tailor, "btnOK")
+                                 End Sub
+        tailor.ShowDialog(1, 0)
+        Dim host As New Form
+        Dim plans As New uclTrainingPlanTab
+        host.Controls.Add(plans)
+        host.Show()
+        plans.DisplayTrainingPlans()
+        Assert.Equal(Format(Now, "d MMM yyyy"), Field(Of ListView)(plans, "LsvTrainingPlans").Items(0).SubItems(4).Text)
+        host.Dispose()
     End Sub
 
     Private Iterator Function AllText(ByVal c As Control) As IEnumerable(Of String)
