@@ -1,7 +1,7 @@
 // Stand-in for System.Data.OleDb with the Jet 4.0 provider (Mono's OleDb throws in every
 // constructor). The OleDb* types RowPro uses, in namespace RowPro.OleDb, over SQLite: the
 // connection string's Data Source names the SQLite file, CommandText is Jet SQL (see JetSql.cs),
-// parameters bind by position. The file's relations are enforced (foreign keys on), as Jet's were.
+// parameters bind by position. The file's relations are enforced (foreign keys on).
 using System;
 using System.Collections;
 using System.Collections.Generic;
