@@ -8,10 +8,12 @@ Public Class DatabaseJobTests
     Public Sub UpgradeDatabaseBringsAnOlderFileUpToTheSchema()
         Using t As New TestDatabase
             t.Db.GetFullDBName()
-            ' An older file: a table, a column and a lookup row missing, an older version number.
+            ' An older file: a table, a column, a lookup row and the demo's boats missing, an older
+            ' version number.
             t.Execute("DROP TABLE HRCues")
             t.Execute("ALTER TABLE [User] DROP COLUMN PaceTypeId")
             t.Execute("DELETE FROM SessionOrigin WHERE SessionOriginID = 21")
+            t.Execute("DELETE FROM Boat WHERE BoatID IN (5, 8, 9, 10)")
             t.Execute("UPDATE RowProGeneral SET DBVersion = 2100")
             t.AddUser(1, "Ann", "Lee")
 
@@ -21,6 +23,7 @@ Public Class DatabaseJobTests
             Assert.Equal(5L, t.Db.GetTableCount("HRCues"))
             Assert.Equal(1, t.Db.GetInteger("SELECT PaceTypeId FROM [User] WHERE UserID = 1"))
             Assert.Equal("Venue", t.Db.GetString("SELECT Description FROM SessionOrigin WHERE SessionOriginID = 21"))
+            Assert.Equal(16L, t.Db.GetTableCount("BoatSplit", "WHERE BoatID IN (5, 8, 9, 10)"))
             Assert.Equal("Ann", t.Db.GetString("SELECT FirstNames FROM [User] WHERE UserID = 1"))
             Assert.True(File.Exists(t.AppDir & "Backups/Rowing-2100.rpb"))
 
