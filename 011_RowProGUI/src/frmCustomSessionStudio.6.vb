@@ -364,11 +364,11 @@ Partial Public Class frmCustomSessionStudio
 #Region "    Edit Interval    "
 
     ''' <summary>
-    ''' Pending messages are processed before the shared editor is repositioned.
+    ''' The shared editor opens once the click or key that entered the box is handled (opened
+    ''' within the click, Mono leaves the mouse captured by this box).
     ''' </summary>
     Private Sub TxtReps_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtReps.Enter
-        Application.DoEvents()
-        EditNumber(TxtReps, 30, 1, 1)
+        BeginInvoke(New MethodInvoker(Sub() EditNumber(TxtReps, 30, 1, 1)))
     End Sub
 
 
