@@ -296,7 +296,6 @@ Partial Class uclRowingLog
         'Calendar
         '
         resources.ApplyResources(Me.Calendar, "Calendar")
-        Me.Calendar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Calendar.MaxSelectionCount = 500000
         Me.Calendar.Name = "Calendar"
         Me.Calendar.ShowTodayCircle = False
