@@ -26,13 +26,13 @@ namespace Interop.Tests
             Pump(() => false, 50);
         }
 
-        /// <summary>Runs the mediator's command processing until done() or the time is up.</summary>
+        /// <summary>Runs the message loop, which the engine delivers its work through, until done() or the time is up.</summary>
         public static bool Pump(Func<bool> done, int milliseconds = 5000)
         {
             var watch = Stopwatch.StartNew();
             do
             {
-                DisplayMediatorM.Instance().ProcessCommands();
+                System.Windows.Forms.Application.DoEvents();
                 if (done()) return true;
                 System.Threading.Thread.Sleep(10);
             } while (watch.ElapsedMilliseconds < milliseconds);
