@@ -52,4 +52,26 @@ Public Class JustRowTests
         Pump(Function() JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
+    ''' <summary>
+    ''' The Just Row rows on while a dialog holds the main window (About, from the Help menu): the
+    ''' engine hands on its strokes through the dialog's message loop.
+    ''' </summary>
+    <Fact>
+    Public Sub JustRowRowsOnWhileADialogIsOpen()
+        JustRowSession.GetInstance().RunJustRow()
+        Dim row As SessionM = JustRowSession.GetInstance().StartSession
+        Dim rowed As Func(Of Double) = Function() CType(row.GetPlaylist()(0), SegmentM).GetResults(0).Distance
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmAbout Then Return False
+                Dim before As Double = rowed()
+                Pump(Function() rowed() > before + 100)
+                Click(f, "btnOK")
+                Return True
+            End Function)
+            Field(Of ToolStripMenuItem)(Main, "tsmAboutRowPro").PerformClick()
+            Assert.True(dialogs.Done)
+        End Using
+    End Sub
+
 End Class

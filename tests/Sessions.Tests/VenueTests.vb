@@ -19,7 +19,8 @@ Public Class VenueTests
 
     ''' <summary>
     ''' Indoor Rower Layout from the main window's menu: Start numbers the PMs it finds, OK saves
-    ''' them as the layout and sets multi-erg mode, and Just Row runs again on the ergs.
+    ''' them as the layout and sets multi-erg mode (Mode offers Multi Erg), and Just Row runs again
+    ''' on the ergs.
     ''' </summary>
     <Fact>
     Public Sub IndoorRowerLayoutNumbersTheErgsAndSavesThem()
@@ -49,6 +50,7 @@ Public Class VenueTests
         Dim saved As DataTable = Db.GetDataSet(New DataSet, "SELECT ErgNo, PMType, SerialNo FROM ErgAssignment ORDER BY ErgNo").Tables(0)
         Assert.Equal({"1 PM3 430000001", "2 PM4 430000002"}, saved.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         Assert.Equal("MultiErg", CType(Globals("Config"), clsConfig).StartUpMode)
+        Assert.True(Field(Of ToolStripMenuItem)(Main, "tsmMultiErg").Enabled)
         Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
