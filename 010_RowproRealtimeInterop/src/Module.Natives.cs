@@ -136,7 +136,7 @@ internal partial class Module
 
     internal const int EventCommand = 1, EventObserver = 2, EventDeviceEnumerated = 3, EventMediator = 4, EventStartForm = 5;
 
-    static System.Windows.Forms.Control deliveryThread;
+    static System.Windows.Forms.Control deliveryTarget;
     static System.Threading.Timer deliveryTimer;
     static int deliveryWaiting;
 
@@ -149,24 +149,32 @@ internal partial class Module
     /// </summary>
     internal static void StartDelivery()
     {
-        if (deliveryThread != null)
+        if (deliveryTarget != null)
             return;
-        deliveryThread = new System.Windows.Forms.Control();
-        _ = deliveryThread.Handle;   // made on this thread: BeginInvoke runs there
+        deliveryTarget = new System.Windows.Forms.Control();
+        _ = deliveryTarget.Handle;   // made on this thread: BeginInvoke runs there
         deliveryTimer = new System.Threading.Timer(delegate
         {
             if (System.Threading.Interlocked.Exchange(ref deliveryWaiting, 1) == 0)
-                deliveryThread.BeginInvoke(new System.Windows.Forms.MethodInvoker(Deliver));
+                deliveryTarget.BeginInvoke(new System.Windows.Forms.MethodInvoker(Deliver));
         }, null, 20, 20);
     }
 
+    /// <summary>A handler's exception reaches the program as one in its message loop does (BeginInvoke would keep it).</summary>
     static unsafe void Deliver()
     {
         deliveryWaiting = 0;
-        ajy();
-        ajx(null);
-        ajw();
-        RunEngineEvents();
+        try
+        {
+            ajy();
+            ajx(null);
+            ajw();
+            RunEngineEvents();
+        }
+        catch (Exception e)
+        {
+            System.Windows.Forms.Application.OnThreadException(e);
+        }
     }
 
     /// <summary>
