@@ -19,7 +19,8 @@
  * Native blocks sit below 2 GB (one MAP_32BIT arena), because the wrappers keep pointers in
  * 32-bit ints. Managed code runs what the engine produces (commands to execute, observers to
  * notify, enumerated ergs) by draining Engine_NextEvent after MediatorProcessCommands, which is
- * where the engine does its work.
+ * where the engine does its work; the engine's delivery (Module.StartDelivery) does both every
+ * 20 ms on the UI thread.
  */
 #define _GNU_SOURCE
 #include <math.h>
@@ -889,7 +890,7 @@ static void run_session(session_t *s)
     if (anyPm && allDone && s->segs[0]->kind != K_INTERNET) finish(s, S_FINISHED);  /* online: the race client ends it */
 }
 
-/* What DisplayMediatorM.ProcessCommands runs (ajx): the engine's work since the last call. */
+/* What the engine's delivery and DisplayMediatorM.ProcessCommands run (ajx): the engine's work since the last call. */
 EXPORT void MediatorProcessCommands(void *p)
 {
     advance_clock();
