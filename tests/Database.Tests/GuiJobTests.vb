@@ -362,8 +362,8 @@ Public Class GuiJobTests
         Field(Of TextBox)(studio, "TxtName").Text = "Easy rest"
         Click(studio, "btnSave")
         Dim id As Integer = Db.GetInteger("SELECT SessionID FROM [Session] WHERE Name = 'Easy rest'")
-        ' The rest's level, 2, and then levels 1 to 7.
-        Assert.Equal(2L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID = " & id & " AND WorkLevelID = 2"))
+        ' The rest's level, 2, and the active level, 3.
+        Assert.Equal(2L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID = " & id & " AND WorkLevelID IN (2, 3)"))
     End Sub
 
     <Fact>
