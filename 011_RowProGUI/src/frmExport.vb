@@ -156,8 +156,9 @@ Public Class frmExport
             Me.Close()
 
         Catch exp As Exception
-            ' On frmRowfileUploads' worker thread (not the loading form's) the caller reports the failure.
-            If modInit.frmLoading.InvokeRequired Then Throw
+            ' frmRowfileUploads exports through a window it never shows, on a worker thread: it
+            ' reports the failure itself.
+            If Not Me.Visible Then Throw
             modInit.frmLoading.HideForm()
             modGlobal.StartDiscovery(False)
             Messaging.MessageBox(MLString.ml_string(1026, "Export Failed!"), MLString.ml_string(1025, "The row file failed to export! Please try again."), Messaging.MessageBoxStyle.Exclamation)

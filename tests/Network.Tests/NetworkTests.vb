@@ -29,6 +29,9 @@ Public Class NetworkTests
         For Each f As Form In hosts
             f.Dispose()
         Next
+        ' A log's Export to C2 keeps it listening to the connection monitor: a disposed one must
+        ' not hear the next test's connection, as no log of a new start does.
+        GetType(InternetConnection).GetField("Status_ChangedEvent", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Nothing)
         NetServerConnection.Disconnect()
         If race IsNot Nothing Then race.Stop()
         If server IsNot Nothing Then server.Stop()
@@ -165,6 +168,20 @@ Public Class NetworkTests
         End Using
         Assert.Equal(1, UploadedInDatabase())
         Assert.Single(server.RowFiles.Logged)
+    End Sub
+
+    <Fact>
+    Public Sub UploadSaysItFailedWhenTheServiceStopsAfterConnecting()
+        StartServer()
+        WaitForConnection()
+        Dim log As uclRowingLog = LogWithRows(2000)
+        server.Stop()
+        Using d As New Dialogs(Dialogs.Fill("OK", "txtUserID", "4711"), CloseWhenComplete(), Dialogs.Press("OK"))
+            Invoke(log, "UploadToC2_Click", log, EventArgs.Empty)
+            Assert.StartsWith("Upload Failed! |", d.Seen(2))
+        End Using
+        Assert.Equal({""}, Marks(log))
+        Assert.Equal(0, UploadedInDatabase())
     End Sub
 
     <Fact>
