@@ -99,71 +99,90 @@ Public Class RaceTests
     <Fact>
     Public Sub QuickRaceChecksInCountsDownRacesAndShowsResults()
         Environment.SetEnvironmentVariable("RP_ERG_STROKES", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample_strokes.csv"))
-        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "20")
+        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "1")
         ' The rower images of the race are drawn into the program's Media\hires folder.
         IO.Directory.CreateDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Media", "hires"))
-        ConnectGui()
+        Dim main As frmMain = StartRower()
         Using bob As New OtherRower(race.Port, 8, "Bob Sculler")
-            Dim mediator As DisplayMediatorM = DisplayMediatorM.Instance()
             Dim states As New List(Of RaceClientM.RaceStateM)
             Dim onState As RaceServerConnection.SessionStatus_ChangedEventHandler = Sub(st) states.Add(st)
             AddHandler RaceServerConnection.SessionStatus_Changed, onState
-            SetGlobal("frmDisplayMediator", mediator)
-            Dim session As New clsSessionA
-            SetGlobal("clsSession", session)
-            ' Session setup: Online, Quick Row, its name and distance, then Row
-            GuiUser.SetMember(session, "Origin", [Enum].Parse(GetType(frmMain).Assembly.GetType("RowPro.GUI.modInit+SessionOrigin"), "Internet"))
-            session.SessionRaceType = clsSessionA.RaceType.Quick
-            Dim ss As New frmSS
-            Invoke(ss, "CreateHandlers")
-            Field(Of TextBox)(ss, "txtRaceName").Text = "Lunch 500"
-            Field(Of NumericUpDown)(ss, "nudDuration").Value = 500
-            Invoke(ss, "RunInternetRow")
+            GuiUser.QuickRow(main, "Lunch 500", 500)
 
             ' The display shows the check-in form for the session the server made
             Dim checkIn As frmCheckIn = CheckInForm.GetInstance()
-            Pump(mediator, Function() checkIn.Visible)
+            Wait.Until(Function() checkIn.Visible)
+            ' The race is rowed twenty times as fast
+            Environment.SetEnvironmentVariable("RP_ERG_SPEED", "20")
             Dim sessionID As Integer = server.Sessions.Sessions.Single().Session.Id
             Dim bobLane As Integer = bob.EnterBoat(sessionID, "Bob Sculler")
             bob.Send("RACE.JOIN")
             bob.Send("RACE.READY")
             Dim laneText As Func(Of Integer, String) = Function(lane) checkIn.Controls.Find("lblLaneText" & lane, True)(0).Text
-            Pump(mediator, Function() laneText(bobLane) = "Bob Sculler")
+            Wait.Until(Function() laneText(bobLane) = "Bob Sculler")
             Assert.Equal("Ann Rower", laneText(1))
 
             ' Ann starts the race: ready, prepare to start, start
             Dim button As Func(Of String, Button) = Function(name) CType(checkIn.Controls.Find(name, True)(0), Button)
             button("btnReady").PerformClick()
-            Pump(mediator, Function() button("btnPrepareToStart").Enabled)
+            Wait.Until(Function() button("btnPrepareToStart").Enabled)
             button("btnPrepareToStart").PerformClick()
-            Pump(mediator, Function() RaceServerConnection.GetInstance().BoatsInPrepareToStartMode())
+            Wait.Until(Function() RaceServerConnection.GetInstance().BoatsInPrepareToStartMode())
             bob.WaitFor("RACE.PRESENCE", "2", bobLane.ToString(), "BoatPresence_PrepareToStart")
             bob.Send("RACE.PREPARED")
-            Pump(mediator, Function() Not RaceServerConnection.GetInstance().BoatsInPrepareToStartMode())
+            Wait.Until(Function() Not RaceServerConnection.GetInstance().BoatsInPrepareToStartMode())
             button("btnStart").PerformClick()
             bob.WaitFor("RACE.COUNTDOWN")
-            Pump(mediator, Function() Not checkIn.Visible)
+            Wait.Until(Function() Not checkIn.Visible)
             bob.WaitFor("RACE.STATE", "Racing")
             bob.Send("RACE.SPLIT", 60000, 240.5, 124.7, 26)
             bob.Send("RACE.FINISH", 140000, 500)
 
             ' Ann's erg rows the sample strokes to 500 m; the results follow
-            Pump(mediator, Function() checkIn.Visible AndAlso checkIn.Text = "Session Results", 60)
-            Pump(mediator, Function() checkIn.Controls.Find("lblResultText" & bobLane, True)(0).Text.EndsWith("2"))
-            Dim annResult As String = checkIn.Controls.Find("lblResultText1", True)(0).Text
-            Assert.EndsWith("     1", annResult)
+            Wait.Until(Function() checkIn.Visible AndAlso checkIn.Text = "Session Results", 60)
+            Dim result As Func(Of Integer, Label) = Function(lane) CType(checkIn.Controls.Find("lblResultText" & lane, True)(0), Label)
+            Wait.Until(Function() result(bobLane).Text.EndsWith("2"))
             Dim results As internetSessionResult() = server.Sessions.SessionResults("", sessionID)
             Assert.Equal({"Ann Rower", "Bob Sculler"}, results.Select(Function(r) r.RowerName).ToArray())
             Assert.True(results(0).Time < 140D AndAlso results(0).Distance >= 500D)
+            ' Each one's time as rowed (to the tenth) and place, within the lane
+            Dim annTime As TimeSpan = TimeSpan.FromSeconds(Math.Round(results(0).Time, 1))
+            Assert.Equal(String.Format("{0}:{1:00}.{2}     1", annTime.Minutes, annTime.Seconds, annTime.Milliseconds \ 100), result(1).Text)
+            Assert.Equal("2:20.0     2", result(bobLane).Text)
+            Assert.True(result(bobLane).Right <= result(bobLane).Parent.Width)
 
-            ' Finish ends the race and the session on the display
-            button("btnClose").PerformClick()
-            Assert.Equal(SessionM.SessionStatusCode.FINISHED, Field(Of SessionM)(ss, "objMainSession").GetStatusCode())
-            Wait.Until(Function() states.LastOrDefault() = RaceClientM.RaceStateM.Closed)
+            ' Finish ends the race, and the session on the display goes back to Just Row
+            Using answers As New DialogAnswerer("OK ")
+                button("btnClose").PerformClick()
+                Wait.Until(Function() states.LastOrDefault() = RaceClientM.RaceStateM.Closed AndAlso answers.Texts.Count = 1 AndAlso JustRowSession.GetInstance().SessionState = JustRowSession.State.Started)
+                Assert.StartsWith("Internet Session Finished |", answers.Texts(0))
+            End Using
+            GuiUser.EndJustRow()
             Assert.Equal({RaceClientM.RaceStateM.Waiting, RaceClientM.RaceStateM.ReadyToStart, RaceClientM.RaceStateM.Starting, RaceClientM.RaceStateM.Racing,
                           RaceClientM.RaceStateM.Finishing, RaceClientM.RaceStateM.Stopped, RaceClientM.RaceStateM.Closed}, states.Distinct().ToArray())
             RemoveHandler RaceServerConnection.SessionStatus_Changed, onState
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithdrawFromCheckInEndsTheSessionAndGoesBackToJustRow()
+        ' The sample rower takes the first stroke 3 s into a Just Row
+        Environment.SetEnvironmentVariable("RP_ERG_STROKES", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample_strokes.csv"))
+        Environment.SetEnvironmentVariable("RP_ERG_SPEED", "1")
+        Dim main As frmMain = StartRower()
+        GuiUser.QuickRow(main, "Lunch 500", 500)
+        Dim checkIn As frmCheckIn = CheckInForm.GetInstance()
+        Wait.Until(Function() checkIn.Visible)
+        Using answers As New DialogAnswerer("OK ")
+            CType(checkIn.Controls.Find("btnWithdraw", True)(0), Button).PerformClick()
+            Wait.Until(Function() answers.Texts.Count = 1 AndAlso JustRowSession.GetInstance().SessionState = JustRowSession.State.Started)
+            Assert.StartsWith("Internet Session Stopped |", answers.Texts(0))
+            Assert.Contains("Your Internet Session has been stopped.", answers.Texts(0))
+        End Using
+        Assert.False(checkIn.Visible)
+        Assert.True(Field(Of ToolStripItem)(main, "tsbSessionSetup").Enabled AndAlso Field(Of ToolStripItem)(main, "tsbControlCenter").Enabled)
+        Assert.Equal(boatState.removedfromSession, server.Sessions.Sessions.Single().Boats.Single().State)
+        GuiUser.EndJustRow()
     End Sub
 
     <Fact>
@@ -232,12 +251,18 @@ Public Class RaceTests
         RemoveHandler NetServerConnection.LocalErg_LanesAssigned, onLanes
     End Sub
 
-    Private Shared Sub Pump(ByVal mediator As DisplayMediatorM, ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20, <Runtime.CompilerServices.CallerLineNumber> Optional ByVal line As Integer = 0)
-        Wait.Until(Function()
-                       mediator.ProcessCommands()
-                       Return condition()
-                   End Function, seconds, line)
-    End Sub
+    ''' <summary>
+    ''' The program as its start leaves it for a rower of its own database: the main window with its
+    ''' display going, the display mediator, the session, and the rower signed in to the race server.
+    ''' </summary>
+    Private Function StartRower() As frmMain
+        GuiUser.NewRower("Ann", "Rower")
+        SetGlobal("frmDisplayMediator", DisplayMediatorM.Instance())
+        SetGlobal("clsSession", New clsSessionA)
+        Dim main As frmMain = GuiUser.MainWindow()
+        ConnectGui()
+        Return main
+    End Function
 
     ''' <summary>What the tray's Connect item does, to the end: the user is signed in.</summary>
     Private Sub ConnectGui()
