@@ -63,11 +63,8 @@ Public Class TextBoxMarginCustomise
     Private Declare Auto Function FindWindowEx Lib "user32" ( _
            ByVal hwndParent As IntPtr, ByVal hwndChildAfter As IntPtr, ByVal lpszClass As String, ByVal lpszWindow As String) As IntPtr
 
-    Private Declare Auto Function GetWindowLong Lib "user32" ( _
-           ByVal hWnd As IntPtr, ByVal dwStyle As Integer) As Integer
-    Private Declare Function GetDC Lib "user32" (ByVal hwnd As IntPtr) As IntPtr
-    Private Declare Function ReleaseDC Lib "user32" (ByVal hwnd As IntPtr, ByVal hdc As IntPtr) As Integer
-    Private Declare Function GetClientRect Lib "user32" (ByVal hwnd As IntPtr, ByRef rc As RECT) As Integer
+    ' The user32.dll calls GetWindowLong, GetDC, ReleaseDC and GetClientRect are answered by the
+    ' User32 stand-in module.
     Private Declare Function GetWindowRect Lib "user32" (ByVal hwnd As IntPtr, ByRef rc As RECT) As Integer
 
     ''' <summary>

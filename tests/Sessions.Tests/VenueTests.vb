@@ -55,12 +55,13 @@ Public Class VenueTests
     End Sub
 
     ''' <summary>
-    ''' A quick venue race over 500 m from Session Setup, one sculler on each of the two ergs of
-    ''' the layout: the race, each crew and each erg reach the race log; erg 2's steady 2:00/500m
-    ''' beats the sample's 2:07.
+    ''' A venue race over 500 m made in Session Setup, one sculler on each of the two ergs of the
+    ''' layout: Create Venue Race, Save (the saved box over the form, whose theme boxes repaint),
+    ''' back to the list, Row; the race, each crew and each erg reach the race log; erg 2's steady
+    ''' 2:00/500m beats the sample's 2:07. Delete then takes it off the list.
     ''' </summary>
     <Fact>
-    Public Sub VenueRaceAcrossTheErgsIsRowedAndLogged()
+    Public Sub VenueRaceIsSavedRowedAcrossTheErgsLoggedAndDeleted()
         ' the layout as Indoor Rower Layout's OK saves it
         Dim config As clsConfig = CType(Globals("Config"), clsConfig)
         config.ErgFloorPlan.SaveAssignments(config.ActiveRowerLayout, New ArrayList From {
@@ -76,13 +77,18 @@ Public Class VenueTests
                 Field(Of TextBox)(f, "txtVRName").Text = "Club race"
                 Field(Of NumericUpDown)(f, "nudVRDurationDistance").Value = 500
                 Assert.Equal(2, Field(Of ComboBox)(f, "comVRErgs").SelectedItem)
+                Click(f, "btnSaveVenueRace")
+                Click(f, "ubtnQuickRace")
+                SelectItem(Field(Of ListView)(f, "LsvSession"), "Club race")
                 Click(f, "ubtnRow")
                 Return True
             End Function,
+            Dialogs.Press("OK"),
             Dialogs.Press("OK"))
             Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
             Pump(Function() dialogs.Done)
-            Assert.Contains("Your Venue Race session has finished.", dialogs.Texts(1))
+            Assert.Contains("You have saved the Venue Race 'Club race' and may use it at a later date.", dialogs.Texts(1))
+            Assert.Contains("Your Venue Race session has finished.", dialogs.Texts(2))
         End Using
 
         Assert.Equal("Club race", Db.GetDataSet(New DataSet, "SELECT Description FROM Race ").Tables(0).Rows(0)(0))
@@ -92,6 +98,22 @@ Public Class VenueTests
         Assert.InRange(CDbl(rows("Erg No 1")("TotalTime")), 126000, 129000)
         Assert.InRange(CDbl(rows("Erg No 2")("TotalTime")), 120000, 123000)
         Assert.InRange(CDbl(rows("Erg No 2")("TotalDistance")), 500, 511)
+
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmSS Then Return False
+                SelectItem(Field(Of ListView)(f, "LsvSession"), "Club race")
+                Click(f, "ubtnDeleteVenueRace")
+                Assert.Empty(Field(Of ListView)(f, "LsvSession").Items)
+                Click(f, "ubtnCancel")
+                Return True
+            End Function,
+            Dialogs.Press("OK"))
+            Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
+            Pump(Function() dialogs.Done)
+            Assert.Contains("Are you sure you want to delete the Venue Race ""Club race""?", dialogs.Texts(1))
+        End Using
+        Assert.Equal(0L, Db.GetTableCount("VenueRace", " "))
         Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
