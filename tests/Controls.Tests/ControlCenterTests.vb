@@ -198,7 +198,7 @@ Public Class ControlCenterTests
     End Sub
 
     ''' <summary>A row of the user's log, entered as the manual entry form enters one.</summary>
-    Private Shared Sub ManualRow(ByVal day As Date)
+    Friend Shared Sub ManualRow(ByVal day As Date)
         Using entry As New frmRowingLogManual
             entry.Show()
             Field(Of DateTimePicker)(entry, "dtpRowDate").Value = day
@@ -246,8 +246,8 @@ Public Class ControlCenterTests
     End Sub
 
     ''' <summary>
-    ''' Custom Row Studio, Fixed Intervals: the reps typed are the intervals saved, each an active
-    ''' piece and its rest.
+    ''' Custom Row Studio, Fixed Intervals with an Easy rest: the reps typed are the intervals saved,
+    ''' each an active piece and its rest, and the rest's level (2) is stored beside the active one.
     ''' </summary>
     <Fact>
     Public Sub FixedIntervalsAreSavedWithTheRepsTyped()
@@ -256,6 +256,7 @@ Public Class ControlCenterTests
             studio.Show()
             Field(Of TextBox)(studio, "TxtName").Text = "Twelve"
             Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 1
+            Field(Of RadioButton)(studio, "OptEasy").Checked = True
             Field(Of TextBox)(studio, "TxtReps").Focus()
             Application.DoEvents()
             Dim editor As NumericUpDown = Field(Of NumericUpDown)(studio, "NumericUpDown")
@@ -269,6 +270,7 @@ Public Class ControlCenterTests
         Assert.Equal(12, Db.GetInteger("SELECT Intervals FROM [Session] WHERE SessionID = " & session))
         Assert.Equal(12L, Db.GetTableCount("SessionInterval", "WHERE SessionID = " & session & " AND IntervalType = 1"))
         Assert.Equal(12L, Db.GetTableCount("SessionInterval", "WHERE SessionID = " & session & " AND IntervalType = 0"))
+        Assert.Equal(2L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID = " & session & " AND WorkLevelID IN (2, 3)"))
     End Sub
 
 End Class

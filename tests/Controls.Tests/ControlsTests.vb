@@ -129,18 +129,7 @@ Public Class ControlsTests
     <Fact>
     Public Sub ExportWithAPasswordAsksForIt()
         NewUser("Ann", "Lee")
-        Dim manual As New frmRowingLogManual
-        manual.Show()
-        Field(Of TextBox)(manual, "txtMetres").Text = "2000"
-        Field(Of TextBox)(manual, "txtMetres").Tag = "2000"
-        For Each box As String In {"txtTimeHH", "txtTimeSS", "txtTimeD", "txtPaceSS", "txtPaceD"}
-            Field(Of TextBox)(manual, box).Text = "0"
-        Next
-        Field(Of TextBox)(manual, "txtTimeMM").Text = "8"
-        Field(Of TextBox)(manual, "txtPaceM").Text = "2"
-        Field(Of TextBox)(manual, "TxtFormat").Text = "2k"
-        manual.GetType().GetMethod("btnAdd_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(manual, {manual, EventArgs.Empty})
-        manual.Dispose()
+        ControlCenterTests.ManualRow(Date.Today)
         Dim rowFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "rowpro-" & Guid.NewGuid().ToString("N") & ".row")
 
         Dim export As New frmExport

@@ -353,20 +353,6 @@ Public Class GuiJobTests
     End Sub
 
     <Fact>
-    Public Sub FixedIntervalsWithAnEasyRestAreSaved()
-        NewUser("Ann", "Lee")
-        Dim studio As New frmCustomSessionStudio
-        studio.Show()
-        Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 1
-        Field(Of RadioButton)(studio, "OptEasy").Checked = True
-        Field(Of TextBox)(studio, "TxtName").Text = "Easy rest"
-        Click(studio, "btnSave")
-        Dim id As Integer = Db.GetInteger("SELECT SessionID FROM [Session] WHERE Name = 'Easy rest'")
-        ' The rest's level, 2, and the active level, 3.
-        Assert.Equal(2L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID = " & id & " AND WorkLevelID IN (2, 3)"))
-    End Sub
-
-    <Fact>
     Public Sub EditingACustomSessionShowsAndKeepsItsTargets()
         Dim user As Integer = NewUser("Ann", "Lee").UserID
         ' A continuous row as the studio stores one: its ranges (level -1) and its targets (level 2).
