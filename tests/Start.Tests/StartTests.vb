@@ -103,6 +103,7 @@ Public Class StartProbe
         settings("RPEngine_License_LicenseService") = "http://127.0.0.1:" & licencePort & "/LicenseService.asmx"
         Dim purchased As Boolean? = Nothing
         Dim answerer As DialogAnswerer = Nothing
+        Dim shown As Boolean = False
         Dim started As DateTime = Now
         Dim ticker As New Timer With {.Interval = 250}
         AddHandler ticker.Tick,
@@ -122,7 +123,9 @@ Public Class StartProbe
                         TryoutShowed.AddRange(problem.Texts)
                     End Using
                     answerer = New DialogAnswerer("Continue", "OK ")
-                ElseIf main IsNot Nothing AndAlso main.Visible AndAlso JustRowSession.GetInstance.SessionState = JustRowSession.State.Started _
+                    ' The main window is closed only once its Load (which shows the manager) is over.
+                    AddHandler main.Shown, Sub() shown = True
+                ElseIf shown AndAlso JustRowSession.GetInstance.SessionState = JustRowSession.State.Started _
                    AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then
                     ticker.Stop()
                     purchased = RowProLicense.GetInstance.IsPurchasedEdition
