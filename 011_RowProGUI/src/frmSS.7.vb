@@ -588,6 +588,7 @@ Partial Public Class frmSS
 
         pnlCrewGraphic.Parent = lsvErgSetup
         comVRErgs.Items.Clear()
+        lsvErgSetup.Items.Clear()
 
         If Count > 0 Then
 

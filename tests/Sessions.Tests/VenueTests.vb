@@ -69,11 +69,15 @@ Public Class VenueTests
         Main.SetMode(frmMain.ErgMode.MultiErg)
         JustRowSession.GetInstance().RunJustRow()
 
+        Dim ergRows As Integer
         Using dialogs As New Dialogs(
             Function(f As Form)
                 If TypeOf f IsNot frmSS Then Return False
                 Assert.True(Field(Of RadioButton)(f, "ubtnVenue").Checked)
                 Click(f, "ubtnQuickRace")
+                ' the layout opened again from here lists its ergs once
+                Click(f, "btnErgAssignment")
+                ergRows = Field(Of ListView)(f, "lsvErgSetup").Items.Count
                 Field(Of TextBox)(f, "txtVRName").Text = "Club race"
                 Field(Of NumericUpDown)(f, "nudVRDurationDistance").Value = 500
                 Assert.Equal(2, Field(Of ComboBox)(f, "comVRErgs").SelectedItem)
@@ -83,13 +87,22 @@ Public Class VenueTests
                 Click(f, "ubtnRow")
                 Return True
             End Function,
+            Function(f As Form)
+                Dim layout As frmErgFloorPlan = TryCast(f, frmErgFloorPlan)
+                If layout Is Nothing Then Return False
+                Click(f, "btnStart")
+                Pump(Function() Lane(layout, "lblSerialNo2").Text <> "")
+                Click(f, "btnOK")
+                Return True
+            End Function,
             Dialogs.Press("OK"),
             Dialogs.Press("OK"))
             Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
             Pump(Function() dialogs.Done)
-            Assert.Contains("You have saved the Venue Race 'Club race' and may use it at a later date.", dialogs.Texts(1))
-            Assert.Contains("Your Venue Race session has finished.", dialogs.Texts(2))
+            Assert.Contains("You have saved the Venue Race 'Club race' and may use it at a later date.", dialogs.Texts(2))
+            Assert.Contains("Your Venue Race session has finished.", dialogs.Texts(3))
         End Using
+        Assert.Equal(2, ergRows)
 
         Assert.Equal("Club race", Db.GetDataSet(New DataSet, "SELECT Description FROM Race ").Tables(0).Rows(0)(0))
         Dim rows As Dictionary(Of String, DataRow) = Db.GetDataSet(New DataSet, "SELECT Row.* FROM [Row] INNER JOIN RaceRow ON Row.RowID = RaceRow.RowID").Tables(0).Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("Name")))
