@@ -628,9 +628,9 @@ Public Class User
     End Sub
     Public Sub CloseAddUserPopup()
         If Not frmAddUser_Popup Is Nothing Then
-            frmAddUser_Popup.Close()
-            ' A form closed after Show is disposed, so the reference is cleared and the next
-            ' display creates a new form.
+            ' Disposed as a closed form is (Mono closes no form while a modal one, here the Control
+            ' Center, is active), so the reference is cleared and the next display creates a new form.
+            frmAddUser_Popup.Dispose()
             frmAddUser_Popup = Nothing
         End If
     End Sub
