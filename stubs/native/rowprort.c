@@ -675,7 +675,10 @@ static int add_stroke(session_t *s, ergrun_t *r, const stroke_t *st)
     if (!e) return 0;
     if (!e->strokes) { e->wallStart = filetime_now(); e->r->totals.startTime = e->wallStart; }
     double t = st->t - r->segT0, d = st->d - r->segD0;
-    double prevT = e->r->totals.time / 1000.0;
+    double prevT = e->r->totals.time / 1000.0, prevD = e->r->totals.distance;
+    /* a PM ends a piece on its length: the stroke that passes it counts up to it, in proportion */
+    if (g->measure == SEG_DIST && d > g->length && d > prevD) { t = prevT + (t - prevT) * (g->length - prevD) / (d - prevD); d = g->length; }
+    else if (g->measure == SEG_TIME && t > g->length && t > prevT) { d = prevD + (d - prevD) * (g->length - prevT) / (t - prevT); t = g->length; }
     double calph = calph_of(st->watts), cal = calph * (t - prevT) / 3600.0;
     e->strokes++; e->sumWatts += st->watts; e->sumHr += st->hr; e->sumSpm += st->spm;
     e->splitStrokes++; e->splitWatts += st->watts; e->splitHr += st->hr; e->splitSpm += st->spm; e->splitCal += cal;
@@ -698,7 +701,7 @@ static int add_stroke(session_t *s, ergrun_t *r, const stroke_t *st)
     if (g->split > 0 && g->measure != SEG_OPEN && along - splitAt >= g->split) close_split(g, e);
     else if (g->split > 0 && g->measure == SEG_OPEN && d - e->splitD0 >= g->split) close_split(g, e);
     int done = g->measure == SEG_DIST ? d >= g->length : g->measure == SEG_TIME ? t >= g->length : 0;
-    if (done) close_split(g, e);
+    if (done) { close_split(g, e); r->segT0 += t; r->segD0 += d; }  /* the next piece starts where this one ended */
     return done;
 }
 
@@ -880,10 +883,7 @@ static void run_session(session_t *s)
             const stroke_t *st = &r->pm->strokes[r->next++];
             r->t = st->t; r->d = st->d; r->spm = st->spm; r->hr = st->hr; r->watts = st->watts;
             if (!s->rowingStarted) { s->rowingStarted = 1; notify(GetObservable(17)); }
-            if (add_stroke(s, r, st)) {
-                r->segT0 = st->t; r->segD0 = st->d;
-                if (++r->seg == s->segCount) r->done = 1;
-            }
+            if (add_stroke(s, r, st) && ++r->seg == s->segCount) r->done = 1;
         }
         if (!r->done) allDone = 0;
     }

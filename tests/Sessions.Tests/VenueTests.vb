@@ -110,7 +110,8 @@ Public Class VenueTests
         Assert.Equal(rows("Crew A")("TotalTime"), rows("Erg No 1")("TotalTime"))
         Assert.InRange(CDbl(rows("Erg No 1")("TotalTime")), 126000, 129000)
         Assert.InRange(CDbl(rows("Erg No 2")("TotalTime")), 120000, 123000)
-        Assert.InRange(CDbl(rows("Erg No 2")("TotalDistance")), 500, 511)
+        ' each erg stops on the race's length, as the race log's places need
+        Assert.Equal(500.0, CDbl(rows("Erg No 2")("TotalDistance")))
 
         Using dialogs As New Dialogs(
             Function(f As Form)
