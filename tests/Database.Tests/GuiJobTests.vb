@@ -148,14 +148,7 @@ Public Class GuiJobTests
 
     ''' <summary>Runs one of the program's statements with its parameters in order.</summary>
     Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDbConnection(Db.DBConnectionString)
-            Dim cmd As New OleDbCommand(sql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            cn.Open()
-            cmd.ExecuteNonQuery()
-        End Using
+        TestDatabase.Run(Db.DBConnectionString, sql, values)
     End Sub
 
     ''' <summary>The session the program's start makes, as the rowing screens use it.</summary>

@@ -17,7 +17,12 @@ Public Class TestDatabase
 
     ''' <summary>Runs a statement with its parameters in order.</summary>
     Public Function Execute(ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
-        Using cnn As New OleDbConnection(Db.DBConnectionString)
+        Return Run(Db.DBConnectionString, Sql, Values)
+    End Function
+
+    ''' <summary>Runs a statement on a database with its parameters in order.</summary>
+    Public Shared Function Run(ByVal Connection As String, ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
+        Using cnn As New OleDbConnection(Connection)
             Dim cmd As New OleDbCommand(Sql, cnn)
             For i As Integer = 0 To Values.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, Values(i))
