@@ -481,6 +481,8 @@ Public Class frmCC
             RemoveHandler comCurrentUser.SelectedIndexChanged, AddressOf NewUserSelected
             clsUser.LoadUserList(comCurrentUser)
             AddHandler comCurrentUser.SelectedIndexChanged, AddressOf NewUserSelected
+            ' The open tab shows the user now current (added, or guest once the current user is deleted).
+            Call ChangeTabDetails()
         End If
 
 	End Sub

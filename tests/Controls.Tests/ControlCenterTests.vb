@@ -5,7 +5,7 @@ Imports RowPro.GUI
 
 ''' <summary>
 ''' The Control Center's and the logs' jobs as a user takes them: the training plan wizard's
-''' choices, the loading window, restoring a database, adding a user, the rower preview, the
+''' choices, the loading window, restoring a database, adding and deleting a user, the rower preview, the
 ''' rowing log's date filter and a custom session's reps.
 ''' </summary>
 Public Class ControlCenterTests
@@ -132,7 +132,8 @@ Public Class ControlCenterTests
 
     ''' <summary>
     ''' Control Center > Users... > Add: the Users window stays open after the new user is added,
-    ''' and once it is closed the new user is the current one, also in the Control Center's list.
+    ''' and once it is closed the new user is the current one, also in the Control Center's list and
+    ''' on its open profile tab, which greets the new user with the medical warning and welcome pages.
     ''' </summary>
     <Fact>
     Public Sub AnAddedUserStaysCurrent()
@@ -158,7 +159,7 @@ Public Class ControlCenterTests
                                              Field(Of TextBox)(add, "txtFirstNames").Text = "Bob"
                                              Field(Of TextBox)(add, "txtSurname").Text = "Day"
                                              Dialogs.Press("OK")(add)
-                                         End Sub)
+                                         End Sub, Dialogs.Press("OK"), Dialogs.Press("OK"))
                 Click(cc, "btnUsers")
                 Application.DoEvents()
                 Assert.True(dialogs.Done)
@@ -167,6 +168,33 @@ Public Class ControlCenterTests
             Assert.True(closedByUs)
             Assert.Equal(bob, CType(Globals("clsUser"), User).UserID)
             Assert.Equal(bob, CInt(Field(Of ComboBox)(cc, "comCurrentUser").SelectedValue))
+            Dim profile As uclUserProfileTab = Field(Of uclUserProfileTab)(cc, "UserProfile")
+            Assert.True(profile.Enabled)
+            Assert.Equal("Bob", Field(Of TextBox)(profile, "txtFirstNames").Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Control Center on the Rowing Log, Users... > Delete of the current user: the log no longer
+    ''' lists the deleted user's rows.
+    ''' </summary>
+    <Fact>
+    Public Sub TheRowingLogDropsADeletedUsersRows()
+        NewUser("Ann", "Lee")
+        ManualRow(Date.Today)
+        Using cc As New frmCC
+            cc.LastButton = frmCC.conCCTab.RowingLog
+            cc.Show()
+            Dim rows As ListView = Field(Of ListView)(Field(Of uclRowingLog)(cc, "RowingLog"), "LsvRowLog")
+            Assert.Equal(1, rows.Items.Count)
+            Using dialogs As New Dialogs(Sub(users)
+                                             Dialogs.Press("Delete...")(users)
+                                             users.Close()
+                                         End Sub, Dialogs.Press("Yes"))
+                Click(cc, "btnUsers")
+                Assert.True(dialogs.Done)
+            End Using
+            Assert.Equal(0, rows.Items.Count)
         End Using
     End Sub
 
