@@ -342,8 +342,14 @@ Module modInit
 
         objProcess.EnableRaisingEvents = False
 
-        ' Process.Start hands Link to the shell, so a web address opens in the default browser.
-        Process.Start(Link)
+        ' Process.Start hands Link to the shell, so a web address opens in the default browser. Where
+        ' it can't (Mono), the desktop's opener xdg-open hands Link, quoted as one argument, to the
+        ' browser or mail program the desktop names.
+        Try
+            Process.Start(Link)
+        Catch ex As System.ComponentModel.Win32Exception
+            Process.Start("xdg-open", "'" & Replace(Link, "'", "'\''") & "'")
+        End Try
 
     End Sub
 

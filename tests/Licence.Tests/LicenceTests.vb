@@ -266,4 +266,28 @@ Public Class LicenceTests
         Assert.Equal(1L, TestHost.Db().GetTableCount("User", " WHERE UserID <> 0 "))
     End Sub
 
+    ''' <summary>
+    ''' Help shows the error report (no help file ships); its Mail To... hands the report as a mailto
+    ''' link to the desktop's opener, which gives it to BROWSER, here a script that records it.
+    ''' </summary>
+    <Fact>
+    Public Sub ErrorReportMailToHandsTheLinkToTheOpener()
+        Dim opened As String = Path.Combine(TestHost.SecondCopyFolder, "opened")
+        File.WriteAllText(opened & ".sh", "printf %s ""$1"" > " & opened & ".part && mv " & opened & ".part " & opened)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & opened & ".sh")
+        Using d As New Dialogs(Sub(f)
+                                   Try
+                                       Click(f, "btnMailTo")
+                                       TestHost.WaitUntil(Function() File.Exists(opened))
+                                   Finally
+                                       f.Close()
+                                   End Try
+                               End Sub)
+            GetType(frmMain).Assembly.GetType("RowPro.GUI.modInit").GetMethod("LaunchContextHelp").Invoke(Nothing, New Object() {"WelcometoRowProHelp"})
+        End Using
+        Environment.SetEnvironmentVariable("BROWSER", Nothing)
+        Assert.StartsWith("mailto:assist@", File.ReadAllText(opened))
+        Assert.Contains("MESSAGE %0D%0AThe help file 'RowPro Help.chm' could not be found", File.ReadAllText(opened))
+    End Sub
+
 End Class
