@@ -167,7 +167,7 @@ Public Class DataGridDateTimePickerColumnStyle
         PaintText(g, Bounds, strText, AlignToRight)
     End Sub
     '###################################################################################################################
-    Protected Overloads Sub Paint(ByVal g As System.Drawing.Graphics, _
+    Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, _
             ByVal Bounds As System.Drawing.Rectangle, ByVal Source As System.Windows.Forms.CurrencyManager, _
             ByVal RowNum As Integer, ByVal BackBrush As System.Drawing.Brush, _
             ByVal ForeBrush As System.Drawing.Brush, ByVal AlignToRight As Boolean)

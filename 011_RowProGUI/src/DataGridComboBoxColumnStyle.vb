@@ -216,7 +216,7 @@ Public Class DataGridComboBoxColumnStyle
         PaintText(g, Bounds, strText, AlignToRight)
     End Sub
     '###################################################################################################################
-    Protected Overloads Sub Paint(ByVal g As System.Drawing.Graphics, _
+    Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, _
             ByVal Bounds As System.Drawing.Rectangle, _
             ByVal Source As System.Windows.Forms.CurrencyManager, ByVal RowNum As Integer, _
             ByVal BackBrush As System.Drawing.Brush, _
@@ -236,6 +236,7 @@ Public Class DataGridComboBoxColumnStyle
 
         If Value IsNot Nothing Then
             Value.Controls.Add(Combo)
+            Combo.BindingContext = Value.BindingContext
         End If
     End Sub
     '###################################################################################################################

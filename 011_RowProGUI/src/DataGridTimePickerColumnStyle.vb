@@ -134,7 +134,7 @@ Public Class DataGridTimePickerColumnStyle
         PaintText(g, Bounds, Text, AlignToRight)
     End Sub
 
-    Protected Overloads Sub Paint(ByVal g As System.Drawing.Graphics, ByVal Bounds As System.Drawing.Rectangle, ByVal Source As System.Windows.Forms.CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As System.Drawing.Brush, ByVal ForeBrush As System.Drawing.Brush, ByVal AlignToRight As Boolean)
+    Protected Overloads Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal Bounds As System.Drawing.Rectangle, ByVal Source As System.Windows.Forms.CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As System.Drawing.Brush, ByVal ForeBrush As System.Drawing.Brush, ByVal AlignToRight As Boolean)
         Dim Text As String = GetText(GetColumnValueAtRow(Source, RowNum))
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
     End Sub

@@ -505,7 +505,8 @@ Partial Public Class frmCustomSessionStudio
             .DataMember = "DisplayInterval"
             .TableStyles.Clear()
             .TableStyles.Add(Tabstyl)
-            .ReadOnly = True
+            .ReadOnly = False
+            CType(CType(.BindingContext(.DataSource, .DataMember), CurrencyManager).List, DataView).AllowNew = False
             .PreferredRowHeight = 10
         End With
 

@@ -1121,7 +1121,8 @@ Partial Public Class frmPaceBoatStudio
                 ' MappingName throws.
                 Me.DGrSplits.TableStyles.Clear()
                 Me.DGrSplits.TableStyles.Add(GridTableStyle)
-                Me.DGrSplits.ReadOnly = True
+                Me.DGrSplits.ReadOnly = False
+                CType(CType(Me.DGrSplits.BindingContext(gvobjBoatDS, "DisplaySplit"), CurrencyManager).List, DataView).AllowNew = False
                 Me.DGrSplits.PreferredRowHeight = 10
             End With
 
