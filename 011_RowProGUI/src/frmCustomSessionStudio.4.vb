@@ -180,7 +180,7 @@ Partial Public Class frmCustomSessionStudio
         objCMD.ExecuteNonQuery()
         objCMD.CommandText = db.sqlUserWorkLevelDescriptionInsert
         objCMD.Parameters.Add("Description", TxtCtrl.Text)
-        objCMD.Parameters.Add("Color", LblCtrl.BackColor.GetHashCode)
+        objCMD.Parameters.Add("Color", LblCtrl.BackColor.ToArgb)
         objCMD.ExecuteNonQuery()
         ' This assumes a level sits at the same row position in WorkLevel and AllLevels.
         gvobjSessionDS.Tables("WorkLevel").Rows(Index).Item("Description") = TxtCtrl.Text

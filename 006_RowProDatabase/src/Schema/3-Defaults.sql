@@ -26,10 +26,10 @@ INSERT INTO UserSessionDefaults (UserID, WarmUpTime, WarmDownTime, WarmUpDistanc
 INSERT INTO UserTrainingPlanDefaults (UserID) VALUES (0);
 
 INSERT INTO WorkLevel (WorkLevelID, UserID, Description, Color) VALUES
- (0, 0, 'Rest', 0xFFC0C0C0 - 0x100000000), (1, 0, 'Very Easy', 0xFF80C0FF - 0x100000000),
- (2, 0, 'Easy', 0xFF40A0FF - 0x100000000), (3, 0, 'Steady', 0xFF40C040 - 0x100000000),
- (4, 0, 'Moderate', 0xFFC0E040 - 0x100000000), (5, 0, 'Hard', 0xFFFFC000 - 0x100000000),
- (6, 0, 'Very Hard', 0xFFFF8000 - 0x100000000), (7, 0, 'Maximum', 0xFFE02020 - 0x100000000);
+ (0, 0, 'Rest', 0xFFAAFFAA - 0x100000000), (1, 0, 'Very Easy', 0xFFE1FF9B - 0x100000000),
+ (2, 0, 'Easy', 0xFFFFFFB4 - 0x100000000), (3, 0, 'Steady', 0xFFFFC896 - 0x100000000),
+ (4, 0, 'Moderate', 0xFFFFB4D2 - 0x100000000), (5, 0, 'Hard', 0xFFEBB9FF - 0x100000000),
+ (6, 0, 'Very Hard', 0xFFD2BEFF - 0x100000000), (7, 0, 'Maximum', 0xFFB9C8FF - 0x100000000);
 
 -- Session 1: pace in seconds per 500 m, HR in beats per minute; level -1 holds the +/- ranges. It
 -- has no level 0 (rest): the studio reads a custom session's levels -1, 1..7 by position, filling
