@@ -163,6 +163,7 @@ Partial Public Class frmPaceBoatStudio
         Dim dtb As DataTable
 
         dtb = gvobjBoatDS.Tables(Name)
+        Me.DGrSplits.SetDataBinding(Nothing, "")
         dtb.Clear()
         'Get the number of decimal points to be showned within the duration
         If UnitId = 2 Then
@@ -190,6 +191,7 @@ Partial Public Class frmPaceBoatStudio
             dtb.Rows.Add(objValues)
 
         Next
+        Me.DGrSplits.SetDataBinding(gvobjBoatDS, Name)
 
     End Sub
 
