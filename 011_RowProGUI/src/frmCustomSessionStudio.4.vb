@@ -501,12 +501,12 @@ Partial Public Class frmCustomSessionStudio
 
         With Me.DGrIntervals
             .CaptionText = String.Empty
+            CType(CType(.BindingContext(gvobjSessionDS, "DisplayInterval"), CurrencyManager).List, DataView).AllowNew = False
             .DataSource = gvobjSessionDS
             .DataMember = "DisplayInterval"
             .TableStyles.Clear()
             .TableStyles.Add(Tabstyl)
             .ReadOnly = False
-            CType(CType(.BindingContext(.DataSource, .DataMember), CurrencyManager).List, DataView).AllowNew = False
             .PreferredRowHeight = 10
         End With
 

@@ -164,6 +164,7 @@ Partial Public Class frmPaceBoatStudio
 
         dtb = gvobjBoatDS.Tables(Name)
         Me.DGrSplits.SetDataBinding(Nothing, "")
+        CType(CType(Me.DGrSplits.BindingContext(gvobjBoatDS, Name), CurrencyManager).List, DataView).AllowNew = False
         dtb.Clear()
         'Get the number of decimal points to be showned within the duration
         If UnitId = 2 Then
@@ -1124,7 +1125,6 @@ Partial Public Class frmPaceBoatStudio
                 Me.DGrSplits.TableStyles.Clear()
                 Me.DGrSplits.TableStyles.Add(GridTableStyle)
                 Me.DGrSplits.ReadOnly = False
-                CType(CType(Me.DGrSplits.BindingContext(gvobjBoatDS, "DisplaySplit"), CurrencyManager).List, DataView).AllowNew = False
                 Me.DGrSplits.PreferredRowHeight = 10
             End With
 
