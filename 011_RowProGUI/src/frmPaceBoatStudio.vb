@@ -163,6 +163,8 @@ Partial Public Class frmPaceBoatStudio
         Dim dtb As DataTable
 
         dtb = gvobjBoatDS.Tables(Name)
+        Me.DGrSplits.SetDataBinding(Nothing, "")
+        CType(CType(Me.DGrSplits.BindingContext(gvobjBoatDS, Name), CurrencyManager).List, DataView).AllowNew = False
         dtb.Clear()
         'Get the number of decimal points to be showned within the duration
         If UnitId = 2 Then
@@ -190,6 +192,7 @@ Partial Public Class frmPaceBoatStudio
             dtb.Rows.Add(objValues)
 
         Next
+        Me.DGrSplits.SetDataBinding(gvobjBoatDS, Name)
 
     End Sub
 
@@ -1121,7 +1124,7 @@ Partial Public Class frmPaceBoatStudio
                 ' MappingName throws.
                 Me.DGrSplits.TableStyles.Clear()
                 Me.DGrSplits.TableStyles.Add(GridTableStyle)
-                Me.DGrSplits.ReadOnly = True
+                Me.DGrSplits.ReadOnly = False
                 Me.DGrSplits.PreferredRowHeight = 10
             End With
 
