@@ -633,15 +633,22 @@ EXPORT void *Segment_GetBoatResults(void *p, int lane)
     return Segment_GetResults(p, m->ergs[0]);
 }
 
-/* Closes the open split of an erg's segment results. */
-static void close_split(segment_t *g, ergres_t *e)
+/* a PM ends a piece or a split on its length: the stroke that passes it counts up to it, in proportion */
+static void upto(int measure, double length, double prevT, double prevD, double *t, double *d)
+{
+    if (measure == SEG_DIST && *d > length && *d > prevD) { *t = prevT + (*t - prevT) * (length - prevD) / (*d - prevD); *d = length; }
+    else if (measure == SEG_TIME && *t > length && *t > prevT) { *d = prevD + (*d - prevD) * (length - prevT) / (*t - prevT); *t = length; }
+}
+
+/* Closes the open split of an erg's segment results where it ends (segment-relative s, m). */
+static void close_split(segment_t *g, ergres_t *e, double endT, double endD)
 {
     if (!e->splitStrokes) return;
     split_t sp = { 0 };
     sp.startTime = e->wallStart;
-    sp.time = e->r->totals.time;
-    sp.distance = e->r->totals.distance;
-    double t = (e->r->totals.time / 1000.0) - e->splitT0, d = e->r->totals.distance - e->splitD0;
+    sp.time = (int64_t)llround(endT * 1000.0);
+    sp.distance = endD;
+    double t = endT - e->splitT0, d = endD - e->splitD0;
     sp.pace = d > 0 ? t / d : 0;
     sp.watts = e->splitWatts / e->splitStrokes;
     sp.strokeRate = (int)lround(e->splitSpm / e->splitStrokes);
@@ -650,8 +657,8 @@ static void close_split(segment_t *g, ergres_t *e)
     sp.calph = t > 0 ? e->splitCal * 3600.0 / t : 0;
     sp.dutyCycle = e->r->totals.dutyCycle;
     vec_push(&e->r->splits, &sp, sizeof sp);
-    e->splitT0 = e->r->totals.time / 1000.0;
-    e->splitD0 = e->r->totals.distance;
+    e->splitT0 = endT;
+    e->splitD0 = endD;
     e->splitStrokes = 0; e->splitWatts = e->splitHr = e->splitSpm = e->splitCal = 0;
     e->wallStart = filetime_now();
 }
@@ -676,9 +683,7 @@ static int add_stroke(session_t *s, ergrun_t *r, const stroke_t *st)
     if (!e->strokes) { e->wallStart = filetime_now(); e->r->totals.startTime = e->wallStart; }
     double t = st->t - r->segT0, d = st->d - r->segD0;
     double prevT = e->r->totals.time / 1000.0, prevD = e->r->totals.distance;
-    /* a PM ends a piece on its length: the stroke that passes it counts up to it, in proportion */
-    if (g->measure == SEG_DIST && d > g->length && d > prevD) { t = prevT + (t - prevT) * (g->length - prevD) / (d - prevD); d = g->length; }
-    else if (g->measure == SEG_TIME && t > g->length && t > prevT) { d = prevD + (d - prevD) * (g->length - prevT) / (t - prevT); t = g->length; }
+    upto(g->measure, g->length, prevT, prevD, &t, &d);
     double calph = calph_of(st->watts), cal = calph * (t - prevT) / 3600.0;
     e->strokes++; e->sumWatts += st->watts; e->sumHr += st->hr; e->sumSpm += st->spm;
     e->splitStrokes++; e->splitWatts += st->watts; e->splitHr += st->hr; e->splitSpm += st->spm; e->splitCal += cal;
@@ -697,11 +702,14 @@ static int add_stroke(session_t *s, ergrun_t *r, const stroke_t *st)
     sstroke_t k = { tot->time, d, pace_of(st->watts), st->watts, calph, tot->calories, st->spm, st->hr, tot->dutyCycle };
     vec_push(&e->r->strokes, &k, sizeof k);
 
-    double along = g->measure == SEG_DIST ? d : t, splitAt = g->measure == SEG_DIST ? e->splitD0 : e->splitT0;
-    if (g->split > 0 && g->measure != SEG_OPEN && along - splitAt >= g->split) close_split(g, e);
-    else if (g->split > 0 && g->measure == SEG_OPEN && d - e->splitD0 >= g->split) close_split(g, e);
+    double along = g->measure == SEG_DIST ? d : t, splitAt = g->measure == SEG_DIST ? e->splitD0 : e->splitT0, endT = t, endD = d;
+    if (g->split > 0 && g->measure != SEG_OPEN && along - splitAt >= g->split) {
+        upto(g->measure, splitAt + g->split, prevT, prevD, &endT, &endD);
+        e->splitCal -= cal = calph * (t - endT) / 3600.0; close_split(g, e, endT, endD); e->splitCal = cal;  /* the rest of the stroke opens the next split */
+    }
+    else if (g->split > 0 && g->measure == SEG_OPEN && d - e->splitD0 >= g->split) close_split(g, e, t, d);
     int done = g->measure == SEG_DIST ? d >= g->length : g->measure == SEG_TIME ? t >= g->length : 0;
-    if (done) { close_split(g, e); r->segT0 += t; r->segD0 += d; }  /* the next piece starts where this one ended */
+    if (done) { close_split(g, e, t, d); r->segT0 += t; r->segD0 += d; }  /* the next piece starts where this one ended */
     return done;
 }
 
@@ -712,7 +720,7 @@ static void finish(session_t *s, int status)
         ergrun_t *r = &s->runs[i];
         if (!r->done && r->seg < s->segCount) {
             ergres_t *e = erg_results(s->segs[r->seg], r->ergNo, 0);
-            if (e) close_split(s->segs[r->seg], e);
+            if (e) close_split(s->segs[r->seg], e, e->r->totals.time / 1000.0, e->r->totals.distance);
         }
     }
     s->status = status;

@@ -63,8 +63,20 @@ Public Class SessionSetupTests
         Dim row As DataRow = RowOf(id)
         Assert.Equal("500m", row("Format"))
         Assert.InRange(CDbl(row("TotalDistance")), 500, 520)
-        Assert.Equal(5L, Db.GetTableCount("Split", " WHERE RowID = " & CStr(row("RowID")) & " AND SplitTypeID = 1"))
         Pump(Function() JustRowSession.GetInstance().StartSession.IsRunning())
+
+        ' then a timed piece; the splits of both (time ms/distance m) end on their length, as a PM ends them
+        Using dialogs As Dialogs = SessionSetup(
+            Sub(ss)
+                SelectItem(Field(Of ListView)(ss, "LsvSession"), "1 minute")
+                Field(Of RadioButton)(ss, "ubtnWorkout").Checked = True
+            End Sub,
+            Dialogs.Press("OK"), Dialogs.Press("OK"), Dialogs.Press("OK"))
+            Pump(Function() dialogs.Done)
+        End Using
+        Dim splits As DataTable = Db.GetDataSet(New DataSet, "SELECT * FROM Split WHERE SplitTypeID = 1 ORDER BY RowID, SplitID").Tables(0)
+        Assert.Equal({"25859/100", "51391/200", "76602/300", "101476/400", "126013/500", "20000/77.2", "40000/155.2", "60000/234"},
+                     splits.Rows.Cast(Of DataRow).Select(Function(r) r("Time") & "/" & Math.Round(CDbl(r("Distance")), 1)))
     End Sub
 
     ''' <summary>
