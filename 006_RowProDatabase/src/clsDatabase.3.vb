@@ -132,11 +132,11 @@ Partial Public Class clsDatabase
         dbConnection.Open()
 
         objValue = dbCommand.ExecuteScalar
-        ' DBNull becomes an empty string.
+        ' DBNull, or no row, becomes an empty string.
         If objValue Is DBNull.Value Then
             GetString = ""
         Else
-            GetString = objValue.ToString
+            GetString = Convert.ToString(objValue)
         End If
 
         dbConnection.Close()
