@@ -54,6 +54,15 @@ Public Class VenueTests
         Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
+    ''' <summary>The layout as Indoor Rower Layout's OK saves it, in multi-erg mode.</summary>
+    Private Sub TwoErgs()
+        Dim config As clsConfig = CType(Globals("Config"), clsConfig)
+        config.ErgFloorPlan.SaveAssignments(config.ActiveRowerLayout, New ArrayList From {
+            New clsErgAssignment(1, "1", "PM3", "430000001", ""), New clsErgAssignment(2, "2", "PM4", "430000002", "")})
+        Main.SetMode(frmMain.ErgMode.MultiErg)
+        JustRowSession.GetInstance().RunJustRow()
+    End Sub
+
     ''' <summary>
     ''' A venue race over 500 m made in Session Setup, one sculler on each of the two ergs of the
     ''' layout: Create Venue Race, Save (the saved box over the form, whose theme boxes repaint),
@@ -62,12 +71,7 @@ Public Class VenueTests
     ''' </summary>
     <Fact>
     Public Sub VenueRaceIsSavedRowedAcrossTheErgsLoggedAndDeleted()
-        ' the layout as Indoor Rower Layout's OK saves it
-        Dim config As clsConfig = CType(Globals("Config"), clsConfig)
-        config.ErgFloorPlan.SaveAssignments(config.ActiveRowerLayout, New ArrayList From {
-            New clsErgAssignment(1, "1", "PM3", "430000001", ""), New clsErgAssignment(2, "2", "PM4", "430000002", "")})
-        Main.SetMode(frmMain.ErgMode.MultiErg)
-        JustRowSession.GetInstance().RunJustRow()
+        TwoErgs()
 
         Dim ergRows As Integer
         Using dialogs As New Dialogs(
@@ -107,6 +111,7 @@ Public Class VenueTests
         Assert.Equal("Club race", Db.GetDataSet(New DataSet, "SELECT Description FROM Race ").Tables(0).Rows(0)(0))
         Dim rows As Dictionary(Of String, DataRow) = Db.GetDataSet(New DataSet, "SELECT Row.* FROM [Row] INNER JOIN RaceRow ON Row.RowID = RaceRow.RowID").Tables(0).Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("Name")))
         Assert.Equal({"Crew A", "Crew B", "Erg No 1", "Erg No 2"}, rows.Keys.OrderBy(Function(k) k))
+        Assert.All(rows.Values, Sub(r) Assert.Equal("500m/2/1x", r("Format")))
         Assert.Equal(rows("Crew A")("TotalTime"), rows("Erg No 1")("TotalTime"))
         Assert.InRange(CDbl(rows("Erg No 1")("TotalTime")), 126000, 129000)
         Assert.InRange(CDbl(rows("Erg No 2")("TotalTime")), 120000, 123000)
@@ -128,6 +133,40 @@ Public Class VenueTests
             Assert.Contains("Are you sure you want to delete the Venue Race ""Club race""?", dialogs.Texts(1))
         End Using
         Assert.Equal(0L, Db.GetTableCount("VenueRace", " "))
+        Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
+    End Sub
+
+    ''' <summary>
+    ''' A double (2x) on the two ergs, saved and opened again from the list with Edit Venue Race: the
+    ''' crew reads 2x, its picture stands by the first seat, and the second seat's row is greyed.
+    ''' </summary>
+    <Fact>
+    Public Sub VenueRaceOpenedWithEditKeepsItsCrew()
+        TwoErgs()
+        Dim crew As Object = Nothing, pictures As Integer, seat2 As Drawing.Color
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmSS Then Return False
+                Click(f, "ubtnQuickRace")
+                Field(Of TextBox)(f, "txtVRName").Text = "Double"
+                Field(Of ComboBox)(f, "comVRCrew").SelectedItem = "2x"
+                Click(f, "btnSaveVenueRace")
+                Click(f, "ubtnQuickRace")
+                SelectItem(Field(Of ListView)(f, "LsvSession"), "Double")
+                Click(f, "ubtnEditVenueRace")
+                crew = Field(Of ComboBox)(f, "comVRCrew").SelectedItem
+                pictures = Field(Of Panel)(f, "pnlCrewGraphic").Controls.Count
+                seat2 = Field(Of ListView)(f, "lsvErgSetup").Items(1).SubItems(2).ForeColor
+                Click(f, "ubtnCancel")
+                Return True
+            End Function,
+            Dialogs.Press("OK"))
+            Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
+            Pump(Function() dialogs.Done)
+        End Using
+        Assert.Equal("2x", crew)
+        Assert.Equal(1, pictures)
+        Assert.Equal(Drawing.Color.White, seat2)
         Pump(Function() JustRowSession.GetInstance().StartSession IsNot Nothing AndAlso JustRowSession.GetInstance().StartSession.IsRunning())
     End Sub
 
