@@ -46,11 +46,11 @@ Friend Module Program
         User.SetCurrentUser(0)
         SetGlobal("clsSession", New clsSessionA)
         SetGlobal("frmDisplayMediator", DisplayMediatorM.Instance())
-        If Main Is Nothing Then
-            ' the program's main window (My.Forms.frmMain): its constructor makes it MainForm
-            Dim forms As Object = GetType(frmMain).Assembly.GetType("RowPro.GUI.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing, Nothing)
-            forms.GetType().GetProperty("frmMain").GetValue(forms, Nothing)
-        End If
+        Dim forms As Object = GetType(frmMain).Assembly.GetType("RowPro.GUI.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing, Nothing)
+        ' the program's main window (My.Forms.frmMain): its constructor makes it MainForm
+        If Main Is Nothing Then forms.GetType().GetProperty("frmMain").GetValue(forms, Nothing)
+        ' Session Setup (My.Forms.frmSS) as a new start first opens it, not as an earlier test left it
+        forms.GetType().GetProperty("frmSS").SetValue(forms, Nothing)
         Pump(Function() False, 100)
     End Sub
 
