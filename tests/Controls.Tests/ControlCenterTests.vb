@@ -14,10 +14,6 @@ Public Class ControlCenterTests
         Host.Start()
     End Sub
 
-    Private Shared Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
-        owner.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(owner, value)
-    End Sub
-
     ''' <summary>The program's loading window under its two names: modInit's and the form's own.</summary>
     Private Shared Function LoadingShown() As Boolean
         Dim forms As Object = Gui.GetType("RowPro.GUI.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)

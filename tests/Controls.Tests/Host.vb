@@ -55,6 +55,10 @@ Friend Module Host
         Return CType(Globals("MainForm"), frmMain)
     End Function
 
+    Public Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
+        owner.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(owner, value)
+    End Sub
+
     ''' <summary>Runs the window messages until the condition holds.</summary>
     Public Sub Pump(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 30000)
         Dim watch As Stopwatch = Stopwatch.StartNew()

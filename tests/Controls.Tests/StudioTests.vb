@@ -12,10 +12,6 @@ Public Class StudioTests
         Host.Start()
     End Sub
 
-    Private Shared Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
-        owner.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(owner, value)
-    End Sub
-
     ''' <summary>The editor a grid shows over its current cell.</summary>
     Private Shared Function Editor(Of T As Control)(ByVal grid As DataGrid) As T
         Return Descendants(grid).OfType(Of T).First(Function(c) c.Visible)
