@@ -1,10 +1,24 @@
 ''' <summary>
-''' Date-time picker that carries the edit-or-navigate flag, defaulting to True.
+''' Date-time picker that carries the edit-or-navigate flag, defaulting to True. A part typed past
+''' MinDate..MaxDate leaves the value at the nearest end, as Windows' picker does.
 ''' </summary>
 Public Class DataGridDateTimePicker
     Inherits System.Windows.Forms.DateTimePicker
 
     Public isInEditOrNavigateMode As Boolean = True
+
+    ' Mono's picker sets a typed part through Value, which throws ArgumentOutOfRangeException past
+    ' the range; so its input is handled with the range opened, and setting the range back brings
+    ' the value within it.
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+        Dim Min As Date = MinDate, Max As Date = MaxDate
+        MinDate = MinimumDateTime : MaxDate = MaximumDateTime
+        Try
+            MyBase.WndProc(m)
+        Finally
+            MaxDate = Max : MinDate = Min
+        End Try
+    End Sub
 End Class
 
 ''' <summary>

@@ -147,7 +147,7 @@ Partial Class frmCustomSessionStudio
         Me.Label5 = New System.Windows.Forms.Label
         Me.TxtRecovery = New System.Windows.Forms.TextBox
         Me.OptRest = New System.Windows.Forms.RadioButton
-        Me.DateTimePicker = New System.Windows.Forms.DateTimePicker
+        Me.DateTimePicker = New DataGridDateTimePicker
         Me.PanTargets = New System.Windows.Forms.Panel
         Me.lblPace8 = New System.Windows.Forms.Label
         Me.lblPace9 = New System.Windows.Forms.Label

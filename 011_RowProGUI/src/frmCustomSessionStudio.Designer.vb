@@ -42,7 +42,7 @@ Partial Public Class frmCustomSessionStudio
     Friend WithEvents BtnAdd As System.Windows.Forms.Button
     Friend WithEvents BtnRemove As System.Windows.Forms.Button
     Friend WithEvents NumericUpDown As System.Windows.Forms.NumericUpDown
-    Friend WithEvents DateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker As DataGridDateTimePicker
     Friend WithEvents CmbLevel As System.Windows.Forms.ComboBox
     Friend WithEvents OptRest As System.Windows.Forms.RadioButton
     Friend WithEvents OptEasy As System.Windows.Forms.RadioButton

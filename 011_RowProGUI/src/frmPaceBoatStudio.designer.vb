@@ -61,9 +61,9 @@ Partial Class frmPaceBoatStudio
     Friend WithEvents OptFemale As System.Windows.Forms.RadioButton
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
-    Friend WithEvents PercentPicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents PercentPicker1 As DataGridDateTimePicker
     Friend WithEvents PercentPicker As System.Windows.Forms.NumericUpDown
-    Friend WithEvents DateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker As DataGridDateTimePicker
     Friend WithEvents ctlPaceBox As ctlPaceBox
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPaceBoatStudio))
@@ -75,7 +75,7 @@ Partial Class frmPaceBoatStudio
         Me.BtnFill = New System.Windows.Forms.Button()
         Me.NumericUpDown = New System.Windows.Forms.NumericUpDown()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.DateTimePicker = New System.Windows.Forms.DateTimePicker()
+        Me.DateTimePicker = New DataGridDateTimePicker()
         Me.DGrSplits = New System.Windows.Forms.DataGrid()
         Me.Label18 = New System.Windows.Forms.Label()
         Me.TxtSplit = New System.Windows.Forms.TextBox()
@@ -87,7 +87,7 @@ Partial Class frmPaceBoatStudio
         Me.TxtName = New System.Windows.Forms.TextBox()
         Me.LabUnitId = New System.Windows.Forms.Label()
         Me.CmbDuration = New System.Windows.Forms.ComboBox()
-        Me.PercentPicker1 = New System.Windows.Forms.DateTimePicker()
+        Me.PercentPicker1 = New DataGridDateTimePicker()
         Me.BtnDown = New System.Windows.Forms.Button()
         Me.TxtPace0 = New System.Windows.Forms.TextBox()
         Me.TxtPace1 = New System.Windows.Forms.TextBox()

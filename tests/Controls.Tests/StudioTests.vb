@@ -113,6 +113,47 @@ Public Class StudioTests
     End Sub
 
     ''' <summary>
+    ''' Custom Row Studio, Time, Variable Intervals: 0 typed into the minutes of a rest (2:00) leaves
+    ''' it at 0:20, the nearest end of the grid's 0:20-83:20, as Windows' picker does; RowPro goes on,
+    ''' and the rest is saved and shown again.
+    ''' </summary>
+    <Fact>
+    Public Sub RestTypedBelowTheGridRangeStaysWithinIt()
+        NewUser("Ann", "Lee")
+        Dim failures As New List(Of String)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception.ToString())
+        AddHandler Application.ThreadException, onError
+        Using studio As New frmCustomSessionStudio
+            studio.Show()
+            Field(Of TextBox)(studio, "TxtName").Text = "Short rests"
+            Field(Of RadioButton)(studio, "OptTime").Checked = True
+            Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 2
+            Dim grid As DataGrid = Field(Of DataGrid)(studio, "DGrIntervals")
+            grid.CurrentCell = New DataGridCell(0, 4)
+            ' a click on the minutes and 0, as the picker's window gets them; then the next cell
+            Dim picker As DateTimePicker = Editor(Of DateTimePicker)(grid)
+            picker.Refresh()
+            Dim minutes As New IntPtr(picker.Height \ 2 << 16 Or 4)
+            For Each m As Message In {Message.Create(picker.Handle, &H201, New IntPtr(1), minutes), Message.Create(picker.Handle, &H202, IntPtr.Zero, minutes), Message.Create(picker.Handle, &H102, New IntPtr(AscW("0"c)), IntPtr.Zero)}
+                picker.WindowTarget.OnMessage(m)
+            Next
+            grid.CurrentCell = New DataGridCell(0, 0)
+            Click(studio, "btnSave")
+        End Using
+        RemoveHandler Application.ThreadException, onError
+        Assert.Empty(failures)
+        Dim session As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session] WHERE Name = 'Short rests'")
+        Assert.Equal(20, Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = " & session & " AND IntervalType = 0 AND IntervalNo = 1"))
+
+        Using studio As New frmCustomSessionStudio
+            SetField(studio, "gvintSessionId", session)
+            studio.Show()
+            Application.DoEvents()
+            Assert.Equal("0:20", Field(Of DataGrid)(studio, "DGrIntervals")(0, 4))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The work levels' colours the studio shows on a first visit are those it shows on the next.
     ''' </summary>
     <Fact>
