@@ -344,10 +344,12 @@ Module modInit
 
         ' Process.Start hands Link to the shell, so a web address opens in the default browser. Where
         ' it can't (Mono), the desktop's opener xdg-open hands Link, quoted as one argument, to the
-        ' browser or mail program the desktop names.
+        ' browser or mail program the desktop names; xdg-open takes an address with no scheme (as
+        ' www.concept2.com/...) for a file, so such an address gets http:// first.
         Try
             Process.Start(Link)
         Catch ex As System.ComponentModel.Win32Exception
+            If InStr(Link, "://") = 0 AndAlso Not Link.StartsWith("mailto:") Then Link = "http://" & Link
             Process.Start("xdg-open", "'" & Replace(Link, "'", "'\''") & "'")
         End Try
 

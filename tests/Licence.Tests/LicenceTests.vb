@@ -272,9 +272,7 @@ Public Class LicenceTests
     ''' </summary>
     <Fact>
     Public Sub ErrorReportMailToHandsTheLinkToTheOpener()
-        Dim opened As String = Path.Combine(TestHost.SecondCopyFolder, "opened")
-        File.WriteAllText(opened & ".sh", "printf %s ""$1"" > " & opened & ".part && mv " & opened & ".part " & opened)
-        Environment.SetEnvironmentVariable("BROWSER", "sh " & opened & ".sh")
+        Dim opened As String = TestHost.RecordOpenedLink()
         Using d As New Dialogs(Sub(f)
                                    Try
                                        Click(f, "btnMailTo")

@@ -67,6 +67,18 @@ Friend Module TestHost
         Next
     End Sub
 
+    ''' <summary>
+    ''' Sets BROWSER, to which the desktop's opener hands a link, to a script that writes the link
+    ''' to the file whose name this returns (and that does not yet exist).
+    ''' </summary>
+    Public Function RecordOpenedLink() As String
+        Dim opened As String = Path.Combine(SecondCopyFolder, "opened")
+        File.Delete(opened)
+        File.WriteAllText(opened & ".sh", "printf %s ""$1"" > " & opened & ".part && mv " & opened & ".part " & opened)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & opened & ".sh")
+        Return opened
+    End Function
+
     ''' <summary>A number field of the licence file the program holds open.</summary>
     Public Function LfNumber(ByVal field As PPP_Definitions.NumberField) As Integer
         Dim value As Integer

@@ -151,6 +151,40 @@ Public Class NetworkTests
         Assert.Single(server.RowFiles.Logged)
     End Sub
 
+    ''' <summary>
+    ''' Export's Ranking ID # (for the Concept2 website) opens the Concept2 Ranking ID dialog: each
+    ''' of its two links hands the logbook page to the desktop's opener, which gives it to BROWSER,
+    ''' here a script that records it.
+    ''' </summary>
+    <Fact>
+    Public Sub RankingIDLinksOpenTheLogbookPage()
+        Dim log As uclRowingLog = LogWithRows(2000)
+        Dim opened As String = TestHost.RecordOpenedLink()
+        Dim links As New List(Of String)
+        Dim clickLinks As Action(Of Form) = Sub(f)
+                                                Try
+                                                    For Each name As String In {"llbNoID", "llbForgotID"}
+                                                        Dim link As LinkLabel = Field(Of LinkLabel)(f, name)
+                                                        Invoke(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+                                                        TestHost.WaitUntil(Function() IO.File.Exists(opened))
+                                                        links.Add(IO.File.ReadAllText(opened))
+                                                        IO.File.Delete(opened)
+                                                    Next
+                                                Finally
+                                                    f.Close()
+                                                End Try
+                                            End Sub
+        Using d As New Dialogs(Sub(f)
+                                   Field(Of RadioButton)(f, "optConcept2").Checked = True
+                                   Click(f, "btnC2ID")
+                                   f.Close()
+                               End Sub, clickLinks)
+            Invoke(log, "ExportRow")
+        End Using
+        Environment.SetEnvironmentVariable("BROWSER", Nothing)
+        Assert.Equal({"http://www.concept2.com/sranking03/log.asp", "http://www.concept2.com/sranking03/log.asp"}, links.ToArray())
+    End Sub
+
     <Fact>
     Public Sub UploadWaitsForTheConnectionWhileTheServerIsStopped()
         Dim log As uclRowingLog = LogWithRows(2000)
