@@ -145,7 +145,10 @@ internal partial class Module
     /// reader) on the program's UI thread: every 20 ms the engine's worker has its work run and its
     /// events handed on through that thread's message loop (BeginInvoke), as the program's handlers
     /// need, whatever window is modal and with or without a display control. One delivery waits at
-    /// a time; one that runs a modal dialog lets the next ones run within it.
+    /// a time; one that runs a modal dialog lets the next ones run within it. When its domain
+    /// unloads (a test run's; the program's never does) the timer stops and the timer scheduler is
+    /// given time to drop it: the unload aborts the scheduler's thread, and an abort that lands in
+    /// its sort of the timers (this one with the test runner's last) leaves the unload never ending.
     /// </summary>
     internal static void StartDelivery()
     {
@@ -158,6 +161,7 @@ internal partial class Module
             if (System.Threading.Interlocked.Exchange(ref deliveryWaiting, 1) == 0)
                 deliveryTarget.BeginInvoke(new System.Windows.Forms.MethodInvoker(Deliver));
         }, null, 20, 20);
+        AppDomain.CurrentDomain.DomainUnload += delegate { deliveryTimer.Dispose(); System.Threading.Thread.Sleep(100); };
     }
 
     /// <summary>A handler's exception reaches the program as one in its message loop does (BeginInvoke would keep it).</summary>
