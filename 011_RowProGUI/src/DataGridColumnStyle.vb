@@ -1,23 +1,51 @@
 ''' <summary>
 ''' Date-time picker that carries the edit-or-navigate flag, defaulting to True. A part typed past
-''' MinDate..MaxDate leaves the value at the nearest end, as Windows' picker does.
+''' MinDate..MaxDate, or a held up-down button stepping past it, leaves the value at the nearest end, as
+''' Windows' picker does.
 ''' </summary>
 Public Class DataGridDateTimePicker
     Inherits System.Windows.Forms.DateTimePicker
 
     Public isInEditOrNavigateMode As Boolean = True
 
-    ' Mono's picker sets a typed part through Value, which throws ArgumentOutOfRangeException past
-    ' the range; so its input is handled with the range opened, and setting the range back brings
-    ' the value within it.
+    Private Min, Max As Date
+    Private Opened, Held As Boolean
+
+    ' Mono's picker sets a typed or stepped part through Value, which throws ArgumentOutOfRangeException
+    ' past the range, and steps a held up-down button from a timer, outside WndProc. So the range is
+    ' opened while a message is handled or the button is held: setting it back brings a typed value
+    ' within it, and a held button stops at its end, as Windows' picker does.
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        Dim Min As Date = MinDate, Max As Date = MaxDate
-        MinDate = MinimumDateTime : MaxDate = MaximumDateTime
+        Dim Opening As Boolean = Not Opened
+        If Opening Then Min = MinDate : Max = MaxDate : MinDate = MinimumDateTime : MaxDate = MaximumDateTime : Opened = True
         Try
             MyBase.WndProc(m)
         Finally
-            MaxDate = Max : MinDate = Min
+            If Opening AndAlso Not Held Then CloseRange()
         End Try
+    End Sub
+
+    Private Sub CloseRange()
+        Opened = False : MaxDate = Max : MinDate = Min
+    End Sub
+
+    Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+        Held = ShowUpDown
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        MyBase.OnMouseUp(e)
+        If Held Then Held = False : CloseRange()
+    End Sub
+
+    Protected Overrides Sub OnValueChanged(ByVal e As System.EventArgs)
+        If Held AndAlso (Value < Min OrElse Value > Max) Then
+            Value = If(Value < Min, Min, Max)
+            OnMouseUp(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+        Else
+            MyBase.OnValueChanged(e)
+        End If
     End Sub
 End Class
 

@@ -63,7 +63,7 @@ Partial Class uclUserProfileTab
     Friend WithEvents btnAdvancedHRSettings As System.Windows.Forms.Button
     Friend WithEvents nudHeight As System.Windows.Forms.NumericUpDown
     Friend WithEvents nudWeight As System.Windows.Forms.NumericUpDown
-    Friend WithEvents datBirthday As System.Windows.Forms.DateTimePicker
+    Friend WithEvents datBirthday As DataGridDateTimePicker
     Friend WithEvents txtSurname As System.Windows.Forms.TextBox
     Friend WithEvents txtFirstNames As System.Windows.Forms.TextBox
     Friend WithEvents txtCity As System.Windows.Forms.TextBox
@@ -123,7 +123,7 @@ Partial Class uclUserProfileTab
         Me.btnAdvancedHRSettings = New System.Windows.Forms.Button
         Me.nudHeight = New System.Windows.Forms.NumericUpDown
         Me.nudWeight = New System.Windows.Forms.NumericUpDown
-        Me.datBirthday = New System.Windows.Forms.DateTimePicker
+        Me.datBirthday = New DataGridDateTimePicker
         Me.txtSurname = New System.Windows.Forms.TextBox
         Me.txtFirstNames = New System.Windows.Forms.TextBox
         Me.txtCity = New System.Windows.Forms.TextBox

@@ -154,6 +154,43 @@ Public Class StudioTests
     End Sub
 
     ''' <summary>
+    ''' The picker's down button held on a rest's minutes (2:00) steps it from its timer and stops at
+    ''' 0:20, the grid's nearest end; RowPro goes on, and the rest is saved with it.
+    ''' </summary>
+    <Fact>
+    Public Sub RestHeldDownStopsAtTheGridRangesEnd()
+        NewUser("Ann", "Lee")
+        Dim failures As New List(Of String)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception.ToString())
+        AddHandler Application.ThreadException, onError
+        Using studio As New frmCustomSessionStudio
+            studio.Show()
+            Field(Of TextBox)(studio, "TxtName").Text = "Held rests"
+            Field(Of RadioButton)(studio, "OptTime").Checked = True
+            Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 2
+            Dim grid As DataGrid = Field(Of DataGrid)(studio, "DGrIntervals")
+            grid.CurrentCell = New DataGridCell(0, 4)
+            ' a click on the minutes, then the down button pressed for a second and a half
+            Dim picker As DateTimePicker = Editor(Of DateTimePicker)(grid)
+            picker.Refresh()
+            Dim minutes As New IntPtr(picker.Height \ 2 << 16 Or 4)
+            Dim down As New IntPtr((picker.Height - 3) << 16 Or (picker.Width - 5))
+            For Each m As Message In {Message.Create(picker.Handle, &H201, New IntPtr(1), minutes), Message.Create(picker.Handle, &H202, IntPtr.Zero, minutes), Message.Create(picker.Handle, &H201, New IntPtr(1), down)}
+                picker.WindowTarget.OnMessage(m)
+            Next
+            Dim held As Stopwatch = Stopwatch.StartNew()
+            Pump(Function() held.ElapsedMilliseconds > 1500)
+            picker.WindowTarget.OnMessage(Message.Create(picker.Handle, &H202, IntPtr.Zero, down))
+            grid.CurrentCell = New DataGridCell(0, 0)
+            Click(studio, "btnSave")
+        End Using
+        RemoveHandler Application.ThreadException, onError
+        Assert.Empty(failures)
+        Dim session As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session] WHERE Name = 'Held rests'")
+        Assert.Equal(20, Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = " & session & " AND IntervalType = 0 AND IntervalNo = 1"))
+    End Sub
+
+    ''' <summary>
     ''' The work levels' colours the studio shows on a first visit are those it shows on the next.
     ''' </summary>
     <Fact>
