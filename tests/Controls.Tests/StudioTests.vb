@@ -113,37 +113,50 @@ Public Class StudioTests
     End Sub
 
     ''' <summary>
-    ''' Custom Row Studio, Time, Variable Intervals: 0 typed into the minutes of a rest (2:00) leaves
-    ''' it at 0:20, the nearest end of the grid's 0:20-83:20, as Windows' picker does; RowPro goes on,
-    ''' and the rest is saved and shown again.
+    ''' Custom Row Studio, Time, Variable Intervals: makes a session with this name, clicks the first
+    ''' rest's minutes (2:00) in the grid's picker, as its window gets it, gives the picker this input,
+    ''' moves on and saves. An exception RowPro would report fails the test; returns the newest session.
     ''' </summary>
-    <Fact>
-    Public Sub RestTypedBelowTheGridRangeStaysWithinIt()
+    Private Shared Function SaveRest(ByVal name As String, ByVal input As Action(Of DateTimePicker)) As Integer
         NewUser("Ann", "Lee")
         Dim failures As New List(Of String)
         Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception.ToString())
         AddHandler Application.ThreadException, onError
         Using studio As New frmCustomSessionStudio
             studio.Show()
-            Field(Of TextBox)(studio, "TxtName").Text = "Short rests"
+            Field(Of TextBox)(studio, "TxtName").Text = name
             Field(Of RadioButton)(studio, "OptTime").Checked = True
             Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 2
             Dim grid As DataGrid = Field(Of DataGrid)(studio, "DGrIntervals")
             grid.CurrentCell = New DataGridCell(0, 4)
-            ' a click on the minutes and 0, as the picker's window gets them; then the next cell
             Dim picker As DateTimePicker = Editor(Of DateTimePicker)(grid)
             picker.Refresh()
             Dim minutes As New IntPtr(picker.Height \ 2 << 16 Or 4)
-            For Each m As Message In {Message.Create(picker.Handle, &H201, New IntPtr(1), minutes), Message.Create(picker.Handle, &H202, IntPtr.Zero, minutes), Message.Create(picker.Handle, &H102, New IntPtr(AscW("0"c)), IntPtr.Zero)}
+            For Each m As Message In {Message.Create(picker.Handle, &H201, New IntPtr(1), minutes), Message.Create(picker.Handle, &H202, IntPtr.Zero, minutes)}
                 picker.WindowTarget.OnMessage(m)
             Next
+            input(picker)
             grid.CurrentCell = New DataGridCell(0, 0)
             Click(studio, "btnSave")
         End Using
         RemoveHandler Application.ThreadException, onError
         Assert.Empty(failures)
-        Dim session As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session] WHERE Name = 'Short rests'")
-        Assert.Equal(20, Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = " & session & " AND IntervalType = 0 AND IntervalNo = 1"))
+        Return Db.GetInteger("SELECT MAX(SessionID) FROM [Session]")
+    End Function
+
+    ''' <summary>The first rest's seconds as the session stores them.</summary>
+    Private Shared Function FirstRest(ByVal session As Integer) As Integer
+        Return Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = " & session & " AND IntervalType = 0 AND IntervalNo = 1")
+    End Function
+
+    ''' <summary>
+    ''' 0 typed into the minutes of a rest (2:00) leaves it at 0:20, the nearest end of the grid's
+    ''' 0:20-83:20, as Windows' picker does; RowPro goes on, and the rest is saved and shown again.
+    ''' </summary>
+    <Fact>
+    Public Sub RestTypedBelowTheGridRangeStaysWithinIt()
+        Dim session As Integer = SaveRest("Short rests", Sub(picker) picker.WindowTarget.OnMessage(Message.Create(picker.Handle, &H102, New IntPtr(AscW("0"c)), IntPtr.Zero)))
+        Assert.Equal(20, FirstRest(session))
 
         Using studio As New frmCustomSessionStudio
             SetField(studio, "gvintSessionId", session)
@@ -154,40 +167,19 @@ Public Class StudioTests
     End Sub
 
     ''' <summary>
-    ''' The picker's down button held on a rest's minutes (2:00) steps it from its timer and stops at
-    ''' 0:20, the grid's nearest end; RowPro goes on, and the rest is saved with it.
+    ''' The picker's down button held on a rest's minutes (2:00) for a second and a half steps it from
+    ''' its timer and stops at 0:20, the grid's nearest end; RowPro goes on, and the rest is saved so.
     ''' </summary>
     <Fact>
     Public Sub RestHeldDownStopsAtTheGridRangesEnd()
-        NewUser("Ann", "Lee")
-        Dim failures As New List(Of String)
-        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception.ToString())
-        AddHandler Application.ThreadException, onError
-        Using studio As New frmCustomSessionStudio
-            studio.Show()
-            Field(Of TextBox)(studio, "TxtName").Text = "Held rests"
-            Field(Of RadioButton)(studio, "OptTime").Checked = True
-            Field(Of TabControl)(studio, "TabSessionType").SelectedIndex = 2
-            Dim grid As DataGrid = Field(Of DataGrid)(studio, "DGrIntervals")
-            grid.CurrentCell = New DataGridCell(0, 4)
-            ' a click on the minutes, then the down button pressed for a second and a half
-            Dim picker As DateTimePicker = Editor(Of DateTimePicker)(grid)
-            picker.Refresh()
-            Dim minutes As New IntPtr(picker.Height \ 2 << 16 Or 4)
-            Dim down As New IntPtr((picker.Height - 3) << 16 Or (picker.Width - 5))
-            For Each m As Message In {Message.Create(picker.Handle, &H201, New IntPtr(1), minutes), Message.Create(picker.Handle, &H202, IntPtr.Zero, minutes), Message.Create(picker.Handle, &H201, New IntPtr(1), down)}
-                picker.WindowTarget.OnMessage(m)
-            Next
-            Dim held As Stopwatch = Stopwatch.StartNew()
-            Pump(Function() held.ElapsedMilliseconds > 1500)
-            picker.WindowTarget.OnMessage(Message.Create(picker.Handle, &H202, IntPtr.Zero, down))
-            grid.CurrentCell = New DataGridCell(0, 0)
-            Click(studio, "btnSave")
-        End Using
-        RemoveHandler Application.ThreadException, onError
-        Assert.Empty(failures)
-        Dim session As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session] WHERE Name = 'Held rests'")
-        Assert.Equal(20, Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = " & session & " AND IntervalType = 0 AND IntervalNo = 1"))
+        Dim session As Integer = SaveRest("Held rests", Sub(picker)
+                                                            Dim down As New IntPtr((picker.Height - 3) << 16 Or (picker.Width - 5))
+                                                            picker.WindowTarget.OnMessage(Message.Create(picker.Handle, &H201, New IntPtr(1), down))
+                                                            Dim held As Stopwatch = Stopwatch.StartNew()
+                                                            Pump(Function() held.ElapsedMilliseconds > 1500)
+                                                            picker.WindowTarget.OnMessage(Message.Create(picker.Handle, &H202, IntPtr.Zero, down))
+                                                        End Sub)
+        Assert.Equal(20, FirstRest(session))
     End Sub
 
     ''' <summary>
