@@ -146,7 +146,9 @@ Public Class StudioTests
 
     ''' <summary>The first rest's seconds as the session stores them.</summary>
     Private Shared Function FirstRest(ByVal session As Integer) As Integer
-        Return Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = " & session & " AND IntervalType = 0 AND IntervalNo = 1")
+        Dim params As RowPro.Database.clsDatabase.typParameters() = Nothing
+        Db.AddParameterToArray(params, "@SessionID", session, Data.OleDb.OleDbType.Integer)
+        Return Db.GetInteger("SELECT Duration FROM SessionInterval WHERE SessionID = @SessionID AND IntervalType = 0 AND IntervalNo = 1", params)
     End Function
 
     ''' <summary>
