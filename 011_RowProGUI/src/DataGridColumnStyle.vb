@@ -9,19 +9,20 @@ Public Class DataGridDateTimePicker
     Public isInEditOrNavigateMode As Boolean = True
 
     Private Min, Max As Date
-    Private Opened, Held As Boolean
+    Private Opened, Held, Dropped As Boolean
 
     ' Mono's picker sets a typed or stepped part through Value, which throws ArgumentOutOfRangeException
-    ' past the range, and steps a held up-down button from a timer, outside WndProc. So the range is
-    ' opened while a message is handled or the button is held: setting it back brings a typed value
-    ' within it, and a held button stops at its end, as Windows' picker does.
+    ' past the range. It steps a held up-down button from a timer, and its drop-down calendar sets the
+    ' day that it steps to or that is clicked, both outside WndProc. So the range is opened while a
+    ' message is handled, the button is held or the calendar is down: setting it back brings a typed
+    ' value within it, and a held button or the calendar stops at its end, as Windows' picker does.
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Dim Opening As Boolean = Not Opened
         If Opening Then Min = MinDate : Max = MaxDate : MinDate = MinimumDateTime : MaxDate = MaximumDateTime : Opened = True
         Try
             MyBase.WndProc(m)
         Finally
-            If Opening AndAlso Not Held Then CloseRange()
+            If Opening AndAlso Not (Held OrElse Dropped) Then CloseRange()
         End Try
     End Sub
 
@@ -39,10 +40,21 @@ Public Class DataGridDateTimePicker
         If Held Then Held = False : CloseRange()
     End Sub
 
+    ' Mono raises DropDown from the picker's own messages and no CloseUp: the calendar, when it closes,
+    ' gives the focus back to the picker.
+    Private Sub DropDownOpensRange(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DropDown
+        Dropped = True
+    End Sub
+
+    Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
+        MyBase.OnGotFocus(e)
+        If Dropped Then Dropped = False : CloseRange()
+    End Sub
+
     Protected Overrides Sub OnValueChanged(ByVal e As System.EventArgs)
-        If Held AndAlso (Value < Min OrElse Value > Max) Then
+        If (Held OrElse Dropped) AndAlso (Value < Min OrElse Value > Max) Then
             Value = If(Value < Min, Min, Max)
-            OnMouseUp(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+            If Held Then OnMouseUp(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
         Else
             MyBase.OnValueChanged(e)
         End If

@@ -6,7 +6,7 @@ Imports RowPro.GUI
 ''' <summary>
 ''' The Control Center's and the logs' jobs as a user takes them: the training plan wizard's
 ''' choices, the loading window, restoring a database, adding and deleting a user, the rower preview, the
-''' rowing log's date filter and a custom session's reps.
+''' rowing log's date filter, a custom session's reps and the Date of Birth's calendar.
 ''' </summary>
 Public Class ControlCenterTests
 
@@ -295,6 +295,32 @@ Public Class ControlCenterTests
         Assert.Equal(12L, Db.GetTableCount("SessionInterval", "WHERE SessionID = " & session & " AND IntervalType = 1"))
         Assert.Equal(12L, Db.GetTableCount("SessionInterval", "WHERE SessionID = " & session & " AND IntervalType = 0"))
         Assert.Equal(2L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID = " & session & " AND WorkLevelID IN (2, 3)"))
+    End Sub
+
+    ''' <summary>
+    ''' The User Profile's Date of Birth, for a new user born today: the Right key in its drop-down
+    ''' calendar stops at today, and after a click outside closes the calendar, today is shown and stored.
+    ''' </summary>
+    <Fact>
+    Public Sub TheBirthdaysCalendarStopsAtToday()
+        Dim user As User = NewUser("Ann", "Lee")
+        Using host As New Form, profile As New uclUserProfileTab
+            host.Controls.Add(profile)
+            host.Show()
+            profile.DisplayUserDetails()
+            Dim birthday As DateTimePicker = Field(Of DateTimePicker)(profile, "datBirthday")
+            birthday.WindowTarget.OnMessage(Message.Create(birthday.Handle, &H100, New IntPtr(Keys.F4), IntPtr.Zero))
+            ' Mono's drop-down calendar is a window of its own that no public member reaches.
+            Dim calendar As MonthCalendar = Field(Of MonthCalendar)(birthday, "month_calendar")
+            calendar.WindowTarget.OnMessage(Message.Create(calendar.Handle, &H100, New IntPtr(Keys.Right), IntPtr.Zero))
+            calendar.WindowTarget.OnMessage(Message.Create(calendar.Handle, &H201, New IntPtr(1), New IntPtr(5 << 16 Or calendar.Width + 5)))
+            Assert.False(calendar.Visible)
+            Assert.Equal(Date.Today, birthday.Value)
+            Assert.Equal(Date.Today, birthday.MaxDate)
+        End Using
+        user.SetCurrentUser(0)
+        user.SetCurrentUser(1)
+        Assert.Equal(Date.Today, user.Birthday)
     End Sub
 
 End Class
