@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Date-time picker that carries the edit-or-navigate flag, defaulting to True. A part typed past
-''' MinDate..MaxDate, or a held up-down button stepping past it, leaves the value at the nearest end, as
-''' Windows' picker does.
+''' MinDate..MaxDate, a held up-down button stepping past it, or a day past it from the drop-down
+''' calendar leaves the value at the nearest end, as Windows' picker does.
 ''' </summary>
 Public Class DataGridDateTimePicker
     Inherits System.Windows.Forms.DateTimePicker
