@@ -149,9 +149,9 @@ namespace Atalasoft.ImgX6Net
                 //Set the color table on 8bpp images
                 if (System.Drawing.Image.GetPixelFormatSize(Bitmap.PixelFormat) <= 8)
                 {
-                    // Passes one less than the colour count, so a 2-colour palette picks 1bpp, up
+                    // Passes the colour count, so a 2-colour palette picks 1bpp, up
                     // to 16 picks 4bpp, and 17 to 256 picks 8bpp.
-                    System.Drawing.Imaging.ColorPalette ColorPalette = GetColorPalette(ImgX.Image.Palette.Colors - 1);
+                    System.Drawing.Imaging.ColorPalette ColorPalette = GetColorPalette(ImgX.Image.Palette.Colors);
                     Atalasoft.ImgX6Interop.ImgX_Color CurrentColor = new ImgX_ColorClass();
                     int i = 0;
 
