@@ -109,12 +109,29 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Draw_SinkHelper tmpHelper = (__ImgX_Draw_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			// Runs the finalization cleanup directly. SuppressFinalize then keeps the garbage
-			// collector from running it a second time.
-			Finalize();
+			// Unadvises every sink directly. SuppressFinalize then keeps the garbage
+			// collector from running the finalizer as well.
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -194,11 +211,28 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Image_SinkHelper tmpHelper = (__ImgX_Image_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			// Same finalize-then-suppress order as the draw provider.
-			Finalize();
+			// Same unadvise-then-suppress order as the draw provider.
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -332,10 +366,27 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Images_SinkHelper tmpHelper = (__ImgX_Images_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			Finalize();
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -414,10 +465,27 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Support_SinkHelper tmpHelper = (__ImgX_Support_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			Finalize();
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -496,10 +564,27 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Export_SinkHelper tmpHelper = (__ImgX_Export_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			Finalize();
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -578,10 +663,27 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Channels_SinkHelper tmpHelper = (__ImgX_Channels_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			Finalize();
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -662,10 +764,27 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_EXIF_SinkHelper tmpHelper = (__ImgX_EXIF_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			Finalize();
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
@@ -744,10 +863,27 @@ namespace Atalasoft.ImgX6Interop {
 			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)ConnectionPointContainerObject;
 		}
 
+		private void UnadviseAll() {
+			System.Threading.Monitor.Enter(this);
+			try {
+				if (m_ConnectionPoint != null) {
+					int count = m_aEventSinkHelpers.Count;
+					for (int index = 0; index < count; index++) {
+						__ImgX_Effects_SinkHelper tmpHelper = (__ImgX_Effects_SinkHelper)m_aEventSinkHelpers[index];
+						m_ConnectionPoint.Unadvise(tmpHelper.m_dwCookie);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			} finally {
+				System.Threading.Monitor.Exit(this);
+			}
+		}
+
 		#region IDisposable Members
 
 		public void Dispose() {
-			Finalize();
+			UnadviseAll();
 			System.GC.SuppressFinalize(this);
 		}
 
