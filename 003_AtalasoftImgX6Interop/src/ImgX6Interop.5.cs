@@ -216,7 +216,7 @@ namespace Atalasoft.ImgX6Interop {
                 ixttTargetPrinter = 337,
                 ixttTileLength = 323,
                 ixttTileWidth = 322,
-                ixttImageOrientation = 247,
+                ixttImageOrientation = 274,
     }
 
     /// <summary>
