@@ -95,8 +95,27 @@ internal sealed partial class __ImgX_IPTC_EventProvider : __ImgX_IPTC_Event ,
 	}	// end of constructor __ImgX_IPTC_EventProvider()
 
 	public void Dispose() {
-		Finalize();
+		UnadviseAllSinks();
 		GC.SuppressFinalize(this);
+	}
+
+	private void UnadviseAllSinks()
+	{
+		System.Threading.Monitor.Enter(this);
+		try
+		{
+			if (null != m_ConnectionPoint)
+			{
+				foreach (__ImgX_IPTC_SinkHelper aHelper in m_aEventSinkHelpers)
+					m_ConnectionPoint.Unadvise(aHelper.m_dwCookie);
+				m_ConnectionPoint = null;
+				m_aEventSinkHelpers = null;
+			}
+		}
+		finally
+		{
+			System.Threading.Monitor.Exit(this);
+		}
 	}
 }	// end of class __ImgX_IPTC_EventProvider
 }	// end of namespace Atalasoft.ImgX6Interop
