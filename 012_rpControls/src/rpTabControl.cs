@@ -125,6 +125,8 @@ namespace rpControls
                 g = null;
             }
 
+            tg.Dispose();
+
             base.OnDrawItem(e);
 
         }
