@@ -99,10 +99,27 @@ namespace Atalasoft.ImgX6Interop
 		m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer) container;
 		}
 		/// <summary>
-		/// Calls Finalize directly, then GC.SuppressFinalize stops the GC from calling it again for
-		/// this object.
+		/// Unadvises every sink, then GC.SuppressFinalize keeps the GC from finalizing this object.
 		/// </summary>
-		public void Dispose() { this.Finalize(); GC.SuppressFinalize( this); }
+		public void Dispose() { UnadviseAll(); GC.SuppressFinalize( this); }
+		private void UnadviseAll()
+		{
+		System.Threading.Monitor.Enter(this);
+		try
+		{
+		if (m_ConnectionPoint != null)
+		{
+		foreach (__ImgX_Filters_SinkHelper sinkHelper in m_aEventSinkHelpers)
+		m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+		m_ConnectionPoint = null;
+		m_aEventSinkHelpers = null;
+		}
+		}
+		finally
+		{
+		System.Threading.Monitor.Exit(this);
+		}
+		}
 	};
 	internal sealed partial class __ImgX_Import_EventProvider:  __ImgX_Import_Event, IDisposable   
 	{
@@ -218,7 +235,25 @@ namespace Atalasoft.ImgX6Interop
 		{
 		m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer) container;
 		}
-		public void Dispose() { this.Finalize(); GC.SuppressFinalize( this); }
+		public void Dispose() { UnadviseAll(); GC.SuppressFinalize( this); }
+		private void UnadviseAll()
+		{
+		System.Threading.Monitor.Enter(this);
+		try
+		{
+		if (m_ConnectionPoint != null)
+		{
+		foreach (__ImgX_Import_SinkHelper sinkHelper in m_aEventSinkHelpers)
+		m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+		m_ConnectionPoint = null;
+		m_aEventSinkHelpers = null;
+		}
+		}
+		finally
+		{
+		System.Threading.Monitor.Exit(this);
+		}
+		}
 	};
 	internal sealed partial class __ImgX_EventProvider:  __ImgX_Event, IDisposable   
 	{
@@ -518,7 +553,25 @@ namespace Atalasoft.ImgX6Interop
 		{
 		m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer) container;
 		}
-		public void Dispose() { this.Finalize(); GC.SuppressFinalize( this); }
+		public void Dispose() { UnadviseAll(); GC.SuppressFinalize( this); }
+		private void UnadviseAll()
+		{
+		System.Threading.Monitor.Enter(this);
+		try
+		{
+		if (m_ConnectionPoint != null)
+		{
+		foreach (__ImgX_SinkHelper sinkHelper in m_aEventSinkHelpers)
+		m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+		m_ConnectionPoint = null;
+		m_aEventSinkHelpers = null;
+		}
+		}
+		finally
+		{
+		System.Threading.Monitor.Exit(this);
+		}
+		}
 	};
 	internal sealed partial class __ImgX_Transforms_EventProvider:  __ImgX_Transforms_Event, IDisposable   
 	{
@@ -587,7 +640,25 @@ namespace Atalasoft.ImgX6Interop
 		{
 		m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer) container;
 		}
-		public void Dispose() { this.Finalize(); GC.SuppressFinalize( this); }
+		public void Dispose() { UnadviseAll(); GC.SuppressFinalize( this); }
+		private void UnadviseAll()
+		{
+		System.Threading.Monitor.Enter(this);
+		try
+		{
+		if (m_ConnectionPoint != null)
+		{
+		foreach (__ImgX_Transforms_SinkHelper sinkHelper in m_aEventSinkHelpers)
+		m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+		m_ConnectionPoint = null;
+		m_aEventSinkHelpers = null;
+		}
+		}
+		finally
+		{
+		System.Threading.Monitor.Exit(this);
+		}
+		}
 	};
 	internal sealed partial class __ImgX_Render_EventProvider:  __ImgX_Render_Event, IDisposable   
 	{
@@ -656,7 +727,25 @@ namespace Atalasoft.ImgX6Interop
 		{
 		m_ConnectionPointContainer = (System.Runtime.InteropServices.UCOMIConnectionPointContainer) container;
 		}
-		public void Dispose() { this.Finalize(); GC.SuppressFinalize( this); }
+		public void Dispose() { UnadviseAll(); GC.SuppressFinalize( this); }
+		private void UnadviseAll()
+		{
+		System.Threading.Monitor.Enter(this);
+		try
+		{
+		if (m_ConnectionPoint != null)
+		{
+		foreach (__ImgX_Render_SinkHelper sinkHelper in m_aEventSinkHelpers)
+		m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+		m_ConnectionPoint = null;
+		m_aEventSinkHelpers = null;
+		}
+		}
+		finally
+		{
+		System.Threading.Monitor.Exit(this);
+		}
+		}
 	};
 	#endregion
 }
