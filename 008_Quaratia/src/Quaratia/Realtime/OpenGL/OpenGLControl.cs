@@ -78,7 +78,7 @@ private const uint GL_DEPTH_TEST = 0x0B71;
 private const uint GL_LEQUAL = 0x0203;
 private const uint GL_TEXTURE_2D = 0x0DE1;
 private const uint GL_CULL_FACE = 0x0B44;
-private const uint GL_BACK = 0x0405 - 1;
+private const uint GL_FRONT = 0x0404;
 
 protected unsafe Quaratia.Realtime.Display3D.Player* m_player;
 protected unsafe Quaratia.Realtime.Display3D.Camera* m_camera;
@@ -132,7 +132,7 @@ Module1.glDepthFunc(GL_LEQUAL);
 Module1.glEnable(GL_TEXTURE_2D);
 
 Module1.glEnable(GL_CULL_FACE);
-Module1.glCullFace(GL_BACK);
+Module1.glCullFace(GL_FRONT);
 }
 
 }
