@@ -88,59 +88,59 @@ Public Class PM3SmartCardUser
         'First, let's set up our workout program.
         For intROM5Offset = 0 To 4
             'Define our Row
-            Dim BelraTiaRow As New PM3SmartCardWorkout
+            Dim objWorkout As New PM3SmartCardWorkout
             intCustomWorkoutsOffset = intWorkoutROM5BaseAddress + intROM5Offset * conCustomWorkoutDataSize
-            BelraTiaRow.UniqueID = intROM5Offset
-            BelraTiaRow.WorkoutType = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 1, 1, 0, 3)
+            objWorkout.UniqueID = intROM5Offset
+            objWorkout.WorkoutType = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 1, 1, 0, 3)
 
 
             ' IntervalType and NumIntervals come from the same byte at offset + 2, with different
             ' bit ranges, so both calls must keep that shared offset.
-            BelraTiaRow.IntervalType = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 2, 1, 7, 7)
+            objWorkout.IntervalType = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 2, 1, 7, 7)
 
 
-            BelraTiaRow.NumIntervals = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 2, 1, 0, 6)
+            objWorkout.NumIntervals = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 2, 1, 0, 6)
 
 
-            BelraTiaRow.IntervalRestTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 3, 1, 0, 7)
+            objWorkout.IntervalRestTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 3, 1, 0, 7)
 
 
-            BelraTiaRow.IntervalSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 5, 3, 0, 7)
+            objWorkout.IntervalSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 5, 3, 0, 7)
 
 
-            BelraTiaRow.PaceTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 8, 2, 0, 7)
+            objWorkout.PaceTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 8, 2, 0, 7)
 
 
-            BelraTiaRow.SplitSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 10, 2, 0, 7)
+            objWorkout.SplitSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 10, 2, 0, 7)
 
 
-            BelraTiaRow.NextWorkoutIntervalPointer = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 13, 3, 0, 7)
+            objWorkout.NextWorkoutIntervalPointer = PM3SmartCardFunctions.GetIntegerFromBytes(intCustomWorkoutsOffset + 13, 3, 0, 7)
 
 
             'Add it to the Workouts
-            arrUserWorkouts.Add(BelraTiaRow)
+            arrUserWorkouts.Add(objWorkout)
 
             'Finally, now that we've got the WorkoutProgram by itself, we need to cycle through the number of
             'intervals within, looking for them.
             Dim intVariableIntervalOffset, i As Integer
-            intVariableIntervalOffset = BelraTiaRow.NextWorkoutIntervalPointer
-            If BelraTiaRow.WorkoutType = WorkoutType.VariableInterval Then
+            intVariableIntervalOffset = objWorkout.NextWorkoutIntervalPointer
+            If objWorkout.WorkoutType = WorkoutType.VariableInterval Then
                 ' A pointer of 0 means no chain is followed for this workout.
                 If intVariableIntervalOffset > 0 Then
                     i = 0
                     ' The loop follows the pointer chain for NumIntervals - 1 entries, taking each
                     ' next address from the entry just read.
-                    Do While i < BelraTiaRow.NumIntervals - 1
-                        Dim BelraTiaInterval As New PM3SmartCardWorkoutVariable
-                        BelraTiaInterval.IntervalNo = i
-                        BelraTiaInterval.IntervalType = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 1, 1, 7, 7)
-                        BelraTiaInterval.IntervalSize = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 3, 3, 0, 7)
-                        BelraTiaInterval.IntervalRestTime = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 6, 1, 0, 7)
-                        BelraTiaInterval.PaceTime = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 8, 2, 0, 7)
-                        BelraTiaInterval.NextWorkoutIntervalPointer = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 11, 3, 0, 7)
+                    Do While i < objWorkout.NumIntervals - 1
+                        Dim objWorkoutVariableInterval As New PM3SmartCardWorkoutVariable
+                        objWorkoutVariableInterval.IntervalNo = i
+                        objWorkoutVariableInterval.IntervalType = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 1, 1, 7, 7)
+                        objWorkoutVariableInterval.IntervalSize = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 3, 3, 0, 7)
+                        objWorkoutVariableInterval.IntervalRestTime = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 6, 1, 0, 7)
+                        objWorkoutVariableInterval.PaceTime = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 8, 2, 0, 7)
+                        objWorkoutVariableInterval.NextWorkoutIntervalPointer = PM3SmartCardFunctions.GetIntegerFromBytes(intVariableIntervalOffset + 11, 3, 0, 7)
 
-                        intVariableIntervalOffset = BelraTiaInterval.NextWorkoutIntervalPointer
-                        BelraTiaRow.VariableIntervals.Add(BelraTiaInterval)
+                        intVariableIntervalOffset = objWorkoutVariableInterval.NextWorkoutIntervalPointer
+                        objWorkout.VariableIntervals.Add(objWorkoutVariableInterval)
                         i += 1
                     Loop
                 End If
@@ -162,140 +162,140 @@ Public Class PM3SmartCardUser
             Dim i As Integer
 
             'New row stuff being set up.
-            Dim BelraTiaRow As New PM3SmartCardRow
+            Dim objRow As New PM3SmartCardRow
 
-            BelraTiaRow.UniqueID = intCurrentRecordHeaderOffset
-            BelraTiaRow.Deleted = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset, 1, 6, 6)
-            BelraTiaRow.RecordIdentifier = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset, 1, 0, 3)
-            BelraTiaRow.WorkoutType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + 1, 1, 0, 3)
-            BelraTiaRow.LogEntryDate = PM3SmartCardFunctions.GetDateFromBytes(intCurrentRecordHeaderOffset + 2)
-            BelraTiaRow.LogEntryTime = PM3SmartCardFunctions.GetTimeFromBytes(intCurrentRecordHeaderOffset + 4)
-            BelraTiaRow.NextLogHeaderRecordPointer = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + 9, 3, 0, 7)
+            objRow.UniqueID = intCurrentRecordHeaderOffset
+            objRow.Deleted = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset, 1, 6, 6)
+            objRow.RecordIdentifier = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset, 1, 0, 3)
+            objRow.WorkoutType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + 1, 1, 0, 3)
+            objRow.LogEntryDate = PM3SmartCardFunctions.GetDateFromBytes(intCurrentRecordHeaderOffset + 2)
+            objRow.LogEntryTime = PM3SmartCardFunctions.GetTimeFromBytes(intCurrentRecordHeaderOffset + 4)
+            objRow.NextLogHeaderRecordPointer = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + 9, 3, 0, 7)
 
             'Now we know what kind of row we have, we can parse out the info from the rest of that row
             Dim wtTempRowType As WorkoutType
             wtTempRowType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize, 1, 0, 3)
 
-            Select Case BelraTiaRow.WorkoutType
+            Select Case objRow.WorkoutType
                 Case WorkoutType.JustRowNoSplits, WorkoutType.FixedDistanceNoSplits, WorkoutType.FixedTimeNoSplits
                     'Object told us without splits, do not read them, just get workout type
-                    BelraTiaRow.WorkTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 3, 3, 0, 7)
-                    BelraTiaRow.WorkDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 6, 2, 0, 7)
-                    BelraTiaRow.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 8, 1, 0, 7)
-                    BelraTiaRow.HeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 12, 1, 0, 7)
+                    objRow.WorkTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 3, 3, 0, 7)
+                    objRow.WorkDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 6, 2, 0, 7)
+                    objRow.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 8, 1, 0, 7)
+                    objRow.HeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 12, 1, 0, 7)
 
                     ' A record without splits is always 12 + 14 = 26 bytes.
-                    BelraTiaRow.RowSizeInBytes = conLogHeaderDataSize + conLogFixedHeaderDataSize
+                    objRow.RowSizeInBytes = conLogHeaderDataSize + conLogFixedHeaderDataSize
 
                 Case WorkoutType.JustRowSplits, WorkoutType.FixedDistanceSplits, WorkoutType.FixedTimeSplits
-                    BelraTiaRow.WorkTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 3, 3, 0, 7)
-                    BelraTiaRow.WorkDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 6, 2, 0, 7)
-                    BelraTiaRow.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 8, 1, 0, 7)
-                    BelraTiaRow.SplitType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 9, 1, 7, 7)
-                    BelraTiaRow.NumSplits = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 9, 1, 0, 4)
-                    BelraTiaRow.SplitSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 10, 2, 0, 7)
-                    BelraTiaRow.HeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 12, 1, 0, 7)
+                    objRow.WorkTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 3, 3, 0, 7)
+                    objRow.WorkDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 6, 2, 0, 7)
+                    objRow.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 8, 1, 0, 7)
+                    objRow.SplitType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 9, 1, 7, 7)
+                    objRow.NumSplits = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 9, 1, 0, 4)
+                    objRow.SplitSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 10, 2, 0, 7)
+                    objRow.HeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 12, 1, 0, 7)
                     Dim intTotalSplitTimeDistance, intTotalActualSplitTimeDistance As Integer
                     intTotalSplitTimeDistance = 0
                     intTotalActualSplitTimeDistance = 0
                     ' When NumSplits is 0 the loop body never runs and no splits are added.
-                    For i = 1 To BelraTiaRow.NumSplits
+                    For i = 1 To objRow.NumSplits
                         'cycle through, grabbing the row splits.
-                        Dim BelraTiaSplit As New PM3SmartCardRowSplit 'Creates splits
+                        Dim objRowSplit As New PM3SmartCardRowSplit 'Creates splits
                         ' The planned boundary grows by SplitSize and is capped at the workout
                         ' total, so the last split can be short. For example, SplitSize 500 with
                         ' WorkDistance 2100 and 5 splits gives 500, 1000, 1500, 2000, 2100.
-                        intTotalSplitTimeDistance += BelraTiaRow.SplitSize
-                        Select Case BelraTiaRow.SplitType
+                        intTotalSplitTimeDistance += objRow.SplitSize
+                        Select Case objRow.SplitType
                             Case SplitType.Distance 'Split is by distance, add the splitsize until you hit the total, then subtract
-                                If intTotalSplitTimeDistance > BelraTiaRow.WorkDistance Then intTotalSplitTimeDistance = BelraTiaRow.WorkDistance
+                                If intTotalSplitTimeDistance > objRow.WorkDistance Then intTotalSplitTimeDistance = objRow.WorkDistance
                             Case SplitType.Time 'SplitType is by time, add the splitsize until you hit the total, then subtract
-                                If intTotalSplitTimeDistance > BelraTiaRow.WorkTime Then intTotalSplitTimeDistance = BelraTiaRow.WorkTime
+                                If intTotalSplitTimeDistance > objRow.WorkTime Then intTotalSplitTimeDistance = objRow.WorkTime
                         End Select
 
                         'Start at the top of the row for splits
                         intTotalActualSplitTimeDistance += PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedHeaderDataSize + conLogSplitDataSize * (i - 1), 2, 0, 7)
 
-                        Select Case BelraTiaRow.SplitType
+                        Select Case objRow.SplitType
                             Case SplitType.Distance 'Split is by distance, add the splitsize until you hit the total, then subtract, also can't be longer than total workout time
 
-                                If intTotalActualSplitTimeDistance > BelraTiaRow.WorkTime Then intTotalActualSplitTimeDistance = BelraTiaRow.WorkTime
+                                If intTotalActualSplitTimeDistance > objRow.WorkTime Then intTotalActualSplitTimeDistance = objRow.WorkTime
                             Case SplitType.Time 'SplitType is by time, add the splitsize until you hit the total, then subtract, also can't go over total distance
-                                If intTotalActualSplitTimeDistance > BelraTiaRow.WorkDistance Then intTotalActualSplitTimeDistance = BelraTiaRow.WorkDistance
+                                If intTotalActualSplitTimeDistance > objRow.WorkDistance Then intTotalActualSplitTimeDistance = objRow.WorkDistance
                         End Select
 
-                        BelraTiaSplit.SplitType = BelraTiaRow.SplitType 'Set up Splits here
-                        BelraTiaSplit.SplitBaseTimeDistance = intTotalSplitTimeDistance
-                        BelraTiaSplit.SplitTimeDistance = intTotalActualSplitTimeDistance
-                        BelraTiaSplit.HeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedHeaderDataSize + 2 + conLogSplitDataSize * (i - 1), 1, 0, 7)
-                        BelraTiaSplit.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedHeaderDataSize + 3 + conLogSplitDataSize * (i - 1), 1, 0, 7)
+                        objRowSplit.SplitType = objRow.SplitType 'Set up Splits here
+                        objRowSplit.SplitBaseTimeDistance = intTotalSplitTimeDistance
+                        objRowSplit.SplitTimeDistance = intTotalActualSplitTimeDistance
+                        objRowSplit.HeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedHeaderDataSize + 2 + conLogSplitDataSize * (i - 1), 1, 0, 7)
+                        objRowSplit.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedHeaderDataSize + 3 + conLogSplitDataSize * (i - 1), 1, 0, 7)
 
-                        BelraTiaRow.RowSplits.Add(BelraTiaSplit)
+                        objRow.RowSplits.Add(objRowSplit)
                     Next
                     ' For example, 5 splits give 26 + 4 * 5 = 46 bytes.
-                    BelraTiaRow.RowSizeInBytes = conLogHeaderDataSize + conLogFixedHeaderDataSize + (conLogSplitDataSize * BelraTiaRow.NumSplits)
+                    objRow.RowSizeInBytes = conLogHeaderDataSize + conLogFixedHeaderDataSize + (conLogSplitDataSize * objRow.NumSplits)
 
                 Case WorkoutType.FixedTimeInterval, WorkoutType.FixedDistanceInterval
                     'Grab the row info.
-                    BelraTiaRow.IntervalType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 1, 1, 7, 7)
-                    BelraTiaRow.NumIntervals = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 1, 1, 0, 6)
-                    BelraTiaRow.IntervalSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 2, 2, 0, 7)
-                    BelraTiaRow.IntervalRestTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 4, 2, 0, 7)
-                    BelraTiaRow.TotalWorkTimeDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 7, 3, 0, 7)
-                    BelraTiaRow.TotalRestDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 10, 2, 0, 7)
+                    objRow.IntervalType = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 1, 1, 7, 7)
+                    objRow.NumIntervals = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 1, 1, 0, 6)
+                    objRow.IntervalSize = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 2, 2, 0, 7)
+                    objRow.IntervalRestTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 4, 2, 0, 7)
+                    objRow.TotalWorkTimeDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 7, 3, 0, 7)
+                    objRow.TotalRestDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 10, 2, 0, 7)
 
-                    For i = 1 To BelraTiaRow.NumIntervals
+                    For i = 1 To objRow.NumIntervals
                         'Cycle through, grabbing each interval
-                        Dim BelraTiaInterval As New PM3SmartCardRowInterval
-                        BelraTiaInterval.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + 4 + conLogFixedIntervalDataSize * (i - 1), 1, 0, 7)
+                        Dim objRowInterval As New PM3SmartCardRowInterval
+                        objRowInterval.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + 4 + conLogFixedIntervalDataSize * (i - 1), 1, 0, 7)
                         ' IntervalSize supplies whichever of time or distance was fixed. The
                         ' 2-byte value at the start of each 6-byte entry supplies the other.
-                        If BelraTiaRow.IntervalType = SplitType.Distance Then
+                        If objRow.IntervalType = SplitType.Distance Then
                             'distance=interval size
-                            BelraTiaInterval.WorkIntervalTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + conLogFixedIntervalDataSize * (i - 1), 2, 0, 7)
-                            BelraTiaInterval.WorkIntervalDistance = BelraTiaRow.IntervalSize
+                            objRowInterval.WorkIntervalTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + conLogFixedIntervalDataSize * (i - 1), 2, 0, 7)
+                            objRowInterval.WorkIntervalDistance = objRow.IntervalSize
                         Else
                             'time=interval size
-                            BelraTiaInterval.WorkIntervalTime = BelraTiaRow.IntervalSize
-                            BelraTiaInterval.WorkIntervalDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + conLogFixedIntervalDataSize * (i - 1), 2, 0, 7)
+                            objRowInterval.WorkIntervalTime = objRow.IntervalSize
+                            objRowInterval.WorkIntervalDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + conLogFixedIntervalDataSize * (i - 1), 2, 0, 7)
                         End If
-                        BelraTiaInterval.WorkHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + 2 + conLogFixedIntervalDataSize * (i - 1), 1, 0, 7)
-                        BelraTiaInterval.RestHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + 3 + conLogFixedIntervalDataSize * (i - 1), 1, 0, 7)
-                        BelraTiaInterval.RestIntervalTime = BelraTiaRow.IntervalRestTime
+                        objRowInterval.WorkHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + 2 + conLogFixedIntervalDataSize * (i - 1), 1, 0, 7)
+                        objRowInterval.RestHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + 3 + conLogFixedIntervalDataSize * (i - 1), 1, 0, 7)
+                        objRowInterval.RestIntervalTime = objRow.IntervalRestTime
                         ' Rest distance is only stored as a total, so each interval gets an equal
                         ' share. CInt rounds half to even, so 250 over 4 intervals gives 62. When
                         ' NumIntervals is 0 the loop never runs, so there is no division by zero.
-                        BelraTiaInterval.RestIntervalDistance = CInt(BelraTiaRow.TotalRestDistance / BelraTiaRow.NumIntervals)
+                        objRowInterval.RestIntervalDistance = CInt(objRow.TotalRestDistance / objRow.NumIntervals)
 
-                        BelraTiaRow.RowIntervals.Add(BelraTiaInterval)
+                        objRow.RowIntervals.Add(objRowInterval)
                     Next
                     ' For example, 4 fixed intervals give 12 + 12 + 6 * 4 = 48 bytes.
-                    BelraTiaRow.RowSizeInBytes = conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + (conLogFixedIntervalDataSize * BelraTiaRow.NumIntervals)
+                    objRow.RowSizeInBytes = conLogHeaderDataSize + conLogFixedIntervalHeaderDataSize + (conLogFixedIntervalDataSize * objRow.NumIntervals)
 
                 Case WorkoutType.VariableInterval
-                    BelraTiaRow.NumIntervals = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 1, 1, 0, 6)
-                    BelraTiaRow.WorkTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 2, 4, 0, 7)
-                    BelraTiaRow.WorkDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 6, 4, 0, 7)
-                    For i = 1 To BelraTiaRow.NumIntervals
-                        Dim BelraTiaInterval As New PM3SmartCardRowInterval
-                        BelraTiaInterval.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 1 + (conLogVariableIntervalDataSize * (i - 1)), 1, 0, 7)
-                        BelraTiaInterval.WorkIntervalTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 2 + (conLogVariableIntervalDataSize * (i - 1)), 4, 0, 7)
-                        BelraTiaInterval.WorkIntervalDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 6 + (conLogVariableIntervalDataSize * (i - 1)), 4, 0, 7)
-                        BelraTiaInterval.WorkHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 10 + (conLogVariableIntervalDataSize * (i - 1)), 1, 0, 7)
-                        BelraTiaInterval.RestHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 11 + (conLogVariableIntervalDataSize * (i - 1)), 1, 0, 7)
-                        BelraTiaInterval.RestIntervalTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 12 + (conLogVariableIntervalDataSize * (i - 1)), 2, 0, 7)
-                        BelraTiaInterval.RestIntervalDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 14 + (conLogVariableIntervalDataSize * (i - 1)), 2, 0, 7)
+                    objRow.NumIntervals = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 1, 1, 0, 6)
+                    objRow.WorkTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 2, 4, 0, 7)
+                    objRow.WorkDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + 6, 4, 0, 7)
+                    For i = 1 To objRow.NumIntervals
+                        Dim objRowInterval As New PM3SmartCardRowInterval
+                        objRowInterval.StrokeRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 1 + (conLogVariableIntervalDataSize * (i - 1)), 1, 0, 7)
+                        objRowInterval.WorkIntervalTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 2 + (conLogVariableIntervalDataSize * (i - 1)), 4, 0, 7)
+                        objRowInterval.WorkIntervalDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 6 + (conLogVariableIntervalDataSize * (i - 1)), 4, 0, 7)
+                        objRowInterval.WorkHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 10 + (conLogVariableIntervalDataSize * (i - 1)), 1, 0, 7)
+                        objRowInterval.RestHeartRate = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 11 + (conLogVariableIntervalDataSize * (i - 1)), 1, 0, 7)
+                        objRowInterval.RestIntervalTime = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 12 + (conLogVariableIntervalDataSize * (i - 1)), 2, 0, 7)
+                        objRowInterval.RestIntervalDistance = PM3SmartCardFunctions.GetIntegerFromBytes(intCurrentRecordHeaderOffset + conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + 14 + (conLogVariableIntervalDataSize * (i - 1)), 2, 0, 7)
 
-                        BelraTiaRow.RowIntervals.Add(BelraTiaInterval)
+                        objRow.RowIntervals.Add(objRowInterval)
                     Next
                     ' For example, 3 variable intervals give 12 + 10 + 16 * 3 = 70 bytes.
-                    BelraTiaRow.RowSizeInBytes = conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + (conLogVariableIntervalDataSize * BelraTiaRow.NumIntervals)
+                    objRow.RowSizeInBytes = conLogHeaderDataSize + conLogVariableIntervalHeaderDataSize + (conLogVariableIntervalDataSize * objRow.NumIntervals)
             End Select
 
             ' The next pointer is followed whatever the workout type. A type that matched no Case
             ' is still added with only its header fields set.
-            intCurrentRecordHeaderOffset = BelraTiaRow.NextLogHeaderRecordPointer
-            arrUserRows.Add(BelraTiaRow)
+            intCurrentRecordHeaderOffset = objRow.NextLogHeaderRecordPointer
+            arrUserRows.Add(objRow)
         Loop
     End Sub
 
