@@ -497,8 +497,8 @@ Public Class PM3SmartCardUser
                         Case WorkoutType.JustRowNoSplits, WorkoutType.FixedDistanceNoSplits, WorkoutType.FixedTimeNoSplits
                         Case WorkoutType.JustRowSplits, WorkoutType.FixedDistanceSplits, WorkoutType.FixedTimeSplits
                             Dim decActiveSplitPace As Decimal
-                            Dim k1 As Integer = 1
-                            Dim i As Integer = 0, i2 As Integer = 0
+                            Dim intSplitID As Integer = 1
+                            Dim intBaseDistance As Integer = 0, intBaseTime As Integer = 0
 
                             For Each objSplit As PM3SmartCardRowSplit In objRow.RowSplits
 
@@ -506,10 +506,10 @@ Public Class PM3SmartCardUser
                                 ' use the change since the last saved split. For example, going
                                 ' from 1000/200000 to 1500/300000 gives (100000 / 1000) / 500 =
                                 ' 0.2.
-                                If objSplit.GetSplitDistance - i <> 0 Then
-                                    decActiveSplitPace = (CDec((objSplit.GetSplitTime - i2) / 1000) / (objSplit.GetSplitDistance - i))
+                                If objSplit.GetSplitDistance - intBaseDistance <> 0 Then
+                                    decActiveSplitPace = (CDec((objSplit.GetSplitTime - intBaseTime) / 1000) / (objSplit.GetSplitDistance - intBaseDistance))
 
-                                    cmdCreateRow.Parameters("@SplitID").Value = k1
+                                    cmdCreateRow.Parameters("@SplitID").Value = intSplitID
 
                                     'Type
                                     cmdCreateRow.Parameters("@SplitTypeID").Value = modInit.conSplitType.Active
@@ -520,24 +520,24 @@ Public Class PM3SmartCardUser
                                     cmdCreateRow.Parameters("@Pace").Value = decActiveSplitPace
 
                                     cmdCreateRow.Parameters("@HR").Value = objSplit.HeartRate
-                                    cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((decActiveSplitPace * 500), 3, 1) * (objSplit.GetSplitTime - i2)) / 3600000
+                                    cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((decActiveSplitPace * 500), 3, 1) * (objSplit.GetSplitTime - intBaseTime)) / 3600000
                                     cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(decActiveSplitPace * 500, 2, 1)
                                     cmdCreateRow.Parameters("@AverageHR").Value = 0
 
                                     cmdCreateRow.ExecuteNonQuery()
-                                    i = objSplit.GetSplitDistance
-                                    i2 = objSplit.GetSplitTime
-                                    k1 += 1
+                                    intBaseDistance = objSplit.GetSplitDistance
+                                    intBaseTime = objSplit.GetSplitTime
+                                    intSplitID += 1
                                 End If
                             Next
                         Case WorkoutType.FixedTimeInterval, WorkoutType.FixedDistanceInterval, WorkoutType.VariableInterval
-                            Dim k2 As Integer = 1
+                            Dim intSplitID As Integer = 1
 
                             ' Each interval becomes two splits: an active one, then a recovery
                             ' one. Interval n gets IDs 2n - 1 and 2n.
                             For Each objInterval As PM3SmartCardRowInterval In objRow.RowIntervals
 
-                                cmdCreateRow.Parameters("@SplitID").Value = k2
+                                cmdCreateRow.Parameters("@SplitID").Value = intSplitID
                                 cmdCreateRow.Parameters("@SplitTypeID").Value = modInit.conSplitType.Active
                                 cmdCreateRow.Parameters("@Time").Value = objInterval.WorkIntervalTime
                                 cmdCreateRow.Parameters("@Distance").Value = objInterval.WorkIntervalDistance
@@ -551,8 +551,8 @@ Public Class PM3SmartCardUser
                                 cmdCreateRow.ExecuteNonQuery()
 
 
-                                k2 += 1
-                                cmdCreateRow.Parameters("@SplitID").Value = k2
+                                intSplitID += 1
+                                cmdCreateRow.Parameters("@SplitID").Value = intSplitID
                                 cmdCreateRow.Parameters("@SplitTypeID").Value = modInit.conSplitType.Recovery
                                 cmdCreateRow.Parameters("@Time").Value = objInterval.RestIntervalTime
                                 cmdCreateRow.Parameters("@Distance").Value = objInterval.RestIntervalDistance
@@ -565,7 +565,7 @@ Public Class PM3SmartCardUser
                                 cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(objInterval.GetSplitPace(0) * 500, 2, 1)
                                 cmdCreateRow.Parameters("@AverageHR").Value = 0
                                 cmdCreateRow.ExecuteNonQuery()
-                                k2 += 1
+                                intSplitID += 1
 
                             Next
 
