@@ -322,7 +322,7 @@ Public Class DataGridPacePickerColumnStyle
             Return True
         Else
             Try
-                Dim Value As Object = CType(PacePicker.Time, Object)
+                Dim Value As Object = PacePicker.Time
                 If Me.NullText.Equals(Value) Then Value = Convert.DBNull
                 'pass the value
                 SetColumnValueAtRow(dataSource, rowNum, PacePicker.Text)

@@ -603,7 +603,7 @@ Public Class RowFile
 
         lvobjDataset.Dispose()
 
-        Return CStr(strRowerName)
+        Return strRowerName
 
     End Function
 
@@ -646,7 +646,7 @@ Public Class RowFile
 
         If blnRowingLog Then
 
-            lvobjDBCommand.Parameters.Add("Name", CStr(clsUser.Fullname))
+            lvobjDBCommand.Parameters.Add("Name", clsUser.Fullname)
             lvobjDBCommand.Parameters.Add("Birthday", clsUser.Birthday)
             lvobjDBCommand.Parameters.Add("Gender", clsUser.Gender)
             lvobjDBCommand.Parameters.Add("Weight", clsUser.Weight)

@@ -143,7 +143,7 @@ Public Class clsConfig
             ' UseProxy only loads as -1 or 0, so this bitwise And works as a test. With the proxy
             ' on and no port saved, the port reads as "0".
             If intUseProxy And (strProxyPort = "") Then
-                ProxyPort = CType("0", String)
+                ProxyPort = "0"
             Else
                 ProxyPort = strProxyPort
             End If
@@ -178,7 +178,7 @@ Public Class clsConfig
         Get
             ' Search for the resolution level
             If Len(strResolution) = 2 Then
-                ResolutionSwitch = CStr(Right(strResolution, 1))
+                ResolutionSwitch = Right(strResolution, 1)
             Else
                 ResolutionSwitch = ""
             End If
@@ -329,7 +329,7 @@ Public Class clsConfig
                     Variable = ConfigFile.DocumentElement.Item(ElementName).InnerText
                 Case "Default String"
                     Variable = DefaultValue
-                    If DefaultValue <> CStr(ConfigFile.DocumentElement.Item(ElementName).InnerText) Then
+                    If DefaultValue <> ConfigFile.DocumentElement.Item(ElementName).InnerText Then
                         ' blnModified is to indicate that the system initialized the config settings wrongly and demands for user to reconfigure the system.
                         'not only that it eliminates runtime error
                         blnModified = True

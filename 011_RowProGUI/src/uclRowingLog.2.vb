@@ -448,7 +448,7 @@ Public Class uclRowingLog
             'Store current col & direction then toggle it.
             'The column being sorted is used to sort the different data.
 
-            If gvstrSortColIndex = CInt(e.Column.ToString) - 1 Then
+            If gvstrSortColIndex = e.Column - 1 Then
 
                 'clicked on same column - keep same column then toggle asc or desc
                 If gvstrSortDirection = "ASC" Then
@@ -462,7 +462,7 @@ Public Class uclRowingLog
             End If
             ' Clicking the icon column gives -1. That matches no Case, so the previous SQL column
             ' is kept, but the running total shows 0 because the index is neither 0 nor 10.
-            gvstrSortColIndex = CInt(e.Column.ToString) - 1 ' -1 because the icon column is index 0
+            gvstrSortColIndex = e.Column - 1 ' -1 because the icon column is index 0
 
             Select Case gvstrSortColIndex
 
