@@ -125,7 +125,7 @@ Public Class JustRowSession
 
         'Set up session.
         frmDisplayMediator.DisableButtons()
-        clsSession.SessionOrigin = 5
+        clsSession.SessionOrigin = SessionOrigin.JustRow
 
         'Set the display mode
         If Config.ResolutionLevel = clsConfig.ResolutionLevelType.Res2D Then

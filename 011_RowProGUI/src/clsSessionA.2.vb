@@ -1314,13 +1314,13 @@ Public Class clsSessionA
         Select Case Config.ResolutionLevel
             Case clsConfig.ResolutionLevelType.Aerial
                 ' SessionOrigin 10 selects the internet race directors.
-                If Me.SessionOrigin = 10 Then
+                If Me.SessionOrigin = modInit.SessionOrigin.Internet Then
                     Graphic.SetDirector(New DirectorInternetAerialM)
                 Else
                     Graphic.SetDirector(New DirectorAerialM)
                 End If
             Case Else
-                If Me.SessionOrigin = 10 Then
+                If Me.SessionOrigin = modInit.SessionOrigin.Internet Then
                     Graphic.SetDirector(New DirectorInternetM)
                 Else
                     Graphic.SetDirector(New DirectorOarsmanM)
@@ -1537,7 +1537,7 @@ Public Class clsSessionA
                                     Me.GetAverageHR(objResults.StrokeList.GetEnumerator, 0, objResults.Distance))
 
                             'This is where we save the targets for warm-up and cool-down
-                            If clsSession.SessionOrigin = 2 Or clsSession.SessionOrigin = 3 Then
+                            If clsSession.SessionOrigin = modInit.SessionOrigin.TrainingPlan Or clsSession.SessionOrigin = modInit.SessionOrigin.Custom Then
                                 With objSegment.GetTarget
                                     clsSession.CreateSplitTarget(intSplitNumber + 1, _
                                     .StrokeRateHi, _
@@ -1550,7 +1550,7 @@ Public Class clsSessionA
                             End If
 
                             'This is for the ergometer test. It needs to set the HR max in RowTestResult
-                            If clsSession.SessionOrigin = 4 Then
+                            If clsSession.SessionOrigin = modInit.SessionOrigin.Test Then
                                 ' Each qualifying segment overwrites intID, so the heart rate
                                 ' kept is the one from the last segment of the test.
                                 intID = objResults.HeartRate
@@ -1662,7 +1662,7 @@ Public Class clsSessionA
                     'Training plan session row
                     clsSession.CreateTrainingPlanSessionRow()
                 End If
-                If clsSession.SessionOrigin = 4 Then
+                If clsSession.SessionOrigin = modInit.SessionOrigin.Test Then
                     If clsSession.SessionID = 14 Or clsSession.SessionID = 15 Then
                         'This is a perceived ergo test. Get maxhr from user
                         Dim frmMaxHR As New frmPerceivedMaxHR
