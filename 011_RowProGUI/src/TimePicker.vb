@@ -164,10 +164,10 @@ Public Class TimePicker
         e.Handled = False
         mdLastSelPos = txtTime.SelectionStart
 
-        If e.KeyValue = 38 Then
+        If e.KeyValue = Keys.Up Then
             e.Handled = True
             Increment(GetMaxTmeCmp())
-        ElseIf e.KeyValue = 40 Then
+        ElseIf e.KeyValue = Keys.Down Then
             e.Handled = True
             Decrement(GetMaxTmeCmp())
         ElseIf e.KeyValue = Keys.Delete Then

@@ -97,7 +97,7 @@ Public Class ctlNumberBox
 
     Private Function IsNumericKeyPress(ByVal keyChar As Char)
 
-        If IsNumeric(keyChar) Or keyChar = Chr(8) Then
+        If IsNumeric(keyChar) Or keyChar = ControlChars.Back Then
             Return True
         Else
             Return False

@@ -271,7 +271,7 @@ Public Class uclRowingLog
     Private Sub txtStartDistance_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStartDistance.KeyPress
         ' Only digits and backspace (Chr(8)) can be typed, so negative or decimal balances cannot
         ' be entered from the keyboard.
-        If IsNumeric(e.KeyChar) Or e.KeyChar = Chr(8) Then
+        If IsNumeric(e.KeyChar) Or e.KeyChar = ControlChars.Back Then
             e.Handled = False
         Else
             e.Handled = True
