@@ -474,7 +474,7 @@ Public Class clsSessionA
         Dim dsDB As New DataSet()
         Dim arlPlaylist As New ArrayList
         Dim objSegment As SegmentM
-        Dim Zspagetti As Integer
+        Dim Section As Integer
         Dim objTarget As SegmentM.SegmentTarget
 
         daDB.SelectCommand = New OleDb.OleDbCommand("SELECT * FROM [SessionInterval] WHERE SessionId = @SessionID", cnDB)
@@ -484,9 +484,9 @@ Public Class clsSessionA
         cnDB.Close()
         cnDB.Dispose()
 
-        For Zspagetti = 0 To dsDB.Tables(0).Rows.Count - 1
+        For Section = 0 To dsDB.Tables(0).Rows.Count - 1
             objTarget = New SegmentM.SegmentTarget
-            objSegment = New DistanceWorkoutSegmentM(objSession, objTarget, dsDB.Tables("SessionIntervals").Rows(Zspagetti).Item("Duration"), dsDB.Tables("SessionIntervals").Rows(Zspagetti).Item("Duration"))
+            objSegment = New DistanceWorkoutSegmentM(objSession, objTarget, dsDB.Tables("SessionIntervals").Rows(Section).Item("Duration"), dsDB.Tables("SessionIntervals").Rows(Section).Item("Duration"))
             arlPlaylist.Add(objSegment)
         Next
 
@@ -1437,18 +1437,18 @@ Public Class clsSessionA
         Dim arrParameters() As typParameters
         Dim arlStrokeArray As New ArrayList
         Dim dsDB As New DataSet
-        Dim Zpaghetti As Integer
+        Dim Stroke As Integer
 
         arrParameters = db.AddParameterToArray(arrParameters, "RowId", intRowID, OleDb.OleDbType.Integer)
         dsDB = db.GetDataSet(dsDB, db.sqlGetStrokes, arrParameters)
-        For Zpaghetti = 0 To dsDB.Tables("Stroke").Rows.Count - 1
+        For Stroke = 0 To dsDB.Tables("Stroke").Rows.Count - 1
             Dim NewStroke As New StrokeM.SingleStrokeM
-            NewStroke.distance = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("StrokeDistance")
-            NewStroke.time = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("StrokeTime")
-            NewStroke.dutyCycle = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("DutyCycle")
-            NewStroke.strokeRate = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("StrokeRate")
+            NewStroke.distance = dsDB.Tables("Stroke").Rows(Stroke).Item("StrokeDistance")
+            NewStroke.time = dsDB.Tables("Stroke").Rows(Stroke).Item("StrokeTime")
+            NewStroke.dutyCycle = dsDB.Tables("Stroke").Rows(Stroke).Item("DutyCycle")
+            NewStroke.strokeRate = dsDB.Tables("Stroke").Rows(Stroke).Item("StrokeRate")
             arlStrokeArray.Add(NewStroke)
-        Next Zpaghetti
+        Next Stroke
 
         Return New StrokeM(arlStrokeArray)
     End Function
