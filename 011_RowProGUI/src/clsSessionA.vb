@@ -1554,7 +1554,7 @@ Imports Atalasoft.ImgX6Net
 
         Parameters = db.AddParameterToArray(Parameters, "RowId", intRowID, OleDb.OleDbType.Integer)
 
-        dstStroke = CType(db.GetDataSet(dstStroke, db.sqlGetStrokes, Parameters), DataSet)
+        dstStroke = db.GetDataSet(dstStroke, db.sqlGetStrokes, Parameters)
         ' The dataset must hold its rows in a table named "Stroke".
         For Stroke = 0 To dstStroke.Tables("Stroke").Rows.Count - 1
             speStroke = New StrokeM.SingleStrokeM
