@@ -474,7 +474,7 @@ Public Class clsSessionA
         Dim dsDB As New DataSet()
         Dim arlPlaylist As New ArrayList
         Dim objSegment As SegmentM
-        Dim Zspagetti As Integer
+        Dim Section As Integer
         Dim objTarget As SegmentM.SegmentTarget
 
         daDB.SelectCommand = New OleDb.OleDbCommand("SELECT * FROM [SessionInterval] WHERE SessionId = @SessionID", cnDB)
@@ -484,9 +484,9 @@ Public Class clsSessionA
         cnDB.Close()
         cnDB.Dispose()
 
-        For Zspagetti = 0 To dsDB.Tables(0).Rows.Count - 1
+        For Section = 0 To dsDB.Tables(0).Rows.Count - 1
             objTarget = New SegmentM.SegmentTarget
-            objSegment = New DistanceWorkoutSegmentM(objSession, objTarget, dsDB.Tables("SessionIntervals").Rows(Zspagetti).Item("Duration"), dsDB.Tables("SessionIntervals").Rows(Zspagetti).Item("Duration"))
+            objSegment = New DistanceWorkoutSegmentM(objSession, objTarget, dsDB.Tables("SessionIntervals").Rows(Section).Item("Duration"), dsDB.Tables("SessionIntervals").Rows(Section).Item("Duration"))
             arlPlaylist.Add(objSegment)
         Next
 
@@ -1314,13 +1314,13 @@ Public Class clsSessionA
         Select Case Config.ResolutionLevel
             Case clsConfig.ResolutionLevelType.Aerial
                 ' SessionOrigin 10 selects the internet race directors.
-                If Me.SessionOrigin = 10 Then
+                If Me.SessionOrigin = modInit.SessionOrigin.Internet Then
                     Graphic.SetDirector(New DirectorInternetAerialM)
                 Else
                     Graphic.SetDirector(New DirectorAerialM)
                 End If
             Case Else
-                If Me.SessionOrigin = 10 Then
+                If Me.SessionOrigin = modInit.SessionOrigin.Internet Then
                     Graphic.SetDirector(New DirectorInternetM)
                 Else
                     Graphic.SetDirector(New DirectorOarsmanM)
@@ -1437,18 +1437,18 @@ Public Class clsSessionA
         Dim arrParameters() As typParameters
         Dim arlStrokeArray As New ArrayList
         Dim dsDB As New DataSet
-        Dim Zpaghetti As Integer
+        Dim Stroke As Integer
 
         arrParameters = db.AddParameterToArray(arrParameters, "RowId", intRowID, OleDb.OleDbType.Integer)
         dsDB = db.GetDataSet(dsDB, db.sqlGetStrokes, arrParameters)
-        For Zpaghetti = 0 To dsDB.Tables("Stroke").Rows.Count - 1
+        For Stroke = 0 To dsDB.Tables("Stroke").Rows.Count - 1
             Dim NewStroke As New StrokeM.SingleStrokeM
-            NewStroke.distance = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("StrokeDistance")
-            NewStroke.time = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("StrokeTime")
-            NewStroke.dutyCycle = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("DutyCycle")
-            NewStroke.strokeRate = dsDB.Tables("Stroke").Rows(Zpaghetti).Item("StrokeRate")
+            NewStroke.distance = dsDB.Tables("Stroke").Rows(Stroke).Item("StrokeDistance")
+            NewStroke.time = dsDB.Tables("Stroke").Rows(Stroke).Item("StrokeTime")
+            NewStroke.dutyCycle = dsDB.Tables("Stroke").Rows(Stroke).Item("DutyCycle")
+            NewStroke.strokeRate = dsDB.Tables("Stroke").Rows(Stroke).Item("StrokeRate")
             arlStrokeArray.Add(NewStroke)
-        Next Zpaghetti
+        Next Stroke
 
         Return New StrokeM(arlStrokeArray)
     End Function
@@ -1537,7 +1537,7 @@ Public Class clsSessionA
                                     Me.GetAverageHR(objResults.StrokeList.GetEnumerator, 0, objResults.Distance))
 
                             'This is where we save the targets for warm-up and cool-down
-                            If clsSession.SessionOrigin = 2 Or clsSession.SessionOrigin = 3 Then
+                            If clsSession.SessionOrigin = modInit.SessionOrigin.TrainingPlan Or clsSession.SessionOrigin = modInit.SessionOrigin.Custom Then
                                 With objSegment.GetTarget
                                     clsSession.CreateSplitTarget(intSplitNumber + 1, _
                                     .StrokeRateHi, _
@@ -1550,7 +1550,7 @@ Public Class clsSessionA
                             End If
 
                             'This is for the ergometer test. It needs to set the HR max in RowTestResult
-                            If clsSession.SessionOrigin = 4 Then
+                            If clsSession.SessionOrigin = modInit.SessionOrigin.Test Then
                                 ' Each qualifying segment overwrites intID, so the heart rate
                                 ' kept is the one from the last segment of the test.
                                 intID = objResults.HeartRate
@@ -1662,7 +1662,7 @@ Public Class clsSessionA
                     'Training plan session row
                     clsSession.CreateTrainingPlanSessionRow()
                 End If
-                If clsSession.SessionOrigin = 4 Then
+                If clsSession.SessionOrigin = modInit.SessionOrigin.Test Then
                     If clsSession.SessionID = 14 Or clsSession.SessionID = 15 Then
                         'This is a perceived ergo test. Get maxhr from user
                         Dim frmMaxHR As New frmPerceivedMaxHR

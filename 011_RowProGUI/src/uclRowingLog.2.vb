@@ -271,7 +271,7 @@ Public Class uclRowingLog
     Private Sub txtStartDistance_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStartDistance.KeyPress
         ' Only digits and backspace (Chr(8)) can be typed, so negative or decimal balances cannot
         ' be entered from the keyboard.
-        If IsNumeric(e.KeyChar) Or e.KeyChar = Chr(8) Then
+        If IsNumeric(e.KeyChar) Or e.KeyChar = ControlChars.Back Then
             e.Handled = False
         Else
             e.Handled = True
@@ -448,7 +448,7 @@ Public Class uclRowingLog
             'Store current col & direction then toggle it.
             'The column being sorted is used to sort the different data.
 
-            If gvstrSortColIndex = CInt(e.Column.ToString) - 1 Then
+            If gvstrSortColIndex = e.Column - 1 Then
 
                 'clicked on same column - keep same column then toggle asc or desc
                 If gvstrSortDirection = "ASC" Then
@@ -462,7 +462,7 @@ Public Class uclRowingLog
             End If
             ' Clicking the icon column gives -1. That matches no Case, so the previous SQL column
             ' is kept, but the running total shows 0 because the index is neither 0 nor 10.
-            gvstrSortColIndex = CInt(e.Column.ToString) - 1 ' -1 because the icon column is index 0
+            gvstrSortColIndex = e.Column - 1 ' -1 because the icon column is index 0
 
             Select Case gvstrSortColIndex
 
