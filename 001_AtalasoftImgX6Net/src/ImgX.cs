@@ -12,9 +12,7 @@ namespace Atalasoft.ImgX6Net
         {
             get
             {
-                ImgX_DotNet DotNetRet = default(ImgX_DotNet);
-                DotNetRet = m_DotNet;
-                return DotNetRet;
+                return m_DotNet;
             }
         }
         private ImgX_DotNet m_DotNet;
@@ -126,16 +124,13 @@ namespace Atalasoft.ImgX6Net
                 System.Drawing.Bitmap Bitmap = new System.Drawing.Bitmap(ImgX.Image.Width, ImgX.Image.Height, (System.Drawing.Imaging.PixelFormat)ImgX.Image.DotNetPixelFormat);
                 System.Drawing.Imaging.BitmapData BitmapData = default(System.Drawing.Imaging.BitmapData);
                 int BitmapPtr = 0;
-                System.Drawing.Rectangle Rect = default(System.Drawing.Rectangle);
-                System.Drawing.Rectangle tmpRect = new System.Drawing.Rectangle(0, 0, ImgX.Image.Width, ImgX.Image.Height);
-                Rect = tmpRect;
+                System.Drawing.Rectangle Rect = new System.Drawing.Rectangle(0, 0, ImgX.Image.Width, ImgX.Image.Height);
 
                 //Lock bitmap data area
                 BitmapData = Bitmap.LockBits(Rect, System.Drawing.Imaging.ImageLockMode.WriteOnly, Bitmap.PixelFormat);
-                System.IntPtr tmpPtr = BitmapData.Scan0;
                 // ToInt32 truncates the pointer, so this only holds a valid address in a 32-bit
                 // process.
-                BitmapPtr = tmpPtr.ToInt32();
+                BitmapPtr = BitmapData.Scan0.ToInt32();
 
                 //Export the image
                 int Reserved = 0;
@@ -174,15 +169,12 @@ namespace Atalasoft.ImgX6Net
             {
                 System.Drawing.Imaging.BitmapData BitmapData = new System.Drawing.Imaging.BitmapData();
                 int BitmapPtr = 0;
-                System.Drawing.Rectangle Rect = default(System.Drawing.Rectangle);
-                System.Drawing.Rectangle tmpRect = new System.Drawing.Rectangle(0, 0, NewBitmap.Width, NewBitmap.Height);
-                Rect = tmpRect;
+                System.Drawing.Rectangle Rect = new System.Drawing.Rectangle(0, 0, NewBitmap.Width, NewBitmap.Height);
 
                 //Lock bitmap data area
                 BitmapData = NewBitmap.LockBits(Rect, System.Drawing.Imaging.ImageLockMode.ReadOnly, NewBitmap.PixelFormat);
-                System.IntPtr tmpPtr = BitmapData.Scan0;
                 // Same 32-bit pointer limit as in ExportBitmap.
-                BitmapPtr = tmpPtr.ToInt32();
+                BitmapPtr = BitmapData.Scan0.ToInt32();
 
                 //Import the bitmap
                 ImgX.Import.FromDotNet(BitmapPtr, NewBitmap.Width, NewBitmap.Height, (int)NewBitmap.PixelFormat, "");
