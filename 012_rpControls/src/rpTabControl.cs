@@ -104,10 +104,10 @@ namespace rpControls
                 g.FillRectangle(colUnSelectedButton, TabRect);
             }
 
-            Font font1 = new Font(e.Font.FontFamily, 10, FontStyle.Bold);
+            Font captionFont = new Font(e.Font.FontFamily, 10, FontStyle.Bold);
             StringFormat stf = new StringFormat();
             stf.Alignment = StringAlignment.Center;
-            g.DrawString(txt, font1, new SolidBrush(Color.Black), buttonRestBounds, stf);
+            g.DrawString(txt, captionFont, new SolidBrush(Color.Black), buttonRestBounds, stf);
             // A picture is drawn only when ImageIndex is valid for the ImageList; ImageKey is
             // never used.
             if (this.ImageList != null && atab.ImageIndex >= 0 && atab.ImageIndex < this.ImageList.Images.Count)
