@@ -62,7 +62,7 @@ namespace rpControls
 
             int kludge;
             // Caption band height in pixels: 25 at 96 DPI, about 35 at 144 DPI.
-            kludge = Convert.ToInt32(decimal.Multiply(new decimal(25), OldRes));
+            kludge = Convert.ToInt32(25m * OldRes);
 
             // Any "|" adds a single 15-pixel line to the band, however many "|" the caption holds.
             if (Microsoft.VisualBasic.Strings.InStr(this.TabPages[e.Index].Text, "|", CompareMethod.Text) > 0)
