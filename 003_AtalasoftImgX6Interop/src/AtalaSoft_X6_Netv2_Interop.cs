@@ -24,8 +24,8 @@ namespace Atalasoft.ImgX6Interop
 		// Guid(byte[]) reads the first three fields little-endian, so this array is not the
 		// textual form of the ID in order. The value selects which outgoing interface's connection
 		// point this provider uses.
-		Guid tmp = new Guid( new byte[] { 0xE6, 0xBC, 0x61, 0x42, 0xA3, 0x70, 0xE5, 0x40, 0xA2, 0xF9, 0xD0, 0x35, 0xD5, 0x39, 0xD0, 0xBE } );
-		m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pConnectionPoint);
+		Guid eventInterfaceId = new Guid( new byte[] { 0xE6, 0xBC, 0x61, 0x42, 0xA3, 0x70, 0xE5, 0x40, 0xA2, 0xF9, 0xD0, 0x35, 0xD5, 0x39, 0xD0, 0xBE } );
+		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
 		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
 		// The list is created together with the connection point, so the two fields are null
 		// together or set together.
@@ -134,8 +134,8 @@ namespace Atalasoft.ImgX6Interop
 		private void Init()
 		{
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
-		Guid tmp = new Guid( new byte[] { 0x75, 0xE1, 0x22, 0x21, 0x9B, 0x67, 0x3E, 0x4C, 0x9B, 0x1B, 0x83, 0x98, 0xD1, 0x2A, 0xBB, 0xFD } );
-		m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pConnectionPoint);
+		Guid eventInterfaceId = new Guid( new byte[] { 0x75, 0xE1, 0x22, 0x21, 0x9B, 0x67, 0x3E, 0x4C, 0x9B, 0x1B, 0x83, 0x98, 0xD1, 0x2A, 0xBB, 0xFD } );
+		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
 		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
@@ -268,8 +268,8 @@ namespace Atalasoft.ImgX6Interop
 		private void Init()
 		{
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
-		Guid tmp = new Guid( new byte[] { 0x89, 0x74, 0xC4, 0xF9, 0xB2, 0x6F, 0xD3, 0x49, 0x93, 0x05, 0x1F, 0x58, 0x33, 0x7E, 0x30, 0x67 } );
-		m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pConnectionPoint);
+		Guid eventInterfaceId = new Guid( new byte[] { 0x89, 0x74, 0xC4, 0xF9, 0xB2, 0x6F, 0xD3, 0x49, 0x93, 0x05, 0x1F, 0x58, 0x33, 0x7E, 0x30, 0x67 } );
+		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
 		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
@@ -586,8 +586,8 @@ namespace Atalasoft.ImgX6Interop
 		private void Init()
 		{
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
-		Guid tmp = new Guid( new byte[] { 0x34, 0x5E, 0x68, 0xB1, 0xFC, 0xF9, 0x17, 0x40, 0x98, 0xEA, 0xED, 0x9B, 0xF0, 0x7C, 0xFF, 0xE2 } );
-		m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pConnectionPoint);
+		Guid eventInterfaceId = new Guid( new byte[] { 0x34, 0x5E, 0x68, 0xB1, 0xFC, 0xF9, 0x17, 0x40, 0x98, 0xEA, 0xED, 0x9B, 0xF0, 0x7C, 0xFF, 0xE2 } );
+		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
 		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
@@ -673,8 +673,8 @@ namespace Atalasoft.ImgX6Interop
 		private void Init()
 		{
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
-		Guid tmp = new Guid( new byte[] { 0x95, 0x0C, 0x62, 0x60, 0x24, 0x90, 0x91, 0x45, 0x96, 0x3E, 0xC8, 0xD1, 0x6C, 0xCA, 0x9D, 0xC6 } );
-		m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pConnectionPoint);
+		Guid eventInterfaceId = new Guid( new byte[] { 0x95, 0x0C, 0x62, 0x60, 0x24, 0x90, 0x91, 0x45, 0x96, 0x3E, 0xC8, 0xD1, 0x6C, 0xCA, 0x9D, 0xC6 } );
+		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
 		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
