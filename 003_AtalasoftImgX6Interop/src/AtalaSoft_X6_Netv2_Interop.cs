@@ -26,7 +26,7 @@ namespace Atalasoft.ImgX6Interop
 		// point this provider uses.
 		Guid eventInterfaceId = new Guid( new byte[] { 0xE6, 0xBC, 0x61, 0x42, 0xA3, 0x70, 0xE5, 0x40, 0xA2, 0xF9, 0xD0, 0x35, 0xD5, 0x39, 0xD0, 0xBE } );
 		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
-		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
+		m_ConnectionPoint = pConnectionPoint;
 		// The list is created together with the connection point, so the two fields are null
 		// together or set together.
 		m_aEventSinkHelpers = new ArrayList();
@@ -136,7 +136,7 @@ namespace Atalasoft.ImgX6Interop
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
 		Guid eventInterfaceId = new Guid( new byte[] { 0x75, 0xE1, 0x22, 0x21, 0x9B, 0x67, 0x3E, 0x4C, 0x9B, 0x1B, 0x83, 0x98, 0xD1, 0x2A, 0xBB, 0xFD } );
 		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
-		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
+		m_ConnectionPoint = pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
 		public void add_LoadImage(__ImgX_Import_LoadImageEventHandler eventSink)
@@ -270,7 +270,7 @@ namespace Atalasoft.ImgX6Interop
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
 		Guid eventInterfaceId = new Guid( new byte[] { 0x89, 0x74, 0xC4, 0xF9, 0xB2, 0x6F, 0xD3, 0x49, 0x93, 0x05, 0x1F, 0x58, 0x33, 0x7E, 0x30, 0x67 } );
 		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
-		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
+		m_ConnectionPoint = pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
 		public void add_LoadedImage(__ImgX_LoadedImageEventHandler eventSink)
@@ -588,7 +588,7 @@ namespace Atalasoft.ImgX6Interop
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
 		Guid eventInterfaceId = new Guid( new byte[] { 0x34, 0x5E, 0x68, 0xB1, 0xFC, 0xF9, 0x17, 0x40, 0x98, 0xEA, 0xED, 0x9B, 0xF0, 0x7C, 0xFF, 0xE2 } );
 		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
-		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
+		m_ConnectionPoint = pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
 		public void add_GetImgX(__ImgX_Transforms_GetImgXEventHandler eventSink)
@@ -675,7 +675,7 @@ namespace Atalasoft.ImgX6Interop
 		System.Runtime.InteropServices.UCOMIConnectionPoint pConnectionPoint = null;
 		Guid eventInterfaceId = new Guid( new byte[] { 0x95, 0x0C, 0x62, 0x60, 0x24, 0x90, 0x91, 0x45, 0x96, 0x3E, 0xC8, 0xD1, 0x6C, 0xCA, 0x9D, 0xC6 } );
 		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pConnectionPoint);
-		m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)pConnectionPoint;
+		m_ConnectionPoint = pConnectionPoint;
 		m_aEventSinkHelpers = new ArrayList();
 		}	
 		public void add_GetImgX(__ImgX_Render_GetImgXEventHandler eventSink)

@@ -28,7 +28,7 @@ namespace Atalasoft.ImgX6Interop {
 			// A failing HRESULT here surfaces as an exception, so Init stops before
 			// m_ConnectionPoint or the list is set.
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			// A fresh list is made each time a connection starts, since removing the last handler
 			// sets it to null.
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -153,7 +153,7 @@ namespace Atalasoft.ImgX6Interop {
 			// as the draw provider.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 249, 129, 233, 95, 146, 67, 167, 71, 168, 63, 79, 15, 96, 102, 135, 102 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -254,7 +254,7 @@ namespace Atalasoft.ImgX6Interop {
 			// connection point.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 172, 203, 3, 143, 83, 43, 198, 79, 156, 167, 144, 247, 24, 196, 41, 2 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -408,7 +408,7 @@ namespace Atalasoft.ImgX6Interop {
 			// as the draw provider.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 39, 57, 94, 124, 122, 9, 47, 72, 179, 201, 247, 105, 218, 138, 118, 113 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -507,7 +507,7 @@ namespace Atalasoft.ImgX6Interop {
 			// as the draw provider.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 176, 212, 86, 159, 126, 7, 52, 73, 185, 85, 222, 63, 150, 122, 237, 86 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -606,7 +606,7 @@ namespace Atalasoft.ImgX6Interop {
 			// as the draw provider.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 70, 191, 131, 186, 81, 45, 85, 75, 170, 161, 217, 215, 25, 34, 175, 144 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -705,7 +705,7 @@ namespace Atalasoft.ImgX6Interop {
 			// as the draw provider.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 167, 27, 124, 248, 67, 186, 130, 77, 181, 127, 198, 250, 1, 117, 59, 78 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -806,7 +806,7 @@ namespace Atalasoft.ImgX6Interop {
 			// as the draw provider.
 			System.Guid tmpGuid = new System.Guid(new byte[] { 16, 254, 140, 56, 165, 72, 101, 69, 158, 240, 89, 224, 57, 153, 100, 122 });
 			m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-			m_ConnectionPoint = (UCOMIConnectionPoint)tempConnectionPoint;
+			m_ConnectionPoint = tempConnectionPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

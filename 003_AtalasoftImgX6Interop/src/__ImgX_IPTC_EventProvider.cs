@@ -24,7 +24,7 @@ internal sealed partial class __ImgX_IPTC_EventProvider : __ImgX_IPTC_Event ,
 		eventInterfaceId = new System.Guid(new byte[]{(byte)0x63, (byte)0xC5, (byte)0x15, (byte)0x4, (byte)0xEC, (byte)0xD9, (byte)0x94, (byte)0x49, (byte)0x9D, (byte)0xAE, (byte)0x9A, (byte)0x55, (byte)0xD5, (byte)0x10, (byte)0xD5, (byte)0x49});
 
 		m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
-		m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) connectionPoint;
+		m_ConnectionPoint = connectionPoint;
 
 		m_aEventSinkHelpers = new System.Collections.ArrayList();
 	}
