@@ -27,7 +27,7 @@ Public Class frmPaceBoatStudio
             .Name = "TimePicker"
             .Size = New Size(88, 21)
             .Tag = "Pac0"
-            Me.TabSimple.Controls.Add(CType(TimePicker, System.Windows.Forms.Control))
+            Me.TabSimple.Controls.Add(TimePicker)
 
         End With
 
@@ -45,7 +45,7 @@ Public Class frmPaceBoatStudio
             .Name = "PaceTimePicker"
             .Size = New System.Drawing.Size(56, 21)
             .Tag = "Pac0"
-            Me.TabAdvanced.Controls.Add(CType(PaceTimePicker, System.Windows.Forms.Control))
+            Me.TabAdvanced.Controls.Add(PaceTimePicker)
 
 
         End With

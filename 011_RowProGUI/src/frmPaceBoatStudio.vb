@@ -976,7 +976,7 @@ Partial Public Class frmPaceBoatStudio
                 End If
             End If
             'Other cell
-            Me.SetSplitValue(formula.DatetoSeconds(CType(Me.DateTimePicker.Value, Date)), CType(Me.DateTimePicker.Tag, String))
+            Me.SetSplitValue(formula.DatetoSeconds(Me.DateTimePicker.Value), CType(Me.DateTimePicker.Tag, String))
             DateTimePicker.Tag = ""
         Else
             If gvobjCurrentDTPControl.ContainsFocus Then
@@ -985,7 +985,7 @@ Partial Public Class frmPaceBoatStudio
                 Me.DateTimePicker.Focus()
                 Exit Sub
             Else
-                gvobjCurrentDTPControl.Tag = formula.DatetoSeconds(CType(DateTimePicker.Value, Date))
+                gvobjCurrentDTPControl.Tag = formula.DatetoSeconds(DateTimePicker.Value)
                 Me.SetValue(gvobjCurrentDTPControl.Name, CType(gvobjCurrentDTPControl.Tag, Decimal))
             End If
         End If
@@ -1156,7 +1156,7 @@ Partial Public Class frmPaceBoatStudio
                     gvobjCurrentPercentControl.Tag = Me.PercentPicker.Value
                     ' The stored value is a whole percent and is shown divided by 100 with "0%".
                     ' For example, 33 shows as "33%".
-                    gvobjCurrentPercentControl.Text = Format(CDec(Decimal.Divide(Me.PercentPicker.Value, 100)), "0%")
+                    gvobjCurrentPercentControl.Text = Format(Decimal.Divide(Me.PercentPicker.Value, 100), "0%")
                     Me.SetValue(gvobjCurrentPercentControl.Name, CType(gvobjCurrentPercentControl.Tag, Decimal))
 
                 End If

@@ -330,7 +330,7 @@ Partial Public Class frmSS
         ' check if this Training Plan Session has already been rowed.  If it has, then ask if they would like to row it again.
         If clsSession.Origin = SessionOrigin.TrainingPlan And clsSession.TPSessionRowID > 0 Then
             ' The dialog result is compared by its string form.
-            If CStr(MessageBox(ml_string(1309, "Session Already Rowed"), ml_string(1308, "You have already rowed this Training Plan Session.  Would you like to re-row it?"), MessageBoxStyle.YesNo)) = "Yes" Then
+            If MessageBox(ml_string(1309, "Session Already Rowed"), ml_string(1308, "You have already rowed this Training Plan Session.  Would you like to re-row it?"), MessageBoxStyle.YesNo) = "Yes" Then
                 Dim objCnn As New OleDbConnection(db.DBConnectionString)
                 Dim strSQL As String
                 Dim objCommand As OleDbCommand

@@ -778,7 +778,7 @@ Partial Public Class frmSS
                 'set the event_type in the database for calculating the score
                 clsSession.EventType = 2
                 objSegment = New TimeInternetRaceSegmentM(objMainSession, objTargets, _
-                        CDbl(RaceSession.Duration.value), CDbl(segSplitDuration), CInt(i) = 0, i, RaceSession.Name, CBool(Not UserSettings.GetInstance.GetSettingValue(clsUser.UserID, UserSettings.SettingType.UseOnlineRaceDisplay)))
+                        CDbl(RaceSession.Duration.value), CDbl(segSplitDuration), i = 0, i, RaceSession.Name, CBool(Not UserSettings.GetInstance.GetSettingValue(clsUser.UserID, UserSettings.SettingType.UseOnlineRaceDisplay)))
 
             Else
                 'calculate the split duration (length of one interval)
@@ -788,7 +788,7 @@ Partial Public Class frmSS
                 objSegment = New DistanceInternetRaceSegmentM(objMainSession, _
                     objTargets, _
                     CDbl(RaceSession.Duration.value), _
-                    CDbl(segSplitDuration), CInt(i) = 0, i, RaceSession.Name, CBool(Not UserSettings.GetInstance.GetSettingValue(clsUser.UserID, UserSettings.SettingType.UseOnlineRaceDisplay)))
+                    CDbl(segSplitDuration), i = 0, i, RaceSession.Name, CBool(Not UserSettings.GetInstance.GetSettingValue(clsUser.UserID, UserSettings.SettingType.UseOnlineRaceDisplay)))
             End If
 
             'INDICATE THIS IS A THE ACTIVE SPLIT

@@ -17,10 +17,10 @@ Partial Public Class frmSS
         ' time.
         If objVenueRace.EventType = 1 Then
             SetVREventType(modInit.conEventType.Distance)
-            nudVRDurationDistance.Value = CInt(objVenueRace.Duration)
+            nudVRDurationDistance.Value = objVenueRace.Duration
         Else
             SetVREventType(modInit.conEventType.Time)
-            txtVRDurationTime.Time = CInt(objVenueRace.Duration)
+            txtVRDurationTime.Time = objVenueRace.Duration
         End If
         ' The erg count is set before the crew so that the stored crew value is applied last and
         ' is the one left showing.

@@ -2,7 +2,7 @@ Partial Public Class frmTrainingPlanWizard
     Inherits RowPro.Controls.Template
 
     Sub SaveProfileChanges()
-        clsUser.Birthday = CDate(datBirthday.Value)
+        clsUser.Birthday = datBirthday.Value
         ' Gender and units come from panel Tags that the radio CheckedChanged handlers keep up to
         ' date.
         clsUser.Gender = pnlGender.Tag
