@@ -1477,12 +1477,12 @@ Public Class frmReportViewer
             While drPlanDay.Read
                 ' The first session of the week decides whether the week's durations are added as
                 ' distance or as time.
-                If lvconeventtype = 0 Then lvconeventtype = CType(drPlanDay.Item("EventTypeID"), conEventType)
+                If lvconeventtype = conEventType.None Then lvconeventtype = CType(drPlanDay.Item("EventTypeID"), conEventType)
                 ArrSessions(15) = drPlanDay.Item("SessionType")
                 lvintEventType = CType(drPlanDay.Item("EventTypeID"), Integer)
                 ' EventTypeID 1 gets "m", any other gets "min": 2000 becomes "2000m" and 30
                 ' becomes "30min".
-                ArrSessions((lvintSamples Mod 7) + 30) = drPlanDay.Item("Duration") & IIf(lvintEventType = 1, "m", "min")
+                ArrSessions((lvintSamples Mod 7) + 30) = drPlanDay.Item("Duration") & IIf(lvintEventType = conEventType.Distance, "m", "min")
                 ' When a day has several sessions, the per-day slots keep the last one, while the
                 ' duration still adds every session.
                 ArrSessions((lvintSamples Mod 7) + 23) = drPlanDay.Item("SessionType")
@@ -1505,7 +1505,7 @@ Public Class frmReportViewer
                 ArrSessions((lvintSamples Mod 7) + 30) = ""
                 ' Empty days get a fixed colour value.
                 ArrSessions((lvintSamples Mod 7) + 16) = -5701720
-                lvintEventType = 0
+                lvintEventType = conEventType.None
             End If
             drPlanDay.Close()
             ' The first day of each week sets the plan id, the week number, the period code and
@@ -1534,7 +1534,7 @@ Public Class frmReportViewer
                 ' lvintEventType holds the last session of the seventh day, or 0 if that day was
                 ' empty, so only that day decides the conversion. Example: (9440 / 500) * 135 =
                 ' 2548.8, rounded to 2549, then \ 60 gives 42.
-                If lvintEventType = 1 And dsPlanWeek.Plan(0).PurposeId <> 3 Then lvintSessionDuration = ((lvintSessionDuration / 500) * 135) \ 60
+                If lvintEventType = conEventType.Distance And dsPlanWeek.Plan(0).PurposeId <> 3 Then lvintSessionDuration = ((lvintSessionDuration / 500) * 135) \ 60
                 ' The week's total goes into slot 12, 13 or 14 according to the period code.
                 lvTemp = ArrSessions(2)
                 Select Case lvTemp
@@ -1553,7 +1553,7 @@ Public Class frmReportViewer
                 ' Weekly accumulators reset here. Slot 15 is not cleared and carries the last
                 ' session type into the next week.
                 lvintSessionDuration = 0
-                lvconeventtype = 0
+                lvconeventtype = conEventType.None
                 lvintCol = lvintCol + 1
             End If
         Next

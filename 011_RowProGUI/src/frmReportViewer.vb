@@ -1484,7 +1484,7 @@ Public Class frmReportViewer
             While lvobjReader.Read
                 ' lvenuEventType keeps the first event type seen in the week. It is reset to 0
                 ' after the week row is written.
-                If lvenuEventType = 0 Then
+                If lvenuEventType = conEventType.None Then
                     lvenuEventType = CInt(lvobjReader("EventTypeID"))
                 End If
                 'Store HRSession 
@@ -1493,7 +1493,7 @@ Public Class frmReportViewer
                 lvenuLastEventType = CInt(lvobjReader("EventTypeID"))
                 ' Event type 1 is shown in metres and any other in minutes, such as 5000m or
                 ' 40min.
-                lvobjWeekData(29 + (lvlngDay Mod 7) + 1) = lvobjReader("Duration") & IIf(lvenuLastEventType = 1, "m", "min")
+                lvobjWeekData(29 + (lvlngDay Mod 7) + 1) = lvobjReader("Duration") & IIf(lvenuLastEventType = conEventType.Distance, "m", "min")
                 lvobjWeekData(22 + (lvlngDay Mod 7) + 1) = lvobjReader("SessionType")
                 ' The description is shown only for sessions with interval repetitions.
                 lvobjWeekData(3 + (lvlngDay Mod 7) + 1) = IIf(lvobjReader("IntervalReps") = 0, "", lvobjReader("RowDescription"))
@@ -1545,7 +1545,7 @@ Public Class frmReportViewer
                 lvobjWeekData(12) = 0
                 lvobjWeekData(13) = 0
                 lvobjWeekData(14) = 0
-                If lvenuLastEventType = 1 AndAlso Report.Plan(0).PurposeId <> 3 Then
+                If lvenuLastEventType = conEventType.Distance AndAlso Report.Plan(0).PurposeId <> 3 Then
                     ' Example: a total of 10000 becomes 10000 / 500 * 135 = 2700, then 2700 \ 60 =
                     ' 45. Plans with purpose 3 keep the raw total.
                     lvintMeterUnidenified = (lvintMeterUnidenified / 500 * 135) \ 60
@@ -1562,7 +1562,7 @@ Public Class frmReportViewer
                 lvobjWeekRow.ItemArray = lvobjWeekData
                 Report.Tables("PlanWeek").Rows.Add(lvobjWeekRow)
                 lvintMeterUnidenified = 0
-                lvenuEventType = 0
+                lvenuEventType = conEventType.None
                 lvlngCounter += 1
             End If
         Next

@@ -223,7 +223,7 @@ Partial Public Class frmSS
                     If RedrawLists Then ShowListView(conSessionOrigin.SetPiece)
                 Case conSessionOrigin.TrainingPlan
                     SetStart(1)
-                    clsSession.EventType = 0
+                    clsSession.EventType = conEventType.None
                     SetSplits()
                     pnlWarmUpDn.Enabled = True
                     pnlSplit.Enabled = False

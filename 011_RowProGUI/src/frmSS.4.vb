@@ -285,9 +285,9 @@ Partial Public Class frmSS
                         Case SessionOrigin.Internet
                             ' A column 4 value of 1 gives EventType 2, and anything else gives 1.
                             If CInt(eachItem.SubItems(4).Text) = 1 Then
-                                clsSession.EventType = 2
+                                clsSession.EventType = conEventType.Time
                             Else
-                                clsSession.EventType = 1
+                                clsSession.EventType = conEventType.Distance
                             End If
                             intSelectedNetSession = CInt(eachItem.SubItems(3).Text)
                             clsSession.Duration = CInt(eachItem.SubItems(5).Text)

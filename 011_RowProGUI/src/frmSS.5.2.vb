@@ -502,7 +502,7 @@ Partial Public Class frmSS
 
         clsSession.ValidateWarmUpDn(sender.Value, clsSession.EventType)
         ' Time warm-ups are shown in minutes and stored in seconds.
-        clsSession.WarmUp = IIf(clsSession.EventType = 2, sender.Value * 60, sender.value)
+        clsSession.WarmUp = IIf(clsSession.EventType = conEventType.Time, sender.Value * 60, sender.value)
 
     End Sub
 
@@ -519,7 +519,7 @@ Partial Public Class frmSS
         End Select
 
         clsSession.ValidateWarmUpDn(sender.Value, clsSession.EventType)
-        clsSession.WarmDown = IIf(clsSession.EventType = 2, sender.Value * 60, sender.value)
+        clsSession.WarmDown = IIf(clsSession.EventType = conEventType.Time, sender.Value * 60, sender.value)
 
     End Sub
 

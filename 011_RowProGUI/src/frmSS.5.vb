@@ -201,7 +201,7 @@ Partial Public Class frmSS
 
         ' For time events the control is in minutes and WarmUp is stored in seconds. Example: 10
         ' min is stored as 600. Distance warm-ups are stored as entered, in metres.
-        clsSession.WarmUp = IIf(clsSession.EventType = 2, sender.Value * 60, sender.value)
+        clsSession.WarmUp = IIf(clsSession.EventType = conEventType.Time, sender.Value * 60, sender.value)
     End Sub
     Private Sub nudWarmDn_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -216,7 +216,7 @@ Partial Public Class frmSS
 
         clsSession.ValidateWarmUpDn(sender.Value, clsSession.EventType)
 
-        clsSession.WarmDown = IIf(clsSession.EventType = 2, sender.Value * 60, sender.value)
+        clsSession.WarmDown = IIf(clsSession.EventType = conEventType.Time, sender.Value * 60, sender.value)
     End Sub
 
 

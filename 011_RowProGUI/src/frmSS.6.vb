@@ -640,7 +640,7 @@ Partial Public Class frmSS
     Private Sub nudDuration_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudDuration.ValueChanged
         ' The update is skipped while clsSession is Nothing.
         If Not IsNothing(clsSession) Then
-            clsSession.EventType = 1
+            clsSession.EventType = conEventType.Distance
             ' Event type 1 is the distance type also set in RunRace_Session.
             clsSession.Duration = CInt(nudDuration.Value)
             SetSplits(False)
@@ -776,7 +776,7 @@ Partial Public Class frmSS
                 'calculate the split duration (length of one interval)
                 segSplitDuration = CInt(RaceSession.Duration.value / nudNumSplits.Value)
                 'set the event_type in the database for calculating the score
-                clsSession.EventType = 2
+                clsSession.EventType = conEventType.Time
                 objSegment = New TimeInternetRaceSegmentM(objMainSession, objTargets, _
                         CDbl(RaceSession.Duration.value), CDbl(segSplitDuration), i = 0, i, RaceSession.Name, CBool(Not UserSettings.GetInstance.GetSettingValue(clsUser.UserID, UserSettings.SettingType.UseOnlineRaceDisplay)))
 
@@ -784,7 +784,7 @@ Partial Public Class frmSS
                 'calculate the split duration (length of one interval)
                 segSplitDuration = CInt(RaceSession.Duration.value / nudNumSplits.Value)
                 'set the event_type in the database for calculating the score
-                clsSession.EventType = 1
+                clsSession.EventType = conEventType.Distance
                 objSegment = New DistanceInternetRaceSegmentM(objMainSession, _
                     objTargets, _
                     CDbl(RaceSession.Duration.value), _

@@ -396,7 +396,7 @@ Partial Public Class frmSS
 
                     ' Quick Online rows take their duration from nudDuration. Splits are reset
                     ' to match it.
-                    clsSession.EventType = 1
+                    clsSession.EventType = conEventType.Distance
                     clsSession.Duration = Convert.ToInt32(nudDuration.Value)
                     SetSplits(False)
                     txtRaceName.Focus()

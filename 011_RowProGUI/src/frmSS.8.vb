@@ -15,7 +15,7 @@ Partial Public Class frmSS
         txtVRName.Text = objVenueRace.Description
         ' An EventType of 1 is treated as a distance race; any other value loads the duration as a
         ' time.
-        If objVenueRace.EventType = 1 Then
+        If objVenueRace.EventType = modInit.conEventType.Distance Then
             SetVREventType(modInit.conEventType.Distance)
             nudVRDurationDistance.Value = objVenueRace.Duration
         Else

@@ -126,7 +126,7 @@ Public Class frmTrainingPlanView
                   PnlDay.lblTotalTime.Text = CStr(IIf(.Item("IntervalReps") = 0, "", .Item("RowDescription")))
 
                   ' Accumule le total hebdomadaire
-                  If EventType = 0 Then EventType = CType(CInt(.Item("EventTypeID")), conEventType)
+                  If EventType = conEventType.None Then EventType = CType(CInt(.Item("EventTypeID")), conEventType)
                   ' The week's unit comes from its first session. In a distance week, minutes are
                   ' multiplied by 222 so they can be added to metres.
                   If EventType = conEventType.Distance Then
@@ -189,7 +189,7 @@ Public Class frmTrainingPlanView
 
                ' Clearing EventType makes the next week take its unit from its own first session.
                intTotalForWeek = 0
-               EventType = 0
+               EventType = conEventType.None
 
                ' Incremente le numero d'iteration
                intCol += 1
