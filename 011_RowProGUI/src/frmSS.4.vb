@@ -254,7 +254,7 @@ Partial Public Class frmSS
                             clsSession.IncludesStops = CBool(eachItem.SubItems(5).Text)
 
                             ' The splits panel is enabled only for IntervalType 1.
-                            If clsSession.IntervalType = 1 Then
+                            If clsSession.IntervalType = conIntervalType.Continuous Then
                                 pnlSplit.Enabled = True
                             Else
                                 pnlSplit.Enabled = False

@@ -63,7 +63,7 @@ Partial Public Class frmSS
                 Application.DoEvents()
 
                 'KEEP GOING ...
-                If clsSession.IntervalType = 1 Then
+                If clsSession.IntervalType = conIntervalType.Continuous Then
                     If clsSession.UserID > 0 Then
                         frmPrompt.StartWarmDown(True)
 

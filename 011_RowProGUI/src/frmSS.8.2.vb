@@ -121,7 +121,7 @@ Partial Public Class frmSS
             ' Only a race start gets a countdown of 5. Workout starts use the start message
             ' instead.
             If clsSession.StartType = clsSessionA.conStartType.Race Then
-                objMainSession.SetStartCountDown(5)
+                objMainSession.SetStartCountDown(conDefaultRaceCountdown)
             End If
             frmPrompt.WarmUp = clsSession.WarmUp
 
