@@ -15,12 +15,12 @@ Partial Public Class frmSS
         txtVRName.Text = objVenueRace.Description
         ' An EventType of 1 is treated as a distance race; any other value loads the duration as a
         ' time.
-        If objVenueRace.EventType = 1 Then
+        If objVenueRace.EventType = modInit.conEventType.Distance Then
             SetVREventType(modInit.conEventType.Distance)
-            nudVRDurationDistance.Value = CInt(objVenueRace.Duration)
+            nudVRDurationDistance.Value = objVenueRace.Duration
         Else
             SetVREventType(modInit.conEventType.Time)
-            txtVRDurationTime.Time = CInt(objVenueRace.Duration)
+            txtVRDurationTime.Time = objVenueRace.Duration
         End If
         ' The erg count is set before the crew so that the stored crew value is applied last and
         ' is the one left showing.
