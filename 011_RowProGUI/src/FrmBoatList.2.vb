@@ -105,7 +105,7 @@ Public Class FrmBoatList
     End Sub
 
     Private Sub LsvBoats_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles LsvBoats.ColumnClick
-        LoadBoatList(CInt(e.Column.ToString))
+        LoadBoatList(e.Column)
     End Sub
 
     Private Sub LsvBoats_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LsvBoats.MouseUp

@@ -496,7 +496,7 @@ Public Class frmCC
 	Public Sub ml_UpdateControls()
 		' Called on LanguageChanged as well as directly, so it only sets texts and can run any
 		' number of times.
-		CType(Me, Form).Text = MLString.ml_string(19, "Control Center")
+		Me.Text = MLString.ml_string(19, "Control Center")
 		btnClose.Text = MLString.ml_string(35, "Close")
 		btnUsers.Text = MLString.ml_string(34, "Users...")
 		lblCurrentUser.Text = MLString.ml_string(33, "Current User")

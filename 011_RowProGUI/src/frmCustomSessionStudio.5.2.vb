@@ -136,7 +136,7 @@ Partial Public Class frmCustomSessionStudio
             com.Parameters.Add("UserId", clsUser.UserID)
             com.Parameters.Add("Name", TxtName.Text)
             com.Parameters.Add("TypeId", gvobjSessionDS.Tables("[Session]").Rows(0)("TypeId"))
-            com.Parameters.Add("Duration", CInt(Duration))
+            com.Parameters.Add("Duration", Duration)
             com.Parameters.Add("UnitId", gvobjSessionDS.Tables("[Session]").Rows(0)("UnitId"))
             com.Parameters.Add("Pace", ChkPace.Checked)
             com.Parameters.Add("HR", ChkHR.Checked)

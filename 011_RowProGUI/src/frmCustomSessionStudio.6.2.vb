@@ -170,7 +170,7 @@ Partial Public Class frmCustomSessionStudio
         ' Adds parent offsets until the selected tab page is reached, giving a position in that
         ' page's coordinates. BaseCtrl must sit inside the selected tab page, or the walk runs
         ' past the form until Parent is Nothing.
-        Do Until objBase.Parent.Name = CType(TabSessionType.TabPages.Item(TabSessionType.SelectedIndex), Control).Name
+        Do Until objBase.Parent.Name = TabSessionType.TabPages.Item(TabSessionType.SelectedIndex).Name
             intLeft += objBase.Parent.Location.X
             intTop += objBase.Parent.Location.Y
             objBase = objBase.Parent

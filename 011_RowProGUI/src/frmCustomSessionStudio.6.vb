@@ -396,7 +396,7 @@ Partial Public Class frmCustomSessionStudio
 
             If gvobjCurrentControl Is DGrIntervals Then
                 If DGrIntervals.ContainsFocus = True Then
-                    If CStr(DGrIntervals.CurrentCell.RowNumber & "," & DGrIntervals.CurrentCell.ColumnNumber) = NumericUpDown.Tag Then
+                    If DGrIntervals.CurrentCell.RowNumber & "," & DGrIntervals.CurrentCell.ColumnNumber = NumericUpDown.Tag Then
                         NumericUpDown.Focus()
                         Return
                     End If
@@ -426,7 +426,7 @@ Partial Public Class frmCustomSessionStudio
 
             If gvobjCurrentDTPControl Is DGrIntervals Then
                 If DGrIntervals.ContainsFocus = True Then
-                    If CStr(DGrIntervals.CurrentCell.RowNumber & "," & DGrIntervals.CurrentCell.ColumnNumber) = DateTimePicker.Tag Then
+                    If DGrIntervals.CurrentCell.RowNumber & "," & DGrIntervals.CurrentCell.ColumnNumber = DateTimePicker.Tag Then
                         ' Lets the grid handle losing focus before focus is forced back to the
                         ' picker.
                         InvokeLostFocus(DGrIntervals, e)
@@ -434,7 +434,7 @@ Partial Public Class frmCustomSessionStudio
                         Return
                     End If
                 End If
-                SetSessionIntervalValue(CInt(formula.DatetoSeconds(DateTimePicker.Value)), CStr(DateTimePicker.Tag))
+                SetSessionIntervalValue(formula.DatetoSeconds(DateTimePicker.Value), CStr(DateTimePicker.Tag))
 
                 DateTimePicker.Tag = ""
             Else
@@ -446,7 +446,7 @@ Partial Public Class frmCustomSessionStudio
                 gvobjCurrentDTPControl.Text = Format(DateTimePicker.Value, DateTimePicker.CustomFormat)
                 ' Tag holds the value in seconds, and Text holds the same value formatted for
                 ' display.
-                gvobjCurrentDTPControl.Tag = CInt(formula.DatetoSeconds(DateTimePicker.Value))
+                gvobjCurrentDTPControl.Tag = formula.DatetoSeconds(DateTimePicker.Value)
                 SetValue(gvobjCurrentDTPControl.Name, CInt(gvobjCurrentDTPControl.Tag))
             End If
         End If
@@ -463,7 +463,7 @@ Partial Public Class frmCustomSessionStudio
     ''' </summary>
     Private Sub LeavePaceTimeTicker()
         If Not IsNothing(gvobjCurrentPTPControl) Then
-            gvobjCurrentPTPControl.Tag = CType(PaceTimePicker.Time, Object)
+            gvobjCurrentPTPControl.Tag = PaceTimePicker.Time
 
             gvobjCurrentPTPControl.Text = PaceTimePicker.Text
             ' CInt rounds a Decimal to even at .5, so 90.5 becomes 90 and 91.5 becomes 92.
@@ -476,7 +476,7 @@ Partial Public Class frmCustomSessionStudio
     Private Sub CmbLevel_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbLevel.Leave
         If gvobjCurrentControl Is DGrIntervals Then
             If DGrIntervals.ContainsFocus = True Then
-                If CStr(DGrIntervals.CurrentCell.RowNumber & "," & DGrIntervals.CurrentCell.ColumnNumber) = CmbLevel.Tag Then
+                If DGrIntervals.CurrentCell.RowNumber & "," & DGrIntervals.CurrentCell.ColumnNumber = CmbLevel.Tag Then
 
                     InvokeLostFocus(DGrIntervals, e)
                     CmbLevel.Focus()

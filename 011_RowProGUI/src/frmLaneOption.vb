@@ -428,7 +428,7 @@ Public Class frmLaneOption
             ' e.Column is zero-based but the stored index is one lower, so the first list column
             ' is -1. Clicking the same column again flips the direction, and any other column
             ' starts at ASC.
-            If gvstrSortColIndex = (CInt(e.Column.ToString) - 1) Then
+            If gvstrSortColIndex = (e.Column - 1) Then
 
                 If gvstrSortDirection = "ASC" Then
                     gvstrSortDirection = "DESC"
@@ -439,7 +439,7 @@ Public Class frmLaneOption
                 gvstrSortDirection = "ASC"
             End If
 
-            gvstrSortColIndex = CInt(e.Column.ToString) - 1
+            gvstrSortColIndex = e.Column - 1
             ' The numbers are column positions in the ORDER BY clause: list columns 0, 1 and 2
             ' sort by "2", "3" and "4". Clicking the first column twice gives "2 ASC" and then "2
             ' DESC".
