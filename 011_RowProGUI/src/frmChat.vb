@@ -22,7 +22,7 @@ Public Class frmChat
             DisplayChat(Message.userName, Message.message)
 
             'Send the control message
-            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, 7, 0)
+            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, SB_BOTTOM, 0)
 
             'flash the the display
             blnBeep = True
@@ -163,7 +163,7 @@ Public Class frmChat
             End If
 
             'Send the control message
-            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, 7, 0)
+            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, SB_BOTTOM, 0)
         End If
 
     End Sub
@@ -446,7 +446,7 @@ Public Class frmChat
             End If
 
             'go to very bottom of string
-            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, 7, 0)
+            SendControlMessage(Me.txtDialog.Handle, WM_VSCROLL, SB_BOTTOM, 0)
 
         End With
         txtSendText.Focus()

@@ -331,7 +331,7 @@ Partial Public Class frmCheckIn
             txtChatText.Focus()
 
             ' This runs after the text is replaced, so it acts on the full message list.
-            SendControlMessage(txtChatMessages.Handle, &H115, 7, 0)
+            SendControlMessage(txtChatMessages.Handle, WM_VSCROLL, SB_BOTTOM, 0)
 
         End If
 
