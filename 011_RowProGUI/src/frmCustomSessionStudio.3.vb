@@ -68,9 +68,9 @@ Partial Public Class frmCustomSessionStudio
             'Set Tab to appropriate Type
             Select Case CInt(gvobjSessionDS.Tables("[Session]").Rows(0)("TypeId"))
                 ' TypeId 0 opens tab 0, and 1 or 12 open tab 1. Every other type opens tab 2.
-                Case 0
+                Case Type.Continuous
                     .TabSessionType.SelectedIndex = 0
-                Case 1, 12
+                Case Type.FixedInterval, Type.FixedIntervalNone
                     .TabSessionType.SelectedIndex = 1
                 Case Else
                     .TabSessionType.SelectedIndex = 2
@@ -100,7 +100,7 @@ Partial Public Class frmCustomSessionStudio
             .LblLevel7.BackColor = System.Drawing.Color.FromArgb(gvobjSessionDS.Tables("WorkLevel").Rows(.TxtLevel7.Tag)("Color"))
 
             'Fixed interval types
-            If CInt(gvobjSessionDS.Tables("[Session]").Rows(0)("TypeId")) = 12 Then
+            If CInt(gvobjSessionDS.Tables("[Session]").Rows(0)("TypeId")) = Type.FixedIntervalNone Then
 
                 ' Show Flexible Interval Options
                 TxtRecovery.Visible = False

@@ -243,19 +243,19 @@ Partial Public Class frmCustomSessionStudio
                 If NewUnitId = DurationUnit.Time Then
                     If DataRow.Item("RecoveryLevel") <> 0 Then
                         SetSessionIntervalValue(DataRow.Item("RecoveryDuration") * (0.27), _
-                                                CStr(Index) & "," & CStr(4))
+                                                CStr(Index) & "," & CStr(SessionVal.Recovery))
                     End If
                     If DataRow.Item("ActiveLevel") <> 0 Then _
                         SetSessionIntervalValue(DataRow.Item("ActiveDuration") * (0.27), _
-                                                CStr(Index) & "," & CStr(2))
+                                                CStr(Index) & "," & CStr(SessionVal.Active))
                 Else
                     If DataRow.Item("RecoveryLevel") <> 0 Then
                         SetSessionIntervalValue(DataRow.Item("RecoveryDuration") / (0.27), _
-                                                CStr(Index) & "," & CStr(4))
+                                                CStr(Index) & "," & CStr(SessionVal.Recovery))
                     End If
                     If DataRow.Item("ActiveLevel") <> 0 Then _
                         SetSessionIntervalValue(GetValue(DataRow.Item("ActiveDuration") / (0.27), 100), _
-                                                CStr(Index) & "," & CStr(2))
+                                                CStr(Index) & "," & CStr(SessionVal.Active))
                 End If
                 Index += 1
             Next
