@@ -195,7 +195,7 @@ Public Class frmChat
                     ' flashing repeats until the timer is stopped.
                     .dwTimeout = 750
                 End With
-                Dim Stopd As Integer = clsAPI.FlashWindowEx(FinfoFlash)
+                clsAPI.FlashWindowEx(FinfoFlash)
 
                 'Make a sound
                 If blnBeep Then Beep()

@@ -95,19 +95,15 @@ Partial Public Class frmCustomSessionStudio
     ''' read.
     ''' </summary>
     Private Function GetSessionIntervalValue()
-        Dim Value
-        Value = gvobjSessionDS.Tables("SessionInterval").Rows(DGrIntervals.CurrentCell.RowNumber).Item _
+        Return gvobjSessionDS.Tables("SessionInterval").Rows(DGrIntervals.CurrentCell.RowNumber).Item _
                   (DGrIntervals.TableStyles(0).GridColumnStyles(DGrIntervals.CurrentCell.ColumnNumber).MappingName)
-        Return Value
     End Function
     ''' <summary>
     ''' Always reads column style 3, whatever column is current.
     ''' </summary>
     Private Function GetSessionIntervalRecoveryValue()
-        Dim Value
-        Value = gvobjSessionDS.Tables("SessionInterval").Rows(DGrIntervals.CurrentCell.RowNumber).Item _
+        Return gvobjSessionDS.Tables("SessionInterval").Rows(DGrIntervals.CurrentCell.RowNumber).Item _
                     (DGrIntervals.TableStyles(0).GridColumnStyles(3).MappingName)
-        Return Value
     End Function
     ''' <summary>
     ''' Index is the "row,column" text the editors keep in their Tag. For example "2,3" writes
