@@ -19,7 +19,7 @@ Public Class frmLaneOption
     Private blnShowMessage As Boolean = False
 
     'load sort order
-    Private gvstrSortColIndex As Integer = 0
+    Private gvintSortColIndex As Integer = 0
     Private gvstrSortBy As String
     Private gvstrSortDirection As String
 
@@ -31,7 +31,7 @@ Public Class frmLaneOption
 
         Me.chkQuickPaceBoat.Checked = False
 
-        ' Only the direction is recovered from the saved order. gvstrSortColIndex stays at 0, so a
+        ' Only the direction is recovered from the saved order. gvintSortColIndex stays at 0, so a
         ' first click on the second list column flips the loaded direction instead of starting at
         ' ASC.
         gvstrSortBy = UserSettings.GetInstance.GetSettingValue(clsUser.UserID, UserSettings.SettingType.LaneOptionSortOrder)
@@ -428,7 +428,7 @@ Public Class frmLaneOption
             ' e.Column is zero-based but the stored index is one lower, so the first list column
             ' is -1. Clicking the same column again flips the direction, and any other column
             ' starts at ASC.
-            If gvstrSortColIndex = (e.Column - 1) Then
+            If gvintSortColIndex = (e.Column - 1) Then
 
                 If gvstrSortDirection = "ASC" Then
                     gvstrSortDirection = "DESC"
@@ -439,11 +439,11 @@ Public Class frmLaneOption
                 gvstrSortDirection = "ASC"
             End If
 
-            gvstrSortColIndex = e.Column - 1
+            gvintSortColIndex = e.Column - 1
             ' The numbers are column positions in the ORDER BY clause: list columns 0, 1 and 2
             ' sort by "2", "3" and "4". Clicking the first column twice gives "2 ASC" and then "2
             ' DESC".
-            Select Case gvstrSortColIndex
+            Select Case gvintSortColIndex
                 Case -1
                     gvstrSortBy = "2 " & gvstrSortDirection
                 Case 0
