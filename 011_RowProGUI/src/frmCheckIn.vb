@@ -969,14 +969,14 @@ Partial Public Class frmCheckIn
 
                             Select Case clsSession.EventType
 
-                                Case 1
+                                Case conEventType.Distance
                                     If info.Presence.result.time > 0 Then
 
                                         ctlControl.Text = formula.MillisecondsToString(info.Presence.result.time, 1) & "     " & info.Presence.result.place
 
                                     End If
 
-                                Case 2
+                                Case conEventType.Time
                                     If info.Presence.result.distance > 0 Then
 
                                         ctlControl.Text = CInt(Math.Floor(info.Presence.result.distance)) & "     " & info.Presence.result.place
