@@ -331,7 +331,7 @@ Partial Public Class frmCheckIn
             txtChatText.Focus()
 
             ' This runs after the text is replaced, so it acts on the full message list.
-            SendControlMessage(txtChatMessages.Handle, &H115, 7, 0)
+            SendControlMessage(txtChatMessages.Handle, WM_VSCROLL, SB_BOTTOM, 0)
 
         End If
 
@@ -969,14 +969,14 @@ Partial Public Class frmCheckIn
 
                             Select Case clsSession.EventType
 
-                                Case 1
+                                Case conEventType.Distance
                                     If info.Presence.result.time > 0 Then
 
                                         ctlControl.Text = formula.MillisecondsToString(info.Presence.result.time, 1) & "     " & info.Presence.result.place
 
                                     End If
 
-                                Case 2
+                                Case conEventType.Time
                                     If info.Presence.result.distance > 0 Then
 
                                         ctlControl.Text = CInt(Math.Floor(info.Presence.result.distance)) & "     " & info.Presence.result.place
