@@ -38,7 +38,7 @@ namespace Rowpro.Realtime.Interop
 					string text = enumerator.Current as string;
 					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
 					sbyte* ptr = (sbyte*)intPtr.ToPointer();
-					Module.agl(m_realCP, ptr);
+					Module.SetCourseProfileText(m_realCP, ptr);
 					IntPtr intPtr2 = new IntPtr((void*)ptr);
 					Marshal.FreeHGlobal(intPtr2);
 				}
@@ -48,7 +48,7 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetBlockLength(double length)
 		{
-			Module.agm(m_realCP, length);
+			Module.SetCourseProfileValue(m_realCP, length);
 		}
 
 		/// <summary>
@@ -59,14 +59,14 @@ namespace Rowpro.Realtime.Interop
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
 			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.agn(m_realCP, ptr);
+			Module.SetCourseProfileText2(m_realCP, ptr);
 			IntPtr intPtr2 = new IntPtr((void*)ptr);
 			Marshal.FreeHGlobal(intPtr2);
 		}
 
 		public unsafe void SetBuoyInterval(double interval)
 		{
-			Module.ago(m_realCP, interval);
+			Module.SetCourseProfileValue2(m_realCP, interval);
 		}
 
 		/// <summary>
@@ -76,19 +76,19 @@ namespace Rowpro.Realtime.Interop
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
 			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.agp(m_realCP, ptr);
+			Module.SetCourseProfileText3(m_realCP, ptr);
 			IntPtr intPtr2 = new IntPtr((void*)ptr);
 			Marshal.FreeHGlobal(intPtr2);
 		}
 
 		public unsafe void SetSpecialBuoyInterval(double interval)
 		{
-			Module.agq(m_realCP, interval);
+			Module.SetCourseProfileValue3(m_realCP, interval);
 		}
 
 		public unsafe void SetNumberOfLanes(int num)
 		{
-			Module.agr(m_realCP, num);
+			Module.SetCourseProfileIndex(m_realCP, num);
 		}
 
 	}

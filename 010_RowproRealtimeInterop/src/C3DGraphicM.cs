@@ -82,7 +82,7 @@ namespace Rowpro.Realtime.Interop
 			m_director = director;
 			if (null != m_course)
 			{
-				Module.ajj(m_course.GetRealObj(), director.GetRealObj());
+				Module.AttachCourseProfile(m_course.GetRealObj(), director.GetRealObj());
 			}
 			SetUpGraphic();
 		}

@@ -55,13 +55,13 @@ namespace Rowpro.Realtime.Interop
 			m_setupFinishedCommand = default(GCHandle);
 			OnFoundPMEvent = null;
 			OnFocusEvent = null;
-			m_realObj = Module.alf();
+			m_realObj = Module.GetDisplayMediator();
 			VoidCallback callback = new VoidCallback(UpdateFoundPM);
 			// The native side notifies this bridge when a monitor is found, and the bridge raises
 			// OnFoundPM through UpdateFoundPM.
-			Observable* subject = Module.ale(16);
+			Observable* subject = Module.GetObservable(16);
 			m_foundPMObserver = new ManagedObserverBridge(subject, callback);
-			m_rowingStartedObserver = new ManagedObserverBridge(Module.ale(17), new VoidCallback(UpdateRowingStarted));
+			m_rowingStartedObserver = new ManagedObserverBridge(Module.GetObservable(17), new VoidCallback(UpdateRowingStarted));
 		}
 
 		/// <summary>
@@ -93,18 +93,18 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void Show(Callback.CommandM command)
 		{
-			Module.ajz(m_realObj);
+			Module.MediatorAction1(m_realObj);
 		}
 
 		public unsafe void Hide()
 		{
-			Module.aka(m_realObj);
+			Module.MediatorAction2(m_realObj);
 		}
 
 		public unsafe bool IsVisible()
 		{
 			bool flag;
-			if (Module.akb(m_realObj) != 0)
+			if (Module.MediatorQuery1(m_realObj) != 0)
 			{
 				flag = true;
 			}
@@ -129,32 +129,32 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void EnableButtons(DisplayMediatorM.ButtonCode buttoncode)
 		{
-			Module.akk(m_realObj, (uint)buttoncode);
+			Module.MediatorSetIndex1(m_realObj, (uint)buttoncode);
 		}
 
 		public unsafe void DisableButtons(DisplayMediatorM.ButtonCode buttoncode)
 		{
-			Module.akl(m_realObj, (uint)buttoncode);
+			Module.MediatorSetIndex2(m_realObj, (uint)buttoncode);
 		}
 
 		public unsafe void SetCommPort(int port)
 		{
-			Module.akj(m_realObj, port);
+			Module.MediatorSetValue(m_realObj, port);
 		}
 
 		public unsafe void RedrawOn()
 		{
-			Module.akd(m_realObj);
+			Module.MediatorAction4(m_realObj);
 		}
 
 		public unsafe void RedrawOff()
 		{
-			Module.ake(m_realObj);
+			Module.MediatorAction5(m_realObj);
 		}
 
 		public unsafe double QueryFPS()
 		{
-			return Module.akm(m_realObj);
+			return Module.MediatorQuery2(m_realObj);
 		}
 
 		/// <summary>
@@ -164,7 +164,7 @@ namespace Rowpro.Realtime.Interop
 		public unsafe string GetErrorMessage()
 		{
 			IntPtr num;
-			sbyte* sbytePointer = Module.akr(m_realObj);
+			sbyte* sbytePointer = Module.MediatorGetText1(m_realObj);
 			IntPtr intPtr = new IntPtr((void*)sbytePointer);
 			num = intPtr;
 			return Marshal.PtrToStringAnsi(num);
@@ -173,7 +173,7 @@ namespace Rowpro.Realtime.Interop
 		public unsafe string GetErrorFileAndLine()
 		{
 			IntPtr num;
-			sbyte* sbytePointer = Module.aks(m_realObj);
+			sbyte* sbytePointer = Module.MediatorGetText2(m_realObj);
 			IntPtr intPtr = new IntPtr((void*)sbytePointer);
 			num = intPtr;
 			return Marshal.PtrToStringAnsi(num);
@@ -183,70 +183,70 @@ namespace Rowpro.Realtime.Interop
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(title);
 			sbyte* num = (sbyte*)intPtr.ToPointer();
-			Module.ako(m_realObj, num);
+			Module.MediatorSetText(m_realObj, num);
 			IntPtr intPtr1 = new IntPtr((void*)num);
 			Marshal.FreeHGlobal(intPtr1);
 		}
 
 		public unsafe void HideMessagePane()
 		{
-			Module.akp(m_realObj);
+			Module.MediatorAction6(m_realObj);
 		}
 
 		public unsafe void TakeFocus()
 		{
-			Module.akc(m_realObj);
+			Module.MediatorAction3(m_realObj);
 		}
 
 		public unsafe string GetPMLabel()
 		{
-			string str = new string(Module.akv());
+			string str = new string(Module.GetNativeText1());
 			return str;
 		}
 
 		public unsafe string GetPMHardwareVersion()
 		{
-			string str = new string(Module.akw());
+			string str = new string(Module.GetNativeText2());
 			return str;
 		}
 
 		public unsafe string GetPMFirmwareVersion()
 		{
-			string str = new string(Module.akx());
+			string str = new string(Module.GetNativeText3());
 			return str;
 		}
 
 		public unsafe string GetPMScreenContentVersion()
 		{
-			string str = new string(Module.aky());
+			string str = new string(Module.GetNativeText4());
 			return str;
 		}
 
 		public unsafe string GetPMSerialNumber()
 		{
-			string str = new string(Module.akz());
+			string str = new string(Module.GetNativeText5());
 			return str;
 		}
 
 		public int GetPMStatus()
 		{
-			int num = Module.aku();
+			int num = Module.GetNativeValue();
 			return num;
 		}
 
 		public void StopDiscovery()
 		{
-			Module.aju();
+			Module.NativeRoutine1();
 		}
 
 		public void StartDiscovery()
 		{
-			Module.ajv();
+			Module.NativeRoutine2();
 		}
 
 		public unsafe void SetChallengeMode(bool state)
 		{
-			Module.alb(m_realObj, state);
+			Module.MediatorSetFlag(m_realObj, state);
 		}
 
 		public virtual unsafe IntPtr Handle
@@ -254,7 +254,7 @@ namespace Rowpro.Realtime.Interop
 			get
 			{
 				IntPtr num;
-				HWND__* hWNDPointer = Module.alc(m_realObj);
+				HWND__* hWNDPointer = Module.MediatorGetWindow(m_realObj);
 				IntPtr intPtr = new IntPtr((void*)hWNDPointer);
 				num = intPtr;
 				return num;
@@ -263,7 +263,7 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetDistanceLimit(double distance)
 		{
-			Module.ald(m_realObj, distance);
+			Module.MediatorSetNumber(m_realObj, distance);
 		}
 
 		/// <summary>
@@ -272,9 +272,9 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void ProcessCommands()
 		{
-			Module.ajy();
-			Module.ajx(m_realObj);
-			Module.ajw();
+			Module.NativeRoutine4();
+			Module.DestroyDisplayMediator(m_realObj);
+			Module.NativeRoutine3();
 			Module.RunEngineEvents();
 		}
 
@@ -318,7 +318,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetChallengeMode(DisplayMediatorM.ChallengeModeM mode)
 		{
-			Module.alb(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
+			Module.MediatorSetFlag(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
 		}
 
 		/// <summary>

@@ -34,7 +34,7 @@ namespace Rowpro.Realtime.Interop
 					string text = enumerator.Current as string;
 					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
 					sbyte* ptr = (sbyte*)intPtr.ToPointer();
-					Module.alr(m_realCP, ptr);
+					Module.SetMinimalProfileText(m_realCP, ptr);
 					IntPtr intPtr2 = new IntPtr((void*)ptr);
 					Marshal.FreeHGlobal(intPtr2);
 				}
@@ -44,35 +44,35 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetBlockLength(double length)
 		{
-			Module.als(m_realCP, length);
+			Module.SetMinimalProfileValue(m_realCP, length);
 		}
 
 		public unsafe void SetNormalBuoyName(string name)
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
 			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.alt(m_realCP, ptr);
+			Module.SetMinimalProfileText2(m_realCP, ptr);
 			IntPtr intPtr2 = new IntPtr((void*)ptr);
 			Marshal.FreeHGlobal(intPtr2);
 		}
 
 		public unsafe void SetBuoyInterval(double interval)
 		{
-			Module.alu(m_realCP, interval);
+			Module.SetMinimalProfileValue2(m_realCP, interval);
 		}
 
 		public unsafe void SetSpecialBuoyName(string name)
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
 			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.alv(m_realCP, ptr);
+			Module.SetMinimalProfileText3(m_realCP, ptr);
 			IntPtr intPtr2 = new IntPtr((void*)ptr);
 			Marshal.FreeHGlobal(intPtr2);
 		}
 
 		public unsafe void SetSpecialBuoyInterval(double interval)
 		{
-			Module.alw(m_realCP, interval);
+			Module.SetMinimalProfileValue3(m_realCP, interval);
 		}
 
 	}

@@ -8,68 +8,14 @@ using Rowpro.Realtime.Display3D;
 using Rowpro.Realtime.Session;
 
 /// <summary>
-/// The rest of Module: the short names the classes call, bound to the entry points of the
-/// descriptive externs they stand for (in Module.cs order), the native entry points the lost
-/// members call, the template helpers Module.cs calls, and the engine's delivery that runs what the
-/// native engine hands back (commands, observer notifications, enumerated ergs).
+/// The rest of Module: the native entry points the lost members call, the template helpers
+/// Module.cs calls, and the engine's delivery that runs what the native engine hands back
+/// (commands, observer notifications, enumerated ergs).
 /// </summary>
 internal partial class Module
 {
     /// <summary>The native engine: librowprort.so beside the assembly (Mono maps "rowprort" to it).</summary>
     internal const string Lib = "rowprort";
-
-    // Short names, in the order of the descriptive externs they map onto.
-    [DllImport(Lib, EntryPoint = "SetCourseProfileText"), SuppressUnmanagedCodeSecurity] public static extern unsafe void agl(BlockManagerCourseProfile* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "SetCourseProfileValue"), SuppressUnmanagedCodeSecurity] public static extern unsafe void agm(BlockManagerCourseProfile* p0, double p1);
-    [DllImport(Lib, EntryPoint = "SetCourseProfileText2"), SuppressUnmanagedCodeSecurity] public static extern unsafe void agn(BlockManagerCourseProfile* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "SetCourseProfileValue2"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ago(BlockManagerCourseProfile* p0, double p1);
-    [DllImport(Lib, EntryPoint = "SetCourseProfileText3"), SuppressUnmanagedCodeSecurity] public static extern unsafe void agp(BlockManagerCourseProfile* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "SetCourseProfileValue3"), SuppressUnmanagedCodeSecurity] public static extern unsafe void agq(BlockManagerCourseProfile* p0, double p1);
-    [DllImport(Lib, EntryPoint = "SetCourseProfileIndex"), SuppressUnmanagedCodeSecurity] public static extern unsafe void agr(BlockManagerCourseProfile* p0, int p1);
-    [DllImport(Lib, EntryPoint = "AttachCourseProfile"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ajj(CourseProfile* p0, Director* p1);
-    [DllImport(Lib, EntryPoint = "NativeRoutine1"), SuppressUnmanagedCodeSecurity] public static extern void aju();
-    [DllImport(Lib, EntryPoint = "NativeRoutine2"), SuppressUnmanagedCodeSecurity] public static extern void ajv();
-    [DllImport(Lib, EntryPoint = "NativeRoutine3"), SuppressUnmanagedCodeSecurity] public static extern void ajw();
-    [DllImport(Lib, EntryPoint = "MediatorProcessCommands"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ajx(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "NativeRoutine4"), SuppressUnmanagedCodeSecurity] public static extern void ajy();
-    [DllImport(Lib, EntryPoint = "MediatorAction1"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ajz(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorAction2"), SuppressUnmanagedCodeSecurity] public static extern unsafe void aka(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorQuery1"), SuppressUnmanagedCodeSecurity] public static extern unsafe int akb(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorAction3"), SuppressUnmanagedCodeSecurity] public static extern unsafe void akc(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorAction4"), SuppressUnmanagedCodeSecurity] public static extern unsafe void akd(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorAction5"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ake(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorSetValue"), SuppressUnmanagedCodeSecurity] public static extern unsafe void akj(DisplayMediator* p0, int p1);
-    [DllImport(Lib, EntryPoint = "MediatorSetIndex1"), SuppressUnmanagedCodeSecurity] public static extern unsafe void akk(DisplayMediator* p0, uint p1);
-    [DllImport(Lib, EntryPoint = "MediatorSetIndex2"), SuppressUnmanagedCodeSecurity] public static extern unsafe void akl(DisplayMediator* p0, uint p1);
-    [DllImport(Lib, EntryPoint = "MediatorQuery2"), SuppressUnmanagedCodeSecurity] public static extern unsafe int akm(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorSetText"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ako(DisplayMediator* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "MediatorAction6"), SuppressUnmanagedCodeSecurity] public static extern unsafe void akp(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorGetText1"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* akr(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorGetText2"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* aks(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "GetNativeValue"), SuppressUnmanagedCodeSecurity] public static extern int aku();
-    [DllImport(Lib, EntryPoint = "GetNativeText1"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* akv();
-    [DllImport(Lib, EntryPoint = "GetNativeText2"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* akw();
-    [DllImport(Lib, EntryPoint = "GetNativeText3"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* akx();
-    [DllImport(Lib, EntryPoint = "GetNativeText4"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* aky();
-    [DllImport(Lib, EntryPoint = "GetNativeText5"), SuppressUnmanagedCodeSecurity] public static extern unsafe sbyte* akz();
-    [DllImport(Lib, EntryPoint = "MediatorSetFlag"), SuppressUnmanagedCodeSecurity] public static extern unsafe void alb(DisplayMediator* p0, bool p1);
-    [DllImport(Lib, EntryPoint = "MediatorGetWindow"), SuppressUnmanagedCodeSecurity] public static extern unsafe HWND__* alc(DisplayMediator* p0);
-    [DllImport(Lib, EntryPoint = "MediatorSetNumber"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ald(DisplayMediator* p0, double p1);
-    [DllImport(Lib, EntryPoint = "GetObservable"), SuppressUnmanagedCodeSecurity] public static extern unsafe Rowpro.Realtime.Util.Observable* ale(int p0);
-    [DllImport(Lib, EntryPoint = "GetDisplayMediator"), SuppressUnmanagedCodeSecurity] public static extern unsafe DisplayMediator* alf();
-    [DllImport(Lib, EntryPoint = "SetMinimalProfileText"), SuppressUnmanagedCodeSecurity] public static extern unsafe void alr(MinimalCourseProfile* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "SetMinimalProfileValue"), SuppressUnmanagedCodeSecurity] public static extern unsafe void als(MinimalCourseProfile* p0, double p1);
-    [DllImport(Lib, EntryPoint = "SetMinimalProfileText2"), SuppressUnmanagedCodeSecurity] public static extern unsafe void alt(MinimalCourseProfile* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "SetMinimalProfileValue2"), SuppressUnmanagedCodeSecurity] public static extern unsafe void alu(MinimalCourseProfile* p0, double p1);
-    [DllImport(Lib, EntryPoint = "SetMinimalProfileText3"), SuppressUnmanagedCodeSecurity] public static extern unsafe void alv(MinimalCourseProfile* p0, sbyte* p1);
-    [DllImport(Lib, EntryPoint = "SetMinimalProfileValue3"), SuppressUnmanagedCodeSecurity] public static extern unsafe void alw(MinimalCourseProfile* p0, double p1);
-    [DllImport(Lib, EntryPoint = "ConstructPlayerProfile"), SuppressUnmanagedCodeSecurity] public static extern unsafe PlayerProfile* ane(PlayerProfile* p0, sbyte* p1, MovementModel* p2, sbyte* p3, sbyte* p4, sbyte* p5, sbyte* p6, sbyte* p7);
-    [DllImport(Lib, EntryPoint = "GetMovementModel"), SuppressUnmanagedCodeSecurity] public static extern unsafe MovementModel* anf(PlayerProfile* p0);
-    [DllImport(Lib, EntryPoint = "InitializePlayerProfile"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ang(PlayerProfile* p0, sbyte* p1, int p2, int p3, int p4);
-    [DllImport(Lib, EntryPoint = "ConstructRowSession"), SuppressUnmanagedCodeSecurity] public static extern unsafe RowSession* anh(RowSession* p0);
-    [DllImport(Lib, EntryPoint = "ShowSession"), SuppressUnmanagedCodeSecurity] public static extern unsafe void ani(DisplayMediator* p0, RowSession* p1);
-    [DllImport(Lib, EntryPoint = "SessionQuery1"), SuppressUnmanagedCodeSecurity] public static extern unsafe int anj(RowSession* p0);
-    [DllImport(Lib, EntryPoint = "SessionQuery2"), SuppressUnmanagedCodeSecurity] public static extern unsafe int ank(RowSession* p0);
 
     [DllImport(Lib)] public static extern void __crt_dll_initialize();
     [DllImport(Lib)] public static extern void __crt_dll_terminate();
@@ -170,9 +116,9 @@ internal partial class Module
         deliveryWaiting = 0;
         try
         {
-            ajy();
-            ajx(null);
-            ajw();
+            NativeRoutine4();
+            DestroyDisplayMediator(null);
+            NativeRoutine3();
             RunEngineEvents();
         }
         catch (Exception e)

@@ -600,7 +600,7 @@ namespace Rowpro.Realtime.Interop
       /// <summary>Shows or hides the start form through the engine, which raises it on the display's thread.</summary>
       private static unsafe void ShowStartForm(bool show, StartFormContext context)
       {
-        Mediator_StartForm(Module.alf(), show ? 1 : 0, (int)context);
+        Mediator_StartForm(Module.GetDisplayMediator(), show ? 1 : 0, (int)context);
       }
 
       [DllImport(Module.Lib)] private static extern unsafe void Mediator_StartForm(void* mediator, int show, int context);

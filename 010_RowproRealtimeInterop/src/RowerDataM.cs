@@ -40,7 +40,7 @@ namespace Rowpro.Realtime.Interop
 				{
 					// If the allocation returned null, construction is skipped and m_realObj ends
 					// up null.
-					profile = Module.ane(playerProfilePointer, ptr, movementModel.GetRealModel(), ptr2, ptr3, ptr4, ptr5, ptr6);
+					profile = Module.ConstructPlayerProfile(playerProfilePointer, ptr, movementModel.GetRealModel(), ptr2, ptr3, ptr4, ptr5, ptr6);
 				}
 				constructed = true;
 			}
@@ -84,14 +84,14 @@ namespace Rowpro.Realtime.Interop
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(computerName);
 			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.ang(m_realObj, ptr, locationIndex, playerNo, ergIndex);
+			Module.InitializePlayerProfile(m_realObj, ptr, locationIndex, playerNo, ergIndex);
 			IntPtr intPtr2 = new IntPtr((void*)ptr);
 			Marshal.FreeHGlobal(intPtr2);
 		}
 
 		public unsafe MovementModel* GetMovementModel()
 		{
-			MovementModel* movementModelPointer = Module.anf(m_realObj);
+			MovementModel* movementModelPointer = Module.GetMovementModel(m_realObj);
 			return movementModelPointer;
 		}
 

@@ -63,7 +63,7 @@ namespace Rowpro.Realtime.Interop
 			bool flag;
 			if (m_realObj != null)
 			{
-				if (Module.anj(m_realObj) != 0)
+				if (Module.SessionQuery1(m_realObj) != 0)
 				{
 					flag = true;
 				}
@@ -85,7 +85,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public virtual unsafe SessionM.SessionStatusCode GetStatusCode()
 		{
-			SessionM.SessionStatusCode sessionStatusCode = (SessionM.SessionStatusCode)Module.ank(m_realObj);
+			SessionM.SessionStatusCode sessionStatusCode = (SessionM.SessionStatusCode)Module.SessionQuery2(m_realObj);
 			return sessionStatusCode;
 		}
 
@@ -113,7 +113,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		protected unsafe void Init()
 		{
-			m_dm = Module.alf();
+			m_dm = Module.GetDisplayMediator();
 			RowSession* rowSessionPointer = (RowSession*)Module.@new((uint)176);
 			RowSession* rowSession = null;
 			bool constructed = false;
@@ -121,7 +121,7 @@ namespace Rowpro.Realtime.Interop
 			{
 				if (rowSessionPointer != null)
 				{
-					rowSession = Module.anh(rowSessionPointer);
+					rowSession = Module.ConstructRowSession(rowSessionPointer);
 				}
 				constructed = true;
 			}
@@ -140,7 +140,7 @@ namespace Rowpro.Realtime.Interop
 
 		public virtual unsafe void Start()
 		{
-			Module.ani(m_dm, m_realObj);
+			Module.ShowSession(m_dm, m_realObj);
 		}
 
 		/// <summary>
