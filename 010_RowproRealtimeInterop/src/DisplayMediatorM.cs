@@ -93,18 +93,18 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void Show(Callback.CommandM command)
 		{
-			Module.MediatorAction1(m_realObj);
+			Module.Mediator_Show(m_realObj);
 		}
 
 		public unsafe void Hide()
 		{
-			Module.MediatorAction2(m_realObj);
+			Module.Mediator_Hide(m_realObj);
 		}
 
 		public unsafe bool IsVisible()
 		{
 			bool flag;
-			if (Module.MediatorQuery1(m_realObj) != 0)
+			if (Module.Mediator_IsVisible(m_realObj) != 0)
 			{
 				flag = true;
 			}
@@ -129,32 +129,32 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void EnableButtons(DisplayMediatorM.ButtonCode buttoncode)
 		{
-			Module.MediatorSetIndex1(m_realObj, (uint)buttoncode);
+			Module.Mediator_EnableButtons(m_realObj, (uint)buttoncode);
 		}
 
 		public unsafe void DisableButtons(DisplayMediatorM.ButtonCode buttoncode)
 		{
-			Module.MediatorSetIndex2(m_realObj, (uint)buttoncode);
+			Module.Mediator_DisableButtons(m_realObj, (uint)buttoncode);
 		}
 
 		public unsafe void SetCommPort(int port)
 		{
-			Module.MediatorSetValue(m_realObj, port);
+			Module.Mediator_SetCommPort(m_realObj, port);
 		}
 
 		public unsafe void RedrawOn()
 		{
-			Module.MediatorAction4(m_realObj);
+			Module.Mediator_RedrawOn(m_realObj);
 		}
 
 		public unsafe void RedrawOff()
 		{
-			Module.MediatorAction5(m_realObj);
+			Module.Mediator_RedrawOff(m_realObj);
 		}
 
 		public unsafe double QueryFPS()
 		{
-			return Module.MediatorQuery2(m_realObj);
+			return Module.Mediator_QueryFPS(m_realObj);
 		}
 
 		/// <summary>
@@ -164,7 +164,7 @@ namespace Rowpro.Realtime.Interop
 		public unsafe string GetErrorMessage()
 		{
 			IntPtr num;
-			sbyte* sbytePointer = Module.MediatorGetText1(m_realObj);
+			sbyte* sbytePointer = Module.Mediator_GetErrorMessage(m_realObj);
 			IntPtr intPtr = new IntPtr((void*)sbytePointer);
 			num = intPtr;
 			return Marshal.PtrToStringAnsi(num);
@@ -173,7 +173,7 @@ namespace Rowpro.Realtime.Interop
 		public unsafe string GetErrorFileAndLine()
 		{
 			IntPtr num;
-			sbyte* sbytePointer = Module.MediatorGetText2(m_realObj);
+			sbyte* sbytePointer = Module.Mediator_GetErrorFileAndLine(m_realObj);
 			IntPtr intPtr = new IntPtr((void*)sbytePointer);
 			num = intPtr;
 			return Marshal.PtrToStringAnsi(num);
@@ -183,70 +183,70 @@ namespace Rowpro.Realtime.Interop
 		{
 			IntPtr intPtr = Marshal.StringToHGlobalAnsi(title);
 			sbyte* num = (sbyte*)intPtr.ToPointer();
-			Module.MediatorSetText(m_realObj, num);
+			Module.Mediator_SetWindowTitle(m_realObj, num);
 			IntPtr intPtr1 = new IntPtr((void*)num);
 			Marshal.FreeHGlobal(intPtr1);
 		}
 
 		public unsafe void HideMessagePane()
 		{
-			Module.MediatorAction6(m_realObj);
+			Module.Mediator_HideMessagePane(m_realObj);
 		}
 
 		public unsafe void TakeFocus()
 		{
-			Module.MediatorAction3(m_realObj);
+			Module.Mediator_TakeFocus(m_realObj);
 		}
 
 		public unsafe string GetPMLabel()
 		{
-			string str = new string(Module.GetNativeText1());
+			string str = new string(Module.GetPMLabel());
 			return str;
 		}
 
 		public unsafe string GetPMHardwareVersion()
 		{
-			string str = new string(Module.GetNativeText2());
+			string str = new string(Module.GetPMHardwareVersion());
 			return str;
 		}
 
 		public unsafe string GetPMFirmwareVersion()
 		{
-			string str = new string(Module.GetNativeText3());
+			string str = new string(Module.GetPMFirmwareVersion());
 			return str;
 		}
 
 		public unsafe string GetPMScreenContentVersion()
 		{
-			string str = new string(Module.GetNativeText4());
+			string str = new string(Module.GetPMScreenContentVersion());
 			return str;
 		}
 
 		public unsafe string GetPMSerialNumber()
 		{
-			string str = new string(Module.GetNativeText5());
+			string str = new string(Module.GetPMSerialNumber());
 			return str;
 		}
 
 		public int GetPMStatus()
 		{
-			int num = Module.GetNativeValue();
+			int num = Module.GetPMStatus();
 			return num;
 		}
 
 		public void StopDiscovery()
 		{
-			Module.NativeRoutine1();
+			Module.StopDiscovery();
 		}
 
 		public void StartDiscovery()
 		{
-			Module.NativeRoutine2();
+			Module.StartDiscovery();
 		}
 
 		public unsafe void SetChallengeMode(bool state)
 		{
-			Module.MediatorSetFlag(m_realObj, state);
+			Module.Mediator_SetChallengeMode(m_realObj, state);
 		}
 
 		public virtual unsafe IntPtr Handle
@@ -263,7 +263,7 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetDistanceLimit(double distance)
 		{
-			Module.MediatorSetNumber(m_realObj, distance);
+			Module.Mediator_SetDistanceLimit(m_realObj, distance);
 		}
 
 		/// <summary>
@@ -273,7 +273,7 @@ namespace Rowpro.Realtime.Interop
 		public unsafe void ProcessCommands()
 		{
 			Module.NativeRoutine4();
-			Module.DestroyDisplayMediator(m_realObj);
+			Module.Mediator_ProcessCommands(m_realObj);
 			Module.NativeRoutine3();
 			Module.RunEngineEvents();
 		}
@@ -318,7 +318,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetChallengeMode(DisplayMediatorM.ChallengeModeM mode)
 		{
-			Module.MediatorSetFlag(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
+			Module.Mediator_SetChallengeMode(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
 		}
 
 		/// <summary>

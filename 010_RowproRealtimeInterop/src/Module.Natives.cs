@@ -117,7 +117,7 @@ internal partial class Module
         try
         {
             NativeRoutine4();
-            DestroyDisplayMediator(null);
+            Mediator_ProcessCommands(null);
             NativeRoutine3();
             RunEngineEvents();
         }

@@ -613,13 +613,13 @@ internal partial class Module
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern void NativeRoutine1();
+    [DllImport(Lib, EntryPoint = "NativeRoutine1")]
+    public static extern void StopDiscovery();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern void NativeRoutine2();
+    [DllImport(Lib, EntryPoint = "NativeRoutine2")]
+    public static extern void StartDiscovery();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -629,7 +629,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib, EntryPoint = "MediatorProcessCommands")]
-    public static extern unsafe void DestroyDisplayMediator(Rowpro.Realtime.Display.DisplayMediator* p0);
+    public static extern unsafe void Mediator_ProcessCommands(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -665,103 +665,103 @@ internal partial class Module
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorAction1(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorAction1")]
+    public static extern unsafe void Mediator_Show(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorAction2(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorAction2")]
+    public static extern unsafe void Mediator_Hide(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe int MediatorQuery1(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorQuery1")]
+    public static extern unsafe int Mediator_IsVisible(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorAction3(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorAction3")]
+    public static extern unsafe void Mediator_TakeFocus(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorAction4(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorAction4")]
+    public static extern unsafe void Mediator_RedrawOn(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorAction5(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorAction5")]
+    public static extern unsafe void Mediator_RedrawOff(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorSetValue(Rowpro.Realtime.Display.DisplayMediator* p0, int p1);
+    [DllImport(Lib, EntryPoint = "MediatorSetValue")]
+    public static extern unsafe void Mediator_SetCommPort(Rowpro.Realtime.Display.DisplayMediator* p0, int p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorSetIndex1(Rowpro.Realtime.Display.DisplayMediator* p0, uint p1);
+    [DllImport(Lib, EntryPoint = "MediatorSetIndex1")]
+    public static extern unsafe void Mediator_EnableButtons(Rowpro.Realtime.Display.DisplayMediator* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorSetIndex2(Rowpro.Realtime.Display.DisplayMediator* p0, uint p1);
+    [DllImport(Lib, EntryPoint = "MediatorSetIndex2")]
+    public static extern unsafe void Mediator_DisableButtons(Rowpro.Realtime.Display.DisplayMediator* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe int MediatorQuery2(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorQuery2")]
+    public static extern unsafe int Mediator_QueryFPS(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorSetText(Rowpro.Realtime.Display.DisplayMediator* p0, sbyte* p1);
+    [DllImport(Lib, EntryPoint = "MediatorSetText")]
+    public static extern unsafe void Mediator_SetWindowTitle(Rowpro.Realtime.Display.DisplayMediator* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorAction6(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorAction6")]
+    public static extern unsafe void Mediator_HideMessagePane(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* MediatorGetText1(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorGetText1")]
+    public static extern unsafe sbyte* Mediator_GetErrorMessage(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* MediatorGetText2(Rowpro.Realtime.Display.DisplayMediator* p0);
+    [DllImport(Lib, EntryPoint = "MediatorGetText2")]
+    public static extern unsafe sbyte* Mediator_GetErrorFileAndLine(Rowpro.Realtime.Display.DisplayMediator* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern int GetNativeValue();
+    [DllImport(Lib, EntryPoint = "GetNativeValue")]
+    public static extern int GetPMStatus();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* GetNativeText1();
+    [DllImport(Lib, EntryPoint = "GetNativeText1")]
+    public static extern unsafe sbyte* GetPMLabel();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* GetNativeText2();
+    [DllImport(Lib, EntryPoint = "GetNativeText2")]
+    public static extern unsafe sbyte* GetPMHardwareVersion();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* GetNativeText3();
+    [DllImport(Lib, EntryPoint = "GetNativeText3")]
+    public static extern unsafe sbyte* GetPMFirmwareVersion();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* GetNativeText4();
+    [DllImport(Lib, EntryPoint = "GetNativeText4")]
+    public static extern unsafe sbyte* GetPMScreenContentVersion();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe sbyte* GetNativeText5();
+    [DllImport(Lib, EntryPoint = "GetNativeText5")]
+    public static extern unsafe sbyte* GetPMSerialNumber();
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -770,8 +770,8 @@ internal partial class Module
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorSetFlag(Rowpro.Realtime.Display.DisplayMediator* p0, bool p1);
+    [DllImport(Lib, EntryPoint = "MediatorSetFlag")]
+    public static extern unsafe void Mediator_SetChallengeMode(Rowpro.Realtime.Display.DisplayMediator* p0, bool p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -780,8 +780,8 @@ internal partial class Module
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe void MediatorSetNumber(Rowpro.Realtime.Display.DisplayMediator* p0, double p1);
+    [DllImport(Lib, EntryPoint = "MediatorSetNumber")]
+    public static extern unsafe void Mediator_SetDistanceLimit(Rowpro.Realtime.Display.DisplayMediator* p0, double p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -1099,13 +1099,13 @@ internal partial class Module
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe int SessionQuery1(Rowpro.Realtime.Session.RowSession* p0);
+    [DllImport(Lib, EntryPoint = "SessionQuery1")]
+    public static extern unsafe int RowSession_IsRunning(Rowpro.Realtime.Session.RowSession* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
-    [DllImport(Lib)]
-    public static extern unsafe int SessionQuery2(Rowpro.Realtime.Session.RowSession* p0);
+    [DllImport(Lib, EntryPoint = "SessionQuery2")]
+    public static extern unsafe int RowSession_GetStatusCode(Rowpro.Realtime.Session.RowSession* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]

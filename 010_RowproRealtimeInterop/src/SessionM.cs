@@ -63,7 +63,7 @@ namespace Rowpro.Realtime.Interop
 			bool flag;
 			if (m_realObj != null)
 			{
-				if (Module.SessionQuery1(m_realObj) != 0)
+				if (Module.RowSession_IsRunning(m_realObj) != 0)
 				{
 					flag = true;
 				}
@@ -85,7 +85,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public virtual unsafe SessionM.SessionStatusCode GetStatusCode()
 		{
-			SessionM.SessionStatusCode sessionStatusCode = (SessionM.SessionStatusCode)Module.SessionQuery2(m_realObj);
+			SessionM.SessionStatusCode sessionStatusCode = (SessionM.SessionStatusCode)Module.RowSession_GetStatusCode(m_realObj);
 			return sessionStatusCode;
 		}
 
