@@ -22,8 +22,7 @@ namespace Rowpro.Realtime.Callback
 			{
 				m_gch = GCHandle.Alloc((object)this);
 			}
-			GCHandle result = m_gch;
-			return result;
+			return m_gch;
 		}
 
 		public abstract void Execute();

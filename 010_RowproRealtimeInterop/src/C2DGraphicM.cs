@@ -37,8 +37,7 @@ namespace Rowpro.Realtime.Interop
 
 		public virtual ArrayList GetField()
 		{
-			ArrayList rowerList = m_rowerList;
-			return rowerList;
+			return m_rowerList;
 		}
 
 		public virtual void SetMediaPath(string path)

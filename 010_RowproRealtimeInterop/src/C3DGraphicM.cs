@@ -41,20 +41,17 @@ namespace Rowpro.Realtime.Interop
 
 		public virtual ArrayList GetField()
 		{
-			ArrayList rowerList = m_rowerList;
-			return rowerList;
+			return m_rowerList;
 		}
 
 		public virtual CourseM GetCourse()
 		{
-			CourseM courseM = m_course;
-			return courseM;
+			return m_course;
 		}
 
 		public virtual DirectorM GetDirector()
 		{
-			DirectorM directorM = m_director;
-			return directorM;
+			return m_director;
 		}
 
 		/// <summary>
@@ -66,8 +63,7 @@ namespace Rowpro.Realtime.Interop
 			m_course = course;
 			if (null == m_director)
 			{
-				DirectorOarsmanM directorOarsmanM = new DirectorOarsmanM();
-				m_director = directorOarsmanM;
+				m_director = new DirectorOarsmanM();
 			}
 			SetDirector(m_director);
 			SetUpGraphic();

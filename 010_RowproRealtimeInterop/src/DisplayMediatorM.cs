@@ -103,24 +103,14 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe bool IsVisible()
 		{
-			bool flag;
-			if (Module.Mediator_IsVisible(m_realObj) != 0)
-			{
-				flag = true;
-			}
-			else
-			{
-				flag = false;
-			}
-			return flag;
+			return Module.Mediator_IsVisible(m_realObj) != 0;
 		}
 
 		public unsafe DisplayMediatorM.HelpContext GetHelpContext()
 		{
 			// Reads the help context as an int at a fixed byte offset inside the native mediator,
 			// so it depends on the native object's memory layout.
-			DisplayMediatorM.HelpContext iD = (DisplayMediatorM.HelpContext)(*(int*)((byte*)m_realObj + 7644));
-			return iD;
+			return (DisplayMediatorM.HelpContext)(*(int*)((byte*)m_realObj + 7644));
 		}
 
 		/// <summary>
@@ -163,20 +153,12 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe string GetErrorMessage()
 		{
-			IntPtr num;
-			sbyte* sbytePointer = Module.Mediator_GetErrorMessage(m_realObj);
-			IntPtr intPtr = new IntPtr((void*)sbytePointer);
-			num = intPtr;
-			return Marshal.PtrToStringAnsi(num);
+			return Marshal.PtrToStringAnsi(new IntPtr((void*)Module.Mediator_GetErrorMessage(m_realObj)));
 		}
 
 		public unsafe string GetErrorFileAndLine()
 		{
-			IntPtr num;
-			sbyte* sbytePointer = Module.Mediator_GetErrorFileAndLine(m_realObj);
-			IntPtr intPtr = new IntPtr((void*)sbytePointer);
-			num = intPtr;
-			return Marshal.PtrToStringAnsi(num);
+			return Marshal.PtrToStringAnsi(new IntPtr((void*)Module.Mediator_GetErrorFileAndLine(m_realObj)));
 		}
 
 		public unsafe void SetWindowTitle(string title)
@@ -200,38 +182,32 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe string GetPMLabel()
 		{
-			string str = new string(Module.GetPMLabel());
-			return str;
+			return new string(Module.GetPMLabel());
 		}
 
 		public unsafe string GetPMHardwareVersion()
 		{
-			string str = new string(Module.GetPMHardwareVersion());
-			return str;
+			return new string(Module.GetPMHardwareVersion());
 		}
 
 		public unsafe string GetPMFirmwareVersion()
 		{
-			string str = new string(Module.GetPMFirmwareVersion());
-			return str;
+			return new string(Module.GetPMFirmwareVersion());
 		}
 
 		public unsafe string GetPMScreenContentVersion()
 		{
-			string str = new string(Module.GetPMScreenContentVersion());
-			return str;
+			return new string(Module.GetPMScreenContentVersion());
 		}
 
 		public unsafe string GetPMSerialNumber()
 		{
-			string str = new string(Module.GetPMSerialNumber());
-			return str;
+			return new string(Module.GetPMSerialNumber());
 		}
 
 		public int GetPMStatus()
 		{
-			int num = Module.GetPMStatus();
-			return num;
+			return Module.GetPMStatus();
 		}
 
 		public void StopDiscovery()
@@ -253,11 +229,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			get
 			{
-				IntPtr num;
-				HWND__* hWNDPointer = Module.MediatorGetWindow(m_realObj);
-				IntPtr intPtr = new IntPtr((void*)hWNDPointer);
-				num = intPtr;
-				return num;
+				return new IntPtr((void*)Module.MediatorGetWindow(m_realObj));
 			}
 		}
 
@@ -367,9 +339,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			if (m_setupCommand.IsAllocated)
 			{
-				GCHandle gCHandle = m_setupCommand;
-				IntPtr intPtr = (IntPtr)gCHandle;
-				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+				Module.DisplayMediatorMCallback(((IntPtr)m_setupCommand).ToPointer());
 			}
 		}
 
@@ -377,9 +347,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			if (m_controlCentreCommand.IsAllocated)
 			{
-				GCHandle gCHandle = m_controlCentreCommand;
-				IntPtr intPtr = (IntPtr)gCHandle;
-				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+				Module.DisplayMediatorMCallback(((IntPtr)m_controlCentreCommand).ToPointer());
 			}
 		}
 
@@ -387,9 +355,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			if (m_displayClosedCommand.IsAllocated)
 			{
-				GCHandle gCHandle = m_displayClosedCommand;
-				IntPtr intPtr = (IntPtr)gCHandle;
-				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+				Module.DisplayMediatorMCallback(((IntPtr)m_displayClosedCommand).ToPointer());
 			}
 		}
 

@@ -1728,14 +1728,8 @@ internal partial class Module
     /// </summary>
     public static unsafe void DisplayMediatorM_Fl_Callback(Fl_Widget* w, void* user)
     {
-        System.Runtime.InteropServices.GCHandle inst;
-        nint @object, ptr;
-        ptr = default(nint);
-        ptr = new System.IntPtr(user);
-        @object = ptr;
-        inst = (System.Runtime.InteropServices.GCHandle)@object;
-        System.Runtime.InteropServices.GCHandle gCHandle = inst;
-        (gCHandle.Target as Rowpro.Realtime.Callback.CommandM).Execute();
+        System.Runtime.InteropServices.GCHandle handle = (System.Runtime.InteropServices.GCHandle)new System.IntPtr(user);
+        (handle.Target as Rowpro.Realtime.Callback.CommandM).Execute();
     }
 
     /// <summary>
@@ -1744,14 +1738,8 @@ internal partial class Module
     /// </summary>
     public static unsafe void* DisplayMediatorMCallback(void* user)
     {
-        System.Runtime.InteropServices.GCHandle inst;
-        nint @object, ptr;
-        ptr = default(nint);
-        ptr = new System.IntPtr(user);
-        @object = ptr;
-        inst = (System.Runtime.InteropServices.GCHandle)@object;
-        System.Runtime.InteropServices.GCHandle gCHandle = inst;
-        (gCHandle.Target as Rowpro.Realtime.Callback.CommandM).Execute();
+        System.Runtime.InteropServices.GCHandle handle = (System.Runtime.InteropServices.GCHandle)new System.IntPtr(user);
+        (handle.Target as Rowpro.Realtime.Callback.CommandM).Execute();
         return (void*)0;
     }
 
@@ -1937,14 +1925,8 @@ internal partial class Module
     /// </summary>
     public static unsafe void InvokeVoidCallbackDelegate(void* user)
     {
-        System.Runtime.InteropServices.GCHandle inst;
-        nint @object, ptr;
-        ptr = default(nint);
-        ptr = new System.IntPtr(user);
-        @object = ptr;
-        inst = (System.Runtime.InteropServices.GCHandle)@object;
-        System.Runtime.InteropServices.GCHandle gCHandle = inst;
-        (gCHandle.Target as VoidCallback).Invoke();
+        System.Runtime.InteropServices.GCHandle handle = (System.Runtime.InteropServices.GCHandle)new System.IntPtr(user);
+        (handle.Target as VoidCallback).Invoke();
     }
 
     /// <summary>
@@ -2096,14 +2078,8 @@ internal partial class Module
 
     public static unsafe void InvokeVoidCallback(Rowpro.Realtime.Interop.ManagedVoidCallbackObserver* @this, void* user)
     {
-        System.Runtime.InteropServices.GCHandle inst;
-        nint @object, ptr;
-        ptr = default(nint);
-        ptr = new System.IntPtr(user);
-        @object = ptr;
-        inst = (System.Runtime.InteropServices.GCHandle)@object;
-        System.Runtime.InteropServices.GCHandle gCHandle = inst;
-        (gCHandle.Target as Rowpro.Realtime.Interop.VoidCallback).Invoke();
+        System.Runtime.InteropServices.GCHandle handle = (System.Runtime.InteropServices.GCHandle)new System.IntPtr(user);
+        (handle.Target as Rowpro.Realtime.Interop.VoidCallback).Invoke();
     }
 
     /// <summary>
@@ -2553,14 +2529,8 @@ internal partial class Module
     /// </summary>
     public static unsafe void SessionCallbackC(void* user)
     {
-        System.Runtime.InteropServices.GCHandle inst;
-        nint @object, ptr;
-        ptr = default(nint);
-        ptr = new System.IntPtr(user);
-        @object = ptr;
-        inst = (System.Runtime.InteropServices.GCHandle)@object;
-        System.Runtime.InteropServices.GCHandle gCHandle = inst;
-        (gCHandle.Target as Rowpro.Realtime.Callback.CommandM).Execute();
+        System.Runtime.InteropServices.GCHandle handle = (System.Runtime.InteropServices.GCHandle)new System.IntPtr(user);
+        (handle.Target as Rowpro.Realtime.Callback.CommandM).Execute();
     }
 
     /// <summary>

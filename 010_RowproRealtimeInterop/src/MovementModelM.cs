@@ -33,8 +33,7 @@ namespace Rowpro.Realtime.Interop
 
 		public virtual unsafe MovementModel* GetRealModel()
 		{
-			MovementModel* ptr = m_realModel;
-			return ptr;
+			return m_realModel;
 		}
 
 	}

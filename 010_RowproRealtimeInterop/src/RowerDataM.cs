@@ -91,8 +91,7 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe MovementModel* GetMovementModel()
 		{
-			MovementModel* movementModelPointer = Module.GetMovementModel(m_realObj);
-			return movementModelPointer;
+			return Module.GetMovementModel(m_realObj);
 		}
 
 		public virtual unsafe PlayerProfile* GetRealObject()

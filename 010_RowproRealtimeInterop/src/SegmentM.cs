@@ -36,8 +36,7 @@ namespace Rowpro.Realtime.Interop
 			{
 				m_userData.Free();
 			}
-			GCHandle gCHandle = GCHandle.Alloc(userData);
-			m_userData = gCHandle;
+			m_userData = GCHandle.Alloc(userData);
 			m_userData.Target = userData;
 		}
 
@@ -79,8 +78,7 @@ namespace Rowpro.Realtime.Interop
 
 		public virtual unsafe Segment* GetRealObject()
 		{
-			Segment* segmentPointer = m_realObj;
-			return segmentPointer;
+			return m_realObj;
 		}
 
 		/// <summary>

@@ -21,8 +21,7 @@ namespace Rowpro.Realtime.Interop
 
 		public virtual unsafe WidgetManager* GetRealObj()
 		{
-			WidgetManager* ptr = m_realObj;
-			return ptr;
+			return m_realObj;
 		}
 
 		/// <summary>

@@ -60,23 +60,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public virtual unsafe bool IsRunning()
 		{
-			bool flag;
-			if (m_realObj != null)
-			{
-				if (Module.RowSession_IsRunning(m_realObj) != 0)
-				{
-					flag = true;
-				}
-				else
-				{
-					flag = false;
-				}
-			}
-			else
-			{
-				flag = false;
-			}
-			return flag;
+			return m_realObj != null && Module.RowSession_IsRunning(m_realObj) != 0;
 		}
 
 		/// <summary>
@@ -85,26 +69,22 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public virtual unsafe SessionM.SessionStatusCode GetStatusCode()
 		{
-			SessionM.SessionStatusCode sessionStatusCode = (SessionM.SessionStatusCode)Module.RowSession_GetStatusCode(m_realObj);
-			return sessionStatusCode;
+			return (SessionM.SessionStatusCode)Module.RowSession_GetStatusCode(m_realObj);
 		}
 
 		public virtual SessionGraphicM GetGraphic()
 		{
-			SessionGraphicM sessionGraphicM = m_graphic;
-			return sessionGraphicM;
+			return m_graphic;
 		}
 
 		public virtual unsafe RowSession* GetRealObject()
 		{
-			RowSession* rowSessionPointer = m_realObj;
-			return rowSessionPointer;
+			return m_realObj;
 		}
 
 		public virtual ArrayList GetPlaylist()
 		{
-			ArrayList playList = m_playList;
-			return playList;
+			return m_playList;
 		}
 
 		/// <summary>
