@@ -36,11 +36,9 @@ namespace Rowpro.Realtime.Interop
 				do
 				{
 					string text = enumerator.Current as string;
-					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
-					sbyte* ptr = (sbyte*)intPtr.ToPointer();
-					Module.SetCourseProfileText(m_realCP, ptr);
-					IntPtr intPtr2 = new IntPtr((void*)ptr);
-					Marshal.FreeHGlobal(intPtr2);
+					sbyte* textAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(text).ToPointer();
+					Module.SetCourseProfileText(m_realCP, textAnsi);
+					Marshal.FreeHGlobal(new IntPtr((void*)textAnsi));
 				}
 				while (enumerator.MoveNext());
 			}
@@ -57,11 +55,9 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetNormalBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.SetCourseProfileText2(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetCourseProfileText2(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetBuoyInterval(double interval)
@@ -74,11 +70,9 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetSpecialBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.SetCourseProfileText3(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetCourseProfileText3(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetSpecialBuoyInterval(double interval)

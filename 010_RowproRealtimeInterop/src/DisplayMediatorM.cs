@@ -163,11 +163,9 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetWindowTitle(string title)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(title);
-			sbyte* num = (sbyte*)intPtr.ToPointer();
-			Module.Mediator_SetWindowTitle(m_realObj, num);
-			IntPtr intPtr1 = new IntPtr((void*)num);
-			Marshal.FreeHGlobal(intPtr1);
+			sbyte* titleAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(title).ToPointer();
+			Module.Mediator_SetWindowTitle(m_realObj, titleAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)titleAnsi));
 		}
 
 		public unsafe void HideMessagePane()

@@ -32,11 +32,9 @@ namespace Rowpro.Realtime.Interop
 				do
 				{
 					string text = enumerator.Current as string;
-					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
-					sbyte* ptr = (sbyte*)intPtr.ToPointer();
-					Module.SetMinimalProfileText(m_realCP, ptr);
-					IntPtr intPtr2 = new IntPtr((void*)ptr);
-					Marshal.FreeHGlobal(intPtr2);
+					sbyte* textAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(text).ToPointer();
+					Module.SetMinimalProfileText(m_realCP, textAnsi);
+					Marshal.FreeHGlobal(new IntPtr((void*)textAnsi));
 				}
 				while (enumerator.MoveNext());
 			}
@@ -49,11 +47,9 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetNormalBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.SetMinimalProfileText2(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetMinimalProfileText2(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetBuoyInterval(double interval)
@@ -63,11 +59,9 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetSpecialBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.SetMinimalProfileText3(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetMinimalProfileText3(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetSpecialBuoyInterval(double interval)

@@ -201,25 +201,25 @@ namespace Rowpro.Realtime.Interop
       /// </summary>
       [MethodImpl(MethodImplOptions.Synchronized)]
       [SpecialName]
-      protected void raise_OnPrivateChat(String i1) {
+      protected void raise_OnPrivateChat(String message) {
           PrivateChatEventHandler _evt = OnPrivateChat;
-          if (_evt != null) _evt(i1);
+          if (_evt != null) _evt(message);
       }
       
       public event PublicChatEventHandler OnPublicChat;
       [MethodImpl(MethodImplOptions.Synchronized)]
       [SpecialName]
-      protected void raise_OnPublicChat(String i1) {
+      protected void raise_OnPublicChat(String message) {
           PublicChatEventHandler _evt = OnPublicChat;
-          if (_evt != null) _evt(i1);
+          if (_evt != null) _evt(message);
       }
       
       public event ComputerListEventHandler OnComputerList;
       [MethodImpl(MethodImplOptions.Synchronized)]
       [SpecialName]
-      protected void raise_OnComputerList(ArrayList i1) {
+      protected void raise_OnComputerList(ArrayList computers) {
           ComputerListEventHandler _evt = OnComputerList;
-          if (_evt != null) _evt(i1);
+          if (_evt != null) _evt(computers);
       }
       
       public event ShowChatWindowEventHandler OnShowChatWindow;

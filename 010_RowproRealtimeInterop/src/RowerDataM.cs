@@ -17,18 +17,12 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe RowerDataM(string name, MovementModelM movementModel, string rowerModel, string rowerSkin, string boatSkin, string oarSkin, string oarlockSkin)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			IntPtr intPtr2 = Marshal.StringToHGlobalAnsi(rowerModel);
-			sbyte* ptr2 = (sbyte*)intPtr2.ToPointer();
-			IntPtr intPtr3 = Marshal.StringToHGlobalAnsi(rowerSkin);
-			sbyte* ptr3 = (sbyte*)intPtr3.ToPointer();
-			IntPtr intPtr4 = Marshal.StringToHGlobalAnsi(boatSkin);
-			sbyte* ptr4 = (sbyte*)intPtr4.ToPointer();
-			IntPtr intPtr5 = Marshal.StringToHGlobalAnsi(oarSkin);
-			sbyte* ptr5 = (sbyte*)intPtr5.ToPointer();
-			IntPtr intPtr6 = Marshal.StringToHGlobalAnsi(oarlockSkin);
-			sbyte* ptr6 = (sbyte*)intPtr6.ToPointer();
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			sbyte* rowerModelAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(rowerModel).ToPointer();
+			sbyte* rowerSkinAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(rowerSkin).ToPointer();
+			sbyte* boatSkinAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(boatSkin).ToPointer();
+			sbyte* oarSkinAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(oarSkin).ToPointer();
+			sbyte* oarlockSkinAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(oarlockSkin).ToPointer();
 			// Raw storage of 36 bytes is allocated first and then constructed in place; if
 			// construction throws, the finally block releases the raw storage so it does not leak.
 			PlayerProfile* playerProfilePointer = (PlayerProfile*)Module.@new((uint)36);
@@ -40,7 +34,7 @@ namespace Rowpro.Realtime.Interop
 				{
 					// If the allocation returned null, construction is skipped and m_realObj ends
 					// up null.
-					profile = Module.ConstructPlayerProfile(playerProfilePointer, ptr, movementModel.GetRealModel(), ptr2, ptr3, ptr4, ptr5, ptr6);
+					profile = Module.ConstructPlayerProfile(playerProfilePointer, nameAnsi, movementModel.GetRealModel(), rowerModelAnsi, rowerSkinAnsi, boatSkinAnsi, oarSkinAnsi, oarlockSkinAnsi);
 				}
 				constructed = true;
 			}
@@ -54,18 +48,12 @@ namespace Rowpro.Realtime.Interop
 			// All six ANSI copies are freed only after construction, so the native constructor
 			// must copy any text it keeps.
 			m_realObj = profile;
-			IntPtr intPtr7 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr7);
-			IntPtr intPtr8 = new IntPtr((void*)ptr3);
-			Marshal.FreeHGlobal(intPtr8);
-			IntPtr intPtr9 = new IntPtr((void*)ptr2);
-			Marshal.FreeHGlobal(intPtr9);
-			IntPtr intPtr10 = new IntPtr((void*)ptr4);
-			Marshal.FreeHGlobal(intPtr10);
-			IntPtr intPtr11 = new IntPtr((void*)ptr5);
-			Marshal.FreeHGlobal(intPtr11);
-			IntPtr intPtr12 = new IntPtr((void*)ptr6);
-			Marshal.FreeHGlobal(intPtr12);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
+			Marshal.FreeHGlobal(new IntPtr((void*)rowerSkinAnsi));
+			Marshal.FreeHGlobal(new IntPtr((void*)rowerModelAnsi));
+			Marshal.FreeHGlobal(new IntPtr((void*)boatSkinAnsi));
+			Marshal.FreeHGlobal(new IntPtr((void*)oarSkinAnsi));
+			Marshal.FreeHGlobal(new IntPtr((void*)oarlockSkinAnsi));
 		}
 
 		/// <summary>
@@ -82,11 +70,9 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetInternetRaceData(string computerName, int locationIndex, int playerNo, int ergIndex)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(computerName);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.InitializePlayerProfile(m_realObj, ptr, locationIndex, playerNo, ergIndex);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* computerNameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(computerName).ToPointer();
+			Module.InitializePlayerProfile(m_realObj, computerNameAnsi, locationIndex, playerNo, ergIndex);
+			Marshal.FreeHGlobal(new IntPtr((void*)computerNameAnsi));
 		}
 
 		public unsafe MovementModel* GetMovementModel()

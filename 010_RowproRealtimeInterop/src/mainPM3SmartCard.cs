@@ -108,10 +108,7 @@ public unsafe class PM3SmartCardM
   /// its text. This depends on that native field layout.
   /// </summary>
   public string GetLastError() {
-   sbyte* csharpValue;
-   sbyte* tmpthis = (sbyte*) ((byte*) this.m_realObj + 40);
-   csharpValue = (sbyte*) new IntPtr(*(int*) tmpthis);
-   return Marshal.PtrToStringAnsi((IntPtr) csharpValue);
+   return Marshal.PtrToStringAnsi(new IntPtr(*(int*) ((byte*) this.m_realObj + 40)));
   }
 
   public void ReInit() {
@@ -150,9 +147,9 @@ public unsafe class PM3SmartCardM
   /// </summary>
   [MethodImpl(MethodImplOptions.Synchronized)]
   [SpecialName]
-  protected void raise_OnDriverStateChanged(PM3DriverState i1) {
+  protected void raise_OnDriverStateChanged(PM3DriverState driverState) {
    DriverStateEventHandler _evt = OnDriverStateChanged;
-   if(_evt != null) _evt(i1);
+   if(_evt != null) _evt(driverState);
   }
 
   private Rowpro.Realtime.PM.PM3SmartCard* m_realObj;
