@@ -12,7 +12,7 @@ namespace Rowpro.Realtime.Callback
 			this.m_gch = default(GCHandle);
 			// A normal handle keeps this object alive until freed, so native code can reach it
 			// back.
-			m_gch = GCHandle.Alloc((object)this);
+			m_gch = GCHandle.Alloc(this);
 		}
 
 		public GCHandle GetGCHandle()
@@ -20,7 +20,7 @@ namespace Rowpro.Realtime.Callback
 			// Reallocates if the handle was freed, so callers always get an allocated handle.
 			if (!m_gch.IsAllocated)
 			{
-				m_gch = GCHandle.Alloc((object)this);
+				m_gch = GCHandle.Alloc(this);
 			}
 			return m_gch;
 		}
@@ -29,7 +29,7 @@ namespace Rowpro.Realtime.Callback
 
 		public void __dtor()
 		{
-			GC.SuppressFinalize((object)this);
+			GC.SuppressFinalize(this);
 		}
 	}
 }

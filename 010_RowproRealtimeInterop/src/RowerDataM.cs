@@ -25,7 +25,7 @@ namespace Rowpro.Realtime.Interop
 			sbyte* oarlockSkinAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(oarlockSkin).ToPointer();
 			// Raw storage of 36 bytes is allocated first and then constructed in place; if
 			// construction throws, the finally block releases the raw storage so it does not leak.
-			PlayerProfile* playerProfilePointer = (PlayerProfile*)Module.@new((uint)36);
+			PlayerProfile* playerProfilePointer = (PlayerProfile*)Module.@new(36u);
 			PlayerProfile* profile = null;
 			bool constructed = false;
 			try

@@ -94,7 +94,7 @@ namespace Rowpro.Realtime.Interop
 		protected unsafe void Init()
 		{
 			m_dm = Module.GetDisplayMediator();
-			RowSession* rowSessionPointer = (RowSession*)Module.@new((uint)176);
+			RowSession* rowSessionPointer = (RowSession*)Module.@new(176u);
 			RowSession* rowSession = null;
 			bool constructed = false;
 			try
