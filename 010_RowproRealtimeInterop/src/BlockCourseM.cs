@@ -36,11 +36,9 @@ namespace Rowpro.Realtime.Interop
 				do
 				{
 					string text = enumerator.Current as string;
-					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
-					sbyte* ptr = (sbyte*)intPtr.ToPointer();
-					Module.agl(m_realCP, ptr);
-					IntPtr intPtr2 = new IntPtr((void*)ptr);
-					Marshal.FreeHGlobal(intPtr2);
+					sbyte* textAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(text).ToPointer();
+					Module.SetCourseProfileText(m_realCP, textAnsi);
+					Marshal.FreeHGlobal(new IntPtr((void*)textAnsi));
 				}
 				while (enumerator.MoveNext());
 			}
@@ -48,7 +46,7 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetBlockLength(double length)
 		{
-			Module.agm(m_realCP, length);
+			Module.SetCourseProfileValue(m_realCP, length);
 		}
 
 		/// <summary>
@@ -57,16 +55,14 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetNormalBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.agn(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetCourseProfileText2(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetBuoyInterval(double interval)
 		{
-			Module.ago(m_realCP, interval);
+			Module.SetCourseProfileValue2(m_realCP, interval);
 		}
 
 		/// <summary>
@@ -74,21 +70,19 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetSpecialBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.agp(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetCourseProfileText3(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetSpecialBuoyInterval(double interval)
 		{
-			Module.agq(m_realCP, interval);
+			Module.SetCourseProfileValue3(m_realCP, interval);
 		}
 
 		public unsafe void SetNumberOfLanes(int num)
 		{
-			Module.agr(m_realCP, num);
+			Module.SetCourseProfileIndex(m_realCP, num);
 		}
 
 	}

@@ -55,13 +55,13 @@ namespace Rowpro.Realtime.Interop
 			m_setupFinishedCommand = default(GCHandle);
 			OnFoundPMEvent = null;
 			OnFocusEvent = null;
-			m_realObj = Module.alf();
+			m_realObj = Module.GetDisplayMediator();
 			VoidCallback callback = new VoidCallback(UpdateFoundPM);
 			// The native side notifies this bridge when a monitor is found, and the bridge raises
 			// OnFoundPM through UpdateFoundPM.
-			Observable* subject = Module.ale(16);
+			Observable* subject = Module.GetObservable(16);
 			m_foundPMObserver = new ManagedObserverBridge(subject, callback);
-			m_rowingStartedObserver = new ManagedObserverBridge(Module.ale(17), new VoidCallback(UpdateRowingStarted));
+			m_rowingStartedObserver = new ManagedObserverBridge(Module.GetObservable(17), new VoidCallback(UpdateRowingStarted));
 		}
 
 		/// <summary>
@@ -93,34 +93,24 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void Show(Callback.CommandM command)
 		{
-			Module.ajz(m_realObj);
+			Module.Mediator_Show(m_realObj);
 		}
 
 		public unsafe void Hide()
 		{
-			Module.aka(m_realObj);
+			Module.Mediator_Hide(m_realObj);
 		}
 
 		public unsafe bool IsVisible()
 		{
-			bool flag;
-			if (Module.akb(m_realObj) != 0)
-			{
-				flag = true;
-			}
-			else
-			{
-				flag = false;
-			}
-			return flag;
+			return Module.Mediator_IsVisible(m_realObj) != 0;
 		}
 
 		public unsafe DisplayMediatorM.HelpContext GetHelpContext()
 		{
 			// Reads the help context as an int at a fixed byte offset inside the native mediator,
 			// so it depends on the native object's memory layout.
-			DisplayMediatorM.HelpContext iD = (DisplayMediatorM.HelpContext)(*(int*)((byte*)m_realObj + 7644));
-			return iD;
+			return (DisplayMediatorM.HelpContext)(*(int*)((byte*)m_realObj + 7644));
 		}
 
 		/// <summary>
@@ -129,32 +119,32 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void EnableButtons(DisplayMediatorM.ButtonCode buttoncode)
 		{
-			Module.akk(m_realObj, (uint)buttoncode);
+			Module.Mediator_EnableButtons(m_realObj, (uint)buttoncode);
 		}
 
 		public unsafe void DisableButtons(DisplayMediatorM.ButtonCode buttoncode)
 		{
-			Module.akl(m_realObj, (uint)buttoncode);
+			Module.Mediator_DisableButtons(m_realObj, (uint)buttoncode);
 		}
 
 		public unsafe void SetCommPort(int port)
 		{
-			Module.akj(m_realObj, port);
+			Module.Mediator_SetCommPort(m_realObj, port);
 		}
 
 		public unsafe void RedrawOn()
 		{
-			Module.akd(m_realObj);
+			Module.Mediator_RedrawOn(m_realObj);
 		}
 
 		public unsafe void RedrawOff()
 		{
-			Module.ake(m_realObj);
+			Module.Mediator_RedrawOff(m_realObj);
 		}
 
 		public unsafe double QueryFPS()
 		{
-			return Module.akm(m_realObj);
+			return Module.Mediator_QueryFPS(m_realObj);
 		}
 
 		/// <summary>
@@ -163,107 +153,87 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe string GetErrorMessage()
 		{
-			IntPtr num;
-			sbyte* sbytePointer = Module.akr(m_realObj);
-			IntPtr intPtr = new IntPtr((void*)sbytePointer);
-			num = intPtr;
-			return Marshal.PtrToStringAnsi(num);
+			return Marshal.PtrToStringAnsi(new IntPtr((void*)Module.Mediator_GetErrorMessage(m_realObj)));
 		}
 
 		public unsafe string GetErrorFileAndLine()
 		{
-			IntPtr num;
-			sbyte* sbytePointer = Module.aks(m_realObj);
-			IntPtr intPtr = new IntPtr((void*)sbytePointer);
-			num = intPtr;
-			return Marshal.PtrToStringAnsi(num);
+			return Marshal.PtrToStringAnsi(new IntPtr((void*)Module.Mediator_GetErrorFileAndLine(m_realObj)));
 		}
 
 		public unsafe void SetWindowTitle(string title)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(title);
-			sbyte* num = (sbyte*)intPtr.ToPointer();
-			Module.ako(m_realObj, num);
-			IntPtr intPtr1 = new IntPtr((void*)num);
-			Marshal.FreeHGlobal(intPtr1);
+			sbyte* titleAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(title).ToPointer();
+			Module.Mediator_SetWindowTitle(m_realObj, titleAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)titleAnsi));
 		}
 
 		public unsafe void HideMessagePane()
 		{
-			Module.akp(m_realObj);
+			Module.Mediator_HideMessagePane(m_realObj);
 		}
 
 		public unsafe void TakeFocus()
 		{
-			Module.akc(m_realObj);
+			Module.Mediator_TakeFocus(m_realObj);
 		}
 
 		public unsafe string GetPMLabel()
 		{
-			string str = new string(Module.akv());
-			return str;
+			return new string(Module.GetPMLabel());
 		}
 
 		public unsafe string GetPMHardwareVersion()
 		{
-			string str = new string(Module.akw());
-			return str;
+			return new string(Module.GetPMHardwareVersion());
 		}
 
 		public unsafe string GetPMFirmwareVersion()
 		{
-			string str = new string(Module.akx());
-			return str;
+			return new string(Module.GetPMFirmwareVersion());
 		}
 
 		public unsafe string GetPMScreenContentVersion()
 		{
-			string str = new string(Module.aky());
-			return str;
+			return new string(Module.GetPMScreenContentVersion());
 		}
 
 		public unsafe string GetPMSerialNumber()
 		{
-			string str = new string(Module.akz());
-			return str;
+			return new string(Module.GetPMSerialNumber());
 		}
 
 		public int GetPMStatus()
 		{
-			int num = Module.aku();
-			return num;
+			return Module.GetPMStatus();
 		}
 
 		public void StopDiscovery()
 		{
-			Module.aju();
+			Module.StopDiscovery();
 		}
 
 		public void StartDiscovery()
 		{
-			Module.ajv();
+			Module.StartDiscovery();
 		}
 
 		public unsafe void SetChallengeMode(bool state)
 		{
-			Module.alb(m_realObj, state);
+			Module.Mediator_SetChallengeMode(m_realObj, state);
 		}
 
 		public virtual unsafe IntPtr Handle
 		{
 			get
 			{
-				IntPtr num;
-				HWND__* hWNDPointer = Module.alc(m_realObj);
-				IntPtr intPtr = new IntPtr((void*)hWNDPointer);
-				num = intPtr;
-				return num;
+				return new IntPtr((void*)Module.MediatorGetWindow(m_realObj));
 			}
 		}
 
 		public unsafe void SetDistanceLimit(double distance)
 		{
-			Module.ald(m_realObj, distance);
+			Module.Mediator_SetDistanceLimit(m_realObj, distance);
 		}
 
 		/// <summary>
@@ -272,9 +242,9 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void ProcessCommands()
 		{
-			Module.ajy();
-			Module.ajx(m_realObj);
-			Module.ajw();
+			Module.NativeRoutine4();
+			Module.Mediator_ProcessCommands(m_realObj);
+			Module.NativeRoutine3();
 			Module.RunEngineEvents();
 		}
 
@@ -318,7 +288,7 @@ namespace Rowpro.Realtime.Interop
 		/// </summary>
 		public unsafe void SetChallengeMode(DisplayMediatorM.ChallengeModeM mode)
 		{
-			Module.alb(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
+			Module.Mediator_SetChallengeMode(m_realObj, mode != DisplayMediatorM.ChallengeModeM.SINGLES_MODE);
 		}
 
 		/// <summary>
@@ -367,9 +337,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			if (m_setupCommand.IsAllocated)
 			{
-				GCHandle gCHandle = m_setupCommand;
-				IntPtr intPtr = (IntPtr)gCHandle;
-				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+				Module.DisplayMediatorMCallback(((IntPtr)m_setupCommand).ToPointer());
 			}
 		}
 
@@ -377,9 +345,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			if (m_controlCentreCommand.IsAllocated)
 			{
-				GCHandle gCHandle = m_controlCentreCommand;
-				IntPtr intPtr = (IntPtr)gCHandle;
-				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+				Module.DisplayMediatorMCallback(((IntPtr)m_controlCentreCommand).ToPointer());
 			}
 		}
 
@@ -387,9 +353,7 @@ namespace Rowpro.Realtime.Interop
 		{
 			if (m_displayClosedCommand.IsAllocated)
 			{
-				GCHandle gCHandle = m_displayClosedCommand;
-				IntPtr intPtr = (IntPtr)gCHandle;
-				Module.DisplayMediatorMCallback(intPtr.ToPointer());
+				Module.DisplayMediatorMCallback(((IntPtr)m_displayClosedCommand).ToPointer());
 			}
 		}
 

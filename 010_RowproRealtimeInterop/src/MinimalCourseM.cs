@@ -32,11 +32,9 @@ namespace Rowpro.Realtime.Interop
 				do
 				{
 					string text = enumerator.Current as string;
-					IntPtr intPtr = Marshal.StringToHGlobalAnsi(text);
-					sbyte* ptr = (sbyte*)intPtr.ToPointer();
-					Module.alr(m_realCP, ptr);
-					IntPtr intPtr2 = new IntPtr((void*)ptr);
-					Marshal.FreeHGlobal(intPtr2);
+					sbyte* textAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(text).ToPointer();
+					Module.SetMinimalProfileText(m_realCP, textAnsi);
+					Marshal.FreeHGlobal(new IntPtr((void*)textAnsi));
 				}
 				while (enumerator.MoveNext());
 			}
@@ -44,35 +42,31 @@ namespace Rowpro.Realtime.Interop
 
 		public unsafe void SetBlockLength(double length)
 		{
-			Module.als(m_realCP, length);
+			Module.SetMinimalProfileValue(m_realCP, length);
 		}
 
 		public unsafe void SetNormalBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.alt(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetMinimalProfileText2(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetBuoyInterval(double interval)
 		{
-			Module.alu(m_realCP, interval);
+			Module.SetMinimalProfileValue2(m_realCP, interval);
 		}
 
 		public unsafe void SetSpecialBuoyName(string name)
 		{
-			IntPtr intPtr = Marshal.StringToHGlobalAnsi(name);
-			sbyte* ptr = (sbyte*)intPtr.ToPointer();
-			Module.alv(m_realCP, ptr);
-			IntPtr intPtr2 = new IntPtr((void*)ptr);
-			Marshal.FreeHGlobal(intPtr2);
+			sbyte* nameAnsi = (sbyte*)Marshal.StringToHGlobalAnsi(name).ToPointer();
+			Module.SetMinimalProfileText3(m_realCP, nameAnsi);
+			Marshal.FreeHGlobal(new IntPtr((void*)nameAnsi));
 		}
 
 		public unsafe void SetSpecialBuoyInterval(double interval)
 		{
-			Module.alw(m_realCP, interval);
+			Module.SetMinimalProfileValue3(m_realCP, interval);
 		}
 
 	}

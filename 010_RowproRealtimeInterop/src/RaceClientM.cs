@@ -201,25 +201,25 @@ namespace Rowpro.Realtime.Interop
       /// </summary>
       [MethodImpl(MethodImplOptions.Synchronized)]
       [SpecialName]
-      protected void raise_OnPrivateChat(String i1) {
+      protected void raise_OnPrivateChat(String message) {
           PrivateChatEventHandler _evt = OnPrivateChat;
-          if (_evt != null) _evt(i1);
+          if (_evt != null) _evt(message);
       }
       
       public event PublicChatEventHandler OnPublicChat;
       [MethodImpl(MethodImplOptions.Synchronized)]
       [SpecialName]
-      protected void raise_OnPublicChat(String i1) {
+      protected void raise_OnPublicChat(String message) {
           PublicChatEventHandler _evt = OnPublicChat;
-          if (_evt != null) _evt(i1);
+          if (_evt != null) _evt(message);
       }
       
       public event ComputerListEventHandler OnComputerList;
       [MethodImpl(MethodImplOptions.Synchronized)]
       [SpecialName]
-      protected void raise_OnComputerList(ArrayList i1) {
+      protected void raise_OnComputerList(ArrayList computers) {
           ComputerListEventHandler _evt = OnComputerList;
-          if (_evt != null) _evt(i1);
+          if (_evt != null) _evt(computers);
       }
       
       public event ShowChatWindowEventHandler OnShowChatWindow;
@@ -600,7 +600,7 @@ namespace Rowpro.Realtime.Interop
       /// <summary>Shows or hides the start form through the engine, which raises it on the display's thread.</summary>
       private static unsafe void ShowStartForm(bool show, StartFormContext context)
       {
-        Mediator_StartForm(Module.alf(), show ? 1 : 0, (int)context);
+        Mediator_StartForm(Module.GetDisplayMediator(), show ? 1 : 0, (int)context);
       }
 
       [DllImport(Module.Lib)] private static extern unsafe void Mediator_StartForm(void* mediator, int show, int context);
