@@ -179,7 +179,13 @@ Public Class UserFile
         Dim fsUF As New FileStream(FileName & ".xls", FileMode.Open)
         ' Both files must exist. FileMode.Open throws if either is missing, and this happens
         ' before any database work.
-        Dim fsXML As New FileStream(FileName & ".xml", FileMode.Open)
+        Dim fsXML As FileStream = Nothing
+        Try
+            fsXML = New FileStream(FileName & ".xml", FileMode.Open)
+        Catch
+            fsUF.Close()
+            Throw
+        End Try
 		Dim oleConnection As New OleDbConnection(ConnectionString)
 
 		' Import counters.
@@ -253,11 +259,13 @@ Public Class UserFile
         Dim oleTransaction As OleDbTransaction
 
 		' Read UserFile.
-        dsUserFile.ReadXmlSchema(fsUF)
-        dsUserFile.ReadXml(fsXML)
-
-        fsUF.Close()
-        fsXML.Close()
+        Try
+            dsUserFile.ReadXmlSchema(fsUF)
+            dsUserFile.ReadXml(fsXML)
+        Finally
+            fsUF.Close()
+            fsXML.Close()
+        End Try
 
         ' Create data adapters for importing UserFile data into RowPro database.
         daUser = New OleDbDataAdapter("SELECT * FROM [User]", oleConnection)
@@ -307,7 +315,7 @@ Public Class UserFile
 
         ' Adjust command text to cope with special field names.
         cmdUser.CommandText = cmdUser.CommandText.Replace("INTO User", "INTO [User]")
-        cmdUser.CommandText = cmdUser.CommandText.Replace("Password", "[Password]")
+        cmdUser.CommandText = cmdUser.CommandText.Replace("[Password]", "Password").Replace("Password", "[Password]")
 
         cbUserSessionDefaults = New OleDbCommandBuilder(daUserSessionDefaults)
         cmdUserSessionDefaults = cbUserSessionDefaults.GetInsertCommand
@@ -344,7 +352,7 @@ Public Class UserFile
         cmdRowNote = cbRowNote.GetInsertCommand
 
         ' Adjust command text to cope with special field names.
-        cmdRowNote.CommandText = cmdRowNote.CommandText.Replace("Value", "[Value]")
+        cmdRowNote.CommandText = cmdRowNote.CommandText.Replace("[Value]", "Value").Replace("Value", "[Value]")
 
         cbSplit = New OleDbCommandBuilder(daSplit)
         cbSplit.QuotePrefix = "["
@@ -463,6 +471,9 @@ Public Class UserFile
 
                 ' Row-related variables.
                 Dim nextRowID As Integer = objdb.GetNextID("Row", "RowID")
+                ' Rows already given a new ID are not matched again by a later file ID that equals
+                ' it (Add is False for a row already in the set).
+                Dim movedRows As New System.Collections.Generic.HashSet(Of DataRow)
 
                 ' Add rows, row notes, splits, split targets, and strokes, and
                 ' update user row with new row id.
@@ -479,7 +490,7 @@ Public Class UserFile
                                 ' RowID. Shifting the parent first would leave its notes, splits,
                                 ' split targets, strokes and user rows behind.
                                 For Each rowNoteX As DataRow In dsUserFile.Tables("RowNote").Rows
-                                    If rowNoteX("RowID") = rowRow("RowID") Then
+                                    If rowNoteX("RowID") = rowRow("RowID") AndAlso movedRows.Add(rowNoteX) Then
                                         ' The new RowID is the file's RowID plus nextRowID. For
                                         ' example, a file RowID of 5 with nextRowID 300 becomes
                                         ' 305. The row is changed in place in the file's dataset
@@ -494,7 +505,7 @@ Public Class UserFile
                             ' Splits.
                             If dsUserFile.Tables.Contains("Split") Then
                                 For Each splitX As DataRow In dsUserFile.Tables("Split").Rows
-                                    If splitX("RowID") = rowRow("RowID") Then
+                                    If splitX("RowID") = rowRow("RowID") AndAlso movedRows.Add(splitX) Then
                                         splitX("RowID") += nextRowID
                                         dsRowPro.Tables("Split").ImportRow(splitX)
                                         intImportedSplits += 1
@@ -505,7 +516,7 @@ Public Class UserFile
                             ' Split targets.
                             If dsUserFile.Tables.Contains("SplitTarget") Then
                                 For Each splitTargetX As DataRow In dsUserFile.Tables("SplitTarget").Rows
-                                    If splitTargetX("RowID") = rowRow("RowID") Then
+                                    If splitTargetX("RowID") = rowRow("RowID") AndAlso movedRows.Add(splitTargetX) Then
                                         splitTargetX("RowID") += nextRowID
                                         dsRowPro.Tables("SplitTarget").ImportRow(splitTargetX)
                                         intImportedSplitTargets += 1
@@ -516,7 +527,7 @@ Public Class UserFile
                             ' Strokes.
                             If dsUserFile.Tables.Contains("Stroke") Then
                                 For Each strokeX As DataRow In dsUserFile.Tables("Stroke").Rows
-                                    If strokeX("RowID") = rowRow("RowID") Then
+                                    If strokeX("RowID") = rowRow("RowID") AndAlso movedRows.Add(strokeX) Then
                                         strokeX("RowID") += nextRowID
                                         dsRowPro.Tables("Stroke").ImportRow(strokeX)
                                         intImportedStrokes += 1
@@ -527,7 +538,7 @@ Public Class UserFile
                             ' User rows.
                             If dsUserFile.Tables.Contains("UserRow") Then
                                 For Each userRowX As DataRow In dsUserFile.Tables("UserRow").Rows
-                                    If userRowX("RowID") = rowRow("RowID") Then
+                                    If userRowX("RowID") = rowRow("RowID") AndAlso movedRows.Add(userRowX) Then
                                         ' The UserID comes from nextUserID as last set by the user
                                         ' loop. With several users in the file, every imported
                                         ' user row takes the last one processed.
@@ -590,11 +601,11 @@ Public Class UserFile
                                 For Each planSessionRow As DataRow In dsUserFile.Tables("TrainingPlanSession").Rows
                                     ' Sessions are matched before planRow's TrainingPlanID is
                                     ' shifted after this loop.
-                                    If planSessionRow("TrainingPlanID") = planRow("TrainingPlanID") Then
+                                    If planSessionRow("TrainingPlanID") = planRow("TrainingPlanID") AndAlso movedRows.Add(planSessionRow) Then
                                         If dsUserFile.Tables.Contains("TrainingPlanSessionRow") Then
                                             ' Add training plan session row.
                                             For Each planSessionRowRow As DataRow In dsUserFile.Tables("TrainingPlanSessionRow").Rows
-                                                If planSessionRowRow("TrainingPlanSessionID") = planSessionRow("TrainingPlanSessionID") Then
+                                                If planSessionRowRow("TrainingPlanSessionID") = planSessionRow("TrainingPlanSessionID") AndAlso movedRows.Add(planSessionRowRow) Then
                                                     ' The RowID is shifted by the same nextRowID offset
                                                     ' applied to the Row IDs above.
                                                     planSessionRowRow("RowID") += nextRowID
@@ -606,10 +617,6 @@ Public Class UserFile
                                                     planSessionRowRow("TrainingPlanSessionID") = planSessionRow("TrainingPlanSessionID") + nextTrainingPlanSessionID
                                                     dsRowPro.Tables("TrainingPlanSessionRow").ImportRow(planSessionRowRow)
                                                     intImportedTrainingPlanSessionRows += 1
-                                                    ' This stops at the first matching session row, so
-                                                    ' at most one TrainingPlanSessionRow is imported per
-                                                    ' session.
-                                                    Exit For
                                                 End If
                                             Next
                                         End If
@@ -654,9 +661,10 @@ Public Class UserFile
         Catch ex As Exception
             ' Rollback transaction.
             oleTransaction.Rollback()
+            Throw
 		Finally
 			' This is reached after either commit or rollback. An exception inside the Try is
-			' rolled back and not rethrown, so the caller is not told the import failed.
+			' rolled back and rethrown, so the caller is told the import failed.
 			oleConnection.Close()
 		End Try
 	End Sub
