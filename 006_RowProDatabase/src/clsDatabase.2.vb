@@ -17,8 +17,8 @@ Partial Public Class clsDatabase
     Public sqlGetSessionTypes As String = _
         "SELECT SessionTypeId, Name, Title, Description FROM SessionType ORDER BY SessionTypeId "
     ''' <summary>
-    ''' The flag is turned into text once, when this field is initialized, and Jet reads it as a
-    ''' True or False literal. Assigning blnUseTests afterwards does not change this query. Types 5
+    ''' The flag is turned into text when this field is initialized and again in the constructor, and
+    ''' Jet reads it as a True or False literal. Assigning blnUseTests afterwards does not change this query. Types 5
     ''' and 7 are listed only when that literal is True, and type 8 is never listed.
     ''' </summary>
     Friend sqlGetRowTypes As String = _
@@ -677,7 +677,9 @@ Partial Public Class clsDatabase
     Public sqlCreateRaceRow As String = _
         "INSERT INTO [RaceRow] (RaceID, RowID, ParentID) VALUES (@RaceID, @RowID, @ParentID)"
     Public sqlUpdateUserInRow As String = _
-        "UPDATE [Row] SET Name = [User].FirstNames + ' ' + [User].Surname FROM [User] " & _
+        "UPDATE ([Row] INNER JOIN UserRow ON [Row].RowID = UserRow.RowID) " & _
+        "INNER JOIN [User] ON UserRow.UserID = [User].UserID " & _
+        "SET [Row].Name = [User].FirstNames + ' ' + [User].Surname " & _
         "WHERE [User].UserID = @UserID"
     ''' <summary>
     ''' Unlike sqlCreateRow, weight comes from the User row here, and the totals are filled at
@@ -789,6 +791,15 @@ Partial Public Class clsDatabase
         strApplicationDirectory = ApplicationDirectory
         strEmailAssist = EmailAssist
         blnUseTests = UseTests
+        sqlGetRowTypes = _
+            "SELECT SessionTypeID as ID, Title as Description " & _
+            "FROM SessionType " & _
+            "WHERE SessionTypeID <> 5 AND SessionTypeID <> 7 AND SessionTypeID <> 8 " & _
+            " UNION " & _
+            "SELECT SessionTypeID as ID, Title as Description " & _
+            "FROM SessionType " & _
+            "WHERE ((SessionTypeID = 5 OR  SessionTypeID = 7) AND " & blnUseTests & ") " & _
+                "ORDER BY Description"
         GetConnection()
     End Sub
 End Class
