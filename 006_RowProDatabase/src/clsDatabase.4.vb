@@ -45,15 +45,18 @@ Public Class SystemFile
 
         'Create Data Stream
         Dim SystemxlsStream As New FileStream(FileName & ".xls", FileMode.Create)
-        Dim SystemxmlStream As New FileStream(FileName & ".xml", FileMode.Create)
+        Dim SystemxmlStream As FileStream = Nothing
+        Try
+            SystemxmlStream = New FileStream(FileName & ".xml", FileMode.Create)
 
-        'Write Datastream
-        SystemFile.WriteXmlSchema(SystemxlsStream)
-        SystemFile.WriteXml(SystemxmlStream)
-
-        'Close Datastream
-        SystemxlsStream.Close()
-        SystemxmlStream.Close()
+            'Write Datastream
+            SystemFile.WriteXmlSchema(SystemxlsStream)
+            SystemFile.WriteXml(SystemxmlStream)
+        Finally
+            'Close Datastream
+            SystemxlsStream.Close()
+            If SystemxmlStream IsNot Nothing Then SystemxmlStream.Close()
+        End Try
 
         'Dispose DataSet
         SystemFile.Dispose()
@@ -178,9 +181,9 @@ Public Class SystemFile
 
         'Visual
         DbAdapter.SelectCommand.CommandText = "SELECT Visual.* " & _
-                                              "FROM VisualTheme LEFT JOIN Visual ON VisualTheme.VisualID = Visual.VisualID "
-        ' Only Visuals referenced by a theme are exported. The LEFT JOIN gives one result row
-        ' per theme, so a theme whose VisualID has no Visual yields a row of nulls.
+                                              "FROM Visual WHERE VisualID IN (SELECT VisualID FROM VisualTheme) "
+        ' Only Visuals referenced by a theme are exported, each once. A theme whose VisualID
+        ' has no Visual adds no row.
         DbAdapter.Fill(SystemFileDS, "Visual")
 
         'Remove Parameters
@@ -210,8 +213,8 @@ Public Class SystemFile
         'Create DataSet to read the DataStream into
         Dim SystemFileDS As New DataSet
         ' Both files must exist. FileMode.Open throws before any database work is done.
-        Dim SystemxlsStream As New FileStream(FileName & ".xls", FileMode.Open)
-        Dim SystemxmlStream As New FileStream(FileName & ".xml", FileMode.Open)
+        Dim SystemxlsStream As FileStream = Nothing
+        Dim SystemxmlStream As FileStream = Nothing
 
         'Create DBConnection
         Dim DBConnection As New OleDbConnection(ConnectionString)
@@ -236,12 +239,16 @@ Public Class SystemFile
         ' values rather than inferring them. The ID arithmetic below depends on this. DTDs are
         ' prohibited and no resolver is set, so the files cannot pull in outside content, and
         ' a file with a DOCTYPE throws.
-        SystemFileDS.ReadXmlSchema(XmlReader.Create(SystemxlsStream, ReaderSettings))
-        SystemFileDS.ReadXml(XmlReader.Create(SystemxmlStream, ReaderSettings))
-
-        'Close Datastream
-        SystemxlsStream.Close()
-        SystemxmlStream.Close()
+        Try
+            SystemxlsStream = New FileStream(FileName & ".xls", FileMode.Open)
+            SystemxmlStream = New FileStream(FileName & ".xml", FileMode.Open)
+            SystemFileDS.ReadXmlSchema(XmlReader.Create(SystemxlsStream, ReaderSettings))
+            SystemFileDS.ReadXml(XmlReader.Create(SystemxmlStream, ReaderSettings))
+        Finally
+            'Close Datastream
+            If SystemxlsStream IsNot Nothing Then SystemxlsStream.Close()
+            If SystemxmlStream IsNot Nothing Then SystemxmlStream.Close()
+        End Try
 
         'Create Data Adapters
         Dim RaceDA As New OleDbDataAdapter("Select * FROM Race", DBConnection)
@@ -340,6 +347,7 @@ Public Class SystemFile
                 ' Races, venue races, visuals and themes get consecutive new IDs. Rows and
                 ' their children keep their IDs shifted by the fixed offset NextRowID instead.
                 Dim NextRaceID As Integer = CInt(objdb.GetNextID("Race", "RaceID"))
+                Dim MovedRaceRows As New System.Collections.Generic.HashSet(Of DataRow)
                 For Each RaceRow In SystemFileDS.Tables("Race").Rows
                     'Check that the Race does not exist (Date + Description combination is unique)
                     If objdb.RowExists(DBDataSet.Tables("Race"), RaceRow, New String() {"RaceDate", "Description"}) = False Then
@@ -349,7 +357,8 @@ Public Class SystemFile
                                 ' Children are matched on the race's original file ID. The
                                 ' race itself is renumbered only after this loop, so reversing
                                 ' the order would match nothing.
-                                If RaceRowRow("RaceID") = RaceRow("RaceID") Then
+                                If RaceRowRow("RaceID") = RaceRow("RaceID") AndAlso Not MovedRaceRows.Contains(RaceRowRow) Then
+                                    MovedRaceRows.Add(RaceRowRow)
                                     RaceRowRow("RaceID") = NextRaceID
                                     ' With NextRowID 500, a file RowID of 3 becomes 503. Rows,
                                     ' notes, splits, targets and strokes all get the same
@@ -385,6 +394,7 @@ Public Class SystemFile
 
             If SystemFileDS.Tables.Contains("Row") = True Then
                 Dim RowRow, RowNoteRow, SplitRow, SplitTargetRow, StrokeRow As DataRow
+                Dim MovedRowChildren As New System.Collections.Generic.HashSet(Of DataRow)
                 ' Rows compared here include those imported earlier in this loop, because
                 ' ImportRow adds each one to the same table.
                 For Each RowRow In SystemFileDS.Tables("Row").Rows
@@ -395,7 +405,8 @@ Public Class SystemFile
                         '------------------
                         If SystemFileDS.Tables.Contains("RowNote") = True Then
                             For Each RowNoteRow In SystemFileDS.Tables("RowNote").Rows
-                                If RowNoteRow("RowID") = RowRow("RowID") Then
+                                If RowNoteRow("RowID") = RowRow("RowID") AndAlso Not MovedRowChildren.Contains(RowNoteRow) Then
+                                    MovedRowChildren.Add(RowNoteRow)
                                     ' The note is matched before the row's own RowID is
                                     ' shifted at the end of this block, so the original IDs
                                     ' still line up.
@@ -410,7 +421,8 @@ Public Class SystemFile
                         '------------------
                         If SystemFileDS.Tables.Contains("Split") = True Then
                             For Each SplitRow In SystemFileDS.Tables("Split").Rows
-                                If SplitRow("RowID") = RowRow("RowID") Then
+                                If SplitRow("RowID") = RowRow("RowID") AndAlso Not MovedRowChildren.Contains(SplitRow) Then
+                                    MovedRowChildren.Add(SplitRow)
                                     SplitRow("RowID") += NextRowID
                                     DBDataSet.Tables("Split").ImportRow(SplitRow)
                                     SplitsAdded += 1
@@ -422,7 +434,8 @@ Public Class SystemFile
                         '------------------
                         If SystemFileDS.Tables.Contains("SplitTarget") = True Then
                             For Each SplitTargetRow In SystemFileDS.Tables("SplitTarget").Rows
-                                If SplitTargetRow("RowID") = RowRow("RowID") Then
+                                If SplitTargetRow("RowID") = RowRow("RowID") AndAlso Not MovedRowChildren.Contains(SplitTargetRow) Then
+                                    MovedRowChildren.Add(SplitTargetRow)
                                     SplitTargetRow("RowID") += NextRowID
                                     DBDataSet.Tables("SplitTarget").ImportRow(SplitTargetRow)
                                     SplitTargetsAdded += 1
@@ -434,7 +447,8 @@ Public Class SystemFile
                         '------------------
                         If SystemFileDS.Tables.Contains("Stroke") = True Then
                             For Each StrokeRow In SystemFileDS.Tables("Stroke").Rows
-                                If StrokeRow("RowID") = RowRow("RowID") Then
+                                If StrokeRow("RowID") = RowRow("RowID") AndAlso Not MovedRowChildren.Contains(StrokeRow) Then
+                                    MovedRowChildren.Add(StrokeRow)
                                     StrokeRow("RowID") += NextRowID
                                     DBDataSet.Tables("Stroke").ImportRow(StrokeRow)
                                     StrokesAdded += 1
@@ -463,12 +477,14 @@ Public Class SystemFile
             'Import Venue Race
             If SystemFileDS.Tables.Contains("VenueRace") = True Then
                 Dim VenueRaceRow, VenueRaceBoatRow, VenueRaceErgRow As DataRow
+                Dim MovedVenueRaceChildren As New System.Collections.Generic.HashSet(Of DataRow)
                 For Each VenueRaceRow In SystemFileDS.Tables("VenueRace").Rows
                     'Check that the VenueRace does not exists
                     If objdb.RowExists(DBDataSet.Tables("VenueRace"), VenueRaceRow, New String() {"Modified", "Description"}) = False Then
                         If SystemFileDS.Tables.Contains("VenueRaceBoat") = True Then
                             For Each VenueRaceBoatRow In SystemFileDS.Tables("VenueRaceBoat").Rows
-                                If VenueRaceBoatRow("VenueRaceID") = VenueRaceRow("VenueRaceID") Then
+                                If VenueRaceBoatRow("VenueRaceID") = VenueRaceRow("VenueRaceID") AndAlso Not MovedVenueRaceChildren.Contains(VenueRaceBoatRow) Then
+                                    MovedVenueRaceChildren.Add(VenueRaceBoatRow)
                                     VenueRaceBoatRow("VenueRaceID") = NextVenueRaceID
                                     DBDataSet.Tables("VenueRaceBoat").ImportRow(VenueRaceBoatRow)
                                     VenueRaceBoatsAdded += 1
@@ -477,7 +493,8 @@ Public Class SystemFile
                         End If
                         If SystemFileDS.Tables.Contains("VenueRaceErg") = True Then
                             For Each VenueRaceErgRow In SystemFileDS.Tables("VenueRaceErg").Rows
-                                If VenueRaceErgRow("VenueRaceID") = VenueRaceRow("VenueRaceID") Then
+                                If VenueRaceErgRow("VenueRaceID") = VenueRaceRow("VenueRaceID") AndAlso Not MovedVenueRaceChildren.Contains(VenueRaceErgRow) Then
+                                    MovedVenueRaceChildren.Add(VenueRaceErgRow)
                                     VenueRaceErgRow("VenueRaceID") = NextVenueRaceID
                                     DBDataSet.Tables("VenueRaceErg").ImportRow(VenueRaceErgRow)
                                     VenueRaceErgsAdded += 1
@@ -501,18 +518,20 @@ Public Class SystemFile
             'Get next ID to use (VisualTheme and Visual)
             Dim NextVisualID As Integer = CInt(objdb.GetNextID("Visual", "VisualID"))
             ' Each imported theme uses one new Visual ID. Every Visual carrying the theme's
-            ' original VisualID is moved to that ID, and the theme is pointed at it.
+            ' original VisualID is copied to that ID, and the theme is pointed at it.
             Dim NextVisualThemeID As Integer = CInt(objdb.GetNextID("VisualTheme", "VisualThemeID"))
             If SystemFileDS.Tables.Contains("VisualTheme") = True Then
                 Dim VisualThemeRow, VisualRow As DataRow
                 For Each VisualThemeRow In SystemFileDS.Tables("VisualTheme").Rows
                     'Check that the VisualTheme does not exist
-                    If objdb.RowExists(DBDataSet.Tables("VisualTheme"), VisualThemeRow, New String() {"VisualThemeID", "Description"}) = False Then
+                    If objdb.RowExists(DBDataSet.Tables("VisualTheme"), VisualThemeRow, New String() {"Description"}) = False Then
                         If SystemFileDS.Tables.Contains("Visual") = True Then
                             For Each VisualRow In SystemFileDS.Tables("Visual").Rows
                                 If VisualRow("VisualID") = VisualThemeRow("VisualID") Then
-                                    VisualRow("VisualID") = NextVisualID
+                                    ' The file's row keeps its ID, so a visual that two themes
+                                    ' share is copied for each, and a new ID matches no later theme.
                                     DBDataSet.Tables("Visual").ImportRow(VisualRow)
+                                    DBDataSet.Tables("Visual").Rows(DBDataSet.Tables("Visual").Rows.Count - 1)("VisualID") = NextVisualID
                                     VisualsAdded += 1
                                 End If
                             Next
@@ -552,9 +571,10 @@ Public Class SystemFile
             DBTransaction.Commit()
 
         Catch ex As Exception
-            ' The exception is not rethrown. A failed import returns normally with nothing
-            ' written, and the import log is dropped.
+            ' The exception is rethrown after the rollback. A failed import writes nothing,
+            ' and the import log is dropped.
             DBTransaction.Rollback()
+            Throw
         Finally
             ' Runs whether or not the import succeeded, closing the connection opened for the
             ' transaction.
