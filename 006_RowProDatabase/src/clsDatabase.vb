@@ -5,7 +5,7 @@ Partial Public Class clsDatabase
 #Region "Enumerated Types"
 
 	Public Const DBString As Integer = 0
-	Public Const DBInteger As Integer = 0
+	Public Const DBInteger As Integer = 1
 
 #End Region
 
