@@ -103,7 +103,7 @@ Partial Class Concept2ID
         '
         'Concept2ID
         '
-        Me.AcceptButton = Me.BtnCancel
+        Me.AcceptButton = Me.btnExportRow
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(386, 166)
         Me.ControlBox = False
