@@ -11,9 +11,9 @@ Public Class Concept2ID
     End Sub
 
     Private Sub btnExportRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportRow.Click
-        ' IsNumeric also accepts input like 1.5 or -3, which is stored unchanged. On failure
+        ' Only whole, non-negative numbers are accepted. On failure
         ' DialogResult stays unset, so the dialog stays open.
-        If Not IsNumeric(Me.TxtUserId.Text) Then
+        If Not System.Text.RegularExpressions.Regex.IsMatch(Me.TxtUserId.Text.Trim(), "^[0-9]+$") Then
             MsgBox("The Concept2 Index# must be numeric! Please re-enter and try again.", MsgBoxStyle.Exclamation)
         Else : clsUser.C2Index = Me.TxtUserId.Text
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
