@@ -17,6 +17,7 @@ Public Class SessionDefaults
     Private gvblnTrngDetails As Boolean
     Private gvblnSaveStrokes As Boolean
     Private gvintDutyCycle As Int32
+    Private gvblnCreatingDefaults As Boolean
 
     Private formula As New clsFormula
 
@@ -26,9 +27,8 @@ Public Class SessionDefaults
         End Get
         Set(ByVal value As DateTime)
             gvdatWarmUp = value
-            ' Only minutes and seconds are stored, as total seconds, and the hour is dropped:
-            ' 0:05:30 and 1:05:30 both store 330.
-            SetValue("WarmUpTime", Minute(value) * 60 + Second(value))
+            ' Stored as total seconds, hours included: 1:05:30 stores 3930.
+            SetValue("WarmUpTime", formula.DatetoSeconds(value))
         End Set
     End Property
 
@@ -38,7 +38,7 @@ Public Class SessionDefaults
         End Get
         Set(ByVal value As DateTime)
             gvdatSplitTime = value
-            SetValue("SplitTime", Minute(value) * 60 + Second(value))
+            SetValue("SplitTime", formula.DatetoSeconds(value))
         End Set
     End Property
     Public Property WarmDownTime() As DateTime
@@ -47,7 +47,7 @@ Public Class SessionDefaults
         End Get
         Set(ByVal value As DateTime)
             gvdatWarmDown = value
-            SetValue("WarmDownTime", Minute(value) * 60 + Second(value))
+            SetValue("WarmDownTime", formula.DatetoSeconds(value))
         End Set
     End Property
 
@@ -211,8 +211,12 @@ Public Class SessionDefaults
         Else
             ' Copies the UserId 0 row for this user and then reloads. The reload finds a row only
             ' if a UserId 0 row exists to copy.
-            Me.CreateSessionDefaults(UserId)
-            Me.GetSessionDefaults(UserId)
+            If Not gvblnCreatingDefaults Then
+                gvblnCreatingDefaults = True
+                Me.CreateSessionDefaults(UserId)
+                Me.GetSessionDefaults(UserId)
+                gvblnCreatingDefaults = False
+            End If
         End If
     End Sub
 
@@ -461,7 +465,7 @@ Friend Class clsFormula
         strSQL = "SELECT AgeClass.Description + ' ' + WeightClass.Description AS Class" & _
                   " FROM AgeClass, WeightClass" & _
                   " WHERE AgeClass.Gender = '" & strSafeGender & "' AND AgeClass.Minimum <= " & intAge & " AND AgeClass.Maximum >= " & intAge & _
-                  " AND WeightClass.Gender = '" & strSafeGender & "' AND WeightClass.Minimum < " & sglWeight & " AND WeightClass.Maximum >= " & sglWeight
+                  " AND WeightClass.Gender = '" & strSafeGender & "' AND WeightClass.Minimum < " & sglWeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND WeightClass.Maximum >= " & sglWeight.ToString(System.Globalization.CultureInfo.InvariantCulture)
         Return db.GetString(strSQL)
     End Function
 
@@ -781,7 +785,7 @@ Friend Class clsFormula
     End Function
 
     ''' <summary>
-    ''' Inverse of SecondstoDate that includes hours, unlike the property setters: 1:05:30 gives
+    ''' Inverse of SecondstoDate that includes hours: 1:05:30 gives
     ''' 3930.
     ''' </summary>
     Function DatetoSeconds(ByVal ConvertDate As DateTime) As Int32
