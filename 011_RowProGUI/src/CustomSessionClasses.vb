@@ -223,6 +223,8 @@ Public Class DataGridTimePickerColumnStyle
                   String.Empty, BackBrush, ForeBrush, AlignToRight)
         ' Draw text.
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
+        BackBrush.Dispose()
+        ForeBrush.Dispose()
     End Sub
     Private Sub PaintText(ByVal g As Graphics, ByVal TextBounds As Rectangle, ByVal Text As String, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
         ' We need the text box's text bounds for fixed margins.
@@ -466,6 +468,8 @@ Public Class DataGridPacePickerColumnStyle
                   String.Empty, BackBrush, ForeBrush, AlignToRight)
         ' Draw text.
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
+        BackBrush.Dispose()
+        ForeBrush.Dispose()
     End Sub
     Private Sub PaintText(ByVal g As Graphics, ByVal TextBounds As Rectangle, ByVal Text As String, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
         ' We need the text box's text bounds for fixed margins.
@@ -692,6 +696,8 @@ Public Class DataGridDateTimePickerColumnStyle
                   String.Empty, BackBrush, ForeBrush, AlignToRight)
         ' Draw text.
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
+        BackBrush.Dispose()
+        ForeBrush.Dispose()
     End Sub
     Private Sub PaintText(ByVal g As Graphics, ByVal TextBounds As Rectangle, ByVal Text As String, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
         ' We need the text box's text bounds for fixed margins.
