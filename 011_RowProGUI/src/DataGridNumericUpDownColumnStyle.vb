@@ -73,7 +73,6 @@ Public Class DataGridNumericUpDownColumnStyle
     Protected Overloads Overrides Sub Edit(ByVal Source As System.Windows.Forms.CurrencyManager, ByVal Rownum As Integer, ByVal Bounds As System.Drawing.Rectangle, ByVal [ReadOnly] As Boolean, ByVal InstantText As String, ByVal CellIsVisible As Boolean)
         NumericUpDown.Text = String.Empty
         Dim CurrentBounds As Rectangle = Bounds
-        OldVal = NumericUpDown.Text
         ' For an off-screen cell the spinner still takes the cell bounds but stays hidden, and the
         ' value and focus setup below still run.
         If CellIsVisible Then
@@ -91,6 +90,7 @@ Public Class DataGridNumericUpDownColumnStyle
         ' The start value is read from the session interval table, not from the grid column. A
         ' DBNull there makes this Decimal conversion throw.
         NumericUpDown.Value = CType(objSessionInterval.Rows.Item(Rownum).Item(MappingName), Decimal)
+        OldVal = NumericUpDown.Text
 
         ' A key typed to open the edit replaces the stored value. A character that is not numeric
         ' makes the conversion throw.
@@ -121,9 +121,10 @@ Public Class DataGridNumericUpDownColumnStyle
         Dim LineNumber As Integer = 0
         Dim Text As String = GetText(Value)
         Do While (lines <> -1)
-            lines = Text.IndexOf("r\n", lines + 1)
+            lines = Text.IndexOf(vbCrLf, lines + 1)
             LineNumber += 1
         Loop
+        Return LineNumber * FontHeight
     End Function
 
     Protected Overloads Overrides Function GetPreferredSize(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As System.Drawing.Size
@@ -217,6 +218,8 @@ Public Class DataGridNumericUpDownColumnStyle
 
         PaintText(g, New Rectangle(Bounds.X, Bounds.Y - yMargin, Bounds.Width, yMargin), "", BackBrush, ForeBrush, AlignToRight)
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
+        BackBrush.Dispose()
+        ForeBrush.Dispose()
     End Sub
 
     Private Overloads Sub PaintText(ByVal g As System.Drawing.Graphics, ByVal TextBounds As System.Drawing.Rectangle, ByVal Text As String, ByVal BackBrush As System.Drawing.Brush, ByVal ForeBrush As System.Drawing.Brush, ByVal AlignToRight As Boolean)
