@@ -117,13 +117,14 @@ Public Class DataGridPacePickerColumnStyle
     End Function
 
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As Integer
-        Dim lines As Integer = 0
+        Dim lines As Integer = -1
         Dim LineNumber As Integer = 0
         Dim Text As String = GetText(Value)
-        Do While (lines <> -1)
-            lines = Text.IndexOf("r\n", lines + 1)
+        Do
+            lines = Text.IndexOf(vbCrLf, lines + 1)
             LineNumber += 1
-        Loop
+        Loop While (lines <> -1)
+        Return Me.DataGridTableStyle.DataGrid.Font.Height * LineNumber + yMargin
     End Function
 
     Protected Overloads Overrides Function GetPreferredSize(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As System.Drawing.Size
@@ -159,10 +160,10 @@ Public Class DataGridPacePickerColumnStyle
     End Sub
 
     ''' <summary>
-    ''' InstantText is ignored here. The picker only reloads the grid column's value into Time.
+    ''' InstantText is ignored here. The picker only reloads the stored time into Time.
     ''' </summary>
     Protected Overloads Overrides Sub UpdateUI(ByVal Source As System.Windows.Forms.CurrencyManager, ByVal RowNum As Integer, ByVal InstantText As String)
-        PacePicker.Time = GetColumnValueAtRow(Source, RowNum)
+        PacePicker.Time = CType(objSessionInterval.Rows.Item(RowNum).Item(MappingName), Decimal)
     End Sub
 
     Private ReadOnly Property DataGridTableGridLineWidth() As Integer
@@ -210,6 +211,8 @@ Public Class DataGridPacePickerColumnStyle
 
         PaintText(g, New Rectangle(Bounds.X, Bounds.Y - yMargin, Bounds.Width, yMargin), "", BackBrush, ForeBrush, AlignToRight)
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
+        BackBrush.Dispose()
+        ForeBrush.Dispose()
 
     End Sub
 
