@@ -110,13 +110,14 @@ Public Class DataGridTimePickerColumnStyle
     End Function
 
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As Integer
-        Dim lines As Integer = 0
+        Dim lines As Integer = -1
         Dim LineNumber As Integer = 0
         Dim Text As String = GetText(Value)
-        Do While (lines <> -1)
-            lines = Text.IndexOf("r\n", lines + 1)
+        Do
+            lines = Text.IndexOf(vbCrLf, lines + 1)
             LineNumber += 1
-        Loop
+        Loop While (lines <> -1)
+        Return Me.DataGridTableStyle.DataGrid.Font.Height * LineNumber + yMargin
     End Function
 
     Protected Overloads Overrides Function GetPreferredSize(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As System.Drawing.Size
@@ -152,10 +153,10 @@ Public Class DataGridTimePickerColumnStyle
     End Sub
 
     ''' <summary>
-    ''' InstantText is ignored. The grid column's value is loaded back into Seconds.
+    ''' InstantText is ignored. The stored seconds are loaded back into Seconds.
     ''' </summary>
     Protected Overloads Overrides Sub UpdateUI(ByVal Source As System.Windows.Forms.CurrencyManager, ByVal RowNum As Integer, ByVal InstantText As String)
-        TimePicker.Seconds = GetColumnValueAtRow(Source, RowNum)
+        TimePicker.Seconds = CType(objSessionInterval.Rows.Item(RowNum).Item(MappingName), Decimal)
     End Sub
 
     Private ReadOnly Property DataGridTableGridLineWidth() As Integer
@@ -203,6 +204,8 @@ Public Class DataGridTimePickerColumnStyle
 
         PaintText(g, New Rectangle(Bounds.X, Bounds.Y - yMargin, Bounds.Width, yMargin), "", BackBrush, ForeBrush, AlignToRight)
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
+        BackBrush.Dispose()
+        ForeBrush.Dispose()
     End Sub
 
     Private Overloads Sub PaintText(ByVal g As System.Drawing.Graphics, ByVal TextBounds As System.Drawing.Rectangle, ByVal Text As String, ByVal BackBrush As System.Drawing.Brush, ByVal ForeBrush As System.Drawing.Brush, ByVal AlignToRight As Boolean)
