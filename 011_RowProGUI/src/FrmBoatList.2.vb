@@ -56,8 +56,8 @@ Public Class FrmBoatList
             xcmd.CommandText = Replace(db.sqlGetPaceBoats & gvstrOrderBy(OrderColumn) & " " & LblSort.Text & ";", "<UserCriteria>", "AND [User].UserId = " & clsUser.UserID)
         End If
         xcnn.Open()
-
-        Dim xrdr As OleDb.OleDbDataReader = xcmd.ExecuteReader
+        Try
+        Using xrdr As OleDb.OleDbDataReader = xcmd.ExecuteReader
         Dim lvi As System.Windows.Forms.ListViewItem
         While xrdr.Read
             ' VisualId serves as the image index, and SelectedIndexChanged reads it back from
@@ -71,12 +71,16 @@ Public Class FrmBoatList
                 LsvBoats.Items(LsvBoats.Items.Count - 1).Selected = True
             End If
         End While
+        End Using
+        Finally
         xcnn.Close()
         xcnn.Dispose()
+        End Try
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Keys.F1 Then LaunchContextHelp("PaceBoatStudio")
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Private Sub BtnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNew.Click
@@ -90,6 +94,7 @@ Public Class FrmBoatList
     Sub BoatDialog(Optional ByVal BoatId As Integer = 0)
         Dim fpbs As New frmPaceBoatStudio
         fpbs.ShowDialog(BoatId)
+        fpbs.Dispose()
 
         ' Clearing the stored id means no row is reselected after the dialog closes.
         LblBoatId.Text = ""
@@ -101,7 +106,7 @@ Public Class FrmBoatList
     End Sub
 
     Private Sub LsvBoats_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvBoats.ItemActivate
-        BoatDialog(CInt(LblBoatId.Text))
+        If LsvBoats.SelectedItems.Count > 0 Then BoatDialog(CInt(LsvBoats.SelectedItems(0).Tag))
     End Sub
 
     Private Sub LsvBoats_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles LsvBoats.ColumnClick
@@ -117,9 +122,9 @@ Public Class FrmBoatList
                 LblBoatIndex.Text = CStr(LsvBoats.GetItemAt(e.X, e.Y).Index)
             End If
 
-            BtnEdit.Enabled = True
+            BtnEdit.Enabled = LsvBoats.GetItemAt(e.X, e.Y).Selected
             ' Only rows whose Owner text matches the user's full name can be removed.
-            BtnDelete.Enabled = (LsvBoats.GetItemAt(e.X, e.Y).SubItems(0).Text = clsUser.Fullname)
+            BtnDelete.Enabled = LsvBoats.GetItemAt(e.X, e.Y).Selected AndAlso (LsvBoats.GetItemAt(e.X, e.Y).SubItems(0).Text = clsUser.Fullname)
 
         Catch
             LblBoatId.Text = ""
@@ -137,7 +142,9 @@ Public Class FrmBoatList
 
         BtnDelete.Enabled = False
         BtnEdit.Enabled = False
+        Try
         xcnn.Open()
+        xcmd.Transaction = xcnn.BeginTransaction
         xcmd.Parameters.Add("BoatId", LblBoatId.Text)
         ' One BoatId parameter serves all three statements. Splits and visual go before the boat
         ' row.
@@ -146,8 +153,11 @@ Public Class FrmBoatList
         xInt = xcmd.ExecuteNonQuery  'Delete assoc boat visual
         xcmd.CommandText = db.sqlDeleteBoat
         xInt = xcmd.ExecuteNonQuery
+        xcmd.Transaction.Commit()
+        Finally
         xcnn.Close()
         xcnn.Dispose()
+        End Try
 
         xcmd.Parameters.Clear()
 
@@ -160,13 +170,18 @@ Public Class FrmBoatList
     End Sub
 
     Private Sub ShowAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowAll.CheckedChanged
-        LoadBoatList()
+        If LblSort.Text = "ASC" Then LblSort.Text = "DESC" Else LblSort.Text = "ASC"
+        LoadBoatList(CInt(LblSortCol.Text))
     End Sub
 
     Private Sub LsvBoats_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvBoats.SelectedIndexChanged
         If LsvBoats.SelectedItems.Count > 0 Then
             Dim v As New Visual
             v.VisualId = LsvBoats.SelectedItems(0).ImageIndex
+            LblBoatId.Text = CStr(LsvBoats.SelectedItems(0).Tag)
+            LblBoatIndex.Text = CStr(LsvBoats.SelectedItems(0).Index)
+            BtnEdit.Enabled = True
+            BtnDelete.Enabled = (LsvBoats.SelectedItems(0).SubItems(0).Text = clsUser.Fullname)
         Else
             PicBoat.Image = Nothing
         End If
