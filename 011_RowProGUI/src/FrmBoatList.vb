@@ -50,6 +50,7 @@ Public Class FrmBoatList
             objCommand.CommandText = Replace(modInit.db.sqlGetPaceBoats & gvstrOrderBy(OrderColumn) & " " & LblSort.Text & ";", "<UserCriteria>", "AND [User].UserId = " & clsUser.UserID)
         End If
         objConnection.Open()
+        Try
 
         objDataReader = objCommand.ExecuteReader
         Do While objDataReader.Read = True
@@ -63,8 +64,10 @@ Public Class FrmBoatList
             End If
         Loop
 
+        Finally
         objConnection.Close()
         objConnection.Dispose()
+        End Try
 
 
     End Sub
@@ -85,6 +88,7 @@ Public Class FrmBoatList
 
         Dim objPaceBoatStudio As New frmPaceBoatStudio
         objPaceBoatStudio.ShowDialog(BoatId)
+        objPaceBoatStudio.Dispose()
 
         ' Clearing LblSort makes the reload come back ascending on the same column, and clearing
         ' LblBoatId means no row is reselected.
@@ -94,7 +98,7 @@ Public Class FrmBoatList
     End Sub
 
     Private Sub LsvBoats_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvBoats.ItemActivate
-        Call BoatDialog(CInt(LblBoatId.Text))
+        Call BoatDialog(CInt(LsvBoats.SelectedItems(0).Tag))
     End Sub
 
     Private Sub LsvBoats_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles LsvBoats.ColumnClick
@@ -109,9 +113,9 @@ Public Class FrmBoatList
                 LblBoatId.Text = CStr(LsvBoats.GetItemAt(e.X, e.Y).Tag)
                 LblBoatIndex.Text = CStr(LsvBoats.GetItemAt(e.X, e.Y).Index)
             End If
-            btnEdit.Enabled = True
+            btnEdit.Enabled = LsvBoats.GetItemAt(e.X, e.Y).Selected
             ' Delete is offered only when the Owner column matches the current user's full name.
-            btnDelete.Enabled = (LsvBoats.GetItemAt(e.X, e.Y).SubItems.Item(0).Text = clsUser.Fullname)
+            btnDelete.Enabled = LsvBoats.GetItemAt(e.X, e.Y).Selected AndAlso (LsvBoats.GetItemAt(e.X, e.Y).SubItems.Item(0).Text = clsUser.Fullname)
         Catch
             LblBoatId.Text = ""
             LblBoatIndex.Text = ""
@@ -129,6 +133,8 @@ Public Class FrmBoatList
         btnDelete.Enabled = False
         btnEdit.Enabled = False
         objConnection.Open()
+        Try
+        objCommand.Transaction = objConnection.BeginTransaction
 
         ' One parameter serves all three statements: splits, then visual, then the boat row.
         objCommand.Parameters.Add("BoatId", LblBoatId.Text)
@@ -139,20 +145,32 @@ Public Class FrmBoatList
         objCommand.CommandText = modInit.db.sqlDeleteBoat
         intChange = objCommand.ExecuteNonQuery
         objCommand.Parameters.Clear()
+        objCommand.Transaction.Commit()
         'Remove deleted boat from boat List
         LsvBoats.Items.RemoveAt(CInt(LblBoatIndex.Text))
         LblBoatIndex.Text = ""
         LblBoatId.Text = ""
+        Finally
+        objConnection.Close()
+        objConnection.Dispose()
+        End Try
     End Sub
 
     Private Sub ShowAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAll.CheckedChanged
-        LoadBoatList()
+        ' Pre-flip LblSort so the reload on the same column keeps the current direction.
+        If LblSort.Text = "ASC" Then LblSort.Text = "" Else LblSort.Text = "ASC"
+        LoadBoatList(CInt(LblSortCol.Text))
     End Sub
 
     Private Sub LsvBoats_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvBoats.SelectedIndexChanged
         If LsvBoats.SelectedItems.Count > 0 Then
             Dim objPaceVisual As New Visual
             objPaceVisual.VisualId = CInt(LsvBoats.SelectedItems(0).ImageKey)
+            ' A selection moved with the keyboard is stored as a click stores it.
+            LblBoatId.Text = CStr(LsvBoats.SelectedItems(0).Tag)
+            LblBoatIndex.Text = CStr(LsvBoats.SelectedItems(0).Index)
+            btnEdit.Enabled = True
+            btnDelete.Enabled = (LsvBoats.SelectedItems(0).SubItems(0).Text = clsUser.Fullname)
         Else
             Me.PicBoat.Image = Nothing
         End If
