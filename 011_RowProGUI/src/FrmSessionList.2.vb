@@ -40,7 +40,7 @@ Public Class FrmSessionList
 
         Dim objConn As New OleDb.OleDbConnection(DBConnectionString)
         Dim objCmd As New OleDb.OleDbCommand("", objConn)
-        Dim objRs As OleDb.OleDbDataReader
+        Dim objRs As OleDb.OleDbDataReader = Nothing
         Dim objItem As ListViewItem
 
         If ChkShowAll.Checked Then
@@ -53,6 +53,7 @@ Public Class FrmSessionList
                         Replace(db.sqlGetSessions & gvstrOrderBy(OrderColumn) & " " & LblSort.Text & ";", "<UserCriteria>", "AND [User].UserId = " & clsUser.UserID)
         End If
 
+        Try
         objConn.Open()
 
         objRs = objCmd.ExecuteReader
@@ -72,9 +73,11 @@ Public Class FrmSessionList
                 LsvSessions.Items(LsvSessions.Items.Count - 1).Selected = True
             End If
         Loop
-
-        objConn.Close()
-        objConn.Dispose()
+        Finally
+            If objRs IsNot Nothing Then objRs.Close()
+            objConn.Close()
+            objConn.Dispose()
+        End Try
 
     End Sub
 
@@ -82,6 +85,7 @@ Public Class FrmSessionList
         If keyData = Keys.F1 Then
             LaunchContextHelp("CustomRowStudio")
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Private Sub BtnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNew.Click
@@ -100,6 +104,7 @@ Public Class FrmSessionList
         Else
             objDlgSessionStudio.ShowDialog(SessionId)
         End If
+        objDlgSessionStudio.Dispose()
 
         LblSessionId.Text = ""
         ' Clearing LblSort makes the reload on the same column come out ASC.
@@ -108,7 +113,7 @@ Public Class FrmSessionList
     End Sub
 
     Private Sub LsvSessions_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvSessions.ItemActivate
-        Call SessionDialog(CType(LblSessionId.Text, Integer))
+        If LsvSessions.SelectedItems.Count > 0 Then Call SessionDialog(LsvSessions.SelectedItems(0).ImageIndex)
     End Sub
 
     Private Sub LsvSessions_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles LsvSessions.ColumnClick
@@ -123,9 +128,9 @@ Public Class FrmSessionList
                 LblSessionId.Text = LsvSessions.GetItemAt(e.X, e.Y).ImageIndex.ToString
                 LblSessionIndex.Text = LsvSessions.GetItemAt(e.X, e.Y).Index.ToString
             End If
-            BtnEdit.Enabled = True
+            BtnEdit.Enabled = LsvSessions.GetItemAt(e.X, e.Y).Selected
             ' Only sessions whose Owner column equals the current user's full name can be removed.
-            BtnDelete.Enabled = (LsvSessions.GetItemAt(e.X, e.Y).SubItems(0).Text = clsUser.Fullname)
+            BtnDelete.Enabled = LsvSessions.GetItemAt(e.X, e.Y).Selected AndAlso (LsvSessions.GetItemAt(e.X, e.Y).SubItems(0).Text = clsUser.Fullname)
 
         Catch ex As Exception
             LblSessionId.Text = ""
@@ -145,7 +150,9 @@ Public Class FrmSessionList
 
         ' Intervals and work levels go before the session row, all through one SessionId
         ' parameter.
+        Try
         objConn.Open()
+        objCmd.Transaction = objConn.BeginTransaction
         objCmd.Parameters.Add("SessionId", LblSessionId.Text)
         intResult = objCmd.ExecuteNonQuery
         objCmd.CommandText = db.sqlDeleteSessionWorkLevels
@@ -153,9 +160,11 @@ Public Class FrmSessionList
         objCmd.CommandText = db.sqlDeleteSession
         intResult = objCmd.ExecuteNonQuery
         objCmd.Parameters.Clear()
-
-        objConn.Close()
-        objConn.Dispose()
+        objCmd.Transaction.Commit()
+        Finally
+            objConn.Close()
+            objConn.Dispose()
+        End Try
 
         ' The row is dropped by its stored index rather than reloading the list.
         LsvSessions.Items.RemoveAt(CType(LblSessionIndex.Text, Integer))
@@ -165,7 +174,19 @@ Public Class FrmSessionList
     End Sub
 
     Private Sub ChkShowAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkShowAll.CheckedChanged
-        Call LoadSessionList()
+        ' Pre-flip LblSort so the reload on the same column keeps the current direction.
+        If LblSort.Text = "ASC" Then LblSort.Text = "" Else LblSort.Text = "ASC"
+        Call LoadSessionList(CType(LblSortCol.Text, Integer))
+    End Sub
+
+    Private Sub LsvSessions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvSessions.SelectedIndexChanged
+        ' A selection moved with the keyboard is stored as a click stores it.
+        If LsvSessions.SelectedItems.Count > 0 Then
+            LblSessionId.Text = LsvSessions.SelectedItems(0).ImageIndex.ToString
+            LblSessionIndex.Text = LsvSessions.SelectedItems(0).Index.ToString
+            BtnEdit.Enabled = True
+            BtnDelete.Enabled = (LsvSessions.SelectedItems(0).SubItems(0).Text = clsUser.Fullname)
+        End If
     End Sub
 
     Private Sub FrmSessionList_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
