@@ -40,6 +40,7 @@ Public Class FrmSessionList
         Else
             cmd.CommandText = Replace(db.sqlGetSessions & gvstrOrderBy(OrderColumn) & " " & LblSort.Text & ";", "<UserCriteria>", "AND [User].UserId = " & CStr(clsUser.UserID))
         End If
+        Try
         conn.Open()
         dr = cmd.ExecuteReader
         Do While dr.Read
@@ -51,8 +52,10 @@ Public Class FrmSessionList
                 LsvSessions.Items(LsvSessions.Items.Count - 1).Selected = True
             End If
         Loop
+        Finally
         conn.Close()
         conn.Dispose()
+        End Try
     End Sub
 
     Private Sub FrmSessionList_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
@@ -74,6 +77,7 @@ Public Class FrmSessionList
         Else
             sesForm.ShowDialog(SessionId)
         End If
+        sesForm.Dispose()
         LblSessionId.Text = ""
         ' An empty LblSort makes the toggle fall to ASC, so the list reloads ascending on the same
         ' column.
@@ -82,7 +86,7 @@ Public Class FrmSessionList
     End Sub
 
     Private Sub LsvSessions_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvSessions.ItemActivate
-        Call SessionDialog(CInt(LblSessionId.Text))
+        Call SessionDialog(CInt(LsvSessions.SelectedItems(0).ImageKey))
     End Sub
 
     Private Sub LsvSessions_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles LsvSessions.ColumnClick
@@ -99,9 +103,9 @@ Public Class FrmSessionList
                 LblSessionId.Text = LsvSessions.GetItemAt(e.X, e.Y).ImageKey
                 LblSessionIndex.Text = CStr(LsvSessions.GetItemAt(e.X, e.Y).Index)
             End If
-            btnEdit.Enabled = True
+            btnEdit.Enabled = LsvSessions.GetItemAt(e.X, e.Y).Selected
             ' Delete is offered only when the owner column equals the signed-in user's Fullname.
-            btnDelete.Enabled = (LsvSessions.GetItemAt(e.X, e.Y).SubItems(0).Text = clsUser.Fullname)
+            btnDelete.Enabled = LsvSessions.GetItemAt(e.X, e.Y).Selected AndAlso (LsvSessions.GetItemAt(e.X, e.Y).SubItems(0).Text = clsUser.Fullname)
         Catch ex As Exception
             LblSessionId.Text = ""
             LblSessionIndex.Text = ""
@@ -118,7 +122,9 @@ Public Class FrmSessionList
         Dim intRows As Integer
         btnDelete.Enabled = False
         btnEdit.Enabled = False
+        Try
         conn.Open()
+        cmd.Transaction = conn.BeginTransaction
         cmd.Parameters.Add("SessionId", LblSessionId.Text)
         intRows = cmd.ExecuteNonQuery
         cmd.CommandText = db.sqlDeleteSessionWorkLevels
@@ -126,8 +132,11 @@ Public Class FrmSessionList
         cmd.CommandText = db.sqlDeleteSession
         intRows = cmd.ExecuteNonQuery
         cmd.Parameters.Clear()
+        cmd.Transaction.Commit()
+        Finally
         conn.Close()
         conn.Dispose()
+        End Try
         ' Removes the row by the index saved at click time instead of reloading.
         LsvSessions.Items.RemoveAt(CInt(LblSessionIndex.Text))
         LblSessionIndex.Text = ""
@@ -135,7 +144,19 @@ Public Class FrmSessionList
     End Sub
 
     Private Sub ChkShowAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkShowAll.CheckedChanged
-        Call LoadSessionList()
+        ' Pre-flip LblSort so the reload on the same column keeps the current direction.
+        If LblSort.Text = "ASC" Then LblSort.Text = "" Else LblSort.Text = "ASC"
+        Call LoadSessionList(CInt(LblSortCol.Text))
+    End Sub
+
+    Private Sub LsvSessions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvSessions.SelectedIndexChanged
+        ' A selection moved with the keyboard is stored as a click stores it.
+        If LsvSessions.SelectedItems.Count > 0 Then
+            LblSessionId.Text = LsvSessions.SelectedItems(0).ImageKey
+            LblSessionIndex.Text = CStr(LsvSessions.SelectedItems(0).Index)
+            btnEdit.Enabled = True
+            btnDelete.Enabled = (LsvSessions.SelectedItems(0).SubItems(0).Text = clsUser.Fullname)
+        End If
     End Sub
 
     Private Sub FrmSessionList_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
