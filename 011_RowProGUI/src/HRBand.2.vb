@@ -37,11 +37,14 @@ Public Class HRBand
                 dadSplits.SelectCommand = New OleDbCommand("SELECT HR, Watts FROM Split WHERE RowId=@id and SplitTypeID=" & 1 & " and HR < " & CInt(0.9 * gvintMaxHR), dbcSplits)
                 ' OleDb binds parameters by position, not by name, so "Id" still fills @id.
                 dadSplits.SelectCommand.Parameters.Add("Id", OleDbType.Integer).Value = gvintTestRowId
-                dbcSplits.Open()
-                dadSplits.Fill(dsSplits)
-                dadSplits.SelectCommand.Parameters.Clear()
-                dbcSplits.Close()
-                dbcSplits.Dispose()
+                Try
+                    dbcSplits.Open()
+                    dadSplits.Fill(dsSplits)
+                    dadSplits.SelectCommand.Parameters.Clear()
+                Finally
+                    dbcSplits.Close()
+                    dbcSplits.Dispose()
+                End Try
                 ' The row count is taken before any outlier is removed. The recursion compares
                 ' later counts against this starting value.
                 SetPaceCoefficients(dsSplits, dsSplits.Tables(0).Rows.Count)
@@ -82,13 +85,17 @@ Public Class HRBand
         cmdRowTestResult = New OleDbCommand("SELECT MaxHR FROM RowTestResult Where RowID=@RowId", dbcRowTestResult)
         cmdRowTestResult.Parameters.Clear()
         cmdRowTestResult.Parameters.Add("@RowId", OleDbType.Numeric).Value = gvintTestRowId
-        dbcRowTestResult.Open()
-        intMaxHR = cmdRowTestResult.ExecuteScalar
-        ' The same command and its @RowId parameter are reused. SessionTypeID 7 marks a full
-        ' Conconi session.
-        cmdRowTestResult.CommandText = "SELECT Cbool(SessionTypeID=7) FROM Row Where RowID=@RowId"
-        gvboolFullConconi = cmdRowTestResult.ExecuteScalar
-        dbcRowTestResult.Close()
+        Try
+            dbcRowTestResult.Open()
+            intMaxHR = cmdRowTestResult.ExecuteScalar
+            ' The same command and its @RowId parameter are reused. SessionTypeID 7 marks a full
+            ' Conconi session.
+            cmdRowTestResult.CommandText = "SELECT Cbool(SessionTypeID=7) FROM Row Where RowID=@RowId"
+            gvboolFullConconi = cmdRowTestResult.ExecuteScalar
+        Finally
+            dbcRowTestResult.Close()
+            dbcRowTestResult.Dispose()
+        End Try
 
 
         'to account for faulty line in recording splits for a test,
@@ -196,6 +203,13 @@ Public Class HRBand
 
         ' Total sum of squares of HR about its mean.
         dblVariance = dblSumSquareHR - (intHRSum ^ 2 / rwcIntervals.Count)
+
+        If dblVariance = 0 Or Double.IsNaN(gvdblSlope) Or Double.IsInfinity(gvdblSlope) Then
+            gvdblSlope = -1
+            gvdblIntercept = 0
+            gvboolValidTest = False
+            Exit Sub
+        End If
 
         ' The fit passes when 1 - sqrt(SSres/SStot) is at least 0.65. For example, a ratio of 0.09
         ' gives 1 - 0.3 = 0.7 and passes. The removed row is taken out of the dataset itself, so
@@ -328,7 +342,7 @@ Public Class HRBand
     Public ReadOnly Property LowerPace(ByVal Band As String) As Integer
         Get
             ' A slope of -1 marks that no fit exists, as set at declaration and on a failed test.
-            If gvintTestRowId = 0 Or gvdblSlope = -1 Then Return 0
+            If gvintTestRowId = 0 Or gvdblSlope = -1 Or LowerWatts(Band) <= 0 Then Return 0
             ' Seconds per 500 m from watts, using pace = 500 * (2.8 / watts)^(1/3). For example,
             ' 200 W gives about 120 s. Lower watts give a slower, larger pace.
             Return (((2.8 / LowerWatts(Band)) ^ (1 / 3)) * 500)
@@ -337,7 +351,7 @@ Public Class HRBand
 
     Public ReadOnly Property UpperPace(ByVal Band As String) As Integer
         Get
-            If gvintTestRowId = 0 Or gvdblSlope = -1 Then Return 0
+            If gvintTestRowId = 0 Or gvdblSlope = -1 Or UpperWatts(Band) <= 0 Then Return 0
             Return (((2.8 / UpperWatts(Band)) ^ (1 / 3)) * 500)
         End Get
     End Property
@@ -399,6 +413,7 @@ Public Class HRBand
                 gvintMaxAgeHR = 220 - formula.GetAge(gvintUserDOB)
                 gvintMaxHR = gvintMaxAgeHR
                 gvintATHR = gvintMaxHR * 0.9
+                GvboolFullConconi = False
             Case HRBand.HROrigin.Manual
                 gvintMaxHR = gvintAdvancedMaxHR
                 gvintATHR = gvintAdvancedATHR
@@ -408,6 +423,8 @@ Public Class HRBand
                     'this is to allow a user to edit Threshold Heart Rates 
                     'on a completed conconi
                     GvboolFullConconi = True
+                Else
+                    GvboolFullConconi = False
                 End If
             ' Values set by the TestRowId setter are left as they are.
             Case HRBand.HROrigin.TestRow
