@@ -67,10 +67,13 @@ Public Class HRBand
                 da.SelectCommand.Parameters.Add("Id", OleDbType.Integer).Value = gvintTestRowId
 
                 conn.Open()
-                da.Fill(TestResultDS)
-                da.SelectCommand.Parameters.Clear()
-                conn.Close()
-                conn.Dispose()
+                Try
+                    da.Fill(TestResultDS)
+                    da.SelectCommand.Parameters.Clear()
+                Finally
+                    conn.Close()
+                    conn.Dispose()
+                End Try
 
                 ' The starting row count is passed as NumIntervals and never changes, so the
                 ' recursion can drop at most two splits before the test is rejected.
@@ -111,11 +114,15 @@ Public Class HRBand
         cmd.Parameters.Clear()
         cmd.Parameters.Add("@RowId", OleDb.OleDbType.Integer).Value = gvintTestRowId
         conn.Open()
-        TestHR = cmd.ExecuteScalar
-        ' Reuses the same command and its @RowId parameter for the second query.
-        cmd.CommandText = "SELECT Cbool(SessionTypeID=7) FROM Row Where RowID=@RowId"
-        gvboolFullConconi = cmd.ExecuteScalar
-        conn.Close()
+        Try
+            TestHR = cmd.ExecuteScalar
+            ' Reuses the same command and its @RowId parameter for the second query.
+            cmd.CommandText = "SELECT Cbool(SessionTypeID=7) FROM Row Where RowID=@RowId"
+            gvboolFullConconi = cmd.ExecuteScalar
+        Finally
+            conn.Close()
+            conn.Dispose()
+        End Try
 
         If gvboolFullConconi = False Then
             ' DateDiff counts year boundaries crossed, so before the birthday the age is one above
@@ -218,6 +225,14 @@ Public Class HRBand
             Next
 
             SST = SumHRSquared - SumHR ^ 2 / (TestTable.Count)
+
+            ' Splits that all share the same watts or the same heart rate give no usable fit.
+            If SST = 0 Or Double.IsNaN(gvdblSlope) Or Double.IsInfinity(gvdblSlope) Then
+                gvdblSlope = -1
+                gvdblIntercept = 0
+                gvboolValidTest = False
+                Exit Sub
+            End If
 
             ' SP = 1 - sqrt(SSE/SST), so passing at 0.65 needs SSE/SST <= 0.1225, an R squared of
             ' at least 0.8775.
@@ -345,7 +360,9 @@ Public Class HRBand
             Else
                 ' Seconds per 500 m from watts = 2.8 / (seconds per metre)^3. For example, 200 W
                 ' gives 500 * (0.014)^(1/3) ≈ 120.5 s. The lower watts give the slower pace.
-                Return (2.8 / LowerWatts(Band)) ^ (1 / 3) * 500
+                Dim intWatts As Integer = LowerWatts(Band)
+                If intWatts <= 0 Then Return 0
+                Return (2.8 / intWatts) ^ (1 / 3) * 500
             End If
         End Get
     End Property
@@ -355,7 +372,9 @@ Public Class HRBand
             If gvintTestRowId = 0 Or gvdblSlope = -1 Then
                 Return 0
             Else
-                Return (2.8 / UpperWatts(Band)) ^ (1 / 3) * 500
+                Dim intWatts As Integer = UpperWatts(Band)
+                If intWatts <= 0 Then Return 0
+                Return (2.8 / intWatts) ^ (1 / 3) * 500
             End If
         End Get
     End Property
@@ -429,15 +448,14 @@ Public Class HRBand
                 gvintMaxAgeHR = (220 - formula.GetAge(gvintUserDOB))
                 gvintMaxHR = gvintMaxAgeHR
                 gvintATHR = CInt(gvintMaxHR * 0.9)
+                gvboolFullConconi = False
 
             Case HROrigin.Manual
                 gvintMaxHR = gvintAdvancedMaxHR
                 gvintATHR = gvintAdvancedATHR
                 ' With only an AT entered, the bands switch to AT offsets rather than fractions of
                 ' a zero max.
-                If gvintAdvancedMaxHR = 0 Then
-                    gvboolFullConconi = True
-                End If
+                gvboolFullConconi = (gvintAdvancedMaxHR = 0)
 
             Case HROrigin.TestRow
                 'Do nothing, setting the testrow handles everything
@@ -482,9 +500,10 @@ Public Class InRowStrings
     End Function
 
     ''' <summary>
-    ''' Each call appends the five pairs again to the shared collection, and nothing clears it.
+    ''' Each call clears the shared collection and fills it with the five pairs.
     ''' </summary>
     Public Function GetStringPairs() As Collection
+        colStringPair.Clear()
         AddStringPair(1, "Here is some text")
         AddStringPair(2, "Here is some more text")
         AddStringPair(3, "Here is some small text")
