@@ -269,6 +269,7 @@ Public Class JustRowSession
             oleConn = New OleDb.OleDbConnection(DBConnectionString)
             ' The ID is taken before the connection opens, outside the transaction.
             Me.intRowID = db.GetNextID("Row", "RowID")
+            Try
             oleConn.Open()
             oleTran = oleConn.BeginTransaction(IsolationLevel.ReadCommitted)
             Cmd = New OleDb.OleDbCommand(db.sqlCreateRow, oleConn)
@@ -303,8 +304,11 @@ Public Class JustRowSession
             End With
             db.ExecuteNonQuery(Cmd)
             oleTran.Commit()
-            Cmd.Dispose()
-            oleConn.Dispose()
+            Finally
+                If Not Cmd Is Nothing Then Cmd.Dispose()
+                If Not oleTran Is Nothing Then oleTran.Dispose()
+                oleConn.Dispose()
+            End Try
         End If
 
         CreateRow = Me.intRowID
