@@ -47,6 +47,16 @@ Friend Class ListViewComparer
             string_y = item_y.SubItems(m_ColumnNumber).Text
         End If
 
+        ' In the date, time and number columns an empty cell sorts before any filled cell.
+        If m_ColumnNumber >= 1 AndAlso m_ColumnNumber <= 5 AndAlso m_ColumnNumber <> 3 _
+            AndAlso (string_x = "" OrElse string_y = "") Then
+            If m_SortOrder = SortOrder.Ascending Then
+                Return String.Compare(string_x, string_y)
+            Else
+                Return String.Compare(string_y, string_x)
+            End If
+        End If
+
         ' Compare them.
         Select Case m_ColumnNumber
             'Date
