@@ -202,7 +202,7 @@ Module PM3SmartCardFunctions
         ' the second byte gives 0 to 15.
         Year = CInt(IIf(GetIntegerFromBytes(StartRec, 1, 0, 0) = 1, 16, 0) + (GetIntegerFromBytes(StartRec + 1, 1, 4, 7)))
 
-        If IsDate(Year & "-" & MonthName(Month, True) & "-20" & Format(Day, "00")) Then
+        If Month >= 1 AndAlso Month <= 12 AndAlso IsDate(Year & "-" & MonthName(Month, True) & "-20" & Format(Day, "00")) Then
             GetDateFromBytes = DateValue(Year & "-" & MonthName(Month, True) & "-20" & Format(Day, "00"))
         Else
             ' Text that does not parse as a date gives the default Date value instead of an error.
@@ -308,7 +308,7 @@ Module PM3SmartCardFunctions
     ' ---------------------------------------------------------------------------------------------
     Public Function SaveTextToFile(ByVal strData As String, _
                             ByVal FullPath As String, _
-                            Optional ByVal ErrInfo As String = "") As Boolean
+                            Optional ByRef ErrInfo As String = "") As Boolean
 
         ' Declare Local Variables
         Dim objWriter As System.IO.StreamWriter
