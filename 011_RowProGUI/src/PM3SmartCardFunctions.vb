@@ -86,9 +86,9 @@ Module PM3SmartCardFunctions
         ' the string below is "21-Mar-2012". The 7-bit value forms the year after "20" and this
         ' 5-bit value the day.
         intYear = CInt(IIf(GetIntegerFromBytes(StartRec, 1, 0, 0) = 1, 16, 0) + GetIntegerFromBytes(StartRec + 1, 1, 4, 7))
-        ' MonthName raises an exception for a month of 0 or above 12 before this check runs.
+        ' A month of 0 or above 12 is not passed to MonthName and falls to the Else branch.
         ' Nothing converts to Date.MinValue.
-        If IsDate(intYear & "-" & MonthName(intMonth, True) & "-20" & Format(intDayOfMonth, "00")) Then
+        If intMonth >= 1 AndAlso intMonth <= 12 AndAlso IsDate(intYear & "-" & MonthName(intMonth, True) & "-20" & Format(intDayOfMonth, "00")) Then
             Return DateValue(intYear & "-" & MonthName(intMonth, True) & "-20" & Format(intDayOfMonth, "00"))
         Else
             Return Nothing
@@ -136,7 +136,7 @@ Module PM3SmartCardFunctions
 
     Public Function SaveTextToFile(ByVal strData As String, _
                                    ByVal FullPath As String, _
-                                   Optional ByVal ErrInfo As String = "") As Boolean
+                                   Optional ByRef ErrInfo As String = "") As Boolean
         '**************************************************************************
         '   NAME:               SaveTextToFile
         '
