@@ -44,6 +44,7 @@ Public Class PaceTimePicker
         End Get
         Set(ByVal Value As Integer)
             mdMinutesDig = Value
+            SetDisplayFromSeconds(GetSecondCount())
         End Set
     End Property
 
@@ -238,6 +239,7 @@ Public Class PaceTimePicker
 #Region "Increment/decrement"
 
     Private Sub HandleNumericKeypress(ByVal CurrChar As Char)
+        If txtTime.SelectionLength = 0 Then TimeComponentSel()
         Dim SelectionStart As Integer = txtTime.SelectionStart
         Dim SelectionLngth As Integer = txtTime.SelectionLength
         Dim txtTimeText As String = txtTime.Text
@@ -484,6 +486,7 @@ Public Class PaceTimePicker
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
         ResizeControl()
+        MyBase.OnResize(e)
     End Sub
 
     Public Overrides Property Text() As String
