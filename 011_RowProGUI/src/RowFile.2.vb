@@ -158,7 +158,7 @@ Public Class RowFile
                     writer.Write(nextLine)
                     If (TypeOf (itm) Is String) Then
                         writer.Write(""""c)
-                        writer.Write(itm)
+                        writer.Write(CStr(itm).Replace("""", """"""))
                         writer.Write(""""c)
                     Else
                         If Not IsDBNull(itm) Then
@@ -331,6 +331,7 @@ Public Class RowFile
         intNumOfSplits = 0
 
         'Read file
+        Try
         Do While srReader.Peek <> -1
             strLine = srReader.ReadLine
 
@@ -595,9 +596,10 @@ Public Class RowFile
         drnew.Item("Oar") = clsUser.Visual.OarEmblem
         lvobjVisual.Rows.Add(drnew)
 
-
-        srReader.Close()
-        fs.Close()
+        Finally
+            srReader.Close()
+            fs.Close()
+        End Try
 
         Me.SaveRowfile(lvobjDataset, False)
 
@@ -629,6 +631,8 @@ Public Class RowFile
 
         'Open connection to database
         lvobjDBConnection.Open()
+
+        Try
 
         'initialise transaction
         lvobjTransaction = lvobjDBConnection.BeginTransaction(System.Data.IsolationLevel.ReadCommitted)
@@ -790,7 +794,15 @@ Public Class RowFile
 
         lvobjTransaction.Commit()
 
-        lvobjDBCommand.Dispose()
+        Catch
+            If lvobjTransaction IsNot Nothing Then lvobjTransaction.Rollback()
+            Throw
+        Finally
+            If lvobjTransaction IsNot Nothing Then lvobjTransaction.Dispose()
+            lvobjDBCommand.Dispose()
+            lvobjDBConnection.Close()
+            lvobjDBConnection.Dispose()
+        End Try
 
         If lvblnCompetitor = True And blnRowingLog = False Then
             vb.MsgBox("The row has been successfully imported! As The user name on the imported row was different to your user name the imported row has been placed in the Competitor Log.", MsgBoxStyle.Information, "Row Imported")
