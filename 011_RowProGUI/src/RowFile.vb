@@ -144,7 +144,7 @@ Public Class RowFile
 					sw.Write(strSep)
 					If TypeOf o Is String Then
 						sw.Write(""""c)
-						sw.Write(o)
+						sw.Write(CStr(o).Replace("""", """"""))
 						sw.Write(""""c)
 					Else
 						If Not IsDBNull((o)) Then
@@ -236,8 +236,11 @@ Public Class RowFile
 		Dim objStreamWriter As New FileStream(filename, FileMode.Open)
 
 		intAttempts = 0
-		ds.ReadXml(objStreamWriter)
-		objStreamWriter.Close()
+		Try
+			ds.ReadXml(objStreamWriter)
+		Finally
+			objStreamWriter.Close()
+		End Try
 
 		' restrict the number of times that you can have a try prompt...
 		strPassword = ds.Tables("RowFile").Rows(0)("Password")
@@ -300,6 +303,7 @@ Public Class RowFile
 
 		sr = New StreamReader(objStreamReader)
 
+		Try
 		Do While sr.Peek <> -1
 			s = sr.ReadLine()
 
@@ -494,8 +498,10 @@ Public Class RowFile
 		rv("Boat") = clsUser.Visual.Boat
 		rv("Oar") = clsUser.Visual.OarEmblem
 		dtVisual.Rows.Add(rv)
-		sr.Close()
-		objStreamReader.Close()
+		Finally
+			sr.Close()
+			objStreamReader.Close()
+		End Try
 
 		SaveRowfile(ds, False)
 
@@ -527,6 +533,7 @@ Public Class RowFile
 		transaction = cn.BeginTransaction(IsolationLevel.ReadCommitted)
 		cmdInsert.Transaction = transaction
 
+		Try
 		lviRowID = db.GetNextID("Row", "RowID")
 		' in all of these cases if a blank comes in treat it as a zero
 		'  RowerTypeID, SessionOriginID, EventTypeID, SessionTypeID
@@ -675,6 +682,12 @@ Public Class RowFile
 
 		transaction.Commit()
 		cmdInsert.Dispose()
+		Catch
+			transaction.Rollback()
+			Throw
+		Finally
+			cn.Close()
+		End Try
 
 		If lvsblnDifferentCreator And Not blnRowingLog Then
 			MessageBox(MLString.ml_string(1335, "Row Imported"), MLString.ml_string(1336, "The row has been successfully imported! As The user name on the imported row was different to your user name the imported row has been placed in the Competitor Log."), MessageBoxStyle.Information)
