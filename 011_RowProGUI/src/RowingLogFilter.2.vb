@@ -106,6 +106,7 @@ Public Class RowingLogFilter
         If IsNothing(DefaultVal) Then DefaultVal = ""
 
         Cn.Open()
+        Try
         Dim R As OleDb.OleDbDataReader = Cmd.ExecuteReader
 
         Do While R.Read
@@ -127,8 +128,10 @@ Public Class RowingLogFilter
             Ctrl.Items(0).Selected = True
         End If
 
+        Finally
         Cn.Close()
         Cn.Dispose()
+        End Try
     End Sub
 
 #End Region
