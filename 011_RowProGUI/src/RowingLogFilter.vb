@@ -115,6 +115,7 @@ Public Class RowingLogFilter
         Dim dbCommand As New OleDbCommand(CommandText, dbConnection)
         ' Nothing becomes "" so that the ToString call in the loop works.
         If IsNothing(DefaultVal) Then DefaultVal = ""
+        Try
         dbConnection.Open()
         Dim DataReader As OleDbDataReader = dbCommand.ExecuteReader
         Formula = New clsFormula
@@ -137,8 +138,10 @@ Public Class RowingLogFilter
         ' selected only when no item matched the default.
         Ctrl.Items.Insert(0, "All")
         If foundDefault = False Then Ctrl.Items(0).Selected = True
+        Finally
         dbConnection.Close()
         dbConnection.Dispose()
+        End Try
     End Sub
 
     Public Function GetSQLString() As String
