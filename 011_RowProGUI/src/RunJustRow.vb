@@ -388,6 +388,7 @@ Public Class JustRowSession
             ' part of the transaction.
             intRowID = db.GetNextID("Row", "RowID")
 
+            Try
             'Open DB connections and start a transaction
             conDBConnection.Open()
             ' Both inserts share one transaction, so the row and its user link are committed
@@ -432,9 +433,12 @@ Public Class JustRowSession
             'Commit the changes
             trnDBTransaction.Commit()
 
+            Finally
             'Finished with the command
-            cmdDBCommand.Dispose()
+            If Not cmdDBCommand Is Nothing Then cmdDBCommand.Dispose()
+            If Not trnDBTransaction Is Nothing Then trnDBTransaction.Dispose()
             conDBConnection.Dispose()
+            End Try
         End If
 
         Return intRowID
@@ -600,6 +604,7 @@ Public Class uclJustRowEnded
                         clsSession.RowID = JustRowSession.GetInstance.CreateRow 'Original Row
                         clsSession.SaveRow(JustRowSession.GetInstance.StartSession, 0, 0, PromptForm.chkSaveStrokes.Checked, clsUser.Fullname, PromptForm.chkSlide.Checked)
                     End If
+                    PromptForm.Dispose()
                 End If
 
                 ' The loading form is shown only when another just row is about to be started.
