@@ -10,6 +10,7 @@ Public Class SessionDefaults
     Private gvstrCheckList, gvstrCourse As String
     Private formula As New clsFormula
     Private gvintDutyCycle As Integer
+    Private gvintCreated As Integer
 
     Property WarmUpTime() As Date
         Get
@@ -178,7 +179,9 @@ Public Class SessionDefaults
         da.SelectCommand.Parameters.Add("UserId", OleDb.OleDbType.Integer).Value = UserId
 
         cn.Open()
+        On Error GoTo FillFailed
         da.Fill(ds, "UserSessionDefault")
+        On Error GoTo 0
         cn.Close()
         cn.Dispose()
 
@@ -204,17 +207,23 @@ Public Class SessionDefaults
             gvblnTrngDetails = CBool(ds.Tables("UserSessionDefault").Rows(0)("ShowTrngDetails"))
             ' SaveStrokes is not in the column list copied from the template, so a newly created
             ' row holds whatever the table gives it.
-            gvblnSaveStrokes = CBool(IIf(IsError(ds.Tables("UserSessionDefault").Rows(0)("SaveStrokes")), False, ds.Tables("UserSessionDefault").Rows(0)("SaveStrokes")))
+            gvblnSaveStrokes = CBool(IIf(ds.Tables("UserSessionDefault").Rows(0)("SaveStrokes") Is DBNull.Value, False, ds.Tables("UserSessionDefault").Rows(0)("SaveStrokes")))
             gvintDutyCycle = CInt(ds.Tables("UserSessionDefault").Rows(0)("DutyCycle"))
 
         Else
 
-            ' The template row must exist. Without it the insert adds nothing, and this call finds
-            ' no row again and repeats.
+            ' The template row must exist. Without it the insert adds nothing, and the fields keep
+            ' their current values.
             CreateSessionDefaults(UserId)
-            GetSessionDefaults(UserId)
+            If gvintCreated > 0 Then GetSessionDefaults(UserId)
 
         End If
+        Exit Sub
+
+FillFailed:
+        cn.Close()
+        cn.Dispose()
+        Throw Err.GetException()
 
     End Sub
 
@@ -262,11 +271,15 @@ Public Class SessionDefaults
                                           "HRMType, Course, SPlitNo, SplitDistance, SplitTime, SplitType, UseChecklist, Checklist, ShowTrngDetails, DutyCycle From " & _
                                          "UserSessionDefaults Where UserId = 0", cn)
 
+        gvintCreated = 0
         cn.Open()
-        cm.ExecuteNonQuery()
-        cm.Parameters.Clear()
-        cn.Close()
-        cn.Dispose()
+        Try
+            gvintCreated = cm.ExecuteNonQuery()
+            cm.Parameters.Clear()
+        Finally
+            cn.Close()
+            cn.Dispose()
+        End Try
 
     End Sub
 
