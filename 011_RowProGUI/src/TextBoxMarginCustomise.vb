@@ -380,7 +380,7 @@ Public Class TextBoxMarginCustomise
         g = Graphics.FromHdc(myHdc)
 
         ' Draw the image
-        If m_customPainter Is Nothing Then
+        If m_image IsNot Nothing Then
             Dim height As Integer = m_image.Height
             ' Drawing at x = 2 inside a width+10 margin leaves an 8-pixel gap before the text. For
             ' example, a 16-pixel image sits in a 26-pixel margin.
