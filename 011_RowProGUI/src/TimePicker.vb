@@ -254,6 +254,14 @@ Public Class TimePicker
         txtTime.SelectionLength = 2
     End Sub
 
+    ''' <summary>
+    ''' Makes the selection exactly one whole two-character part.
+    ''' </summary>
+    Private Sub SnapToTimeComponent()
+        If CurrentTimeComponent = 0 Then TimeComponentSel()
+        txtTime.SelectionLength = 2
+    End Sub
+
 
     ''' <summary>
     ''' Clamps the display to whichever limit was crossed and returns False. Max is tested first, so
@@ -286,6 +294,7 @@ Public Class TimePicker
         Dim iCurrPart As Integer
         Dim iNewValue As Integer
 
+        SnapToTimeComponent()
         'get the index of the current
         Dim iStartIndex As Integer = txtTime.SelectionStart
         Dim iSelLen As Integer = txtTime.SelectionLength
@@ -357,6 +366,7 @@ Public Class TimePicker
     Private Sub Increment(ByVal MaxVal As Integer)
         Dim CurrSel As String
         Dim NumVal As Integer
+        SnapToTimeComponent()
 
         Dim CurrStart As Integer = txtTime.SelectionStart
         Dim CurrSelLen As Integer = txtTime.SelectionLength
@@ -383,6 +393,7 @@ Public Class TimePicker
     Private Sub Decrement(ByVal MaxVal As Integer)
         Dim CurrSel As String
         Dim NumVal As Integer
+        SnapToTimeComponent()
 
         Dim CurrStart As Integer = txtTime.SelectionStart
         Dim CurrSelLen As Integer = txtTime.SelectionLength
@@ -427,15 +438,18 @@ Public Class TimePicker
         Do While gvbInSpin
         Loop
         gvbInSpin = True
-        txtTime.Focus()
-        If (spnTime.Value = 1) Then
-            Increment(GetMaxTmeCmp())
-        Else
-            Decrement(GetMaxTmeCmp())
-        End If
-        txtTime.SelectionStart = CurrStart
-        txtTime.SelectionLength = CurrSelLen
-        gvbInSpin = False
+        Try
+            txtTime.Focus()
+            If (spnTime.Value = 1) Then
+                Increment(GetMaxTmeCmp())
+            Else
+                Decrement(GetMaxTmeCmp())
+            End If
+            txtTime.SelectionStart = CurrStart
+            txtTime.SelectionLength = CurrSelLen
+        Finally
+            gvbInSpin = False
+        End Try
     End Sub
 
 #End Region
@@ -554,6 +568,7 @@ Public Class TimePicker
         Dim milli As Integer
         Dim strDisplayTime As String
 
+        NumSeconds = Int((NumSeconds + 0.005D) * 100) / 100
         If (Int(NumSeconds / 3600) >= 1) Then
             hr = CInt(Int(NumSeconds / 3600))
             NumSeconds -= hr * 3600
@@ -669,6 +684,7 @@ Public Class TimePicker
     End Property
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        MyBase.OnResize(e)
         ResizeControl()
     End Sub
 #End Region
