@@ -135,8 +135,8 @@ Public Class TrainingPlanDefaults
 
     ''' <summary>
     ''' Loads the row for UserId into the fields. If the user has no row yet, the UserId 0 row is
-    ''' copied for them and the load runs again. A UserId 0 row must therefore exist, because it is
-    ''' the template.
+    ''' copied for them and the load runs again. Without a UserId 0 row nothing is copied, and the
+    ''' fields keep their current values.
     ''' </summary>
     Friend Sub GetTrainingPlanDefaults(Optional ByVal UserId As Integer = 0)
         Dim cnn As New OleDbConnection(db.DBConnectionString)
@@ -147,10 +147,13 @@ Public Class TrainingPlanDefaults
         ' @UserID.
         cmd.SelectCommand = New OleDbCommand("Select * from UserTrainingPlanDefaults where UserId = @UserID", cnn)
         cmd.SelectCommand.Parameters.Add("UserId", OleDbType.Integer).Value = UserId
-        cnn.Open()
-        cmd.Fill(tempDS, "UserTrainingPlanDefault")
-        cnn.Close()
-        cnn.Dispose()
+        Try
+            cnn.Open()
+            cmd.Fill(tempDS, "UserTrainingPlanDefault")
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+        End Try
         If tempDS.Tables.Item("UserTrainingPlanDefault").Rows.Count > 0 Then
             With tempDS.Tables.Item("UserTrainingPlanDefault")
                 ' Fields are assigned directly rather than through the properties, so loading
@@ -172,8 +175,7 @@ Public Class TrainingPlanDefaults
             End With
         Else
 
-            CreateTrainingPlanDefaults(UserId)
-            GetTrainingPlanDefaults(UserId)
+            If CreateTrainingPlanDefaults(UserId) > 0 Then GetTrainingPlanDefaults(UserId)
 
         End If
 
@@ -190,15 +192,18 @@ Public Class TrainingPlanDefaults
         Dim cnn As New OleDbConnection(db.DBConnectionString)
         Dim cmd As New OleDbCommand(Sql, cnn)
 
-        cnn.Open()
-        ' Value is added before the user id because the placeholders are bound in the order they
-        ' appear in the SQL.
-        cmd.Parameters.Add("Value", Value)
-        cmd.Parameters.Add("UserID", clsUser.UserID)
-        cmd.ExecuteNonQuery()
-        cmd.Parameters.Clear()
-        cnn.Close()
-        cnn.Dispose()
+        Try
+            cnn.Open()
+            ' Value is added before the user id because the placeholders are bound in the order they
+            ' appear in the SQL.
+            cmd.Parameters.Add("Value", Value)
+            cmd.Parameters.Add("UserID", clsUser.UserID)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+        End Try
 
     End Sub
     ''' <summary>
@@ -206,17 +211,20 @@ Public Class TrainingPlanDefaults
     ''' text holds only digits. For example, UserId 5 gives "Select 5, YearsRowing, ... From
     ''' UserTrainingPlanDefaults Where UserId = 0".
     ''' </summary>
-    Private Sub CreateTrainingPlanDefaults(ByVal UserId As Integer)
+    Private Function CreateTrainingPlanDefaults(ByVal UserId As Integer) As Integer
         Dim Sql As String = "Insert into UserTrainingPlanDefaults(UserId, YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance) " & _
         "Select " & UserId & ", YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance " & _
         "From UserTrainingPlanDefaults Where UserId = 0"
         Dim cnn As New OleDbConnection(db.DBConnectionString)
         Dim cmd As New OleDbCommand(Sql, cnn)
 
-        cnn.Open()
-        cmd.ExecuteNonQuery()
-        cmd.Parameters.Clear()
-        cnn.Close()
-        cnn.Dispose()
-    End Sub
+        Try
+            cnn.Open()
+            CreateTrainingPlanDefaults = cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+        End Try
+    End Function
 End Class
