@@ -365,14 +365,16 @@ Public Class User
         cmdGetUserDetails.Parameters.Add("@UserID", Data.OleDb.OleDbType.Integer).Value = CurrentUserID
         rdrGetUserDetails = cmdGetUserDetails.ExecuteReader
         ' From here on, any failed read or conversion is skipped and the next statement runs, so a
-        ' bad or null column leaves that field at whatever value it held before this call instead
-        ' of stopping the load.
+        ' bad or null column leaves that field at its default value instead of stopping the load.
         On Error Resume Next
         ' If no row matches, the loop body never runs and the previous id and details stay in
         ' place, yet the title and last login below are still updated.
         While rdrGetUserDetails.Read
 
             With Me
+                ' Start from the default values so no field keeps the previous user's data.
+                LogOutCurrentUser()
+                LoadingUser = True
                 ' The id is set before the defaults are read so that session and training plan
                 ' defaults load for this user.
                 .intUserID = CurrentUserID
@@ -419,6 +421,7 @@ Public Class User
 
     Public Function SetTest(ByVal TestID As Object) As Boolean
         ' TestRowId is set before the check because ValidTest judges the test currently assigned.
+        Dim intPreviousTestId As Integer = Heartrates.TestRowId
         Heartrates.TestRowId = CInt(TestID)
         ' Zero is always accepted and clears the test choice.
         If (Heartrates.ValidTest Or (TestID = 0)) Then
@@ -429,6 +432,7 @@ Public Class User
             Heartrates.TestRowId = CInt(TestID)
         Else
             MsgBox("This test could not be used to determine Maximum" & " Heart rate and HR Bands!", MsgBoxStyle.Exclamation)
+            Heartrates.TestRowId = intPreviousTestId
             SetTest = False
         End If
     End Function
@@ -618,9 +622,9 @@ Public Class User
         If Me.intUserID = 0 Then
             CmbCtrl.SelectedIndex = 0
         Else
-            ' FindString matches a case-insensitive prefix, so the first listed user whose name
-            ' begins with this text is selected; with no match the guest at index 0 is used.
-            Dim findIndex As Integer = CmbCtrl.FindString(Trim(clsUser.FirstNames & " " & clsUser.Surname))
+            ' FindStringExact matches the whole name, ignoring case, so the first listed user with
+            ' exactly this name is selected; with no match the guest at index 0 is used.
+            Dim findIndex As Integer = CmbCtrl.FindStringExact(Trim(clsUser.FirstNames & " " & clsUser.Surname))
             If findIndex < 0 Then
                 findIndex = 0
             End If
