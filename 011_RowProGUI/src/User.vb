@@ -321,6 +321,7 @@ Public Class User
         Dim Sql As String = db.sqlGetUserDetails
         Dim cnn As New OleDbConnection(db.DBConnectionString)
         Dim cmd As New OleDbCommand(Sql, cnn)
+        On Error GoTo LoadFailed
         cnn.Open()
         cmd.Parameters.Clear()
         ' The parameter name is ignored; OLE DB binds by position.
@@ -329,10 +330,13 @@ Public Class User
         With Me
             ' From here to the end of the method, an error moves on to the next statement.
             ' Convert.ToString turns a DBNull into "", and CType of "" to Integer or Single
-            ' throws. So a null numeric column leaves that field at its previous value. If no row
+            ' throws. So a null numeric column leaves that field at its default value. If no row
             ' matches, the loop body never runs and UserID keeps its old value.
             On Error Resume Next
             While recUser.Read
+                ' Start from the default values so no field keeps the previous user's data.
+                LogOutCurrentUser()
+                LoadingUser = True
                 ' Set before the defaults are loaded, so each child object is loaded for the new
                 ' user.
                 intUserID = CurrentUserID
@@ -385,6 +389,11 @@ Public Class User
                     NetServerConnection.SwitchUser()
                 End If
         End Select
+        Exit Sub
+LoadFailed:
+        cnn.Close()
+        LoadingUser = False
+        Throw Err.GetException()
     End Sub
     ''' <summary>
     ''' TestRowId is set first so ValidTest judges the requested test. TestID 0 is always accepted
@@ -392,6 +401,7 @@ Public Class User
     ''' Nothing is written to the database when the test is rejected.
     ''' </summary>
     Public Function SetTest(ByVal TestID As Object) As Boolean
+        Dim intPreviousTestId As Integer = Heartrates.TestRowId
         Heartrates.TestRowId = CType(TestID, Int32)
         If Heartrates.ValidTest Or TestID = 0 Then
             SetTest = True
@@ -400,6 +410,7 @@ Public Class User
             Heartrates.TestRowId = CType(TestID, Integer)
             Return True
         End If
+        Heartrates.TestRowId = intPreviousTestId
         Messaging.MessageBox(ml_string(1254, "Unable to Use Test"), ml_string(1253, "This test could not be used to determine Maximum Heart rate and HR Bands!"), Messaging.MessageBoxStyle.Exclamation)
         Return False
     End Function
@@ -422,14 +433,17 @@ Public Class User
             Dim cnn As New OleDbConnection(db.DBConnectionString)
             Dim cmd As New OleDbCommand(Sql, cnn)
 
-            cnn.Open()
-            ' Added in placeholder order: @Value first, then @UserId.
-            cmd.Parameters.Add("@Value", Value)
-            cmd.Parameters.Add("@UserID", UserID)
-            cmd.ExecuteNonQuery()
-            cmd.Parameters.Clear()
-            cnn.Close()
-            cnn.Dispose()
+            Try
+                cnn.Open()
+                ' Added in placeholder order: @Value first, then @UserId.
+                cmd.Parameters.Add("@Value", Value)
+                cmd.Parameters.Add("@UserID", UserID)
+                cmd.ExecuteNonQuery()
+                cmd.Parameters.Clear()
+            Finally
+                cnn.Close()
+                cnn.Dispose()
+            End Try
         End If
     End Sub
 
@@ -565,14 +579,18 @@ Public Class User
     Private Sub UpdateUserTable()
         Dim cnn As New OleDbConnection(db.DBConnectionString)
         Dim cmd As OleDbCommand
-        cnn.Open()
-        ' The command text is replaced straight away, so db.sqlCreateRow is never executed here.
-        cmd = New OleDbCommand(db.sqlCreateRow, cnn)
-        cmd.CommandText = "UPDATE [User] SET FirstNames = '' WHERE FirstNames IS NULL "
-        cmd.ExecuteNonQuery()
-        cmd.CommandText = "UPDATE [User] SET Surname = '' WHERE Surname IS NULL "
-        cmd.ExecuteNonQuery()
-        cnn.Close()
+        Try
+            cnn.Open()
+            ' The command text is replaced straight away, so db.sqlCreateRow is never executed here.
+            cmd = New OleDbCommand(db.sqlCreateRow, cnn)
+            cmd.CommandText = "UPDATE [User] SET FirstNames = '' WHERE FirstNames IS NULL "
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "UPDATE [User] SET Surname = '' WHERE Surname IS NULL "
+            cmd.ExecuteNonQuery()
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Shows the prompt only while the user's setting is non-zero. Text must be RTF. Controls are
