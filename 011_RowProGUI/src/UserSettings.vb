@@ -32,10 +32,13 @@ Public Class UserSettings
         sql.SelectCommand = New OleDb.OleDbCommand("SELECT * FROM SettingType LEFT OUTER JOIN UserSettings ON (SettingType.SettingTypeID = UserSettings.SettingTypeID AND UserID = @UserID) WHERE SettingType.SettingTypeID = @SettingTypeID", dbConnection)
         sql.SelectCommand.Parameters.Add("@UserID", OleDb.OleDbType.Integer).Value = UserID
         sql.SelectCommand.Parameters.Add("@SettingTypeID", OleDb.OleDbType.Integer).Value = SettingTypeID
-        dbConnection.Open()
-        sql.Fill(DS, "UserSettings")
-        dbConnection.Close()
-        dbConnection.Dispose()
+        Try
+            dbConnection.Open()
+            sql.Fill(DS, "UserSettings")
+        Finally
+            dbConnection.Close()
+            dbConnection.Dispose()
+        End Try
 
         If DS.Tables("UserSettings").Rows.Count > 0 Then
             Dim DefaultValue As String
@@ -87,20 +90,23 @@ Public Class UserSettings
                 dbCommand.Parameters.AddWithValue("@DataValue", If(value, String.Empty))
         End Select
 
-        dbConnection.Open()
-        dbCommand.Parameters.Add("@UserID", UserID)
-        dbCommand.Parameters.Add("@SettingTypeID", SettingTypeID)
-        ' OLE DB binds parameters by position, not name. The insert needs UserID,
-        ' SettingTypeID and DataValue in column order, while the update added DataValue first
-        ' to match its SET coming before its WHERE.
-        If existingRows = "0" Then
-            dbCommand.Parameters.AddWithValue("@DataValue", If(value, String.Empty))
-        End If
-        dbCommand.ExecuteNonQuery()
-        dbCommand.Parameters.Clear()
-
-        dbConnection.Close()
-        dbConnection.Dispose()
+        Try
+            dbConnection.Open()
+            dbCommand.Parameters.Add("@UserID", UserID)
+            dbCommand.Parameters.Add("@SettingTypeID", SettingTypeID)
+            ' OLE DB binds parameters by position, not name. The insert needs UserID,
+            ' SettingTypeID and DataValue in column order, while the update added DataValue first
+            ' to match its SET coming before its WHERE.
+            If existingRows = "0" Then
+                dbCommand.Parameters.AddWithValue("@DataValue", If(value, String.Empty))
+            End If
+            dbCommand.ExecuteNonQuery()
+            dbCommand.Parameters.Clear()
+        Finally
+            dbConnection.Close()
+            dbConnection.Dispose()
+            dbCommand.Dispose()
+        End Try
 
     End Sub
 
