@@ -16,6 +16,7 @@ Public Class VenueRace
         daVenueRace.SelectCommand.Parameters.Add("VenueRaceID", OleDbType.Integer).Value = VenueRaceID
 
         dbConn.Open()
+        Try
 
         daVenueRace.Fill(dsVenueRace, "VenueRace")
 
@@ -60,8 +61,10 @@ Public Class VenueRace
 
         End If
 
+        Finally
         dbConn.Close()
         dbConn.Dispose()
+        End Try
     End Sub
 
     Public Sub New()
@@ -187,8 +190,8 @@ Public Class VenueRace
         Dim blnUpdate As Boolean = False
 
         ' An ID of 0 marks a race that has never been saved. The new ID is stored in the field
-        ' before any SQL runs, so the boat and erg rows below are written under it and a second
-        ' Save updates instead of inserting.
+        ' before any SQL runs, so the boat and erg rows below are written under it, and once the
+        ' save succeeds a second Save updates instead of inserting.
         If intVenueRaceID = 0 Then
             intVenueRaceID = db.GetNextID("VenueRace", "VenueRaceID")
 
@@ -225,7 +228,11 @@ Public Class VenueRace
             dbCmd.Parameters.Add(prmID)
         End If
 
+        Dim dbTrans As OleDbTransaction = Nothing
+        Try
         dbConn.Open()
+        dbTrans = dbConn.BeginTransaction()
+        dbCmd.Transaction = dbTrans
 
         ' Write the main record to the database
         dbCmd.ExecuteNonQuery()
@@ -292,8 +299,15 @@ Public Class VenueRace
             Next
         Next
 
+        dbTrans.Commit()
+        Catch
+        If dbTrans IsNot Nothing Then dbTrans.Rollback()
+        If Not blnUpdate Then intVenueRaceID = 0
+        Throw
+        Finally
         dbConn.Close()
         dbConn.Dispose()
+        End Try
     End Sub
 
     Public Function Delete() As Boolean
@@ -308,6 +322,7 @@ Public Class VenueRace
             strSQL = "DELETE FROM VenueRaceErg WHERE VenueRaceID = @VenueRaceID"
             dbCmd.CommandText = strSQL
             dbCmd.Parameters.Add("VenueRaceID", OleDbType.Integer).Value = intVenueRaceID
+            Try
             dbConn.Open()
             dbCmd.ExecuteNonQuery()
 
@@ -319,8 +334,10 @@ Public Class VenueRace
             dbCmd.CommandText = strSQL
             dbCmd.ExecuteNonQuery()
 
+            Finally
             dbConn.Close()
             dbConn.Dispose()
+            End Try
 
             Return True
         Else
