@@ -214,6 +214,7 @@ Public Class Visual
             '   we need to create a new Visual and return
             '   the new VisualId
             gvintVisualId = CreateVisual()
+            gvboolNew = False
         Else
             '   we need to write the current property settings
             '   to the current VisualId
@@ -515,8 +516,8 @@ Public Class Visual
         cnx = New OleDbConnection(DBConnectionString)
         dba = New OleDbDataAdapter
         ds = New DataSet()
-        ' Save runs first, so this object's pending values are written, or a new Visual row is
-        ' inserted, every time a pace boat picture is built.
+        ' Save runs first, so this object's pending values are written every time a pace boat
+        ' picture is built, and a new Visual row is inserted only if none exists yet.
         Save()
         dba.SelectCommand = New OleDbCommand("SELECT Visual.Hair, Visual.Skin, Visual.Shirt, Visual.Shorts, Visual.Boat, Visual.Oar FROM Visual INNER JOIN Boat ON Visual.VisualId = Boat.VisualId WHERE BoatId = @BoatId", cnx)
         dba.SelectCommand.Parameters.Add("BoatId", OleDbType.Integer).Value = intPaceBoatID
