@@ -240,6 +240,7 @@ Public Class Visual
 
         Else
             gvintVisualId = CreateVisual()
+            gvboolNew = False
         End If
     End Sub
 
