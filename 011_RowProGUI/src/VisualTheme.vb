@@ -71,10 +71,13 @@ Public Class VisualTheme
         ' placeholder.
         sql.SelectCommand.Parameters.Add("VisualThemeId", OleDb.OleDbType.Integer).Value = VisualThemeID
 
-        cnn.Open()
-        sql.Fill(objDS, "VisualTheme")
-        cnn.Close()
-        cnn.Dispose()
+        Try
+            cnn.Open()
+            sql.Fill(objDS, "VisualTheme")
+        Finally
+            cnn.Close()
+            cnn.Dispose()
+        End Try
 
         'if the theme was found, load its visual
         If (objDS.Tables("VisualTheme").Rows.Count > 0) Then
@@ -138,6 +141,7 @@ Public Class VisualTheme
             " VALUES (@VisualThemeID, @Description, @VisualID)", cnn)
 
         'open the connection
+        Try
         cnn.Open()
 
         'assign parameter values
@@ -153,9 +157,11 @@ Public Class VisualTheme
         'break down
         cmd.Parameters.Clear()
 
+        Finally
         'close connection and dispose of objects
         cnn.Close()
         cnn.Dispose()
+        End Try
 
     End Sub
 
