@@ -141,6 +141,7 @@ Public Class InternetConnection
         ' None falls to Case Else in ChangeStatus, which stops the icon animation.
         ChangeStatus(ConnectionStatus.None)
         tmrConnectionTest.Stop()
+        tmrKeepAlive.Stop()
     End Sub
     Public Shared Sub Connect()
         ' Built once, on the first call. The order here is the order in which the sites are
@@ -155,6 +156,7 @@ Public Class InternetConnection
         ' Starting a timer that is already running has no effect. iTick and intRetryCount are
         ' not reset, so a restarted test continues its cycle where it left off.
         tmrConnectionTest.Start()
+        tmrKeepAlive.Start()
     End Sub
 
 
@@ -321,6 +323,7 @@ Public Class InternetConnection
                         Else
                             ChangeStatus(ConnectionStatus.NotConnected)
                         End If
+                        InternetCloseHandle(hInternet)
                         Return
                     End If
                 Next
