@@ -23,6 +23,8 @@ Public Class clsChat
     Private Shared blnMessage As Boolean = False
     Private Shared blnStayOpen As Boolean = False
     Private Shared blnBeep As Boolean = False
+    Private Shared ReadOnly objChatLock As New Object
+    Private Shared blnChatShowing As Boolean = False
 
     Public Property Computer() As String
         Get
@@ -112,7 +114,7 @@ Public Class clsChat
 
     Private Shared Sub RaceClient_OnHideChatWindow() Handles RaceClient.OnHideChatWindow
 
-        frmChat.Close()
+        frmChat.CloseChat()
 
     End Sub
 
@@ -214,29 +216,42 @@ Public Class clsChat
     End Sub
 
     Private Shared Sub RunChat()
-        ' Suppression closes the window unless it was opened by hand.
-        If Not blnStayOpen Then If SuppressChatWindow() Then frmChat.Close() : Return
-        ' blnMessage lets only one pending display run per message or manual open.
-        If Not blnMessage Then Return
-        blnMessage = False
-        If frmChat.Visible Then
-            If frmChat Is Form.ActiveForm Then
-                frmChat.Refresh()
+        Dim frmShow As frmChat = Nothing
+        SyncLock objChatLock
+            ' Suppression closes the window unless it was opened by hand.
+            If Not blnStayOpen Then If SuppressChatWindow() Then frmChat.Close() : Return
+            ' blnMessage lets only one pending display run per message or manual open.
+            If Not blnMessage Then Return
+            blnMessage = False
+            If frmChat.Visible OrElse blnChatShowing Then
+                If frmChat Is Form.ActiveForm Then
+                    frmChat.Refresh()
+                Else
+                    Beep()
+                    frmChat.Activate()
+                    frmChat.Refresh()
+                End If
             Else
-                Beep()
-                frmChat.Activate()
-                frmChat.Refresh()
+                Dim frmN As New frmChat
+                frmChat = frmN
+                blnChatShowing = True
+                If blnBeep Then
+                    Beep()
+                    blnBeep = False
+                End If
+                frmShow = frmN
             End If
-        Else
-            Dim frmN As New frmChat
-            frmChat = frmN
-            If blnBeep Then
-                Beep()
-                blnBeep = False
-            End If
-            ' The whole history is passed in so a new window shows earlier messages. ShowDialog
-            ' blocks this thread until the window closes.
-            frmN.ShowDialog(strTextHistory)
+        End SyncLock
+        ' The whole history is passed in so a new window shows earlier messages. ShowDialog
+        ' blocks this thread until the window closes.
+        If frmShow IsNot Nothing Then
+            Try
+                frmShow.ShowDialog(strTextHistory)
+            Finally
+                SyncLock objChatLock
+                    blnChatShowing = False
+                End SyncLock
+            End Try
         End If
 
     End Sub
