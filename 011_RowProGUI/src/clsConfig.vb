@@ -446,6 +446,7 @@ Public Class clsConfig
             Writer = New XmlTextWriter(ConfigFileName, Nothing)
             Writer.Formatting = Formatting.Indented
             XMLPub.Save(Writer)
+            Writer.Close()
         End If
     End Sub
 
@@ -553,7 +554,7 @@ Public Class clsConfig
 
             Decrypt = encoding.GetString(ms.ToArray)
         Catch ex As Exception
-            Decrypt = ex.Message
+            Decrypt = ""
         End Try
     End Function
 
