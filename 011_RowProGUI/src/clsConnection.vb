@@ -14,8 +14,13 @@ Public Class clsConnection
 
     Public Function InternetConnection(ByVal ConnectionType As ConnectionType, Optional ByVal ShowDialog As Boolean = True) As ConnectionMessage
 
-        Dim frmN As New frmConnection
-        Return frmN.ShowDialog(ConnectionType)
+        If Not ShowDialog Then
+            Return GetConnectionMessage(ConnectionType)
+        End If
+
+        Using frmN As New frmConnection
+            Return frmN.ShowDialog(ConnectionType)
+        End Using
 
     End Function
 
