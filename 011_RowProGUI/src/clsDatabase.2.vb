@@ -540,8 +540,8 @@ Public Sub New()
     
     ' Update User in Row - set the current user anmd name for the row - not used in live sessions only when a row is changed from app to user
         
-    sqlUpdateUserInRow = "UPDATE [Row] SET Name = [User].FirstNames + ' ' + [User].Surname " & _
-                            "FROM [User] WHERE [User].UserID = @UserID"
+    sqlUpdateUserInRow = "UPDATE ([Row] INNER JOIN UserRow ON [Row].RowID = UserRow.RowID) INNER JOIN [User] ON UserRow.UserID = [User].UserID " & _
+                            "SET [Row].Name = [User].FirstNames + ' ' + [User].Surname WHERE [User].UserID = @UserID"
 
     
     ' This insert is used in the SmartCard driven rows (old).
