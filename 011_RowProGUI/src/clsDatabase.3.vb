@@ -50,7 +50,7 @@ Partial Friend Class clsDatabase
     Public Function GetFullDBPath() As String
 
         Dim strDB As String = Config.RowProDB
-        If Left(strDB, 1) = "." Then
+        If Left(strDB, 1) = "." Or strDB = "" Then
             strDB = Application.StartupPath
         Else
             strDB = strDB
@@ -67,11 +67,14 @@ Partial Friend Class clsDatabase
         Dim objCommand As New OleDbCommand(strSQLExpression, objConnection)
         Dim lngResult As Long
 
-        objConnection.Open()
-        ' No row gives 0, but a DBNull result throws.
-        lngResult = CLng(objCommand.ExecuteScalar)
-        objConnection.Close()
-        objConnection.Dispose()
+        Try
+            objConnection.Open()
+            ' No row gives 0, but a DBNull result throws.
+            lngResult = CLng(objCommand.ExecuteScalar)
+        Finally
+            objConnection.Close()
+            objConnection.Dispose()
+        End Try
 
         GetLong = lngResult
 
@@ -95,10 +98,13 @@ Partial Friend Class clsDatabase
             Next
         End If
 
-        objConnection.Open()
-        intResult = CInt(objCommand.ExecuteScalar)
-        objConnection.Close()
-        objConnection.Dispose()
+        Try
+            objConnection.Open()
+            intResult = CInt(objCommand.ExecuteScalar)
+        Finally
+            objConnection.Close()
+            objConnection.Dispose()
+        End Try
 
         GetInteger = intResult
 
@@ -193,10 +199,13 @@ Partial Friend Class clsDatabase
             strTable = Mid(strSQL, lngIndexOf + 5, lngSpace - (lngIndexOf + 5))
         End If
 
-        objConnection.Open()
-        objDataAdapter.Fill(objDataSet, strTable)
-        objConnection.Close()
-        objConnection.Dispose()
+        Try
+            objConnection.Open()
+            objDataAdapter.Fill(objDataSet, strTable)
+        Finally
+            objConnection.Close()
+            objConnection.Dispose()
+        End Try
 
         GetDataSet = objDataSet
 
