@@ -30,7 +30,8 @@ Partial Class clsDatabase
             objCatalog.ActiveConnection = GetConnection()
 
             'Column may have primary index (maybe non-unique, although should always be associated with a key)
-            For Each objIndex In objCatalog.Tables(ForeignKeyTable).Indexes
+            For i As Integer = objCatalog.Tables(ForeignKeyTable).Indexes.Count - 1 To 0 Step -1
+                objIndex = objCatalog.Tables(ForeignKeyTable).Indexes(i)
                 ' Indexes are matched by name, not by the columns they cover.
                 If objIndex.Name = ColumnName Then
                     objCatalog.Tables(ForeignKeyTable).Indexes.Delete(objIndex.Name)
@@ -38,7 +39,8 @@ Partial Class clsDatabase
             Next
 
             'Column may have foreign key
-            For Each objKey In objCatalog.Tables(ForeignKeyTable).Keys
+            For i As Integer = objCatalog.Tables(ForeignKeyTable).Keys.Count - 1 To 0 Step -1
+                objKey = objCatalog.Tables(ForeignKeyTable).Keys(i)
                 'Looking for foreign keys to delete
                 If objKey.Type = ADOX.KeyTypeEnum.adKeyForeign And objKey.RelatedTable = PrimaryKeyTable Then
                     ' Every foreign key on this table that points at PrimaryKeyTable is removed,
