@@ -9,7 +9,7 @@ Partial Friend Class clsDatabase
 	''' than to an instance, and their values are fixed when the code is built.
 	''' </summary>
 	Public Const DBString As Integer = 0
-	Public Const DBInteger As Integer = 0
+	Public Const DBInteger As Integer = 1
 	
 	''' <summary>
 	''' Each query text is a per-instance field with no initial value, so it stays Nothing until
