@@ -121,10 +121,13 @@ Public Class clsErgFloorPlan
       Dim cmd As New OleDbCommand("DELETE FROM ErgAssignment " & _
                                   "WHERE ErgFloorPlanID = " & _
                                   ErgFloorPlanID, cnn)
-      cnn.Open()
-      cmd.ExecuteNonQuery()
-      cnn.Close()
-      cnn.Dispose()
+      Try
+         cnn.Open()
+         cmd.ExecuteNonQuery()
+      Finally
+         cnn.Close()
+         cnn.Dispose()
+      End Try
 
    End Sub
 
@@ -145,6 +148,7 @@ Public Class clsErgFloorPlan
                              "WHERE ErgFloorPlanID = " & _
                              ErgFloorPlanID, cnn)
 
+      Try
       cnn.Open()
 
       cmd.ExecuteNonQuery()  ' clear old assignments
@@ -176,8 +180,10 @@ Public Class clsErgFloorPlan
       Next assignment
 
       cmd.Parameters.Clear()
+      Finally
       cnn.Close()
       cnn.Dispose()
+      End Try
 
    End Sub
 
