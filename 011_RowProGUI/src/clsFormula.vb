@@ -54,14 +54,18 @@ Friend Class clsFormula
             "WeightClass.Maximum >= @Weight", cn)
 
 
-        cn.Open()
-        cm.Parameters.Add("@Gender", OleDbType.VarChar).Value = strGender
-        cm.Parameters.Add("@Age", OleDbType.Integer).Value = intAge
-        cm.Parameters.Add("@Weight", OleDbType.Double).Value = sglWeight
-        GetUserClass = CStr(cm.ExecuteScalar())
-        cm.Parameters.Clear()
-        cn.Close()
-        cn.Dispose()
+        Try
+            cn.Open()
+            cm.Parameters.Add("@Gender", OleDbType.VarChar).Value = strGender
+            cm.Parameters.Add("@Age", OleDbType.Integer).Value = intAge
+            cm.Parameters.Add("@Weight", OleDbType.Double).Value = sglWeight
+            GetUserClass = CStr(cm.ExecuteScalar())
+            cm.Parameters.Clear()
+        Finally
+            cn.Close()
+            cn.Dispose()
+            cm.Dispose()
+        End Try
 
     End Function
 
