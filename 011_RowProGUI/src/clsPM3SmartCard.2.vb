@@ -252,6 +252,7 @@ Public Class clsPM3SmartCard
 
             intWorkoutStart = 16777215
             intNumber = 16777215
+            intTotalWorkouts = 0
 
             ' ArrayList.Reverse works in place, so the user's row list stays reversed after this
             ' call. Rows are chained in this reversed order: the first one written links to
@@ -328,7 +329,7 @@ Public Class clsPM3SmartCard
                     If intAnnualKm > 65535 Then intAnnualKm = 65535
 
                     intAnnualTime = CInt(Math.Floor(udeUser.GetTotalTime(CType(intMonth, PM3SmartCardUser.MonthValue), False) / 100))
-                    If intAnnualTime > 655350 Then intAnnualTime = 655350
+                    If intAnnualTime > 65535 Then intAnnualTime = 65535
 
                     arrWriteData(338 + udeUser.UserID * 222 + i * 74 + (intMonth - 1) * 2 + 22) = GetByteFromInteger(intAnnualKm, 2, 0)
                     arrWriteData(338 + udeUser.UserID * 222 + i * 74 + (intMonth - 1) * 2 + 23) = GetByteFromInteger(intAnnualKm, 2, 1)
