@@ -349,6 +349,7 @@ Public Class clsPM3SmartCard
             'copy over rows for each user:
 
             intNewRowPointer = 16777215
+            intNumOfPastRows = 0
             ' 16777215 fills three bytes with 255, the same as erased card bytes. The first
             ' row copied for a user gets this as its link, so it marks the end of that user's
             ' chain. If a user has no rows left, the first-row pointer written below also
@@ -443,7 +444,7 @@ Public Class clsPM3SmartCard
                     Dim intDistance As Integer = Math.Floor(objUser.GetTotalDistance(intLoop3, 0) / 10)
                     If intDistance > 65535 Then intDistance = 65535
                     Dim intTime As Integer = Math.Floor(objUser.GetTotalTime(intLoop3, False) / 100)
-                    If intTime > 655350 Then intTime = 655350
+                    If intTime > 65535 Then intTime = 65535
                     arrWriteData(338 + objUser.UserID * 222 + intLoop2 * 74 + (intLoop3 - 1) * 2 + 22) = GetByteFromInteger(intDistance, 2, 0)
                     arrWriteData(338 + objUser.UserID * 222 + intLoop2 * 74 + (intLoop3 - 1) * 2 + 23) = GetByteFromInteger(intDistance, 2, 1)
                     arrWriteData(338 + objUser.UserID * 222 + intLoop2 * 74 + (intLoop3 - 1) * 2 + 46) = GetByteFromInteger(intTime, 2, 0)
@@ -458,13 +459,13 @@ Public Class clsPM3SmartCard
                 'replace checksum
                 Dim intChecksum As Integer = 0
 
-                For intLoop = (340 + intLoop2 * 74) To 411 + 74 * intLoop2
+                For intLoop = (340 + objUser.UserID * 222 + intLoop2 * 74) To 411 + objUser.UserID * 222 + 74 * intLoop2
 
                     intChecksum = intChecksum + arrWriteData(intLoop)
                 Next
 
-                arrWriteData(338 + intLoop2 * 74) = GetByteFromInteger(intChecksum, 2, 0)
-                arrWriteData(338 + intLoop2 * 74 + 1) = GetByteFromInteger(intChecksum, 2, 1)
+                arrWriteData(338 + objUser.UserID * 222 + intLoop2 * 74) = GetByteFromInteger(intChecksum, 2, 0)
+                arrWriteData(338 + objUser.UserID * 222 + intLoop2 * 74 + 1) = GetByteFromInteger(intChecksum, 2, 1)
 
             Next intLoop2
 
