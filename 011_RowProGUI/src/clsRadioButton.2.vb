@@ -42,16 +42,18 @@ Public Class clsRadioButton
 #Region "Private Methods"
     ''' <summary>
     ''' Draws a filled square in Colour at x=4 with a gray outline one pixel larger. Its side is the
-    ''' clip height minus 9, so a 24-pixel clip gives a 15x15 square.
+    ''' client height minus 9, so a 24-pixel button gives a 15x15 square.
     ''' </summary>
     Private Sub clsRadioButton_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim c As System.Drawing.Color
         Dim r As System.Drawing.Rectangle
         
         c = System.Drawing.Color.FromArgb(intColour)
-        r = New System.Drawing.Rectangle(4, e.ClipRectangle.Top + 4, e.ClipRectangle.Height - 9, e.ClipRectangle.Height - 9)
-        e.Graphics.DrawRectangle(New Pen(c), r)
-        e.Graphics.FillRectangle(New SolidBrush(c), r)
+        r = New System.Drawing.Rectangle(4, Me.ClientRectangle.Top + 4, Me.ClientRectangle.Height - 9, Me.ClientRectangle.Height - 9)
+        Using p As New Pen(c), b As New SolidBrush(c)
+            e.Graphics.DrawRectangle(p, r)
+            e.Graphics.FillRectangle(b, r)
+        End Using
         r.Inflate(1, 1)
         e.Graphics.DrawRectangle(System.Drawing.Pens.Gray, r)
         ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, System.Drawing.Color.FromName("Control"), Windows.Forms.ButtonBorderStyle.Solid)
@@ -61,6 +63,7 @@ Public Class clsRadioButton
     ''' Checking this button hides its parent container, so the button must sit inside a parent.
     ''' </summary>
     Protected Overloads Overrides Sub OnCheckedChanged(ByVal e As System.EventArgs)
+        MyBase.OnCheckedChanged(e)
         If Me.Checked Then
             Me.Parent.Hide()
         End If
