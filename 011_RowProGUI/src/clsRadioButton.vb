@@ -34,12 +34,16 @@ Public Class clsRadioButton
 
         ' Get the size of one 3D border.
         Dim objColour As Color = Drawing.Color.FromArgb(intColour)
-        Dim objRect As New Rectangle(4, e.ClipRectangle.Top + 4, e.ClipRectangle.Height - 9, e.ClipRectangle.Height - 9)
+        Dim objRect As New Rectangle(4, Me.ClientRectangle.Top + 4, Me.ClientRectangle.Height - 9, Me.ClientRectangle.Height - 9)
 
-        e.Graphics.DrawRectangle(New Pen(objColour), objRect)
+        Using objPen As New Pen(objColour)
+            e.Graphics.DrawRectangle(objPen, objRect)
+        End Using
 
         ' Fill the body so the user can see it changed
-        e.Graphics.FillRectangle(New SolidBrush(objColour), objRect)
+        Using objBrush As New SolidBrush(objColour)
+            e.Graphics.FillRectangle(objBrush, objRect)
+        End Using
 
         objRect.Inflate(1, 1)
         e.Graphics.DrawRectangle(System.Drawing.Pens.Gray, objRect)
@@ -52,6 +56,7 @@ Public Class clsRadioButton
 
 #Region " Protected Class Methods "
     Protected Overrides Sub OnCheckedChanged(ByVal e As System.EventArgs)
+        MyBase.OnCheckedChanged(e)
 
         If Checked Then Me.Parent.Hide()
     End Sub
