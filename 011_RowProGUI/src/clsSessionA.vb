@@ -1607,6 +1607,7 @@ Imports Atalasoft.ImgX6Net
     ''' updates its stats and adds child records.
     ''' </summary>
     Public Sub SaveRow(ByVal Session As SessionM, ByVal ErgNo As Integer, ByVal LaneNo As Integer, ByVal SaveStrokes As Boolean, ByVal RowerName As String, ByVal Slide As Boolean)
+        Dim conRow As OleDb.OleDbConnection = New OleDb.OleDbConnection(db.DBConnectionString)
         Try
 
 
@@ -1619,7 +1620,6 @@ Imports Atalasoft.ImgX6Net
             Dim Stroke As Integer
             Dim SegmentEnumerator As System.Collections.IEnumerator
             Dim StrokeEnumerator As System.Collections.IEnumerator
-            Dim conRow As OleDb.OleDbConnection = New OleDb.OleDbConnection(db.DBConnectionString)
             Dim cmdRow As OleDb.OleDbCommand
             Dim tscRow As OleDbTransaction
             Dim intMaxHR As Integer
@@ -1725,7 +1725,7 @@ Imports Atalasoft.ImgX6Net
 
                     Else
                         ' Segment paces are summed here. For interval types other than 2, this sum
-                        ' is what gets stored as AveragePace.
+                        ' divided by the number of segments is what gets stored as AveragePace.
                         intPace = intPace + speSegmantResults.Pace
                         StrokeEnumerator = speSegmantResults.SplitList.GetEnumerator
                         ' decSplitFromDistance is passed ByRef and comes back as this split's
@@ -1869,12 +1869,15 @@ Imports Atalasoft.ImgX6Net
                 ' result, training plan link and notes.
                 tscRow.Rollback()
                 cmdRow.Dispose()
+                conRow.Dispose()
                 Dim conDeleteRow As New OleDb.OleDbConnection(db.DBConnectionString)
                 Dim cmdDeleteRow As New OleDb.OleDbCommand("DELETE FROM [Row] WHERE RowId = @RowId", conDeleteRow)
 
                 cmdDeleteRow.Parameters.Add("RowID", OleDb.OleDbType.Integer).Value = clsSession.RowID
                 conDeleteRow.Open()
                 cmdDeleteRow.ExecuteNonQuery()
+                cmdDeleteRow.Dispose()
+                conDeleteRow.Dispose()
                 Exit Sub
             End If
             ' OLE DB binds by position, so the parameter order below must match sqlUpdateRowStats,
@@ -1884,6 +1887,7 @@ Imports Atalasoft.ImgX6Net
             cmdRow.Parameters.Add("@RowDate", OleDb.OleDbType.Date).Value = curStartTime
             cmdRow.Parameters.Add("@TotalTime", OleDb.OleDbType.Numeric).Value = intTotalTime
             cmdRow.Parameters.Add("@TotalDistance", OleDb.OleDbType.Double).Value = intTotalDistance
+            If i > 0 Then intPace = intPace / i
             ' IIf evaluates both branches. With distance 0 the free-row formula gives NaN or
             ' Infinity rather than an exception, and that value is discarded. Example: 420000 ms
             ' over 2000 m gives 420 / 2000 = 0.21 seconds per metre.
@@ -1901,6 +1905,8 @@ Imports Atalasoft.ImgX6Net
 
             tscRow.Commit()
             cmdRow.Dispose()
+            conRow.Close()
+            conRow.Dispose()
 
             ' Runs after the commit, because the training plan link updates Row.Format for the row
             ' saved above.
@@ -1933,6 +1939,8 @@ Imports Atalasoft.ImgX6Net
                 cmdDeleteStroke.Parameters.Add("RowID", OleDb.OleDbType.Integer).Value = clsSession.RowID
                 conDeleteStroke.Open()
                 cmdDeleteStroke.ExecuteNonQuery()
+                cmdDeleteStroke.Dispose()
+                conDeleteStroke.Dispose()
             End If
 
             ' The note is only written when Slide is True, so the stored value is always "True".
@@ -1946,9 +1954,12 @@ Imports Atalasoft.ImgX6Net
                 conNote.Open()
 
                 cmdNote.ExecuteNonQuery()
+                cmdNote.Dispose()
+                conNote.Dispose()
             End If
 
         Catch ex As Exception
+            conRow.Dispose()
             DisplayError("SessionSetup:SavingSession", ex, False)
         End Try
     End Sub
