@@ -36,15 +36,24 @@ Public Class ctlNumberBox
     Private Sub txtNumber_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNumber.Leave
         ' Out-of-range entries become the nearest bound. For example, with MinValue 10, typing 3
         ' gives 10, and focus goes back to the box.
+        Dim intParsed As Integer
+        If Not Integer.TryParse(txtNumber.Text, intParsed) Then
+            Beep()
+            txtNumber.Text = intValue.ToString()
+            txtNumber.Focus()
+            Return
+        End If
         If CInt(sender.Text) < intMinValue Then
             Beep()
             sender.Text = intMinValue
             txtNumber.Focus()
+            intValue = intMinValue
             RaiseEvent Number_Changed(Me)
         ElseIf CInt(sender.Text) > intMaxValue Then
             Beep()
             sender.Text = intMaxValue
             txtNumber.Focus()
+            intValue = intMaxValue
             RaiseEvent Number_Changed(Me)
         End If
         ' Value only follows the typed text when focus leaves the box.
