@@ -27,6 +27,7 @@ Public Class ctlPaceBox
     Public Property DefaultTime() As Decimal
         Set(ByVal Value As Decimal)
             decDefaultTime = Value
+            ChangeToolTip()
         End Set
         Get
             Return decDefaultTime
@@ -68,11 +69,10 @@ Public Class ctlPaceBox
     Public Property Time() As Decimal
         'store the pace as the number of seconds in the decimal variable decTime
         Set(ByVal Value As Decimal)
-            decTime = Value
             ' The value is formatted and parsed back, so it passes the same range checks and can
             ' be rejected with a beep. With MaxTime 180 and one decimal, 90 gives "1:30.0", which
             ' is cleaned to "1300" and read as 60 + 30 + 0/10 = 90.
-            ValidateText(GetTimeString(decTime))
+            ValidateText(GetTimeString(Value))
         End Set
         Get
             Return decTime
@@ -124,10 +124,10 @@ Public Class ctlPaceBox
 
     Private Sub ChangeToolTip()
         Dim mystring As String
-        ' {0} is a line break, {1} the format pattern, {2} and {3} the limits, and {4} the current
+        ' {0} is a line break, {1} the format pattern, {2} and {3} the limits, and {4} the default
         ' time.
         mystring = String.Format(MLString.ml_string(2010, "The time is shown in {1} format. Type in a time string (see{0}the examples below):{0}{0} •  type 030  for  0:30{0} •  type 6    for  6:00{0} •  type 10   for 10:00{0} •  type 120  for  1:20{0} •  type 03520 for 0:35:20{0}{0}The time must be between {2} and {3} (default {4})."), _
-            Chr(13) & Chr(10), GetFormatString, GetTimeString(decMinTime), GetTimeString(decMaxTime), GetTimeString(decTime))
+            Chr(13) & Chr(10), GetFormatString, GetTimeString(decMinTime), GetTimeString(decMaxTime), GetTimeString(decDefaultTime))
         tipPaceBox.SetToolTip(txtDisplay, mystring)
     End Sub
 #End Region
@@ -214,6 +214,13 @@ Public Class ctlPaceBox
                                 decNewTime = (CInt(Mid(strNewTime, 1, 1)) * 3600) + (CInt(Mid(strNewTime, 2, 2)) * 60) + CDbl(Mid(strNewTime, 4, 2)) + CDbl(Mid(strNewTime, 6, 2)) / 100
                             End If
 
+                        Case 8
+                            If CInt(Mid(strNewTime, 2, 2)) > 59 Or CInt(Mid(strNewTime, 4, 2)) > 59 Then
+                                blnError = True
+                            Else
+                                decNewTime = (CInt(Mid(strNewTime, 1, 1)) * 3600) + (CInt(Mid(strNewTime, 2, 2)) * 60) + CDbl(Mid(strNewTime, 4, 2)) + CDbl(Mid(strNewTime, 6, 3)) / 1000
+                            End If
+
                         Case Else
                             blnError = True
 
@@ -260,6 +267,13 @@ Public Class ctlPaceBox
                                 decNewTime = (CInt(Mid(strNewTime, 1, 2)) * 60) + CInt(Mid(strNewTime, 3, 2)) + CDbl(Mid(strNewTime, 5, 2)) / 100
                             End If
 
+                        Case 7
+                            If CInt(Mid(strNewTime, 1, 2)) > 59 Or CInt(Mid(strNewTime, 3, 2)) > 59 Then
+                                blnError = True
+                            Else
+                                decNewTime = (CInt(Mid(strNewTime, 1, 2)) * 60) + CInt(Mid(strNewTime, 3, 2)) + CDbl(Mid(strNewTime, 5, 3)) / 1000
+                            End If
+
                         Case Else
                             blnError = True
 
@@ -296,6 +310,13 @@ Public Class ctlPaceBox
                                 blnError = True
                             Else
                                 decNewTime = (CInt(Mid(strNewTime, 1, 1)) * 60) + CInt(Mid(strNewTime, 2, 2)) + CDbl(Mid(strNewTime, 4, 2)) / 100
+                            End If
+
+                        Case 6
+                            If CInt(Mid(strNewTime, 2, 2)) > 59 Then
+                                blnError = True
+                            Else
+                                decNewTime = (CInt(Mid(strNewTime, 1, 1)) * 60) + CInt(Mid(strNewTime, 2, 2)) + CDbl(Mid(strNewTime, 4, 3)) / 1000
                             End If
 
                         Case Else
@@ -335,7 +356,9 @@ Public Class ctlPaceBox
         Dim decSeconds As Decimal
         Dim FormattedTime As String
 
-        Dim TempTime As Decimal = Time
+        ' Rounded first to the places shown, so 119.996 with two places gives "2:00.00", not
+        ' "1:60.00".
+        Dim TempTime As Decimal = Math.Round(Time, intDecimalPlaces)
         ' Mod keeps the fraction in the seconds. 3725.5 gives 5.5 s, and the remaining 3720 gives
         ' 2 minutes and 1 hour, shown as "1:02:05.5" when MaxTime is 3600 or more.
         decSeconds = TempTime Mod 60
