@@ -37,8 +37,9 @@ Partial Public Class ctlTimePicker
             Return intTime
         End Get
         Set(ByVal Value As Integer)
-            ' Setting Time neither checks the limits nor updates the display.
+            ' Setting Time does not check the limits, but it does update the display.
             intTime = Value
+            txtDisplay.Text = GetTimeString(intTime)
         End Set
     End Property
 
@@ -116,7 +117,7 @@ Partial Public Class ctlTimePicker
         strSeconds = Replace(strSeconds, "-", "")
 
         'Is it numnbers?
-        If IsNumeric(strSeconds) Then
+        If IsNumeric(strSeconds) AndAlso Not strSeconds Like "*[!0-9]*" Then
             'Yes. Now validate
             Select Case Len(strSeconds)
                 Case 0             'Empty
