@@ -34,8 +34,8 @@ Partial Public Class ctlTimePicker
         End Set
     End Property
     ''' <summary>
-    ''' The setter stores the value without a range check, does not update the text box and does not
-    ''' raise TimeChanged. A value set before Load is displayed at Load.
+    ''' The setter stores the value without a range check, updates the text box and does not raise
+    ''' TimeChanged. A value set before Load is displayed at Load.
     ''' </summary>
     Property Time() As Integer
         Get
@@ -43,6 +43,7 @@ Partial Public Class ctlTimePicker
         End Get
         Set(ByVal Value As Integer)
             intTime = Value
+            txtDisplay.Text = GetTimeString(intTime)
         End Set
     End Property
 
@@ -98,7 +99,7 @@ Partial Public Class ctlTimePicker
         strTime = Replace(strTime, ",", "") 'remove any commas
         strTime = Replace(strTime, "-", "") 'remove any hyphens
 
-        If IsNumeric(strTime) Then
+        If IsNumeric(strTime) AndAlso Not strTime Like "*[!0-9]*" Then
             Select Case Len(strTime)
                 Case 0
                     blnError = True 'Empty string is not acceptable
