@@ -102,7 +102,6 @@ Public Class frmCC
             'Add event handlers
             AddHandler Me.Move, AddressOf MoveForm
             AddHandler comCurrentUser.SelectedIndexChanged, AddressOf NewUserSelected
-            AddHandler tabCC.SelectedIndexChanged, AddressOf NewTabSelected
 
 			'Has the tab already been selected (i.e. in the designer) - 0..3?
 			'And the tab has not been changed?
@@ -111,6 +110,7 @@ Public Class frmCC
 				tabCC.SelectedIndex = objLastButton
 				Call ChangeTabDetails()
 			End If
+            AddHandler tabCC.SelectedIndexChanged, AddressOf NewTabSelected
 			'Display the add new user popup
 			clsUser.DisplayAddUserPopup(Me, Me.Left + conAddUserPopupLeft, Me.Top + conAddUserPopupTop)
 			'Turn off any hourglass
@@ -137,6 +137,7 @@ Public Class frmCC
 	''' </summary>
 	Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
 		clsUser.CloseAddUserPopup()
+		MyBase.OnClosing(e)
 	End Sub
 	
 	
