@@ -371,11 +371,15 @@ Public Class frmChat
     End Sub
 
     ''' <summary>
-    ''' Away and Busy share image 3, and Idle uses the Present image. presencePresent and any
-    ''' unlisted value keep the current icon and tooltip.
+    ''' Away and Busy share image 3, and Idle uses the Present image. presencePresent shows the
+    ''' Present image with no tooltip, and any unlisted value keeps the current icon and tooltip.
     ''' </summary>
     Private Sub ChangePresence(ByRef Node As TreeNode, ByVal Presence As Realtime.Interop.NetClientM.ChatPresenceM)
         Select Case Presence
+            Case Realtime.Interop.NetClientM.ChatPresenceM.presencePresent
+                Node.ImageIndex = 1
+                Node.SelectedImageIndex = 1
+                Node.ToolTipText = ""
             Case Realtime.Interop.NetClientM.ChatPresenceM.presenceAway
                 Node.ImageIndex = 3
                 Node.SelectedImageIndex = 3
