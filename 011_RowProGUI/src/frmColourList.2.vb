@@ -167,6 +167,9 @@ Partial Public Class frmColourList
         dlgColorDialog.Color = pbxPictureBox.BackColor
         If dlgColorDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             pbxPictureBox.BackColor = dlgColorDialog.Color
+            For i As Integer = 0 To intNoColours - 1
+                rdbColour(i).Checked = False
+            Next
             Me.DialogResult = Windows.Forms.DialogResult.None
         End If
     End Sub
@@ -177,6 +180,7 @@ Partial Public Class frmColourList
     End Sub
 
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         If Me.Visible = False Then
 
         End If
@@ -190,10 +194,9 @@ Partial Public Class frmColourList
     End Sub
     Public Sub ReturnColour()
         ' If more than one swatch reports Checked, the last one in index order wins.
+        blnChecked = False
         For i As Integer = 0 To intNoColours - 1
             If rdbColour(i).Checked Then
-                ' blnChecked is a field and is not cleared here, so once any swatch has been
-                ' checked, later calls apply lngShowColourDialog again.
                 blnChecked = True
                 ' FromArgb followed by ToArgb returns the same Integer, stored widened to Long.
                 lngShowColourDialog = System.Drawing.Color.FromArgb(rdbColour(i).Colour).ToArgb
