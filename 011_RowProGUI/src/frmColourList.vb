@@ -190,6 +190,9 @@ Public Class frmColourList
         dlgColorDialog.Color = pbxPictureBox.BackColor
         If dlgColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             pbxPictureBox.BackColor = dlgColorDialog.Color
+            For intCount As Integer = 0 To intNoColours - 1
+                rdbColour(intCount).Checked = False
+            Next intCount
             Me.DialogResult = Windows.Forms.DialogResult.None
         End If
     End Sub
@@ -201,6 +204,7 @@ Public Class frmColourList
     End Sub
 
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
 
         If Me.Visible = True Then
         Else
@@ -217,6 +221,7 @@ Public Class frmColourList
     End Sub
 
     Public Sub ReturnColour()
+        blnChecked = False
         For intCount As Integer = 0 To intNoColours - 1
             ' If more than one swatch reports Checked, the last one in index order wins.
             If rdbColour(intCount).Checked Then
