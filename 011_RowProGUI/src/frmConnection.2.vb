@@ -38,13 +38,29 @@ Public Class frmConnection
     End Function
 
     Public Sub RunConnectionThread()
+        Me.Invoke(New MethodInvoker(AddressOf ShowConnectingState))
+
+        objConnectionMessage = modInit.Connection.GetConnectionMessage(objConnectionType)
+        Me.Invoke(New MethodInvoker(AddressOf ShowConnectionResult))
+
+        If Not objConnectionMessage.IsError Then
+            ' Keeps the success text on screen for 1.5 seconds before closing.
+            Thread.Sleep(1500)
+            Me.Invoke(New MethodInvoker(AddressOf Me.Close))
+        End If
+
+
+    End Sub
+
+    Private Sub ShowConnectingState()
         lblProgress.Visible = True
         lblMessage.Text = "Please wait ..." + ControlChars.NewLine + ControlChars.NewLine + "RowPro is connecting to the Internet."
         ' Animates only while the form is visible.
         tmrProgress.Enabled = Me.Visible
         Me.Refresh()
+    End Sub
 
-        objConnectionMessage = modInit.Connection.GetConnectionMessage(objConnectionType)
+    Private Sub ShowConnectionResult()
         tmrProgress.Enabled = False
         lblProgress.Visible = False
 
@@ -57,12 +73,7 @@ Public Class frmConnection
 
         Else
             lblMessage.Text = "Connection Succeeded"
-            ' Keeps the success text on screen for 1.5 seconds before closing.
-            Thread.Sleep(1500)
-            Me.Close()
         End If
-
-
     End Sub
 
     Private Sub StartConnectionThread()
