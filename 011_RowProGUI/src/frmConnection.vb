@@ -32,6 +32,8 @@ Public Class frmConnection
         tmrProgress.Enabled = False
         lblProgress.Visible = False
         ' An error leaves the dialog open so the user can read the details, open help or retry.
+        ' A worker that failed with an exception left no message; it is reported as an unknown error.
+        If objConnectionMessage Is Nothing Then objConnectionMessage = New ConnectionMessage(ConnectionMessage.MessageType.Failure, ml_string(837, "RowPro has encountered an unknown error."), String.Format(ml_string(838, "ERROR 100: RowPro has encountered an unknown Internet connection error.  Please inform {0} and try again later."), GlobalStrings.GetInstance.AssistEmail))
         If objConnectionMessage.IsError Then
             Beep()
             lblMessage.Text = objConnectionMessage.Message
@@ -54,7 +56,7 @@ Public Class frmConnection
         Me.Refresh()
         Dim i As Integer
         ' Waits at most 10 × 500 ms = 5 seconds for a cancelled worker to stop.
-        While bgwConnection.CancellationPending
+        While bgwConnection.IsBusy AndAlso bgwConnection.CancellationPending
             System.Threading.Thread.Sleep(500)
             i += 1
             If i = 10 Then
