@@ -17,7 +17,7 @@ Partial Public Class frmCustomSessionStudio
 
         ' Load reads gvintSessionId, so it must be set before the form is shown.
         gvintSessionId = SessionId
-        ShowDialog()
+        Return ShowDialog()
 
     End Function
 
@@ -150,6 +150,7 @@ Partial Public Class frmCustomSessionStudio
 
         ' Open adapter
         dbConnection.Open()
+        Try
 
         ' Set sql command
         dbAdapter.SelectCommand.CommandText = _
@@ -160,6 +161,9 @@ Partial Public Class frmCustomSessionStudio
 
         'Fill Dataset   
         crxSessProfile.SetDataSource(gvobjSessionDS)
+        Finally
+            dbConnection.Dispose()
+        End Try
 
     End Sub
 #End Region
