@@ -26,7 +26,7 @@ Partial Public Class frmCustomSessionStudio
         gvintSessionId = SessionId
 
         'Launch the dialog
-        ShowDialog()
+        Return ShowDialog()
 
     End Function
 
@@ -200,17 +200,21 @@ Partial Public Class frmCustomSessionStudio
         'Add parameters to command
         objRSPD.SelectCommand.Parameters.Add("SessionId", RowPro.OleDb.OleDbType.Integer).Value = SessionID
 
-        'Open connection
-        objConn.Open()
+        Try
+            'Open connection
+            objConn.Open()
 
-        'Get the profile
-        objRSPD.SelectCommand.CommandText = "SELECT [Level], Duration FROM SessionInterval WHERE SessionID = @SessionId"
-        ' The rows go into a "Profile" table in the shared session dataset, which is then handed
-        ' to the report.
-        objRSPD.Fill(gvobjSessionDS, "Profile")
+            'Get the profile
+            objRSPD.SelectCommand.CommandText = "SELECT [Level], Duration FROM SessionInterval WHERE SessionID = @SessionId"
+            ' The rows go into a "Profile" table in the shared session dataset, which is then handed
+            ' to the report.
+            objRSPD.Fill(gvobjSessionDS, "Profile")
 
-        'Pass report report source
-        objRP.SetDataSource(gvobjSessionDS)
+            'Pass report report source
+            objRP.SetDataSource(gvobjSessionDS)
+        Finally
+            objConn.Dispose()
+        End Try
 
     End Sub
 
