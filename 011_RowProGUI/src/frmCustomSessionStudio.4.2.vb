@@ -554,7 +554,7 @@ Partial Public Class frmCustomSessionStudio
         Dim DRow As DataRow
 
         For Each DRow In gvobjSessionDS.Tables(Name).Rows
-            If DRow("RecoveryLevel") Then DRow("RecoveryLevel") = 0
+            If IsDBNull(DRow("RecoveryLevel")) Then DRow("RecoveryLevel") = 0
             If IsNothing(DRow("RecoveryDuration")) Then DRow("RecoveryDuration") = 0
         Next
 
@@ -574,7 +574,7 @@ Partial Public Class frmCustomSessionStudio
         Dim TotalDuration As Integer = 0
 
         For i As Integer = 0 To Intervals - 1
-            If (New String(Part.ToCharArray) = "ACTIVE" _
+            If (New String(Part.ToCharArray).ToUpperInvariant() = "ACTIVE" _
                      AndAlso gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitId") = DurationUnit.Distance) _
                  And gvobjSessionDS.Tables("SessionInterval").Rows(i).Item(Part + "Level") = 0 Then
                 TotalDuration += 0
