@@ -36,6 +36,7 @@ Partial Public Class frmCustomSessionStudio
         CreateSession = False
         ContinueCreation = MsgBoxResult.Yes
 
+        Try
         cn.Open()
 
         'check to see if a session with the same name already exists for this athlete
@@ -273,6 +274,11 @@ Partial Public Class frmCustomSessionStudio
 
             CreateSession = True
         End If
+        Finally
+            com.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
         dsCust.Dispose()
     End Function
 
@@ -300,9 +306,12 @@ Partial Public Class frmCustomSessionStudio
         Dim intValue As Integer
 
         ' The last digit of the control name, Mod 8, gives the SessionWorkLevel row: lblPace3
-        ' gives 3, lblPace9 gives 1, lblPace8 gives 0. A name without a final digit makes CDbl
-        ' throw.
+        ' gives 3, lblPace8 gives 0, and lblPace9 gives 2 for interval and 3 for reps. A name
+        ' without a final digit makes CDbl throw.
         intLevel = CDbl(Mid(PaceCtrl.Name, Len(PaceCtrl.Name), 1)) Mod 8
+        If Mid(PaceCtrl.Name, Len(PaceCtrl.Name), 1) = "9" Then
+            intLevel = gvobjSessionDS.Tables("[Session]").Rows(0).Item("TypeId") + 2
+        End If
 
         ' Pace type 1 is displayed as a time string, so converting from it reads the raw value in
         ' Tag. Converting to it formats the value through SetCtrlDate.
