@@ -34,6 +34,7 @@ Partial Public Class frmCustomSessionStudio
         Overwrite = "Yes"
 
         conDWH.Open()
+        Try
 
         '---------------------------------------------------------------
         '   Check if session name is already being used
@@ -304,6 +305,9 @@ Partial Public Class frmCustomSessionStudio
             conDWH.Dispose()
             CreateSession = True
         End If
+        Finally
+            conDWH.Dispose()
+        End Try
         ds.Dispose()
     End Function
 
@@ -319,8 +323,10 @@ Partial Public Class frmCustomSessionStudio
     Private Sub SetPaceValue(ByVal PaceCtrl As Control, ByVal ToPaceTypeId As Integer, ByVal FromPaceTypeId As Integer)
         Dim i As Integer, Pace As Integer
         ' The last character of the control name, Mod 8, picks the SessionWorkLevel row. For
-        ' example, lblPace9 maps to row 1, lblPace0 to row 0, and lblPace3 to row 3.
+        ' example, lblPace0 maps to row 0 and lblPace3 to row 3. lblPace9 maps to row 2 on the
+        ' first tab and to row 3 on the other tabs, as in SetValue.
         i = CInt(Mid(PaceCtrl.Name, Len(PaceCtrl.Name), 1) Mod 8)
+        If Mid(PaceCtrl.Name, Len(PaceCtrl.Name), 1) = "9" Then i = IIf(TabSessionType.SelectedIndex = 0, 2, 3)
 
         ' When converting from type 1, the value is read from Tag, because type 1 is shown as
         ' formatted time and Tag holds the raw number. Other types are read from Text.
