@@ -575,7 +575,7 @@ Partial Public Class frmCustomSessionStudio
     End Sub
 
     Private Sub lblPace0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblPace0.Click
-        EditPace(lblPace0)
+        EditPaceTol(lblPace0)
 
     End Sub
 
