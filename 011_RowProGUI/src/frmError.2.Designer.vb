@@ -195,7 +195,7 @@ Partial Public Class frmError
         '
         Me.sfdSaveError.DefaultExt = "txt"
         Me.sfdSaveError.FileName = "rowpro_message"
-        Me.sfdSaveError.Filter = "Text Files (*.txt)|"
+        Me.sfdSaveError.Filter = "Text Files (*.txt)|*.txt"
         Me.sfdSaveError.Title = "Save message to file"
         '
         'frmError
