@@ -34,6 +34,11 @@ Partial Public Class frmError
             ' A failed query or write skips only that line, so FileClose still runs.
             On Error Resume Next
             FileOpen(1, sfdSaveError.FileName, OpenMode.Output)
+            If Err.Number <> 0 Then
+                MsgBox("The file:" & vbCrLf & vbCrLf & sfdSaveError.FileName & vbCrLf & vbCrLf & " could not be saved. " & Err.Description, MsgBoxStyle.Exclamation, "File not saved")
+                Call StartDiscovery()
+                Exit Sub
+            End If
             PrintLine(1, "VERSION: " & Chr(9) & txtVersion.Text)
             PrintLine(1, "SOURCE: " & Chr(9) & txtSource.Text)
             PrintLine(1, "MODULE: " & Chr(9) & txtModule.Text)
@@ -62,10 +67,10 @@ Partial Public Class frmError
         strBody &= "DB VERSION: " & Chr(9) & db.GetLong("SELECT DBVersion FROM RowProGeneral") & "%0D%0A"
         strBody &= "GRAPHICS: " & Chr(9) & Config.Resolution & "%0D%0A"
         strBody &= "FRAME RATE: " & Chr(9) & intFPS & "%0D%0A"
-        ' "&" is stripped because it would end the Body parameter of the mailto URL. Each vbCr
-        ' becomes an encoded CR LF pair.
-        strBody &= "LOCATION %0D%0A" & Replace(Replace(txtLocation.Text, "&", ""), vbCr, "%0D%0A") & "%0D%0A"
-        strBody &= "MESSAGE %0D%0A" & Replace(Replace(txtMessage.Text, "&", ""), vbCr, "%0D%0A")
+        ' "&" is stripped because it would end the Body parameter of the mailto URL. Each line
+        ' break (CR LF, CR or LF) becomes an encoded CR LF pair.
+        strBody &= "LOCATION %0D%0A" & Replace(Replace(Replace(Replace(Replace(Replace(Replace(txtLocation.Text, "%", "%25"), "#", "%23"), "?", "%3F"), "&", ""), vbCrLf, vbLf), vbCr, vbLf), vbLf, "%0D%0A") & "%0D%0A"
+        strBody &= "MESSAGE %0D%0A" & Replace(Replace(Replace(Replace(Replace(Replace(Replace(txtMessage.Text, "%", "%25"), "#", "%23"), "?", "%3F"), "&", ""), vbCrLf, vbLf), vbCr, vbLf), vbLf, "%0D%0A")
 
         strURL = "mailto:" & strEmail & "?Subject=" & strSubject & "&Body=" & strBody
 
