@@ -45,6 +45,11 @@ Public Class frmError
             ' Output mode replaces any existing file. File number 1 is released by FileClose
             ' below.
             FileOpen(1, sfdSaveError.FileName, OpenMode.Output)
+            If Err.Number <> 0 Then
+                Windows.Forms.MessageBox.Show(Err.Description, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                modGlobal.StartDiscovery(False)
+                Exit Sub
+            End If
             PrintLine(1, "VERSION: " & vbTab & txtVersion.Text)
             PrintLine(1, "SOURCE: " & vbTab & txtSource.Text)
             PrintLine(1, "MODULE: " & vbTab & txtModule.Text)
@@ -87,9 +92,10 @@ Public Class frmError
         strBody = strBody & "GRAPHICS: " & vbTab & modInit.Config.Resolution & "%0D%0A"
         strBody = strBody & "FRAME RATE: " & vbTab & modInit.intFPS & "%0D%0A"
         ' An ampersand would start a new mailto parameter and cut the body short, so it is
-        ' removed. Only vbCr is encoded; vbLf is left in place.
-        strBody = strBody & "LOCATION " & "%0D%0A" & Replace(Replace(txtLocation.Text, "&", ""), vbCr, "%0D%0A") & "%0D%0A"
-        strBody = strBody & "MESSAGE " & "%0D%0A" & Replace(Replace(txtMessage.Text, "&", ""), vbCr, "%0D%0A")
+        ' removed. Percent and hash signs are encoded, and each line break (CR LF, CR or LF)
+        ' becomes an encoded CR LF.
+        strBody = strBody & "LOCATION " & "%0D%0A" & Replace(Replace(Replace(Replace(Replace(Replace(txtLocation.Text, "%", "%25"), "#", "%23"), "&", ""), vbCrLf, vbLf), vbCr, vbLf), vbLf, "%0D%0A") & "%0D%0A"
+        strBody = strBody & "MESSAGE " & "%0D%0A" & Replace(Replace(Replace(Replace(Replace(Replace(txtMessage.Text, "%", "%25"), "#", "%23"), "&", ""), vbCrLf, vbLf), vbCr, vbLf), vbLf, "%0D%0A")
 
         strMailTo = "mailto:" & strTo & "?Subject=" & strSubject & "&Body=" & strBody
 
