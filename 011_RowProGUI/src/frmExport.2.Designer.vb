@@ -225,7 +225,7 @@ Partial Public Class frmExport
         '
         'frmExport
         '
-        Me.AcceptButton = Me.BtnCancel
+        Me.AcceptButton = Me.btnExportRow
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(458, 351)
         Me.Controls.Add(Me.Label2)
