@@ -25,7 +25,7 @@ Public Class frmExport
     Public Overloads Function ShowDialog(ByVal RowId As Integer) As System.Windows.Forms.DialogResult
         Me.Icon = GetIcon()
         gvintRowId = RowId
-        Me.ShowDialog()
+        Return Me.ShowDialog()
     End Function
 
     Private Sub btnExportRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportRow.Click
