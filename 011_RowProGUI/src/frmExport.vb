@@ -119,20 +119,18 @@ Public Class frmExport
                         Dim C2IDDlg As New Concept2ID
                         C2IDDlg.txtUserID.Text = clsUser.C2Index
                         If (C2IDDlg.ShowDialog <> Windows.Forms.DialogResult.OK) Then
-                            ' Cancelling the ID dialog sends nothing and falls through to Close
-                            ' without a message.
-                            Exit Select
+                            ' Cancelling the ID dialog sends nothing and closes without a
+                            ' message.
+                            System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
+                            Me.Close()
+                            Exit Sub
                         End If
-                        ' When there is no connection, nothing is sent and the user gets no
-                        ' message.
+                        ' When there is no connection, nothing is sent and the failure
+                        ' message is shown.
                         If InternetConnection.IsConnected = True Then
                             System.Windows.Forms.Application.DoEvents()
                             blnAnswer = Row.SendRowFileToWeb(RowID, Me.gvstrPassword, C2IDDlg.txtUserID.Text)
                         End If
-                        ' After a send with a newly entered ID, the dialog stays open and no
-                        ' result message is shown.
-                        Me.DialogResult = Windows.Forms.DialogResult.None
-                        Exit Sub
                     Else
                         If InternetConnection.IsConnected = True Then
                             System.Windows.Forms.Application.DoEvents()
@@ -144,8 +142,9 @@ Public Class frmExport
             System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
             modGlobal.StartDiscovery(False)
 
-            ' Concept2 uploads report no outcome here.
-            If (ExportType <> frmExport.ExportType.Concept2) Then
+            ' Concept2 uploads that frmRowfileUploads runs through this window unshown report no
+            ' outcome here.
+            If (ExportType <> frmExport.ExportType.Concept2 OrElse Me.Visible) Then
                 If (blnAnswer = True) Then
                     Messaging.MessageBox(MLString.ml_string(1183, "Export Successful"), MLString.ml_string(1182, "The selected row was successfully exported."), Messaging.MessageBoxStyle.Information)
                 Else
