@@ -97,6 +97,7 @@ Public Class frmImport
 
         If dlgImport.ShowDialog = DialogResult.OK Then
             For Each dbName In dlgImport.FileNames
+                Dim blnMovedAside As Boolean = False
                 Try
                     If optRestoreDB.Checked Then
                         ' Runs before the warning and before any file is moved, so a bad file
@@ -110,8 +111,9 @@ Public Class frmImport
                             ' destination already exists.
                             File.Delete(dirBackups & "\Temp.rpb")
                             ' The current database is kept as Temp.rpb. The Catch block rolls back
-                            ' only when that file exists.
+                            ' only when it was moved aside here.
                             File.Move(activeDB, dirBackups & "\Temp.rpb")
+                            blnMovedAside = True
 
                             File.Copy(dlgImport.FileName, db.GetFullDBPath & "\Rowing.mdb")
                             ' Clears attributes such as read-only that the copied file may carry,
@@ -140,7 +142,7 @@ Public Class frmImport
                     If optRestoreDB.Checked Then
                         MsgBox("The following problem was encountered when attempting to restore the database:" + CR + CR + Ex.Message + CR + CR + "The RowPro database has not been restored.", MsgBoxStyle.Critical, "Restore Error")
 
-                        If System.IO.File.Exists(dirBackups & "\Temp.rpb") Then
+                        If blnMovedAside AndAlso System.IO.File.Exists(dirBackups & "\Temp.rpb") Then
                             File.Delete(db.GetFullDBPath & "\Rowing.mdb")
                             File.Move(dirBackups & "\Temp.rpb", activeDB)
                             File.SetAttributes(activeDB, FileAttributes.Normal)
@@ -174,9 +176,12 @@ Public Class frmImport
             adSource = New OleDbDataAdapter()
             adSource.SelectCommand = New OleDbCommand("SELECT DBVersion FROM RowProGeneral", cnSource)
             cnSource.Open()
-            adSource.Fill(ds, "RowProGeneral")
-            cnSource.Close()
-            cnSource.Dispose()
+            Try
+                adSource.Fill(ds, "RowProGeneral")
+            Finally
+                cnSource.Close()
+                cnSource.Dispose()
+            End Try
 
             If ds.Tables("RowProGeneral").Rows.Count = 0 Then
                 Err.Raise(25000, "Import Database", "This does not appear to be a RowPro or Concept2 Logbook database.")
