@@ -85,6 +85,7 @@ Public Class frmImport
         If dlgImport.ShowDialog = DialogResult.OK Then
 
             For Each FileAgain As String In dlgImport.FileNames
+                Dim blnMovedAside As Boolean = False
                 Try
                     If optRestoreDB.Checked Then
                         CheckValidDatabase(FileAgain)
@@ -99,6 +100,7 @@ Public Class frmImport
                         ' so the Catch block can move it back if a later step fails.
                         File.Delete(dirBackups & "\Temp.rpb")
                         File.Move(strDB, dirBackups & "\Temp.rpb")
+                        blnMovedAside = True
                         File.Copy(dlgImport.FileName, db.GetFullDBPath & GlobalStrings.GetInstance().DBName)
                         ' Resets the attributes the copy brings from the chosen file, such as
                         ' read-only.
@@ -131,9 +133,9 @@ Public Class frmImport
                     If optRestoreDB.Checked Then
                         Messaging.MessageBox(MLString.ml_string(932, "Restore Error"), String.Format(MLString.ml_string(931, "The following problem was encountered when attempting to restore the database:{0}{0}{1}{0}{0}The RowPro database has not been restored."), vbCrLf, ex.Message), Messaging.MessageBoxStyle.Hand)
 
-                        ' Temp.rpb exists only if the move succeeded, so the copied file is
-                        ' dropped and the original put back.
-                        If File.Exists(dirBackups & "\Temp.rpb") Then
+                        ' Only a database moved aside here is put back: the copied file is
+                        ' dropped and the original returned.
+                        If blnMovedAside AndAlso File.Exists(dirBackups & "\Temp.rpb") Then
                             File.Delete(db.GetFullDBPath & GlobalStrings.GetInstance().DBName)
                             File.Move(dirBackups & "\Temp.rpb", strDB)
                             File.SetAttributes(strDB, FileAttributes.Normal)
@@ -174,9 +176,12 @@ Public Class frmImport
             DA.SelectCommand = New OleDb.OleDbCommand("SELECT DBVersion FROM RowProGeneral", cnn)
 
             cnn.Open()
-            DA.Fill(DS, "RowProGeneral")
-            cnn.Close()
-            cnn.Dispose()
+            Try
+                DA.Fill(DS, "RowProGeneral")
+            Finally
+                cnn.Close()
+                cnn.Dispose()
+            End Try
 
             If DS.Tables("RowProGeneral").Rows.Count = 0 Then
                 Err.Raise(25000, MLString.ml_string(1191, "Import Database"), MLString.ml_string(1192, "This does not appear to be a RowPro or Concept2 Logbook database."))
