@@ -15,6 +15,8 @@ Public Class frmLaneOption
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Clears the designer default, which has Quick Pace Boat ticked.
+        chkQuickPaceBoat.Checked = False
 
     End Sub
 
@@ -40,8 +42,6 @@ Public Class frmLaneOption
     Public Event Lane_Changed(ByVal Lane As Object)
 
     Private Sub frmLaneOption_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Clears the designer default, which has Quick Pace Boat ticked.
-        chkQuickPaceBoat.Checked = False
     End Sub
     ''' <summary>
     ''' Takes a lane number and opens the dialog modally. It returns once the dialog is hidden.
@@ -159,11 +159,12 @@ Public Class frmLaneOption
     ''' </summary>
     Private Sub LoadList()
         Dim objLVI As ListViewItem
+        Dim objConnection As OleDbConnection = Nothing
+        Dim objReader As OleDbDataReader = Nothing
         Try
 
             Dim objDB As New clsDatabase
             Dim objFormula As clsFormula
-            Dim objConnection As OleDbConnection
             lsvSelect.Items.Clear()
             lsvSelect.Refresh()
             lsvSelect.Columns(0).Width = 90
@@ -171,7 +172,6 @@ Public Class frmLaneOption
             lsvSelect.Columns(2).Width = 255
 
             Dim objCommand As OleDbCommand
-            Dim objReader As OleDbDataReader
 
             objConnection = New OleDbConnection(DBConnectionString)
             objCommand = New OleDbCommand("", objConnection)
@@ -245,6 +245,12 @@ Public Class frmLaneOption
                 lsvSelect.EnsureVisible(lsvSelect.Items.Count - 1)
             End If
         Catch ex As Exception
+            blnShowMessage = True
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, ex.Source)
+            blnShowMessage = False
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
+            If objConnection IsNot Nothing Then objConnection.Dispose()
         End Try
     End Sub
 
