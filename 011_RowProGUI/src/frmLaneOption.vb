@@ -29,7 +29,9 @@ Public Class frmLaneOption
 
     Private Sub frmLaneOption_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.chkQuickPaceBoat.Checked = False
+        ' Clears the designer default (Quick Pace Boat ticked) unless ShowMe opened a lane that
+        ' holds a quick pace boat.
+        Me.chkQuickPaceBoat.Checked = (objLane IsNot Nothing AndAlso objLane.LaneType = clsLane.conLaneType.QuickPaceBoat)
 
         ' Only the direction is recovered from the saved order. gvintSortColIndex stays at 0, so a
         ' first click on the second list column flips the loaded direction instead of starting at
@@ -241,7 +243,7 @@ Public Class frmLaneOption
 
             clsDR = clsCmd.ExecuteReader()
 
-            While clsDR.Read
+            While clsDR.Read()
 
                 Select Case Me.btnSelect.Tag
 
@@ -283,6 +285,10 @@ Public Class frmLaneOption
             End If
 
         Catch ex As Exception
+            Messaging.MessageBox(ex.Source, ex.Message, Messaging.MessageBoxStyle.Hand)
+        Finally
+            If clsDR IsNot Nothing Then clsDR.Close()
+            If clsCn IsNot Nothing Then clsCn.Dispose()
         End Try
 
     End Sub
@@ -308,8 +314,8 @@ Public Class frmLaneOption
 #Region "Button - Select "
 
     ''' <summary>
-    ''' btnSelect has DialogResult OK, so the dialog closes after this handler even when a check
-    ''' fails and the message is shown. The lane is added to the field before Lane_Changed is
+    ''' btnSelect has DialogResult OK, but when a check fails the message is shown and the dialog
+    ''' stays open. The lane is added to the field before Lane_Changed is
     ''' raised.
     ''' </summary>
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
@@ -358,6 +364,7 @@ Public Class frmLaneOption
             blnShowMessage = True
             Messaging.MessageBox(ex.Source, ex.Message, Messaging.MessageBoxStyle.Hand)
             blnShowMessage = False
+            Me.DialogResult = DialogResult.None
         End Try
 
     End Sub
