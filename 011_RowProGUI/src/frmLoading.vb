@@ -148,7 +148,7 @@ Public Class frmLoading
     ''' Leaves top-level mode before hiding, reversing the steps taken in ShowForm.
     ''' </summary>
     Public Sub HideForm()
-        blnHidden = False
+        blnHidden = True
         SetTopLevel(False)
         Hide()
     End Sub
