@@ -168,8 +168,8 @@ Partial Public Class frmMain
 
 
         'Set the location
-        Dim loc As New System.Drawing.Point(0, 0)
-        ' This sets the top-left corner of the primary screen. The size set below matches the
+        Dim loc As System.Drawing.Point = Screen.PrimaryScreen.WorkingArea.Location
+        ' This sets the top-left corner of the primary working area. The size set below matches the
         ' primary working area, which leaves out the taskbar and docked toolbars.
         Me.Location = loc
 
