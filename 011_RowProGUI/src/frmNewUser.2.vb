@@ -36,6 +36,7 @@ Public Class frmNewUser
                 Dim lgnNewUserID As Integer = CInt(objCM.ExecuteScalar)
                 objCN.Close()
                 objCN.Dispose()
+                clsUser.SetCurrentUser(CInt(comLogbookUsers.SelectedValue))
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
             End If
@@ -155,16 +156,13 @@ Public Class frmNewUser
         CmbCtrl.ValueMember = "UserID"
 
         If clsUser.GetUserList(False, User.UserOrigin.Logbook).Rows.Count > 0 Then
-            ' FindString is a case-insensitive prefix match. With no match, the first entry is
-            ' preselected.
-            Dim i As Integer = CmbCtrl.FindString(clsUser.FirstNames & " " & clsUser.Surname)
+            ' FindStringExact matches the whole name, ignoring case. With no match, the first entry
+            ' is preselected.
+            Dim i As Integer = CmbCtrl.FindStringExact(Trim(clsUser.FirstNames & " " & clsUser.Surname))
             If i < 0 Then
                 i = 0
             End If
             CmbCtrl.SelectedIndex = i
-            ' Preselecting an entry makes that logbook user current even if the dialog is
-            ' cancelled.
-            clsUser.SetCurrentUser(CInt(CmbCtrl.SelectedValue))
             CmbCtrl.Select()
         End If
     End Sub
