@@ -95,13 +95,16 @@ Public Class frmNewUser
                 End If
 
                 dbConn.Open()
-                intUserID = cmdInsert.ExecuteScalar()
-                ' The command and its parameters are reused; this UPDATE has no placeholders. If
-                ' NextUserID was 7, the user just inserted got 7 and the next one gets 8.
-                cmdInsert.CommandText = "UPDATE RowProGeneral SET NextUserID = NextUserID + 1"
-                cmdInsert.ExecuteScalar()
-                dbConn.Close()
-                dbConn.Dispose()
+                Try
+                    intUserID = cmdInsert.ExecuteScalar()
+                    ' The command and its parameters are reused; this UPDATE has no placeholders. If
+                    ' NextUserID was 7, the user just inserted got 7 and the next one gets 8.
+                    cmdInsert.CommandText = "UPDATE RowProGeneral SET NextUserID = NextUserID + 1"
+                    cmdInsert.ExecuteScalar()
+                Finally
+                    dbConn.Close()
+                    dbConn.Dispose()
+                End Try
 
                 ' The new row is looked up by login to make it the current user and close with OK.
                 Call Me.LoginNewUser()
@@ -183,7 +186,9 @@ Public Class frmNewUser
         CmbCtrl.ValueMember = "UserID"
         If clsUser.GetUserList(False, User.UserOrigin.Logbook).Rows.Count > 0 Then
             CmbCtrl.SelectedValue = clsUser.UserID
-            Call clsUser.SetCurrentUser(CmbCtrl.SelectedValue)
+            If CmbCtrl.SelectedIndex <> -1 Then
+                Call clsUser.SetCurrentUser(CmbCtrl.SelectedValue)
+            End If
             CmbCtrl.Select()
         End If
     End Sub
