@@ -30,6 +30,7 @@ Public Class frmNotes
         Dim dbcm As New OleDbCommand("Delete Value from RowNote where RowId = @RowId and TypeId=@TypeId", dbcn)
         dbcm.Parameters.Add("RowID", OleDbType.Integer).Value = gvintRowId
         dbcm.Parameters.Add("TypeId", OleDbType.Integer).Value = TypeId
+        Try
         dbcn.Open()
 
         dbcm.ExecuteNonQuery()
@@ -42,9 +43,11 @@ Public Class frmNotes
             dbcm.ExecuteNonQuery()
         End If
 
+        Finally
         dbcm.Dispose()
         dbcn.Close()
         dbcn.Dispose()
+        End Try
         ' Recomputed from every field, not only the one just saved.
         gvboolNotes = (TxtItem1.Text <> "") Or (TxtItem2.Text <> "") Or (TxtItem3.Text <> "") Or (chkItem4.Checked = True) Or (TxtItem5.Text <> "") Or (TxtNotes.Text <> "")
     End Sub
@@ -74,6 +77,7 @@ Public Class frmNotes
         Dim dbcn As New OleDbConnection(DBConnectionString)
         Dim dbcm As New OleDbCommand("Select Value from RowNote where RowId = @RowId and TypeId=0", dbcn)
         dbcm.Parameters.Add("RowID", OleDbType.Integer).Value = gvintRowId
+        Try
         dbcn.Open()
 
         TxtNotes.Text = dbcm.ExecuteScalar
@@ -93,9 +97,11 @@ Public Class frmNotes
         dbcm.CommandText = "Select Value from RowNote where RowId = @RowId and TypeId=5"
         TxtItem5.Text = dbcm.ExecuteScalar
 
+        Finally
         dbcm.Dispose()
         dbcn.Close()
         dbcn.Dispose()
+        End Try
         gvboolNotes = (TxtItem1.Text <> "") Or (TxtItem2.Text <> "") Or (TxtItem3.Text <> "") Or (chkItem4.Checked = True) Or (TxtItem5.Text <> "") Or (TxtNotes.Text <> "")
         Me.Icon = GetIcon()
     End Sub
