@@ -36,6 +36,7 @@ Public Class frmNotes
         Cmd.Parameters.Add("RowID", OleDbType.Integer).Value = gvintRowId
         Cmd.Parameters.Add("TypeId", OleDbType.Integer).Value = TypeId
 
+        Try
         Cn.Open()
         Cmd.ExecuteNonQuery()
 
@@ -49,15 +50,18 @@ Public Class frmNotes
             Cmd.ExecuteNonQuery()
         End If
 
+        Finally
         Cmd.Dispose()
 
         Cn.Close()
         Cn.Dispose()
+        End Try
 
         gvboolNotes = (TxtItem1.Text <> "") _
             Or (TxtItem2.Text <> "") _
             Or (TxtItem3.Text <> "") _
             Or (chkItem4.Checked) _
+            Or (TxtItem5.Text <> "") _
             Or (TxtNotes.Text <> "")
 
     End Sub
@@ -92,6 +96,7 @@ Public Class frmNotes
         Dim Cmd As New OleDbCommand("Select Value from RowNote where RowId = @RowId and TypeId=0", Cn)
         Cmd.Parameters.Add("RowID", OleDbType.Integer).Value = gvintRowId
 
+        Try
         Cn.Open()
 
         ' A missing row gives Nothing, which shows as an empty box or an unchecked flag.
@@ -108,9 +113,11 @@ Public Class frmNotes
         Cmd.CommandText = "Select Value from RowNote where RowId = @RowId and TypeId=5"
         TxtItem5.Text = Cmd.ExecuteScalar()
 
+        Finally
         Cmd.Dispose()
         Cn.Close()
         Cn.Dispose()
+        End Try
 
         gvboolNotes = (TxtItem1.Text <> "") _
             Or (TxtItem2.Text <> "") _
@@ -137,6 +144,7 @@ Public Class frmNotes
         Cn.Dispose()
 
         gvboolNotes = False
+        gvstrNotes = ""
         TxtNotes.Text = ""
         TxtItem1.Text = ""
         TxtItem2.Text = ""
