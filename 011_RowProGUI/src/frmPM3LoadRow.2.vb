@@ -204,10 +204,13 @@ NextRow1:
         cmd.Parameters.AddWithValue("RowDate", Format$(CDate(strDate), "dd-MM-yy") & _
             " " & Format$(CDate(strTime), "HH:mm"))
 
-        Cn.Open()
-        NumberOfRows = cmd.ExecuteScalar
-        Cn.Close()
-        Cn.Dispose()
+        Try
+            Cn.Open()
+            NumberOfRows = cmd.ExecuteScalar
+        Finally
+            Cn.Close()
+            Cn.Dispose()
+        End Try
         ' Any count above zero converts to True, so one or more log rows in the same minute count
         ' as a duplicate.
         DuplicateRowCheck = NumberOfRows
@@ -253,12 +256,21 @@ NextRow1:
         Do While blnPollForCard AndAlso _
             Pm3SmartCard.SmartCard.GetCardState <> PM3LogcardState.PresentAndReady
 
-            ChangeStatus(StatusType.Inactive, "PM3 found. LogCard not present.")
+            Me.Invoke(New MethodInvoker(AddressOf ShowCardNotPresent))
             ' Sleep if we haven't found the card yet
             System.Threading.Thread.Sleep(250)
         Loop
-        ' These lines also run when the loop ended because the form is closing, not only when a
-        ' card was found.
+        ' These lines run only when a card was found, not when the form is closing.
+        If blnPollForCard Then
+            Me.Invoke(New MethodInvoker(AddressOf ShowCardFound))
+        End If
+    End Sub
+    Private Sub ShowCardNotPresent()
+        If Not blnPollForCard Then Exit Sub
+        ChangeStatus(StatusType.Inactive, "PM3 found. LogCard not present.")
+    End Sub
+    Private Sub ShowCardFound()
+        If Not blnPollForCard Then Exit Sub
         EnableReadWriteClear(True)
         ChangeStatus(StatusType.Active, "PM3 LogCard found.")
     End Sub
@@ -447,6 +459,7 @@ NextRow1:
                 Exit For
             End If
         Next
+        formSelector.Dispose()
 
 
     End Sub
