@@ -675,7 +675,7 @@ Partial Class frmPaceBoatStudio
         '
         'frmPaceBoatStudio
         '
-        Me.AcceptButton = Me.btnCancel
+        Me.AcceptButton = Me.btnOK
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(700, 545)
