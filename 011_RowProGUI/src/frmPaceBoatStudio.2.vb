@@ -77,7 +77,7 @@ Public Class frmPaceBoatStudio
     ''' </summary>
     Public Overloads Function ShowDialog(ByVal BoatId As Integer) As DialogResult
         gvintBoatId = BoatId
-        ShowDialog()
+        Return ShowDialog()
     End Function
 
     ''' <summary>
@@ -135,7 +135,9 @@ Public Class frmPaceBoatStudio
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Keys.F1 Then
             LaunchContextHelp("PaceBoatStudio")
+            Return True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -190,9 +192,8 @@ Public Class frmPaceBoatStudio
         Dim dtb As DataTable = gvobjBoatDS.Tables(Name)
         dtb.Clear()
 
-        ' j is passed to SplitToString as its UnitId. 1 gives meter labels. 2 gives time labels
-        ' with " Minutes" and 2 decimals. 3 matches no case there, so labels for time splits of 60
-        ' or more have no suffix and 0 decimals.
+        ' The labels take their unit from UnitId itself, so time splits of 60 or more also read
+        ' " Minutes".
         If UnitId = 2 Then
             If SplitDuration >= 60 Then
                 j = 3
@@ -210,7 +211,7 @@ Public Class frmPaceBoatStudio
             dta(0) = formula.MillisecondsToString(gvobjBoatDS.Tables("BoatSplit").Rows(i).Item("Pace"), 2)
             dta(1) = gvobjBoatDS.Tables("BoatSplit").Rows(i).Item("SPM")
             dta(3) = i + 1
-            dta(4) = SplitToString(i + 1, SplitDuration, j, Duration)
+            dta(4) = SplitToString(i + 1, SplitDuration, UnitId, Duration)
             dtb.Rows.Add(dta)
         Next
     End Sub
@@ -231,6 +232,7 @@ Public Class frmPaceBoatStudio
         CreateBoat = False
         Gender = clsUser.Gender
         Result = MsgBoxResult.Yes
+        Try
         'Check for existing boat of the same name
         cnn.Open()
         cmd.Parameters.Add("UserId", clsUser.UserID)
@@ -324,6 +326,9 @@ Public Class frmPaceBoatStudio
             cnn.Dispose()
             CreateBoat = True
         End If
+        Finally
+            cnn.Dispose()
+        End Try
         dst.Dispose()
 
     End Function
@@ -936,6 +941,7 @@ Public Class frmPaceBoatStudio
 
         ' Edits gvobjVisual, which is stored only when CreateBoat runs.
         frmBoatChanged.ShowDialog(gvobjVisual, gvintBoatId)
+        frmBoatChanged.Dispose()
 
     End Sub
 #End Region
