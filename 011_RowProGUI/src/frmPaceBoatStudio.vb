@@ -67,7 +67,7 @@ Partial Public Class frmPaceBoatStudio
     Public Overloads Function ShowDialog(ByVal BoatId As Integer) As System.Windows.Forms.DialogResult
 
         gvintBoatId = BoatId
-        ShowDialog()
+        Return ShowDialog()
 
     End Function
 
@@ -188,7 +188,7 @@ Partial Public Class frmPaceBoatStudio
             objValues(0) = formula.MillisecondsToString(CType(gvobjBoatDS.Tables("BoatSplit").Rows(i)("Pace"), Decimal), 2)
             objValues(1) = gvobjBoatDS.Tables("BoatSplit").Rows(i)("SPM")
             objValues(3) = i + 1
-            objValues(4) = SplitToString(i + 1, SplitDuration, SplitDecimals, Duration)
+            objValues(4) = SplitToString(i + 1, SplitDuration, UnitId, Duration)
             dtb.Rows.Add(objValues)
 
         Next
@@ -212,6 +212,7 @@ Partial Public Class frmPaceBoatStudio
         ' option buttons read.
         strGender = clsUser.Gender
         strdialogresult = "Yes"
+        Try
         olcConnection.Open()
         olcCommand.Parameters.Add("UserId", clsUser.UserID)
         olcCommand.Parameters.Add("Name", TxtName.Text)
@@ -310,6 +311,9 @@ Partial Public Class frmPaceBoatStudio
             olcConnection.Dispose()
             booCreateBoat = True
         End If
+        Finally
+            olcConnection.Dispose()
+        End Try
         dsTemp.Dispose()
         Return booCreateBoat
 
@@ -913,6 +917,7 @@ Partial Public Class frmPaceBoatStudio
     Private Sub btnColorStudio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnColorStudio.Click
         Dim frmView As New RowPro.GUI.frmRowerStudio
         frmView.ShowDialog(gvobjVisual, gvintBoatId)
+        frmView.Dispose()
     End Sub
 
 #Region "New NumericUpDown"
