@@ -219,12 +219,14 @@ Public Class frmPm3LoadRow
         cmdCheckExists.Parameters.AddWithValue("@RowDate", Format(CDate(strDate), "dd-MM-yy") & _
            " " & Format(CDate(strTime), "HH:mm"))
 
-        cn.Open()
+        Try
+            cn.Open()
 
-        rowCount = CType(cmdCheckExists.ExecuteScalar, Integer)
-
-        cn.Close()
-        cn.Dispose()
+            rowCount = CType(cmdCheckExists.ExecuteScalar, Integer)
+        Finally
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return rowCount
 
@@ -276,6 +278,9 @@ Public Class frmPm3LoadRow
             ChangeStatus(StatusType.Inactive, ml_string(1216, "LogCard Reader found. LogCard not present."))
             System.Threading.Thread.Sleep(250)
         Loop
+
+        ' Polling was stopped because the dialog is closing, so the controls are left alone.
+        If Not blnPollForCard Then Exit Sub
 
         EnableReadWriteClear(True)
         ChangeStatus(StatusType.Active, ml_string(1215, "LogCard found."))
@@ -514,6 +519,7 @@ Public Class frmPm3LoadRow
                 Exit For
             End If
         Next
+        frmOpen.Dispose()
 
     End Sub
 
