@@ -91,14 +91,14 @@ Public Class frmPrompt
         intSeconds -= 1
         lblSeconds.Text = CStr(intSeconds)
         lblSeconds.Refresh()
-        ' Setting DialogResult closes the form when it is shown modally. Cancel marks an automatic
-        ' advance, because btnOK and the Escape key both return OK.
+        ' Setting DialogResult closes the form when it is shown modally. An automatic advance
+        ' returns OK, the same as btnOK, so the caller moves on to the next stage.
         If intSeconds = 0 Then
             tmrAutoAdvance.Enabled = False
             If btnSessionDetails.Visible Then
                 Me.frmRowingLogEntries.Dispose()
             End If
-            Me.DialogResult = DialogResult.Cancel
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 
@@ -290,12 +290,13 @@ Public Class frmPrompt
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' Stop the countdown so it cannot set DialogResult to Cancel after OK has already been
+        ' Stop the countdown so it cannot set DialogResult again after OK has already been
         ' chosen.
         tmrAutoAdvance.Enabled = False
         If btnSessionDetails.Visible Then
             ' Dropping the viewer makes the next Session Details click build a fresh report
             ' viewer.
+            If Not IsNothing(frmRowingLogEntries) Then frmRowingLogEntries.Dispose()
             frmRowingLogEntries = Nothing
         End If
     End Sub
