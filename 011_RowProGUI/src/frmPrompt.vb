@@ -118,9 +118,9 @@ Public Class frmPrompt
             ' The report viewer is only disposed in the finished state, where btnSessionDetails is
             ' visible.
             If btnSessionDetails.Visible = True AndAlso frmRowingLogEntries IsNot Nothing Then frmRowingLogEntries.Dispose()
-            ' Setting DialogResult closes the modal dialog. Auto-advance returns Cancel while
-            ' btnOK returns OK, so the caller can tell a timeout from a click.
-            Me.DialogResult = DialogResult.Cancel
+            ' Setting DialogResult closes the modal dialog. Auto-advance returns OK, the same
+            ' as btnOK, so the caller moves on to the next stage.
+            Me.DialogResult = DialogResult.OK
         End If
 
     End Sub
@@ -386,9 +386,12 @@ Public Class frmPrompt
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Me.tmrAutoAdvance.Enabled = False
-        ' The cached viewer is dropped when OK ends a finished session, so the next Session
+        ' The cached viewer is disposed and dropped when OK ends a finished session, so the next Session
         ' Details click builds a new one.
-        If btnSessionDetails.Visible = True Then frmRowingLogEntries = Nothing
+        If btnSessionDetails.Visible = True Then
+            If frmRowingLogEntries IsNot Nothing Then frmRowingLogEntries.Dispose()
+            frmRowingLogEntries = Nothing
+        End If
     End Sub
 
     Private Sub chkSaveToLog_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSaveToLog.CheckedChanged
