@@ -9,6 +9,7 @@ Public Class frmRaceAssembly
     Private lvExistingBoatList() As InternetBoat
     Private lvInternet As Internet
     Private blnFirstNetPass As Boolean = True
+    Private blnClosing As Boolean = False
     Private strSessionID As String
     Private intNumCheckedIn As Integer
 
@@ -186,7 +187,9 @@ Public Class frmRaceAssembly
             picRowerStatus8.Image = imlUserConnection.Images(1)
             Me.ShowLight(picStatus, 2)
         Finally
-            tmrRefresh.Enabled = True
+            If Not blnClosing Then
+                tmrRefresh.Enabled = True
+            End If
         End Try
 
     End Sub
@@ -233,6 +236,7 @@ Public Class frmRaceAssembly
         ' The form is hidden first, then the timer and clock are stopped so neither fires into a
         ' closing form.
         Me.Hide()
+        blnClosing = True
         tmrRefresh.Enabled = False
         tmrRefresh.Dispose()
         uclRaceClock.StopClock()
