@@ -33,7 +33,8 @@ Public Class frmRowerStudio
         intBoatID = BoatID
 
         ' Any result other than OK, including the title-bar close, skips Save.
-        If Me.ShowDialog = DialogResult.OK Then
+        Dim dlgResult As DialogResult = Me.ShowDialog()
+        If dlgResult = DialogResult.OK Then
             'Save the color changes
             gvobjVisual.Save()
         Else
@@ -42,6 +43,7 @@ Public Class frmRowerStudio
 
         'Allow the screen to update itself before the iamge is grabbed.
         System.Windows.Forms.Application.DoEvents()
+        Return dlgResult
     End Function
 
     ''' <summary>
@@ -128,6 +130,7 @@ Public Class frmRowerStudio
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
@@ -135,8 +138,10 @@ Public Class frmRowerStudio
 
 
         ' Closing runs for OK, Cancel and the close box alike, and it runs before ShowDialog
-        ' returns. The images are therefore written on every exit.
-        gvobjVisual.SaveRowerImage(imgx_Original, 4, True) : gvobjVisual.SaveBoatImage(imgx_Original, 4, True) : gvobjVisual.SaveOarImage(imgx_Original, 4, True)
+        ' returns. The images are therefore written here, only when the result is OK.
+        If Me.DialogResult = DialogResult.OK Then
+            gvobjVisual.SaveRowerImage(imgx_Original, 4, True) : gvobjVisual.SaveBoatImage(imgx_Boat, 4, True) : gvobjVisual.SaveOarImage(imgx_Oar, 4, True)
+        End If
 
         Exit Sub
 
