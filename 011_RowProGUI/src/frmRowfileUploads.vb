@@ -54,7 +54,7 @@ Public Class frmRowfileUploads
                 If Messaging.MessageBox(ml_string(1912, "Cancel Uploads?"), ml_string(1913, "Are you sure you want to cancel the remaining Uploads?  If you do then click Yes."), Messaging.MessageBoxStyle.YesNo) = ml_string(794, "Yes") Then
                     objStatus = Status.Cancelled
                     Me.Close()
-                Else
+                ElseIf objStatus = Status.Paused Then
                     objStatus = Status.InProgress
                 End If
 
@@ -125,11 +125,11 @@ Public Class frmRowfileUploads
             lblTotalMetersNumber.Text = db.GetLong("SELECT SUM(TotalDistance) FROM [Row] LEFT OUTER JOIN UserRow ON [Row].RowID = UserRow.RowID WHERE UploadStatusID = 1 AND UserID = " & clsUser.UserID)
             lblNewestRowUploadedDate.Text = db.GetString("SELECT FORMAT(MAX(RowDate), ""d Mmm yyyy"") FROM [Row] LEFT OUTER JOIN UserRow ON [Row].RowID = UserRow.RowID WHERE UploadStatusID = 1 AND UserID = " & clsUser.UserID)
 
-            ' Reaching the total marks the run Finished, so Close then closes without asking. An
-            ' empty list reaches this on the first call, with Value 0.
+            ' Reaching the total marks the run Finished unless it was cancelled, so Close then closes
+            ' without asking. An empty list reaches this on the first call, with Value 0.
             If Value < colUploadRows.Count Then
                 lblUploadProgress.Text = ml_string(1916, "Upload in progress...")
-            Else
+            ElseIf objStatus <> Status.Cancelled Then
                 Beep()              'Make a sound to signal the upload has completed
                 barProgress.Visible = False
                 lblUploadHeader.Text = ml_string(1917, "UPLOAD COMPLETE")
