@@ -62,20 +62,20 @@ Partial Public Class frmRowingLog
             'simple set it via the users maintenance screen:
             If rpEngine.modInit.clsUser.UserID = 0 Then
                 Log.Enabled = False
-                If modInit.blnRowingLog = True Then
+                If modInit.blnRowingLog = True OrElse CmbCtrl.Items.Count = 0 Then
                     CmbCtrl.SelectedIndex = -1
                 Else
                     CmbCtrl.SelectedIndex = 0
                 End If
 
-                CmbCtrl.SelectedIndex = 0
             Else
                 Log.Enabled = True
                 '--- Try and find the current user for this workstation in the combo 
                 Dim iFind As Integer
-                iFind = CmbCtrl.FindString(rpEngine.modInit.clsUser.FirstNames & " " & rpEngine.modInit.clsUser.Surname)
-                ' FindString returns -1 when no entry starts with the name, so the first entry is
-                ' used instead.
+                CmbCtrl.SelectedValue = rpEngine.modInit.clsUser.UserID
+                iFind = CmbCtrl.SelectedIndex
+                ' The index is -1 when no entry has the user's ID, so the first entry is used
+                ' instead.
                 If iFind < 0 Then
                     iFind = 0
                 End If
@@ -85,7 +85,8 @@ Partial Public Class frmRowingLog
             CmbCtrl.Select()
             gvboolLoading = False
         Catch ex As Exception
-
+            gvboolLoading = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
