@@ -53,18 +53,18 @@ Public Class frmRowingLog
             gvboolLoading = True
             If clsUser.UserID = 0 Then
                 Log.Enabled = False
-                If blnRowingLog = True Then
+                If blnRowingLog = True OrElse CmbCtrl.Items.Count = 0 Then
                     CmbCtrl.SelectedIndex = -1
                 Else
                     CmbCtrl.SelectedIndex = 0
                 End If
 
-                CmbCtrl.SelectedIndex = 0
             Else
                 Log.Enabled = True
                 Dim i As Integer
-                ' If no entry starts with the user's full name, the first entry is selected.
-                i = CmbCtrl.FindString(clsUser.FirstNames & " " & clsUser.Surname)
+                ' If no entry has the user's ID, the first entry is selected.
+                CmbCtrl.SelectedValue = clsUser.UserID
+                i = CmbCtrl.SelectedIndex
                 If i < 0 Then
                     i = 0
                 End If
@@ -77,7 +77,9 @@ Public Class frmRowingLog
             gvboolLoading = False
 
         Catch ex As Exception
-
+            gvboolLoading = False
+            Call ChangeUser()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -108,7 +110,7 @@ Public Class frmRowingLog
 
         If frmU.ReLoadList Then
             ' The current selection is applied first so the reloaded list can find that user again
-            ' by name.
+            ' by ID.
             ChangeUser()
             LoadUserList(comWhoAreYou)
         End If
