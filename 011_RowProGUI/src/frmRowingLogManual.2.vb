@@ -86,6 +86,7 @@ Public Class frmRowingLogManual
         ' This key is used for the row, the user-row link and every split row.
         Dim lngKey As Integer = db.GetNextID("Row", "RowID")
 
+        Try
         conManualRow.Open()
         trnInsert = conManualRow.BeginTransaction(IsolationLevel.ReadCommitted)
 
@@ -109,7 +110,7 @@ Public Class frmRowingLogManual
 
         ' Pace is stored per metre: seconds per 500 m divided by 500. For example, 1:45.0 is 105 s
         ' / 500 = 0.21. The watts call below multiplies by 500 to pass seconds per 500 m again.
-        dblPace = ((CType(txtPaceM.Text, Decimal) * 60) + CType(txtPaceSS.Text, Decimal) + (CType(txtPaceD.Text, Decimal) / 10)) / 500
+        dblPace = ((CType("0" & txtPaceM.Text, Decimal) * 60) + CType("0" & txtPaceSS.Text, Decimal) + (CType("0" & txtPaceD.Text, Decimal) / 10)) / 500
         cmdInsert.Parameters.Add("@AveragePace", OleDb.OleDbType.Double).Value = dblPace
         cmdInsert.Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = clsPace.ConvertPace(dblPace * 500, 2, 1)
         cmdInsert.Parameters.Add("@TotalCalories", OleDb.OleDbType.Double).Value = CInt(txtCalories.Tag)
@@ -175,8 +176,13 @@ Public Class frmRowingLogManual
         ' therefore go in together under the one key.
         trnInsert.Commit()
 
-        cmdInsert.Dispose()
-        conManualRow.Dispose()
+        Catch
+            If trnInsert IsNot Nothing Then trnInsert.Rollback()
+            Throw
+        Finally
+            If cmdInsert IsNot Nothing Then cmdInsert.Dispose()
+            conManualRow.Dispose()
+        End Try
 
     End Sub
 
@@ -627,7 +633,8 @@ Public Class frmRowingLogManual
 
         dtTemp = gvobjSplitsDS.Tables(Table)
 
-        drData = dtTemp.Rows(RowIndex + Offset)
+        drData = dtTemp.NewRow
+        drData.ItemArray = dtTemp.Rows(RowIndex + Offset).ItemArray
 
         dtTemp.Rows(RowIndex + Offset).ItemArray = dtTemp.Rows(RowIndex).ItemArray
         ' The copied ItemArray brings the other row's SplitNo, so numbering is reset from
