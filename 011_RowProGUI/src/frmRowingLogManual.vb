@@ -89,6 +89,7 @@ Partial Public Class frmRowingLogManual
         '//////// Get the next value of RowID to use, and open the source connection...
         ' Get the next value of RowID to use...
         lngRowID = db.GetNextID("Row", "RowID")
+        Try
         ' Open the connection...
         cnnNew.Open()
         '/////////////////////////////////////////////////////////////////////////////////////////////////////////////////////
@@ -129,7 +130,7 @@ Partial Public Class frmRowingLogManual
         objcmdUser.Parameters.Add("@TotalDistance", OleDb.OleDbType.Double).Value = CInt(txtMetres.Tag)
         objcmdUser.Parameters.Add("@TotalTime", OleDb.OleDbType.Double).Value = GetTotalTime() * 1000 ' Convert seconds to milliseconds
         ' Calculate pace in seconds per metre
-        sngPace = (CDec(txtPaceM.Text) * 60 + CDec(txtPaceSS.Text) + CDec(txtPaceD.Text) / 10) / 500
+        sngPace = (CDec("0" & txtPaceM.Text) * 60 + CDec("0" & txtPaceSS.Text) + CDec("0" & txtPaceD.Text) / 10) / 500
         objcmdUser.Parameters.Add("@AveragePace", OleDb.OleDbType.Double).Value = sngPace
         ' Multiplying by 500 passes seconds per 500 m, the same unit the interval rows pass from
         ' their Pace column.
@@ -209,6 +210,13 @@ Partial Public Class frmRowingLogManual
             ' - Dispose of the database objects...
             objcmdUser.Dispose()
             cnnNew.Dispose()
+        Catch
+            If cxnUser IsNot Nothing AndAlso cxnUser.Connection IsNot Nothing Then cxnUser.Rollback()
+            Throw
+        Finally
+            If objcmdUser IsNot Nothing Then objcmdUser.Dispose()
+            cnnNew.Dispose()
+        End Try
 
 
         '/////////////////////////////////////////////////////////////////////////////////////////////////////////////////////
