@@ -120,11 +120,11 @@ Inherits RowPro.Controls.Template
             ChangeUser()
 
             ' The set piece data set is loaded once and kept for later showings.
-            If IsNothing(dstSetPiece) Then
+            If IsNothing(dstSetPiece) OrElse dstSetPiece.Tables.Count = 0 Then
                 dstSetPiece = db.GetDataSet(dstSetPiece, db.sqlGetSetPiece)
             End If
 
-            If IsNothing(comTTSelection) Then
+            If Not IsNothing(comTTSelection) Then
                 comTTSelection.DataSource = dstSetPiece.Tables(0)
                 comTTSelection.DisplayMember = "Name"
                 comTTSelection.ValueMember = "Duration"
@@ -324,6 +324,12 @@ Inherits RowPro.Controls.Template
             objButton = ubtnCustom
         ElseIf ubtnInternet.Checked Then
             objButton = ubtnInternet
+        ElseIf ubtnVenue.Checked Then
+            objButton = ubtnVenue
+        ElseIf ubtnTest.Checked Then
+            objButton = ubtnTest
+        ElseIf ubtnDemo.Checked Then
+            objButton = ubtnDemo
         End If
 
         SelectRow(objButton, False)
