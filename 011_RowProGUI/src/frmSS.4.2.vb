@@ -24,8 +24,10 @@ Partial Public Class frmSS
             btnTest.Visible = False
             ' Read btnInternet.Top before overwriting it. Playback moves into Internet's slot and
             ' Internet into the hidden Test button's slot, which closes the gap.
-            btnPlayBack.Top = btnInternet.Top
-            btnInternet.Top = btnTest.Top
+            If btnInternet.Top <> btnTest.Top Then
+                btnPlayBack.Top = btnInternet.Top
+                btnInternet.Top = btnTest.Top
+            End If
 
             ' This is set while the change handlers are still detached, so nudNumSplits_Changed
             ' does not run here.
@@ -36,8 +38,8 @@ Partial Public Class frmSS
             clsUser.LoadUserList(comWhoAreYou)
             ChangeUser()
 
-            If IsNothing(dstSetPiece) Then dstSetPiece = db.GetDataSet(dstSetPiece, db.sqlGetSetPiece)
-            If IsNothing(comTTSelection) Then
+            If IsNothing(dstSetPiece) OrElse dstSetPiece.Tables.Count = 0 Then dstSetPiece = db.GetDataSet(dstSetPiece, db.sqlGetSetPiece)
+            If Not IsNothing(comTTSelection) Then
                 comTTSelection.DataSource = dstSetPiece.Tables(0)
                 comTTSelection.DisplayMember = "Name"
                 comTTSelection.ValueMember = "Duration"
@@ -153,6 +155,10 @@ Partial Public Class frmSS
             objButton = btnCustom
         ElseIf btnInternet.Checked Then
             objButton = btnInternet
+        ElseIf btnTest.Checked Then
+            objButton = btnTest
+        ElseIf btnPlayBack.Checked Then
+            objButton = btnPlayBack
         End If
         SelectRow(objButton, False)
     End Sub
@@ -572,7 +578,11 @@ Partial Public Class frmSS
                 ' Internet row.
                 Case 2, 3
                     blnLoading = False
-                    ShowListView(clsSession.SessionOrigin())
+                    If clsSession.SessionOrigin() = 2 AndAlso clsSession.UserID = 0 Then
+                        LsvSession.Items.Clear()
+                    Else
+                        ShowListView(clsSession.SessionOrigin())
+                    End If
                     SelectionAlert()
                 Case 10
                     SelectRow(btnInternet, True)
