@@ -655,6 +655,10 @@ Partial Public Class frmSS
                 End If
 
             Catch ex As Exception
+                ' A row that cannot be read leaves the session unusable, as a rest day is.
+                clsSession.TrainingPlanSessionID = 0
+                clsSession.TPSessionRowID = 0
+                ubtnRow.Enabled = False
 
             End Try
         End Sub
