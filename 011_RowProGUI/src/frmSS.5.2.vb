@@ -97,7 +97,7 @@ Partial Public Class frmSS
                     objValues(6) = 0
                     ' Gives the short weekday name, the two-digit day of the month, two tabs, then
                     ' "Rest Day".
-                    objValues(7) = WeekdayName(Weekday(DateAdd(DateInterval.Day, intDay - 4, Now)), True, FirstDayOfWeek.System) & " " & VB.Format(DateAdd(DateInterval.Day, intDay - 4, Now), "dd") & vbTab & vbTab & "Rest Day"
+                    objValues(7) = WeekdayName(Weekday(DateAdd(DateInterval.Day, intDay - 4, Now), FirstDayOfWeek.System), True, FirstDayOfWeek.System) & " " & VB.Format(DateAdd(DateInterval.Day, intDay - 4, Now), "dd") & vbTab & vbTab & "Rest Day"
                     objValues(8) = 0
                     objValues(9) = "Rest Day"
                     objValues(10) = 0
@@ -239,7 +239,8 @@ Partial Public Class frmSS
             End If
 
         Catch ex As Exception
-
+            ShowMessage(New ConnectionMessage(ConnectionMessage.MessageType.MessageOnly, _
+                "The training plan session could not be loaded: " & ex.Message, "", ""))
         End Try
 
     End Sub
