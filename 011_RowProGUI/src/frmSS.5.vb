@@ -341,10 +341,14 @@ Partial Public Class frmSS
                 strSQL = "DELETE TrainingPlanSessionRow.* FROM TrainingPlanSessionRow WHERE RowID = ?"
                 objCommand = New OleDbCommand(strSQL, objCnn)
                 objCommand.Parameters.AddWithValue("RowID", clsSession.TPSessionRowID)
-                objCnn.Open()
-                objCommand.ExecuteNonQuery()
-                objCnn.Close()
-                objCnn.Dispose()
+                Try
+                    objCnn.Open()
+                    objCommand.ExecuteNonQuery()
+                Finally
+                    objCommand.Dispose()
+                    objCnn.Close()
+                    objCnn.Dispose()
+                End Try
             Else
                 Exit Sub
             End If
