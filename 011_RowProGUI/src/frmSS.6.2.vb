@@ -54,7 +54,7 @@ Partial Public Class frmSS
             ' the new row is logged further down. Answering No keeps it and cancels the start.
             If clsSession.SessionOrigin = 2 And clsSession.TPSessionRowID > 0 Then
                 If MsgBox("You have already rowed this Training Plan Session.  Would you like to re-row it?", MsgBoxStyle.YesNo, "Session Already Rowed") = MsgBoxResult.Yes Then
-                    Dim Cn As New OleDb.OleDbConnection(DBConnectionString)
+                    Using Cn As New OleDb.OleDbConnection(DBConnectionString)
                     Dim strSQL As String
                     strSQL = "DELETE TrainingPlanSessionRow.* FROM TrainingPlanSessionRow WHERE RowID = ?"
                     Dim Cm As New OleDb.OleDbCommand(strSQL, Cn)
@@ -63,6 +63,7 @@ Partial Public Class frmSS
                     Cm.ExecuteNonQuery()
                     Cn.Close()
                     Cn.Dispose()
+                    End Using
                 Else
                     Exit Sub
                 End If
