@@ -150,14 +150,15 @@ Partial Public Class frmSS
         Command = New OleDb.OleDbCommand(db.sqlUpdateAverageHR, Connection)
 
         'SUM THE HEART RATEs AND COUNT STROKEs
-        While objSegmentResults.StrokeList.GetEnumerator.MoveNext
+        Dim objEnum As IEnumerator = objSegmentResults.StrokeList.GetEnumerator
+        While objEnum.MoveNext
             StrokeCount += 1
         End While
-        objSegmentResults.StrokeList.GetEnumerator.Reset()
+        objEnum = objSegmentResults.StrokeList.GetEnumerator
 
-        While objSegmentResults.StrokeList.GetEnumerator.MoveNext
+        While objEnum.MoveNext
             Application.DoEvents()
-            AverageHR += CType(objSegmentResults.StrokeList.GetEnumerator.Current, SegmentM.SegmentStroke).HeartRate
+            AverageHR += CType(objEnum.Current, SegmentM.SegmentStroke).HeartRate
 
         End While
 
@@ -165,10 +166,14 @@ Partial Public Class frmSS
         ' VB "/" gives a Double and CInt rounds half to even: 1445 over 10 strokes gives 144.5,
         ' stored as 144. OleDb binds parameters by position, so the three Add calls must stay in
         ' the order the statement expects.
-        Command.Parameters.Add("@AverageHR", OleDb.OleDbType.Double).Value = CInt(AverageHR / StrokeCount)
-        Command.Parameters.Add("@RowID", OleDb.OleDbType.Numeric).Value = clsSession.RowID
-        Command.Parameters.Add("@StrokeID", OleDb.OleDbType.Numeric).Value = StrokeID
-        db.ExecuteNonQuery(Command)
+        If StrokeCount > 0 Then
+            Command.Parameters.Add("@AverageHR", OleDb.OleDbType.Double).Value = CInt(AverageHR / StrokeCount)
+            Command.Parameters.Add("@RowID", OleDb.OleDbType.Numeric).Value = clsSession.RowID
+            Command.Parameters.Add("@StrokeID", OleDb.OleDbType.Numeric).Value = StrokeID
+            db.ExecuteNonQuery(Command)
+        End If
+        Command.Dispose()
+        Connection.Dispose()
 
     End Sub
 
@@ -708,6 +713,7 @@ Partial Public Class frmSS
     ''' </summary>
     Public Sub RunRace_Session(ByVal RaceSession As com_solvonixwww.InternetSession, ByVal LocalBoatErgAssignment As Collection)
         'should run the session from the RaceSession passed
+        Dim Connection As OleDb.OleDbConnection = Nothing
 
         Try
             Me.Refresh()
@@ -803,7 +809,6 @@ Partial Public Class frmSS
             End With
 
 
-            Dim Connection As OleDb.OleDbConnection
             Dim Command As OleDb.OleDbCommand
             Connection = New OleDb.OleDbConnection(db.DBConnectionString)
             Connection.Open()
@@ -833,8 +838,10 @@ Partial Public Class frmSS
             Cursor.Current = Cursors.Default
             Application.DoEvents()
         Catch ex As Exception
-            ' The catch only withdraws; no error is shown to the rower.
-            RaceServerConnection.Withdraw()
+            ' The catch closes the database connection and passes the error on to the caller,
+            ' which withdraws, shows the error and closes the screen.
+            If Connection IsNot Nothing Then Connection.Dispose()
+            Throw
         End Try
     End Sub
 #End Region
