@@ -170,6 +170,8 @@ Partial Public Class frmSS
             ' Clears the in-flight flag set by RetrieveInternetSessions, so the next timer
             ' tick may request again.
             blnLoading = False
+        Else
+            blnLoading = False
         End If
     End Sub
 
@@ -539,6 +541,7 @@ Partial Public Class frmSS
         If frm.ShowDialog() = DialogResult.OK Then
             LoadErgAssignments()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub btnVRDuration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVRDuration.Click
