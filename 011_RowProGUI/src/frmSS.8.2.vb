@@ -263,12 +263,13 @@ Partial Public Class frmSS
         ' order of the placeholders in db.sqlUpdateAverageHR.
         objComm.Parameters.Clear()
         ' "/" is floating division and CInt rounds half to even: strokes at 140 and 141 give
-        ' 140.5, which is stored as 140. An empty stroke list gives 0 / 0 = NaN, and CInt throws
-        ' OverflowException on it.
-        objComm.Parameters.Add("@AverageHR", OleDbType.Double).Value = CInt(intTotal / intCount)
+        ' 140.5, which is stored as 140. An empty stroke list stores 0.
+        objComm.Parameters.Add("@AverageHR", OleDbType.Double).Value = CInt(intTotal / Math.Max(intCount, 1))
         objComm.Parameters.Add("@RowID", OleDbType.Numeric).Value = clsSession.RowID
         objComm.Parameters.Add("@StrokeID", OleDbType.Numeric).Value = StrokeID
         db.ExecuteNonQuery(objComm)
+        objComm.Dispose()
+        objConn.Dispose()
 
 
     End Sub
