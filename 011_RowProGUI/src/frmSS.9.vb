@@ -208,6 +208,7 @@ Partial Public Class frmSS
 
             'given CR1460 throw the connection error and stop trying to run a race
             EstablishingInternetConnection()
+            blnLoading = False
             Exit Sub
 
         End Try
@@ -256,6 +257,7 @@ Partial Public Class frmSS
                 ' Set before connecting so the list is redrawn even if the server returns the same
                 ' sessions.
                 blnFirstNetPass = True
+                btnQuickRace.Tag = RaceType
                 EstablishingInternetConnection()
 
                 'v3.2.0.0 CR2311 check user opted for quick race only if list of scheduled races is created.
@@ -295,7 +297,7 @@ Partial Public Class frmSS
 
         End If
 
-        ' The mode is stored last, so code called above still reads the previous mode from Tag.
+        ' The mode is stored for every origin; scheduled mode also stores it before connecting.
         btnQuickRace.Tag = RaceType
 
     End Sub
