@@ -92,11 +92,15 @@ Public Class frmTailorTrainingPlan
                                          Format(Now, "d MMM yyyy").ToString))
       cmd.Parameters.Add("@TrainingPlanID", intTrainingPlanID)
 
-      cnn.Open()
-      cmd.ExecuteNonQuery()
-      cmd.Parameters.Clear()
-      cnn.Close()
-      cnn.Dispose()
+      Try
+         cnn.Open()
+         cmd.ExecuteNonQuery()
+         cmd.Parameters.Clear()
+      Finally
+         cnn.Close()
+         cnn.Dispose()
+         cmd.Dispose()
+      End Try
 
       blnTailored = True
 
