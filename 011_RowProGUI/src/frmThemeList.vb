@@ -9,6 +9,9 @@ Public Class frmThemeList
     ''' </summary>
     Private Sub FrmBoatList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LsvThemes.SmallImageList = imlThemes
+        ' The image list copies a picture on Add only once its handle exists, so the handle is
+        ' made here and LoadThemeList can dispose each bitmap after adding it.
+        Dim hImages As IntPtr = imlThemes.Handle
         LoadThemeList()
 
     End Sub
@@ -28,6 +31,7 @@ Public Class frmThemeList
         Dim cnnThemes As New OleDb.OleDbConnection(db.DBConnectionString)
 
         cmdThemes = New OleDb.OleDbCommand("SELECT * FROM VisualTheme ORDER BY Description", cnnThemes)
+        Try
         cnnThemes.Open()
         ' Images are cleared along with the items so that image index 0 again belongs to the first
         ' row read.
@@ -41,6 +45,7 @@ Public Class frmThemeList
             Dim b As Bitmap
             b = clsUser.Visual.GetThemeImage(dtrThemes.Item("VisualThemeID")).DotNet.ExportBitmap
             imlThemes.Images.Add(b)
+            b.Dispose()
             ' CurInt counts rows. Exactly one image is added per row, so row n shows the nth
             ' preview.
             CurItem = New ListViewItem(New String() {dtrThemes.Item("Description"), dtrThemes.Item("VisualId")}, CurInt)
@@ -49,8 +54,10 @@ Public Class frmThemeList
             If CType(dtrThemes.Item("VisualId"), String) = LblBoatId.Text Then LsvThemes.Items(LsvThemes.Items.Count - 1).Selected = True
             CurInt += 1
         Loop
+        Finally
         cnnThemes.Close()
         cnnThemes.Dispose()
+        End Try
     End Sub
 
     Private Sub FrmBoatList_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
@@ -69,6 +76,7 @@ Public Class frmThemeList
 
         Dim frmThemeStudio As New frmRowerStudio
         frmThemeStudio.ShowTheme(VisualThemeId)
+        frmThemeStudio.Dispose()
         LblBoatId.Text = ""
         ' Reloads after the studio returns so that new or edited themes and their previews are
         ' listed.
@@ -77,7 +85,7 @@ Public Class frmThemeList
 
 
     Private Sub LsvThemes_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvThemes.ItemActivate
-        Me.ColorStudio(Me.LblBoatId.Text)
+        If LsvThemes.SelectedItems.Count > 0 Then Me.ColorStudio(LsvThemes.SelectedItems(0).Tag)
     End Sub
 
     ''' <summary>
@@ -93,9 +101,12 @@ Public Class frmThemeList
             If LsvThemes.GetItemAt(e.X, e.Y).Selected Then
                 LblBoatId.Text = LsvThemes.GetItemAt(e.X, e.Y).Tag
                 LblBoatIndex.Text = LsvThemes.GetItemAt(e.X, e.Y).Index
+                btnEdit.Enabled = True
+                btnDelete.Enabled = True
+            Else
+                btnEdit.Enabled = False
+                btnDelete.Enabled = False
             End If
-            btnEdit.Enabled = True
-            btnDelete.Enabled = True
         Catch
             'i don't know how this can throw an exception, but it sure seems to...
             LblBoatId.Text = ""
@@ -114,12 +125,19 @@ Public Class frmThemeList
         LsvThemes.Items.RemoveAt(Me.LblBoatIndex.Text)
         LblBoatIndex.Text = ""
         LblBoatId.Text = ""
+        btnEdit.Enabled = False
+        btnDelete.Enabled = False
     End Sub
 
     Private Sub LsvBoats_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LsvThemes.SelectedIndexChanged
         If (LsvThemes.SelectedItems.Count > 0) Then
             Dim objVisual As New Visual
             objVisual.VisualId = LsvThemes.SelectedItems(0).SubItems(1).Text
+            ' A selection moved with the keyboard is stored as a click stores it.
+            LblBoatId.Text = LsvThemes.SelectedItems(0).Tag
+            LblBoatIndex.Text = LsvThemes.SelectedItems(0).Index
+            btnEdit.Enabled = True
+            btnDelete.Enabled = True
         End If
     End Sub
 
