@@ -32,7 +32,7 @@ Public Class frmTrainingPlanDayDetails
         cmdCommand.Parameters.Add("@TemplateID", OleDbType.Numeric).Value = PlanId
         cmdCommand.Parameters.Add("@Day", OleDbType.Numeric).Value = PlanDay
         cnnConnection.Open()
-
+        Try
 
         readerDataReader = cmdCommand.ExecuteReader
         While readerDataReader.Read
@@ -151,9 +151,11 @@ Public Class frmTrainingPlanDayDetails
             End If
             Me.Text = "RowPro Training Plan Session scheduled " & Format(DateAdd(DateInterval.Day, (readerDataReader.Item("Day") - 1), readerDataReader.Item("StartDate")), "d MMMM, yyyy")
         End While
-        readerDataReader.Close()
-        cnnConnection.Close()
-        Me.ShowDialog()
+        Finally
+            If readerDataReader IsNot Nothing Then readerDataReader.Close()
+            cnnConnection.Close()
+        End Try
+        Return Me.ShowDialog()
     End Function
 
     ''' <summary>
@@ -233,7 +235,7 @@ Public Class frmTrainingPlanDayDetails
             intPrint -= IIf(gvintEvenTypeId = 2, gvintIntervalDuration / 60, gvintIntervalDuration)
             If gvintRestDuration > 0 Then
                 InsertInterval(dsPlanDay, intInterval, FormatDuration(intPrint), "Easy", strSRMediumRange, clsUser.Heartrates.LowerHR("LS") & "-" & clsUser.Heartrates.UpperHR("LS"))
-                intPrint -= IIf(gvintEvenTypeId = 2, gvintRestDuration / 60, gvintRestDuration)
+                intPrint -= IIf(gvintEvenTypeId = 2, gvintRestDuration / 60, 0)
             End If
 
         Next
