@@ -39,7 +39,7 @@ Public Class frmTrainingPlanDayDetails
 
         Dim cn As New OleDb.OleDbConnection(db.DBConnectionString)
         Dim cmd As New OleDb.OleDbCommand(sqlTrainingDayInfo, cn)
-        Dim rdr As OleDb.OleDbDataReader
+        Dim rdr As OleDb.OleDbDataReader = Nothing
 
         gvboolShowMore = ShowMore
 
@@ -48,6 +48,7 @@ Public Class frmTrainingPlanDayDetails
         cmd.Parameters.Add("@Day", OleDb.OleDbType.Numeric).Value = PlanDay
 
         cn.Open()
+        Try
         rdr = cmd.ExecuteReader()
         Do While rdr.Read()
 
@@ -106,7 +107,7 @@ Public Class frmTrainingPlanDayDetails
             ' Days 1 to 7 are week 1 and day 8 starts week 2, so day 15 gives (14 \ 7) + 1 = 3.
             Dim intWeek As Integer = (rdr("Day") - 1) \ 7 + 1
             ' get the mental effort
-            Dim strMentalEffort As String = Mid(rdr(MLString.ml_string(1290, "MentalEffort")), intWeek, 1)
+            Dim strMentalEffort As String = Mid(rdr("MentalEffort"), intWeek, 1)
             If strMentalEffort = "L" Then
                 lblMentalEffort.Text = MLString.ml_string(1289, "Low")
                 LblDetails.Text = LblDetails.Text & vbCrLf & MLString.ml_string(1288, "Mentally - relax and don't work at it, just go through the motions and let it happen.")
@@ -167,8 +168,10 @@ Public Class frmTrainingPlanDayDetails
             Me.Text = MLString.ml_string(1282, "RowPro Training Plan Session scheduled ") & Format(DateAdd(DateInterval.Day, rdr("Day") - 1, rdr("StartDate")), "d MMMM, yyyy")
 
         Loop
-        rdr.Close()
+        Finally
+        If rdr IsNot Nothing Then rdr.Close()
         cn.Close()
+        End Try
 
         ' The auto-close countdown runs only when AutoAdvance is positive.
         If clsUser.AutoAdvance > 0 Then
@@ -177,7 +180,7 @@ Public Class frmTrainingPlanDayDetails
             btnClose.Text = "Close (" & intCountdown & ")"
         End If
 
-        Me.ShowDialog(frmMain)
+        Return Me.ShowDialog(frmMain)
 
     End Function
     Private Sub setPatternImage(ByVal Type As String, ByVal reps As Integer)
@@ -263,7 +266,7 @@ Public Class frmTrainingPlanDayDetails
             intDuration = intDuration - IIf(gvintEvenTypeId = 2, gvintIntervalDuration / 60, gvintIntervalDuration)
             If gvintRestDuration > 0 Then
                 InsertInterval(dsPrint, r, FormatDuration(intDuration), "Easy", strEasyRange, clsUser.Heartrates.LowerHR("LS") & "-" & clsUser.Heartrates.UpperHR("LS"))
-                intDuration = intDuration - IIf(gvintEvenTypeId = 2, gvintRestDuration / 60, gvintRestDuration)
+                intDuration = intDuration - IIf(gvintEvenTypeId = 2, gvintRestDuration / 60, 0)
             End If
         Next
         InsertInterval(dsPrint, "", FormatDuration(0), "Warm-down", "", "")
