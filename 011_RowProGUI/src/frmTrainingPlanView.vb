@@ -45,6 +45,9 @@ Public Class frmTrainingPlanView
 
       Dim conTrainingPlan As New OleDb.OleDbConnection(db.DBConnectionString)
       Dim cmd As New OleDbCommand(sqlStartDateOfTrainingPlan, conTrainingPlan)
+      Dim reader As OleDbDataReader = Nothing
+
+      Try
 
       ' Sauvegarde le identifiant du plan d'entrainement
       cmd.Parameters.Clear()
@@ -72,8 +75,6 @@ Public Class frmTrainingPlanView
       ' OLE DB matches parameters by position, not by name, so sqlTrainingDayInfo must take the
       ' plan ID before the day number.
       cmd.Parameters.Add("Day", OleDbType.Numeric).Value = 1
-
-      Dim reader As OleDbDataReader
 
       ' Affecte l'entete du plan d'entrainement
       Me.Text = String.Format(ml_string(1142, "RowPro Training Plan for {0} {1} ({2})"), clsUser.FirstNames, clsUser.Surname, Format(datStartDate, "d MMM yyyy") & " - " & Format(DateAdd(DateInterval.Day, intTotalDays - 1, datStartDate), "d MMM yyyy"))
@@ -204,11 +205,15 @@ Public Class frmTrainingPlanView
          pnlTrainingPlan.Controls.SetChildIndex(PnlDay, intDay)
       Next
 
-      ' Ferme la connexion
-      conTrainingPlan.Close()
+      Finally
+         If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
 
-      ' Modifie le pointeur de la souris
-      Cursor.Current = Cursors.Default
+         ' Ferme la connexion
+         conTrainingPlan.Close()
+
+         ' Modifie le pointeur de la souris
+         Cursor.Current = Cursors.Default
+      End Try
    End Sub
 
    Private Sub ubtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubtnPrint.Click
