@@ -189,13 +189,14 @@ Partial Public Class frmTrainingPlanWizard
 
   ''' <summary>
   ''' Looks up the template for the chosen focus and level and shows the end date. If several rows
-  ''' match the last one read wins; if none match, the previous ID, description and day count stay.
+  ''' match the last one read wins; if none match, the ID, description and day count are cleared.
   ''' </summary>
   Public Sub TemplateSelection()
     Dim cnnGetTemplates As New OleDb.OleDbConnection(db.DBConnectionString)
     Dim cmdGetTemplates As New OleDb.OleDbCommand(sqlGetTemplate, cnnGetTemplates)
     Dim rdrGetTemplates As OleDb.OleDbDataReader
 
+    On Error GoTo CloseTemplates
     cnnGetTemplates.Open()
 
     cmdGetTemplates.Parameters.Clear()
@@ -207,6 +208,9 @@ Partial Public Class frmTrainingPlanWizard
     ' Runtime errors from here to the end of the sub are skipped, including a start date that
     ' CDate cannot parse, which leaves txtEndDate unchanged.
     On Error Resume Next
+    intTemplateID = 0
+    strTemplateDescription = ""
+    intTotalDays = 0
     'get to the next ID in the recordset
     While rdrGetTemplates.Read
 
@@ -222,6 +226,12 @@ Partial Public Class frmTrainingPlanWizard
 
     ' The start day counts as day 1, so a 28-day plan ends 27 days after the start date.
     txtEndDate.Text = Format(DateAdd(DateInterval.Day, intTotalDays - 1, CDate(comStartDate.Text)), "dd MMM yyyy")
+    Exit Sub
+
+CloseTemplates:
+    Dim exTemplates As Exception = Err.GetException()
+    cnnGetTemplates.Dispose()
+    Throw exTemplates
   End Sub
 
   Private Function GetKidsTrainingPlanQuestion() As String
