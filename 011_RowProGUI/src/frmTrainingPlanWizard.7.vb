@@ -309,13 +309,15 @@ Partial Public Class frmTrainingPlanWizard
     ''' </summary>
     Private Sub btnDatePicker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDatePicker.Click
 
-        Dim objDatePicker As New frmDatePicker
+        Using objDatePicker As New frmDatePicker
 
-        objDatePicker.SelectedDate = CDate(Me.txtDateOfBirth.Text)
+            objDatePicker.SelectedDate = CDate(Me.txtDateOfBirth.Text)
 
-        If objDatePicker.ShowDialog = DialogResult.OK Then
-            txtDateOfBirth.Text = Format(objDatePicker.SelectedDate, "  d MMM yyyy")
-        End If
+            If objDatePicker.ShowDialog = DialogResult.OK Then
+                txtDateOfBirth.Text = Format(objDatePicker.SelectedDate, "  d MMM yyyy")
+            End If
+
+        End Using
 
     End Sub
 
