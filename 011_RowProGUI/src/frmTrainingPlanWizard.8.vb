@@ -440,7 +440,10 @@ Partial Public Class frmTrainingPlanWizard
         ' reads, the Close and Dispose calls and the end-date line below.
         On Error Resume Next
         ' If several templates match, the last row read wins. If none match, the three template
-        ' fields keep their earlier values.
+        ' fields are left cleared.
+        intTemplateID = 0
+        strTemplateDescription = ""
+        intTotalDays = 0
         Do While objReader.Read
             intTemplateID = objReader("TemplateID")
             strTemplateDescription = objReader("Description")
