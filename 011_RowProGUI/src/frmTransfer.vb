@@ -63,6 +63,7 @@ Public Class frmTransfer
         For Each objRow In objRows
             ' Each selected row gets its own connection, opened and disposed within the iteration.
             objDBConnection = New OleDb.OleDbConnection(db.DBConnectionString)
+            Try
             objDBCommand = New OleDb.OleDbCommand("", objDBConnection)
             objDBConnection.Open()
 
@@ -136,8 +137,10 @@ Public Class frmTransfer
 
             End Select
 
+            Finally
             objDBConnection.Close()
             objDBConnection.Dispose()
+            End Try
         Next
     End Sub
 
