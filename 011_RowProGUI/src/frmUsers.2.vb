@@ -114,6 +114,7 @@ Public Class frmUsers
         ' The current user is logged out before the dialog opens, even if the dialog is then
         ' cancelled.
         clsUser.LogOutCurrentUser()
+        blnReLoadList = True
 
         If frmNewUserDlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             SetReloadUserList()
@@ -179,19 +180,23 @@ Public Class frmUsers
                 cms.Parameters.Add("UserID", Item.ImageIndex)
                 ' No transaction is used, so if a later statement fails the deletions already run
                 ' stay.
-                cnThis.Open()
-                cms.ExecuteNonQuery()
+                Try
+                    cnThis.Open()
+                    cms.ExecuteNonQuery()
 
-                ' The subquery reads the user's row in [User], so this must run before
-                ' sqlDeleteUser.
-                cms.CommandText = "DELETE FROM Visual WHERE Visual.VisualID = (SELECT VisualID FROM [User] WHERE UserID = @UserID) "
-                cms.ExecuteNonQuery()
+                    ' The subquery reads the user's row in [User], so this must run before
+                    ' sqlDeleteUser.
+                    cms.CommandText = "DELETE FROM Visual WHERE Visual.VisualID = (SELECT VisualID FROM [User] WHERE UserID = @UserID) "
+                    cms.ExecuteNonQuery()
 
 
-                cms.CommandText = db.sqlDeleteUser
-                cms.ExecuteNonQuery()
-                cnThis.Close()
-                cnThis.Dispose()
+                    cms.CommandText = db.sqlDeleteUser
+                    cms.ExecuteNonQuery()
+                Finally
+                    cms.Dispose()
+                    cnThis.Close()
+                    cnThis.Dispose()
+                End Try
 
                 SetReloadUserList()
 
