@@ -86,6 +86,7 @@ Public Class frmUsers
 
         ' The new-user dialog sets the current user itself when it succeeds.
         Call clsUser.LogOutCurrentUser()
+        blnReLoadList = True
 
         If frmAdd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then SetReloadUserList()
 
@@ -126,16 +127,19 @@ Public Class frmUsers
                 ' removed, because its subquery reads VisualID from that row.
                 Dim cmdDelete As New RowPro.OleDb.OleDbCommand(db.sqlDeleteUserRows, dbConn)
                 cmdDelete.Parameters.Add("UserID", lviUser.ImageKey)
-                dbConn.Open()
-                cmdDelete.ExecuteNonQuery()
-                cmdDelete.CommandText = "DELETE FROM Visual WHERE Visual.VisualID = (SELECT VisualID FROM [User] WHERE UserID = @UserID) "
-                cmdDelete.ExecuteNonQuery()
-                cmdDelete.CommandText = db.sqlDeleteUser
-                cmdDelete.ExecuteNonQuery()
-                cmdDelete.CommandText = "DELETE FROM UserSettings WHERE UserID = @UserID"
-                cmdDelete.ExecuteNonQuery()
-                dbConn.Close()
-                dbConn.Dispose()
+                Try
+                    dbConn.Open()
+                    cmdDelete.ExecuteNonQuery()
+                    cmdDelete.CommandText = "DELETE FROM Visual WHERE Visual.VisualID = (SELECT VisualID FROM [User] WHERE UserID = @UserID) "
+                    cmdDelete.ExecuteNonQuery()
+                    cmdDelete.CommandText = db.sqlDeleteUser
+                    cmdDelete.ExecuteNonQuery()
+                    cmdDelete.CommandText = "DELETE FROM UserSettings WHERE UserID = @UserID"
+                    cmdDelete.ExecuteNonQuery()
+                Finally
+                    dbConn.Close()
+                    dbConn.Dispose()
+                End Try
 
                 'now reload the list
                 Call SetReloadUserList()
