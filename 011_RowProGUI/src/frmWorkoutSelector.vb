@@ -61,6 +61,7 @@ Public Class frmWorkoutSelector
         LsvSession.Columns(4).Width = 0
         LsvSession.Columns(5).Width = 0
 
+        Try
         Select Case SessionType
             Case SessionOrigin.SetPiece
 
@@ -151,8 +152,10 @@ Public Class frmWorkoutSelector
 
         End Select
 
+        Finally
         objConnection.Close()
         objConnection.Dispose()
+        End Try
 
     End Sub
 
@@ -176,9 +179,14 @@ Public Class frmWorkoutSelector
 
     ''' <summary>
     ''' Click runs before ShowDialog returns, because btnOK also carries DialogResult.OK. With no
-    ''' selected row the loop never runs, and the returned workout keeps its earlier values.
+    ''' selected row the dialog stays open and no workout is returned.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
+
+        If LsvSession.SelectedItems.Count = 0 Then
+            Me.DialogResult = Windows.Forms.DialogResult.None
+            Exit Sub
+        End If
 
         Dim itmX As ListViewItem
         For Each itmX In LsvSession.SelectedItems
