@@ -17,7 +17,7 @@ Module modErrorHandler
             frmErrorDisplay.lblErrorIcon.ImageIndex = 1
         End If
 
-        frmErrorDisplay.txtSource.Text = IIf(IsError(e.Source), "RowPro", Trim(e.Source))
+        frmErrorDisplay.txtSource.Text = IIf(String.IsNullOrEmpty(Trim(e.Source)), "RowPro", Trim(e.Source))
         frmErrorDisplay.txtModule.Text = txtModule
         frmErrorDisplay.txtLocation.Text = Trim(e.StackTrace)
         ' {1} is the message and {0} is a line break. For example, "Disk full" becomes "Disk
