@@ -285,6 +285,9 @@ Module modGlobal
             End Try
         End If
 
+        ' Keep the instance mutex alive for the lifetime of the application.
+        GC.KeepAlive(dpAppMutex)
+
     End Sub
 
 
@@ -318,13 +321,15 @@ Module modGlobal
                 lngSplashScreen = CInt(System.Environment.GetCommandLineArgs(1))
 
                 ' -16 = GWL_STYLE, &H8000000 = WS_DISABLED
-                If clsAPI.IsWindow(lngSplashScreen) AndAlso Not (clsAPI.GetWindowLong(lngSplashScreen, -16) And &H8000000L) Then
+                If clsAPI.IsWindow(lngSplashScreen) AndAlso (clsAPI.GetWindowLong(lngSplashScreen, -16) And &H8000000L) = 0 Then
                     ' 1024 is WM_USER. A disabled splash window gets no message and is not waited
                     ' on.
                     lngOK = clsAPI.PostMessage(lngSplashScreen, 1024, 0, 0)
                     Application.DoEvents()
                     'Wait until the Splash screen closes
-                    lngOK = clsAPI.WaitForSingleObject(lngSplashScreen, -1)
+                    Do While clsAPI.IsWindow(lngSplashScreen)
+                        Thread.Sleep(50)
+                    Loop
                 End If
             End If
 
