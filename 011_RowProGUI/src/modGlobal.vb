@@ -69,13 +69,15 @@ Module modGlobal
             Dim iRet As Integer
 
             ' A numeric first argument after the program name is taken as a window handle. The
-            ' wait that follows has no timeout (-1).
+            ' wait that follows, until that window is gone, has no timeout.
             If (UBound(Environment.GetCommandLineArgs) > 0 AndAlso IsNumeric(Environment.GetCommandLineArgs(1)) = True) Then
                 iHnd = CInt(Environment.GetCommandLineArgs(1))
-                If clsAPI.IsWindow(iHnd) AndAlso Not (clsAPI.GetWindowLong(iHnd, -16) And &H8000000L) Then
+                If clsAPI.IsWindow(iHnd) AndAlso (clsAPI.GetWindowLong(iHnd, -16) And &H8000000L) = 0 Then
                     iRet = clsAPI.PostMessage(iHnd, 1024, 0, 0)
                     Application.DoEvents()
-                    iRet = clsAPI.WaitForSingleObject(iHnd, -1)
+                    Do While clsAPI.IsWindow(iHnd)
+                        Thread.Sleep(50)
+                    Loop
                 End If
             End If
             ' This runs on success and after any exception, so the kill is always attempted.
@@ -283,6 +285,8 @@ Module modGlobal
     ''' </summary>
     Public Sub CopyFromBeta(Optional ByVal Verbose As Boolean = False)
         If File.Exists(dirBeta & "\Rowing.mdb") Then
+            Dim cnn As OleDb.OleDbConnection = Nothing
+            Dim dtr As OleDbDataReader = Nothing
             Try
 
 
@@ -306,7 +310,6 @@ Module modGlobal
                 objSystemFile.Export(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirBeta & "\Rowing.mdb"), ExportFile, SystemFile.SystemFileVersion.Version_2205)
                 objSystemFile.Import(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirAppPath & "\Rowing.mdb"), ExportFile)
 
-                Dim cnn As OleDb.OleDbConnection
                 cnn = New OleDbConnection(modInit.db.DBConnectionString)
                 ' Race rows with a null EventTypeID also get Duration reset to 0; VenueRace rows
                 ' keep their duration.
@@ -319,7 +322,7 @@ Module modGlobal
                 cmd.ExecuteNonQuery()
                 ' Users are listed from the live database and exported from the beta file by the
                 ' same UserID. The name becomes part of the export file name.
-                Dim dtr As OleDbDataReader = modInit.db.GetDataReader("SELECT UserID, TRIM(FirstNames + ' ' + Surname) AS Name FROM [User] WHERE UserID > 0 AND Origin = 0", Nothing)
+                dtr = modInit.db.GetDataReader("SELECT UserID, TRIM(FirstNames + ' ' + Surname) AS Name FROM [User] WHERE UserID > 0 AND Origin = 0", Nothing)
                 Do While dtr.Read
                     ExportFile = dirBackups & "\ExportUserData-" & dtr.Item("Name") & "-" & Format(dtmNow, "yyyyMMddHHmmss")
                     objUserFile.Export(String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<db-password>", dirBeta & "\Rowing.mdb"), CInt(dtr.Item("UserID")), ExportFile, UserFile.UserFileVersion.Version_2205)
@@ -357,6 +360,8 @@ Module modGlobal
                 modInit.frmLoading.HideForm()
                 Messaging.MessageBox("Merge Failed", String.Format("The following issue was encountered when merging data from the RowPro Beta database to your Live RowPro database:{0}{0}{1}", vbCrLf, ex.Message), Messaging.MessageBoxStyle.Exclamation)
             Finally
+                If dtr IsNot Nothing Then dtr.Close()
+                If cnn IsNot Nothing Then cnn.Dispose()
                 modInit.frmLoading.HideForm()
             End Try
         Else
