@@ -293,7 +293,7 @@ Module modInit
 
     Public Function SendControlMessage(ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
-        SendMessage(hwnd, wMsg, wParam, lParam)
+        Return SendMessage(hwnd, wMsg, wParam, lParam)
 
     End Function
 
@@ -322,15 +322,24 @@ Module modInit
 
     Public Sub PlayWav(ByVal fileFullPath As String)
 
-        ' The worker thread reads the path from this shared field, so each call replaces the path
-        ' used by any thread not yet playing.
+        ' The path is also kept in this shared field; each worker thread plays its own copy.
         strWavPath = fileFullPath
 
         ' Instantiate the thread
-        objPlayWavThread = New Threading.Thread(AddressOf RunPlayWav)
+        objPlayWavThread = New Threading.Thread(Sub() PlayWavFile(fileFullPath))
 
         ' Start the thread
         objPlayWavThread.Start()
+
+    End Sub
+
+    Private Sub PlayWavFile(ByVal path As String)
+
+        Try
+            PlaySound(path, 0, SND_FILENAME)
+        Catch
+            '	Do Nothing For Now
+        End Try
 
     End Sub
 
@@ -396,7 +405,7 @@ Module modInit
         ' Every "." is replaced with the current culture's decimal separator before CDec parses
         ' the text, so a stored value like "2.75" becomes "2,75" in a comma culture and still
         ' reads as 2.75.
-        Return CDec(Replace(Number, ".", Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator))
+        Return CDec(Replace(Number, ".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
 
     End Function
 
@@ -416,7 +425,7 @@ Module modInit
 
     Public Function GetRegisteredOwner(ByVal Type As RegistrationType) As String
 
-        Dim key As RegistryKey
+        Dim key As RegistryKey = Nothing
         Dim strValue As String
 
         Try
@@ -437,13 +446,15 @@ Module modInit
             End If
         Catch ex As Exception
             Return ""
+        Finally
+            If Not key Is Nothing Then key.Close()
         End Try
 
     End Function
 
     Public Function GetRegistryValue(ByVal SubKey As String, ByVal Value As String) As String
 
-        Dim key As RegistryKey
+        Dim key As RegistryKey = Nothing
 
         Try
             ' SubKey is relative to HKEY_CURRENT_USER and opened read-only. Every failure returns
@@ -456,6 +467,8 @@ Module modInit
             End If
         Catch ex As Exception
             Return ""
+        Finally
+            If Not IsNothing(key) Then key.Close()
         End Try
 
     End Function
