@@ -98,6 +98,7 @@ Module modTrainingPlan
         ' Calculate next trainingPlanID
         lngTrainingPlanID = db.GetNextID("TrainingPlan", "TrainingPlanID")
 
+        Try
         cmd = New OleDb.OleDbCommand(sqlCreateTrainingPlan, oleConnection1)
         oleConnection1.Open()
 
@@ -139,11 +140,13 @@ Module modTrainingPlan
             End With
         End If
 
+        Finally
         oleConnection2.Close()
         oleConnection2.Dispose()
 
         oleConnection1.Close()
         oleConnection1.Dispose()
+        End Try
 
         Return lngTrainingPlanID
 
