@@ -139,6 +139,7 @@ Module modTrainingPlan
     'Create connections
     cnnAddTrainingPlan = New OleDbConnection(db.DBConnectionString)
     cnnAddTrainingPlanSession = New OleDbConnection(db.DBConnectionString)
+    Try
 
     'Get the next ID
     lngTrainingPlanID = db.GetNextID("TrainingPlan", "TrainingPlanID")
@@ -198,11 +199,13 @@ Module modTrainingPlan
       cmdAddTrainingPlanSession.ExecuteNonQuery()
     End If
 
+    Finally
     ' Both connections stay open across all three statements and are closed only here.
     cnnAddTrainingPlanSession.Close()
     cnnAddTrainingPlanSession.Dispose()
     cnnAddTrainingPlan.Close()
     cnnAddTrainingPlan.Dispose()
+    End Try
 
     Return lngTrainingPlanID
 
