@@ -19,7 +19,7 @@ Public Class uclCalButton
             Selected = blnSelected
         End Get
         Set(ByVal Value As Boolean)
-            blnSelected = False
+            blnSelected = Value
         End Set
     End Property
 
