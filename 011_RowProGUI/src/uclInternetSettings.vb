@@ -23,6 +23,8 @@ Public Class uclInternetSettings
         ' Set after the handlers are attached so a change runs chkAuthentication_CheckedChanged;
         ' an empty saved username leaves the box unchecked.
         chkAuthentication.Checked = (Config.ProxyUsername.Length > 0)
+        txtUsername.Enabled = chkAuthentication.Checked
+        txtPassword.Enabled = chkAuthentication.Checked
     End Sub
 
     Public Sub DisplaySettings()
