@@ -31,6 +31,7 @@ Public Class uclInternetTab
     Sub DeleteBrowser()
         ' After this, the next CreateBrowser call builds a fresh browser.
         pnlInternet.Controls.Remove(axwbInternet)
+        If Not IsNothing(axwbInternet) Then axwbInternet.Dispose()
         axwbInternet = Nothing
         ViewBrowser(False)
     End Sub
