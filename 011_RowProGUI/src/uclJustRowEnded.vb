@@ -78,6 +78,7 @@ Public Class uclJustRowEnded
                         clsSession.RowID = clsJustRowSession.CreateRow
                         clsSession.SaveRow(True, frmMainForm.chkSaveStrokes.Checked, clsJustRowSession.StartSession)
                     End If
+                    frmMainForm.Dispose()
                 End If
 
                 If clsJustRowSession.RunNextJustRow Then
