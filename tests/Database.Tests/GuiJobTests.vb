@@ -57,9 +57,10 @@ Public Class GuiJobTests
     End Sub
 
     ''' <summary>A row in the current user's log, as the manual entry form stores one.</summary>
-    Private Sub ManualRow(ByVal day As Date, ByVal metres As Integer, ByVal minutes As Integer, ByVal format As String)
+    Private Sub ManualRow(ByVal day As Date, ByVal metres As Integer, ByVal minutes As Integer, ByVal format As String, Optional ByVal eventType As Integer = 0, Optional ByVal paceTenths As String = "0")
         Dim frm As New frmRowingLogManual
         frm.Show()
+        If eventType > 0 Then Field(Of ComboBox)(frm, "comType").SelectedValue = eventType
         Field(Of DateTimePicker)(frm, "dtpRowDate").Value = day
         Field(Of TextBox)(frm, "txtMetres").Text = metres.ToString()
         Field(Of TextBox)(frm, "txtMetres").Tag = metres.ToString()
@@ -69,7 +70,7 @@ Public Class GuiJobTests
         Field(Of TextBox)(frm, "txtTimeD").Text = "0"
         Field(Of TextBox)(frm, "txtPaceM").Text = "2"
         Field(Of TextBox)(frm, "txtPaceSS").Text = "0"
-        Field(Of TextBox)(frm, "txtPaceD").Text = "0"
+        Field(Of TextBox)(frm, "txtPaceD").Text = paceTenths
         Field(Of TextBox)(frm, "TxtFormat").Text = format
         Invoke(frm, "btnAdd_Click", frm, EventArgs.Empty)
         frm.Dispose()
@@ -99,6 +100,14 @@ Public Class GuiJobTests
         Assert.Equal("2000m test", items(0).SubItems(4).Text)
         Assert.Equal("2,000", items(0).SubItems(6).Text)
         Assert.Equal("Manual", items(0).SubItems(2).Text)
+    End Sub
+
+    <Fact>
+    Public Sub AManualLogEntryWithThePaceTenthsBoxClearedIsSaved()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A", paceTenths:="")
+        ' 2:00 per 500 m, stored per metre.
+        Assert.Equal(120, Db.GetInteger("SELECT AveragePace * 500 FROM [Row]"))
     End Sub
 
     <Fact>
