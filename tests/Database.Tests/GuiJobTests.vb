@@ -155,6 +155,15 @@ Public Class GuiJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheTimeFilterListsATimedRowInMinutesAndSeconds()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 5000, 20, "B", eventType:=2)
+        Dim log As uclRowingLog = RowingLog()
+        Invoke(log, "BtnTime_Click", log, EventArgs.Empty)
+        Assert.Equal({"All", "20:00.0"}, Field(Of ListView)(log, "LsvFilter").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+    End Sub
+
     ''' <summary>Runs one of the program's statements with its parameters in order.</summary>
     Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
         TestDatabase.Run(Db.DBConnectionString, sql, values)
