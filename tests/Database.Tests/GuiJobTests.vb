@@ -293,6 +293,26 @@ Public Class GuiJobTests
         Assert.Equal(0, LogItems(RowingLog()).Count)
     End Sub
 
+    <Fact>
+    Public Sub TheLogbookKeepsTheChosenUserWhenItsListIsReloaded()
+        SetGlobal("blnRowingLog", True)
+        Try
+            NewUser("Ann", "Lee")
+            Dim zed As Integer = NewUser("", "Zed").UserID
+            Dim logbook As New frmRowingLog
+            logbook.Show()
+            Dim users As ComboBox = Field(Of ComboBox)(logbook, "comWhoAreYou")
+            users.SelectedValue = zed
+            Assert.Equal(zed, CurrentUser().UserID)
+            ' as Users... does when the users have changed
+            logbook.LoadUserList(users)
+            Assert.Equal(zed, CurrentUser().UserID)
+            logbook.Dispose()
+        Finally
+            SetGlobal("blnRowingLog", False)
+        End Try
+    End Sub
+
     ''' <summary>Runs a form's button in a dialog of its own, choosing one option and answering its file dialog.</summary>
     Private Function RunFileForm(ByVal frm As Form, ByVal optionName As String, ByVal dialogName As String, ByVal button As String, ByVal file As String) As String
         Dim texts As String = ""
