@@ -276,6 +276,20 @@ Public Class GuiJobTests
     End Sub
 
     <Fact>
+    Public Sub ANoteInTheLastItemAloneIsReported()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        Dim notes As New frmNotes
+        AddHandler notes.Shown, Sub()
+                                    Field(Of TextBox)(notes, "TxtItem5").Text = "Sore back"
+                                    Invoke(notes, "TxtItem5_Leave", notes, EventArgs.Empty)
+                                    notes.Close()
+                                End Sub
+        Assert.True(notes.ShowDialog(Db.GetInteger("SELECT MAX(RowID) FROM [Row]"), ""))
+        notes.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub RowsAreTransferredToAnotherUser()
         NewUser("Bob", "Day")
         NewUser("Ann", "Lee")
