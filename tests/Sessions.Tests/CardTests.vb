@@ -114,4 +114,38 @@ Public Class CardTests
         Assert.Equal(2000, Read(image, Read(image, 338 + 71, 3) + 12 + 6, 2))
     End Sub
 
+    ''' <summary>
+    ''' OK in the workout selector with nothing chosen (a user with no training plan has an empty
+    ''' plan list) does not answer OK, so no blank workout goes onto the card.
+    ''' </summary>
+    <Fact>
+    Public Sub OKWithNoWorkoutChosenIsNoAnswer()
+        NewUser("Ann", "Lee")
+        WriteCard()
+        Dim answer As DialogResult = DialogResult.Abort
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmPm3LoadRow Then Return False
+                Pump(Function() Field(Of Button)(f, "btnReadCard").Enabled)
+                Click(f, "btnReadCard")
+                Field(Of TabControl)(f, "tabPM3LogCard").SelectedIndex = 1
+                Click(f, "btnChangeWorkout1")
+                Click(f, "btnClose")
+                Return True
+            End Function,
+            Function(f As Form)
+                If TypeOf f IsNot frmWorkoutSelector Then Return False
+                Field(Of RadioButton)(f, "btnTrainingPlan").Checked = True
+                Click(f, "btnOK")
+                answer = f.DialogResult
+                Click(f, "btnCancel")
+                Return True
+            End Function)
+            Dim frm As New frmPm3LoadRow
+            frm.ShowDialog(frmPm3LoadRow.StartTab.Rows)
+            Assert.True(dialogs.Done)
+        End Using
+        Assert.Equal(DialogResult.None, answer)
+    End Sub
+
 End Class
