@@ -76,6 +76,24 @@ Public Class StudioTests
     End Sub
 
     ''' <summary>
+    ''' Custom Row Studio, Just Row: with the pace type changed to watts, the target pace (the
+    ''' default 2:35/500m) is saved converted, as 2.8 / 0.31^3 = 94 W.
+    ''' </summary>
+    <Fact>
+    Public Sub JustRowPaceIsSavedInThePaceTypeChosen()
+        NewUser("Ann", "Lee")
+        Using studio As New frmCustomSessionStudio
+            studio.Show()
+            Field(Of TextBox)(studio, "TxtName").Text = "Steady"
+            Field(Of RadioButton)(studio, "OptWatts").Checked = True
+            Click(studio, "btnSave")
+        End Using
+        Dim session As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session] WHERE Name = 'Steady'")
+        Assert.Equal(2, Db.GetInteger("SELECT PaceTypeID FROM [Session] WHERE SessionID = " & session))
+        Assert.Equal(94, Db.GetInteger("SELECT Pace FROM SessionWorkLevel WHERE SessionID = " & session & " AND WorkLevelID = 2"))
+    End Sub
+
+    ''' <summary>
     ''' Pace Boat Studio, Advanced: the paces and rates typed into the splits grid are saved, and
     ''' the studio shows them again.
     ''' </summary>
