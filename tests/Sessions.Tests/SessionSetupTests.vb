@@ -180,6 +180,33 @@ Public Class SessionSetupTests
     End Sub
 
     ''' <summary>
+    ''' A plan's time trial day (the 2000 m that ends a distance training plan) offers the set
+    ''' piece of its length as the time trial, and can be rowed.
+    ''' </summary>
+    <Fact>
+    Public Sub TrainingPlanTimeTrialDayOffersItsSetPiece()
+        NewUser("Ann", "Lee")
+        ' template 601 (distance training, 5 weeks) holds its time trial on day 34
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {601, "2000m", Today.AddDays(-33)})
+        Dim trial As String = Nothing, rowable As Boolean
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmSS Then Return False
+                Field(Of RadioButton)(f, "ubtnTrainingPlan").Checked = True
+                If Field(Of ComboBox)(f, "comTTSelection").Visible Then trial = Field(Of ComboBox)(f, "comTTSelection").Text
+                rowable = Field(Of Button)(f, "ubtnRow").Enabled
+                Click(f, "ubtnCancel")
+                Return True
+            End Function)
+            JustRowSession.GetInstance().RunJustRow()
+            Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
+            Pump(Function() dialogs.Done)
+        End Using
+        Assert.Equal("2000m", trial)
+        Assert.True(rowable)
+    End Sub
+
+    ''' <summary>
     ''' With no user (a new installation) the set piece is rowed as one, and the closing prompt
     ''' says it could not be saved to a log; nothing is logged.
     ''' </summary>
