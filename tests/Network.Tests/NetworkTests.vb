@@ -139,12 +139,13 @@ Public Class NetworkTests
         Dim exportToConcept2 As Action(Of Form) = Sub(f)
                                                       Field(Of RadioButton)(f, "optConcept2").Checked = True
                                                       Dialogs.Button(f, "Export").PerformClick()
-                                                      ' A newly entered ID leaves the export window open.
-                                                      Dialogs.Button(f, "Cancel").PerformClick()
+                                                      ' A newly entered ID sends the row, says so and closes the window.
+                                                      If f.Visible Then Dialogs.Button(f, "Cancel").PerformClick()
                                                   End Sub
-        Using d As New Dialogs(exportToConcept2, Dialogs.Fill("OK", "txtUserID", "4711"))
+        Using d As New Dialogs(exportToConcept2, Dialogs.Fill("OK", "txtUserID", "4711"), Dialogs.Press("OK"))
             Invoke(log, "ExportRow")
             Assert.StartsWith("RowPro Export Utility |", d.Seen(0))
+            Assert.StartsWith("Export Successful |", d.Seen(2))
         End Using
         Assert.Equal({"C2"}, Marks(log))
         Assert.Equal(1, UploadedInDatabase())
@@ -210,10 +211,23 @@ Public Class NetworkTests
         WaitForConnection()
         Dim log As uclRowingLog = LogWithRows(2000)
         server.Stop()
-        Using d As New Dialogs(Dialogs.Fill("OK", "txtUserID", "4711"), CloseWhenComplete(), Dialogs.Press("OK"))
+        ' The window, closed once it has counted the row, does not say the upload is complete.
+        Dim header As String = Nothing
+        Dim closeWhenCounted As Action(Of Form) = Sub(f)
+                                                      Dim ticker As New Timer With {.Interval = 100}
+                                                      AddHandler ticker.Tick, Sub()
+                                                                                  If Field(Of ToolStripStatusLabel)(f, "lblProgress").Text <> "Uploaded 1 of 1" Then Exit Sub
+                                                                                  ticker.Stop()
+                                                                                  header = Field(Of Label)(f, "lblUploadHeader").Text
+                                                                                  Dialogs.Button(f, "Close").PerformClick()
+                                                                              End Sub
+                                                      ticker.Start()
+                                                  End Sub
+        Using d As New Dialogs(Dialogs.Fill("OK", "txtUserID", "4711"), closeWhenCounted, Dialogs.Press("OK"))
             Invoke(log, "UploadToC2_Click", log, EventArgs.Empty)
             Assert.StartsWith("Upload Failed! |", d.Seen(2))
         End Using
+        Assert.Equal("UPLOADING NOW", header)
         Assert.Equal({""}, Marks(log))
         Assert.Equal(0, UploadedInDatabase())
     End Sub
