@@ -364,6 +364,19 @@ Public Class GuiJobTests
     End Sub
 
     <Fact>
+    Public Sub ARestoreOfAFileThatIsNoDatabaseKeepsTheCurrentOne()
+        ' The copy that an earlier restore set aside is left behind, as that restore ends the program.
+        File.Copy(Db.GetFullDBName(), Path.Combine(CStr(Globals("dirBackups")), "Temp.rpb"), True)
+        NewUser("Ann", "Lee")
+        Dim notADatabase As String = Path.Combine(Path.GetTempPath(), "rowpro-" & Guid.NewGuid().ToString("N") & ".rpb")
+        File.WriteAllText(notADatabase, "not a database")
+
+        Assert.StartsWith("Restore Error", RunFileForm(New frmImport, "optRestoreDB", "dlgImport", "btnImport", notADatabase))
+        Assert.Equal(1L, Db.GetTableCount("User", "WHERE FirstNames = 'Ann'"))
+        File.Delete(notADatabase)
+    End Sub
+
+    <Fact>
     Public Sub AnERowWorkoutSummaryIsImported()
         NewUser("Ann", "Lee")
         Dim file As String = Path.GetTempFileName()
