@@ -91,6 +91,31 @@ Public Class DatabaseJobTests
     End Sub
 
     <Fact>
+    Public Sub UserFileImportKeepsEachRowsOwnDataAndEveryRowOfAPlanSession()
+        Using source As New TestDatabase, target As New TestDatabase
+            source.AddUser(1, "Ann", "Lee")
+            source.AddRow(1, 1, #3/1/2008#, 2000, 480000, 3)
+            source.AddRow(1, 2, #3/2/2008#, 5000, 1200000)
+            source.AddPlan(1, 1, #3/1/2008#, 101)
+            ' Both rows were rowed for the plan's first session.
+            Dim sessionID As Integer = source.Db.GetInteger("SELECT MIN(TrainingPlanSessionID) FROM TrainingPlanSession")
+            source.Execute("INSERT INTO TrainingPlanSessionRow (TrainingPlanSessionID, RowID) VALUES(@TrainingPlanSessionID, @RowID)", sessionID, 1)
+            source.Execute("INSERT INTO TrainingPlanSessionRow (TrainingPlanSessionID, RowID) VALUES(@TrainingPlanSessionID, @RowID)", sessionID, 2)
+
+            ' The target's next RowID is 1: file row 1 becomes 2, the file ID of the second row.
+            Dim file As String = source.AppDir & "ExportUserData-Ann"
+            Call New UserFile(source.Db).Export(source.Db.DBConnectionString, 1, file, UserFile.UserFileVersion.Version_2205)
+            Call New UserFile(target.Db).Import(target.Db.DBConnectionString, file)
+
+            Assert.Equal(3L, target.Db.GetTableCount("Stroke", "WHERE RowID = 2"))
+            Assert.Equal(0L, target.Db.GetTableCount("Stroke", "WHERE RowID = 3"))
+            Assert.Equal(2L, target.Db.GetTableCount("Split", "WHERE RowID = 3"))
+            Assert.Equal(2L, target.Db.GetTableCount("TrainingPlanSessionRow", "WHERE RowID IN (2, 3)"))
+            Assert.Equal(2L, target.Db.GetTableCount("TrainingPlanSessionRow"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SystemFileExportImportCopiesRacesToAnotherDatabase()
         Using source As New TestDatabase, target As New TestDatabase
             source.AddUser(1, "Ann", "Lee")
@@ -109,6 +134,28 @@ Public Class DatabaseJobTests
             Assert.Equal("Club race", target.Db.GetString("SELECT Description FROM Race WHERE RaceID = 1"))
             Assert.Equal(2000, target.Db.GetInteger("SELECT Duration FROM Race WHERE RaceID = 1"))
             Assert.Equal("Club", target.Db.GetString("SELECT Description FROM VisualTheme WHERE VisualID = 7"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SystemFileImportKeepsEachRowsOwnSplitsAndStrokes()
+        Using source As New TestDatabase, target As New TestDatabase
+            source.AddUser(1, "Ann", "Lee")
+            source.AddRow(1, 1, #3/1/2008#, 2000, 480000, 3)
+            source.AddRow(1, 2, #3/2/2008#, 5000, 1200000)
+            source.Execute(source.Db.sqlCreateRace, 1, 10, #3/1/2008#, "Club race", 1, 0)
+            source.Execute(source.Db.sqlCreateRaceRow, 1, 1, 0)
+            source.Execute(source.Db.sqlCreateRaceRow, 1, 2, 0)
+
+            ' The target's next RowID is 1: file row 1 becomes 2, the file ID of the second row.
+            Dim file As String = source.AppDir & "ExportSystemData"
+            Call New SystemFile(source.Db).Export(source.Db.DBConnectionString, file, SystemFile.SystemFileVersion.Version_2205)
+            Call New SystemFile(target.Db).Import(target.Db.DBConnectionString, file)
+
+            Assert.Equal(3L, target.Db.GetTableCount("Stroke", "WHERE RowID = 2"))
+            Assert.Equal(2L, target.Db.GetTableCount("Split", "WHERE RowID = 2"))
+            Assert.Equal(0L, target.Db.GetTableCount("Stroke", "WHERE RowID = 3"))
+            Assert.Equal(2L, target.Db.GetTableCount("Split", "WHERE RowID = 3"))
         End Using
     End Sub
 End Class
