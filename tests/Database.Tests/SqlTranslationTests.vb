@@ -143,10 +143,12 @@ Public Class SqlTranslationTests
         Assert.Equal(2L, t.Db.GetTableCount("Split"))
         Assert.Equal(0L, t.Db.GetTableCount("Split", "WHERE RowID = 1"))
 
-        ' UPDATE [Row] SET .. FROM [User].
+        ' UPDATE ([Row] INNER JOIN UserRow ..) INNER JOIN [User] .. SET: only the user's own rows.
+        t.AddRow(1, 3, #3/3/2008#, 2000, 480000)
         t.Execute("UPDATE [User] SET FirstNames = 'Robert' WHERE UserID = 2")
         t.Execute(t.Db.sqlUpdateUserInRow, 2)
         Assert.Equal("Robert Day", t.Db.GetString("SELECT Name FROM [Row] WHERE RowID = 2"))
+        Assert.Equal("Ann Lee", t.Db.GetString("SELECT Name FROM [Row] WHERE RowID = 3"))
 
         ' clsSessionA: UPDATE over a LEFT JOIN sets the row's format from its plan session.
         t.Execute("INSERT INTO TrainingPlan (TrainingPlanID, UserID) VALUES (1, 2)")
