@@ -47,6 +47,17 @@ Public Class GuiJobTests
         Assert.Equal("Ann", CurrentUser().Fullname().Trim())
     End Sub
 
+    ''' <summary>A profile with no height stored gets the default, not the last user's.</summary>
+    <Fact>
+    Public Sub SwitchingToAUserWithNoHeightGivesTheDefaultHeight()
+        NewUser("Ann", "Lee").Height = 180
+        Dim bob As Integer = NewUser("Bob", "Day").UserID
+        Run("UPDATE [User] SET Height = NULL WHERE UserID = @UserID", bob)
+        CurrentUser().SetCurrentUser(1)
+        CurrentUser().SetCurrentUser(bob)
+        Assert.Equal(170.0F, CurrentUser().Height)
+    End Sub
+
     <Fact>
     Public Sub AUserWithNoNameIsRefused()
         Using answer As New DialogAnswerer("OK")
@@ -252,6 +263,28 @@ Public Class GuiJobTests
         Assert.Equal(0L, Db.GetTableCount("SessionWorkLevel", "WHERE SessionID NOT IN (SELECT SessionID FROM [Session])"))
         Assert.Equal(0L, Db.GetTableCount("BoatSplit", "WHERE BoatID NOT IN (SELECT BoatID FROM Boat)"))
         Assert.Equal(1L, Db.GetTableCount("User", "WHERE FirstNames = 'Bob'"))
+    End Sub
+
+    ''' <summary>
+    ''' In the Logbook, Add logs the current user out; a cancelled new-user dialog still tells the
+    ''' Logbook to reload.
+    ''' </summary>
+    <Fact>
+    Public Sub CancellingANewUserStillAsksForAReload()
+        SetGlobal("blnRowingLog", True)
+        Try
+            NewUser("Ann", "Lee")
+            Dim users As New frmUsers
+            users.Show()
+            Using answer As New DialogAnswerer("Cancel")
+                Click(users, "btnAdd")
+            End Using
+            Assert.Equal(0, CurrentUser().UserID)
+            Assert.True(users.ReLoadList)
+            users.Dispose()
+        Finally
+            SetGlobal("blnRowingLog", False)
+        End Try
     End Sub
 
     <Fact>
