@@ -60,6 +60,20 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>A proxy password in RowPro.config that can't be decrypted is read as none.</summary>
+    <Fact>
+    Public Sub AProxyPasswordThatCannotBeDecryptedIsReadAsNone()
+        EndProgramFolderWithSeparator()
+        Dim file As String = AppDomain.CurrentDomain.BaseDirectory & "RowPro.config"
+        Dim shipped As String = IO.File.ReadAllText(file)
+        Try
+            IO.File.WriteAllText(file, shipped.Replace("</General>", "<ProxyPassword>secret</ProxyPassword></General>"))
+            Assert.Equal("", New clsConfig().ProxyPassword)
+        Finally
+            IO.File.WriteAllText(file, shipped)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Starts the program as a user does with -L, from its folder under this display, and waits for
     ''' the Logbook window.
