@@ -73,7 +73,12 @@ Partial Public Class clsDatabase
 
         dbConnection.Open()
 
-        objValue = dbCommand.ExecuteScalar
+        Try
+            objValue = dbCommand.ExecuteScalar
+        Finally
+            dbConnection.Close()
+            dbConnection.Dispose()
+        End Try
         ' DBNull and non-numeric results both give 0, so a 0 result cannot be told apart from a
         ' real zero.
         If objValue Is DBNull.Value Then
@@ -85,9 +90,6 @@ Partial Public Class clsDatabase
         Else
             GetLong = 0
         End If
-
-        dbConnection.Close()
-        dbConnection.Dispose()
     End Function
 
     'Pass a SQL Expression to this function if you are expecting an integer as the return value
@@ -108,7 +110,12 @@ Partial Public Class clsDatabase
 
         dbConnection.Open()
 
-        objValue = dbCommand.ExecuteScalar
+        Try
+            objValue = dbCommand.ExecuteScalar
+        Finally
+            dbConnection.Close()
+            dbConnection.Dispose()
+        End Try
 
         ' DBNull and non-numeric results both give 0.
         If objValue Is DBNull.Value Then
@@ -118,9 +125,6 @@ Partial Public Class clsDatabase
         Else
             GetInteger = 0
         End If
-
-        dbConnection.Close()
-        dbConnection.Dispose()
     End Function
 
     'Pass a SQL Expression to this function if you are expecting a string as the return value
@@ -212,10 +216,12 @@ Partial Public Class clsDatabase
 
         dbConnection.Open()
 
-        dbAdapter.Fill(objDataSet, strTable)
-
-        dbConnection.Close()
-        dbConnection.Dispose()
+        Try
+            dbAdapter.Fill(objDataSet, strTable)
+        Finally
+            dbConnection.Close()
+            dbConnection.Dispose()
+        End Try
 
         Return objDataSet
     End Function
