@@ -594,7 +594,7 @@ Partial Public Class frmCustomSessionStudio
     Private Sub SetIntervals(ByVal Name As String)
         Dim dr As DataRow
         For Each dr In gvobjSessionDS.Tables(Name).Rows
-            If dr.Item("RecoveryLevel") Then
+            If IsDBNull(dr.Item("RecoveryLevel")) Then
                 dr.Item("RecoveryLevel") = 0
             End If
             If IsNothing(dr.Item("RecoveryDuration")) Then
@@ -619,7 +619,7 @@ Partial Public Class frmCustomSessionStudio
         Dim Index As Integer
         Dim intTotal As Integer = 0
         For Index = 0 To Intervals - 1
-            If Not (Part = "ACTIVE" AndAlso gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitId") = 1 And gvobjSessionDS.Tables("SessionInterval").Rows(Index).Item(Part & "Level") = 0) Then
+            If Not (UCase(Part) = "ACTIVE" AndAlso gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitId") = 1 And gvobjSessionDS.Tables("SessionInterval").Rows(Index).Item(Part & "Level") = 0) Then
                 intTotal += gvobjSessionDS.Tables("SessionInterval").Rows(Index).Item(Part & "Duration")
             Else
                 intTotal += 0
