@@ -18,9 +18,8 @@ Public Class SessionDefaults
         End Get
         Set(ByVal Value As Date)
             gvdatWarmUp = Value
-            ' Only minutes and seconds are stored, so 0:05:30 saves as 330 and any hour part is
-            ' dropped.
-            SetValue("WarmUpTime", Minute(Value) * 60 + Second(Value))
+            ' Stored as total seconds, hours included: 1:05:30 stores 3930.
+            SetValue("WarmUpTime", formula.DatetoSeconds(Value))
         End Set
     End Property
 
@@ -30,7 +29,7 @@ Public Class SessionDefaults
         End Get
         Set(ByVal Value As Date)
             gvdatSplitTime = Value
-            SetValue("SplitTime", Minute(Value) * 60 + Second(Value))
+            SetValue("SplitTime", formula.DatetoSeconds(Value))
         End Set
     End Property
 
@@ -40,7 +39,7 @@ Public Class SessionDefaults
         End Get
         Set(ByVal Value As Date)
             gvdatWarmDown = Value
-            SetValue("WarmDownTime", Minute(Value) * 60 + Second(Value))
+            SetValue("WarmDownTime", formula.DatetoSeconds(Value))
         End Set
     End Property
 
