@@ -594,6 +594,7 @@ Partial Public Class frmMain
     Private Sub tsmIndoorRowerLayout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmIndoorRowerLayout.Click
         Dim frm As New frmErgFloorPlan
         frm.ShowDialog()
+        frm.Dispose()
         ' The prompt is suppressed before CloseCC, so closing returns to the start screen
         ' without asking.
         JustRowSession.GetInstance.SuppressPrompt = True 'Go back to the start screen
