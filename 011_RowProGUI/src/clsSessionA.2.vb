@@ -1640,8 +1640,10 @@ Public Class clsSessionA
                 cmd.Parameters.Add("@TotalDistance", OleDb.OleDbType.Double).Value = intTotalDistance
                 ' For IntervalType 2 the average pace is total milliseconds / 1000 / total
                 ' metres, e.g. 480000 ms over 2000 m gives 0.24 s/m. Otherwise it is the sum
-                ' of each segment's pace. IIf evaluates both branches, but the floating
-                ' division by zero only yields Infinity or NaN and does not throw.
+                ' of each segment's pace divided by the number of segments. IIf evaluates both
+                ' branches, but the floating division by zero only yields Infinity or NaN and
+                ' does not throw.
+                If intSplitNumber > 0 Then decPace = decPace / intSplitNumber
                 cmd.Parameters.Add("@AveragePace", OleDb.OleDbType.Double).Value = IIf(clsSession.IntervalType <> 2 Or intTotalDistance = 0, decPace, (lngTotalTime / 1000 / intTotalDistance))
                 ' Calories are summed as Decimal and rounded to a whole number only here. VB
                 ' rounds halves to even.
