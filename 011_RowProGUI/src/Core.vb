@@ -206,7 +206,7 @@ Public Class SessionDefaults
             gvstrCheckList = IIf(DS.Tables("UserSessionDefault").Rows(0)("Checklist") Is System.DBNull.Value, "", DS.Tables("UserSessionDefault").Rows(0)("Checklist"))
             gvblnUseCheckList = DS.Tables("UserSessionDefault").Rows(0)("UseChecklist")
             gvblnTrngDetails = DS.Tables("UserSessionDefault").Rows(0)("ShowTrngDetails")
-            gvblnSaveStrokes = IIf(IsError(DS.Tables("UserSessionDefault").Rows(0)("SaveStrokes")), False, DS.Tables("UserSessionDefault").Rows(0)("SaveStrokes"))
+            gvblnSaveStrokes = IIf(DS.Tables("UserSessionDefault").Rows(0)("SaveStrokes") Is System.DBNull.Value, False, DS.Tables("UserSessionDefault").Rows(0)("SaveStrokes"))
             gvintDutyCycle = DS.Tables("UserSessionDefault").Rows(0)("DutyCycle")
         Else
             ' Copies the UserId 0 row for this user and then reloads. The reload finds a row only
