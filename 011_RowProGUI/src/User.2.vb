@@ -818,11 +818,9 @@ Public Class TrainingPlanDefaults
             intBestResult = CInt(dstData.Tables("UserTrainingPlanDefault").Rows(0).Item("BestResult"))
             intEventDistance = CInt(dstData.Tables("UserTrainingPlanDefault").Rows(0).Item("EventDistance"))
         Else
-            ' A missing row is created by copying the UserId 0 row and then read again. The UserId
-            ' 0 row must exist; without it the insert adds nothing and this call repeats without
-            ' end.
-            CreateTrainingPlanDefaults(UserId)
-            GetTrainingPlanDefaults(UserId)
+            ' A missing row is created by copying the UserId 0 row and then read again. Without
+            ' a UserId 0 row the insert adds nothing, and the fields keep their current values.
+            If CreateTrainingPlanDefaults(UserId) > 0 Then GetTrainingPlanDefaults(UserId)
         End If
     End Sub
 
@@ -841,16 +839,16 @@ Public Class TrainingPlanDefaults
         cnnUpdateUser.Dispose()
     End Sub
 
-    Private Sub CreateTrainingPlanDefaults(ByVal UserId As Integer)
+    Private Function CreateTrainingPlanDefaults(ByVal UserId As Integer) As Integer
         Dim cnnUpdateUser As New System.Data.OleDb.OleDbConnection(DBConnectionString)
         ' UserId is an Integer, so joining it into the SQL text gives only a number.
         Dim cmdUpdateUser As New System.Data.OleDb.OleDbCommand("Insert into UserTrainingPlanDefaults(UserId, YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance) " & _
                                                                 "Select " & UserId & ", YearsRowing, LongestWorkoutYear, LongestWorkoutEver, HoursPerWeekYear, HoursPerWeekEver, HoursPerMonthYear, HoursPerMonthEver, LongestWorkoutYearSport, LongestWorkoutEverSport, HoursPerWeekYearSport, HoursPerWeekEverSport, HoursPerMonthYearSport, HoursPerMonthEverSport, YearsRacing, Competitions, BestResult, EventDistance From UserTrainingPlanDefaults Where UserId = 0", cnnUpdateUser)
         cnnUpdateUser.Open()
-        cmdUpdateUser.ExecuteNonQuery()
+        CreateTrainingPlanDefaults = cmdUpdateUser.ExecuteNonQuery()
         cmdUpdateUser.Parameters.Clear()
         cnnUpdateUser.Close()
         cnnUpdateUser.Dispose()
-    End Sub
+    End Function
 End Class
 #End Region
