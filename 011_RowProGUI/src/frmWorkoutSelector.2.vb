@@ -241,9 +241,14 @@ Public Class frmWorkoutSelector
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
+        If LsvSession.SelectedItems.Count = 0 Then
+            Me.DialogResult = Windows.Forms.DialogResult.None
+            Exit Sub
+        End If
+
         Dim objItem As ListViewItem
-        ' MultiSelect is False, so there is at most one item. With none selected, the workout is
-        ' returned with its defaults and no UniqueID copied.
+        ' MultiSelect is False, so there is at most one item. With none selected, the dialog
+        ' stays open and no workout is returned.
         For Each objItem In LsvSession.SelectedItems
 
             ' The session ID is carried in ImageIndex, set when the list was filled.
