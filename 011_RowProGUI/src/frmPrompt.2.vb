@@ -114,9 +114,9 @@ Public Class frmPrompt
         comWhoAreYou.ValueMember = "UserID"
         blnLoading = False
         If clsUser.UserID <> 0 Then
-            ' FindString does a prefix match against the Login column and returns -1 when nothing
+            ' FindStringExact matches the whole Login, ignoring case, and returns -1 when nothing
             ' matches, which leaves the list with no selection.
-            intUserNumber = comWhoAreYou.FindString(clsUser.FirstNames & " " & clsUser.Surname)
+            intUserNumber = comWhoAreYou.FindStringExact(Trim(clsUser.FirstNames & " " & clsUser.Surname))
             comWhoAreYou.SelectedIndex = intUserNumber
         End If
         comWhoAreYou.Select()
