@@ -60,11 +60,15 @@ Public Class frmTailorTrainingPlan
         ' name and year.
         objComm.Parameters.Add("@Tailored", IIf(comTestSelector.DataSource.Rows(comTestSelector.SelectedIndex).Item("RowID") = 0, " ", Format(Now, "d MMM yyyy")))
         objComm.Parameters.Add("@TrainingPlanID", intTrainingPlanID)
-        objConn.Open()
-        objComm.ExecuteNonQuery()
-        objComm.Parameters.Clear()
-        objConn.Close()
-        objConn.Dispose()
+        Try
+            objConn.Open()
+            objComm.ExecuteNonQuery()
+            objComm.Parameters.Clear()
+        Finally
+            objConn.Close()
+            objConn.Dispose()
+            objComm.Dispose()
+        End Try
         ' This is set only after the update succeeds. The button's DialogResult then closes the
         ' form.
         blnTailored = True
