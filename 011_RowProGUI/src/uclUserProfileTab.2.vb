@@ -179,18 +179,20 @@ Public Class uclUserProfileTab
 
     Private Sub btnDatePicker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDatePicker.Click
 
-        Dim frmDatePicker As New Rowpro.GUI.frmDatePicker
+        Using frmDatePicker As New Rowpro.GUI.frmDatePicker
 
-        frmDatePicker.SelectedDate = CDate(txtDateOfBirth.Text)
+            frmDatePicker.SelectedDate = CDate(txtDateOfBirth.Text)
 
-        If frmDatePicker.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtDateOfBirth.Text = Format(frmDatePicker.SelectedDate, "  d MMM yyyy")
-            ' Birthday is set on both clsUser and Heartrates before recalculating. Taking it from
-            ' the formatted text drops any time part.
-            clsUser.Birthday = CDate(txtDateOfBirth.Text)
-            clsUser.Heartrates.UserDOB = CDate(txtDateOfBirth.Text)
-            ReCalculateProfile()
-        End If
+            If frmDatePicker.ShowDialog = Windows.Forms.DialogResult.OK Then
+                txtDateOfBirth.Text = Format(frmDatePicker.SelectedDate, "  d MMM yyyy")
+                ' Birthday is set on both clsUser and Heartrates before recalculating. Taking it from
+                ' the formatted text drops any time part.
+                clsUser.Birthday = CDate(txtDateOfBirth.Text)
+                clsUser.Heartrates.UserDOB = CDate(txtDateOfBirth.Text)
+                ReCalculateProfile()
+            End If
+
+        End Using
     End Sub
 
     Private Sub btnRowerStudio_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRowerStudio.Click
