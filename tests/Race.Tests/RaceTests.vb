@@ -96,6 +96,36 @@ Public Class RaceTests
         chat.Invoke(Sub() chat.Close())
     End Sub
 
+    ''' <summary>A present buddy types and stops: the typing icon gives way to the present one.</summary>
+    <Fact>
+    Public Sub ChatClearsTheTypingIconOfAPresentBuddy()
+        ConnectGui()
+        Dim bob As New NetClientM
+        Assert.True(bob.Connect("127.0.0.1", race.Port.ToString()))
+        bob.Register(0, 8, "Bob Sculler")
+        Wait.Until(Function() race.SignedIn = 2)
+        Dim bobID As Integer = server.Sessions.Rowers.First(Function(r) r.Rower.Name = "Bob Sculler").Rower.Id
+
+        NetServerConnection.DisplayForm(Nothing)
+        Dim chat As frmChat = Nothing
+        Wait.Until(Function()
+                       chat = Application.OpenForms.OfType(Of frmChat)().FirstOrDefault(Function(f) f.Visible)
+                       Return chat IsNot Nothing
+                   End Function)
+        Dim tree As TreeView = CType(chat.Controls.Find("trvComputers", True)(0), TreeView)
+        Dim bobNode As Func(Of TreeNode) = Function() CType(chat.Invoke(Function() tree.Nodes.Find("U" & bobID, True).FirstOrDefault()), TreeNode)
+        Wait.Until(Function() bobNode() IsNot Nothing)
+
+        bob.SetTyping(NetClientM.ChatTypingM.typingTyping)
+        Wait.Until(Function() CInt(chat.Invoke(Function() bobNode().ImageIndex)) = 2)
+        bob.SetTyping(NetClientM.ChatTypingM.typingCleared)
+        Wait.Until(Function() CInt(chat.Invoke(Function() bobNode().ImageIndex)) = 1)
+        Assert.Equal("", CStr(chat.Invoke(Function() bobNode().ToolTipText)))
+
+        bob.Disconnect()
+        chat.Invoke(Sub() chat.Close())
+    End Sub
+
     <Fact>
     Public Sub QuickRaceChecksInCountsDownRacesAndShowsResults()
         Environment.SetEnvironmentVariable("RP_ERG_STROKES", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample_strokes.csv"))
