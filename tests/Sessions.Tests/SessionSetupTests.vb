@@ -155,6 +155,40 @@ Public Class SessionSetupTests
     End Sub
 
     ''' <summary>
+    ''' A lane's Past Row before any row is logged: Select says there is none to choose and the
+    ''' lane's dialog stays open for another choice.
+    ''' </summary>
+    <Fact>
+    Public Sub LaneOptionStaysOpenWhenThereIsNothingToSelect()
+        NewUser("Ann", "Lee")
+        Dim stays As Boolean
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmSS Then Return False
+                Field(Of RadioButton)(f, "ubtnRace").Checked = True
+                Field(Of Button)(Field(Of uclLaneButton)(f, "uclLane3"), "btnLane").PerformClick()
+                Click(f, "ubtnCancel")
+                Return True
+            End Function,
+            Function(f As Form)
+                If TypeOf f IsNot frmLaneOption Then Return False
+                Field(Of RadioButton)(f, "rdbPastRow").Checked = True
+                Click(f, "btnSelect")
+                stays = (f.DialogResult = DialogResult.None)
+                Field(Of RadioButton)(f, "rdbClear").Checked = True
+                Click(f, "btnSelect")
+                Return True
+            End Function,
+            Dialogs.Press("OK"))
+            JustRowSession.GetInstance().RunJustRow()
+            Field(Of ToolStripButton)(Main, "tsbSessionSetup").PerformClick()
+            Pump(Function() dialogs.Done)
+            Assert.Contains("There are no Past Row's available to select.", dialogs.Texts(2))
+        End Using
+        Assert.True(stays)
+    End Sub
+
+    ''' <summary>
     ''' Today's session of a training plan made from a template (as the plan wizard's last step
     ''' makes it), with the plan's warm up and down: the row is logged as the plan's session.
     ''' </summary>
