@@ -137,6 +137,33 @@ Public Class LicenceTests
         Return shown
     End Function
 
+    ''' <summary>
+    ''' A proxy turned on with its port left empty: the wizard's connection check fails, says so
+    ''' and stays open until Cancel.
+    ''' </summary>
+    <Fact>
+    Public Sub ConnectionCheckReportsItsFailure()
+        Dim config As clsConfig = CType(Globals("Config"), clsConfig)
+        Dim proxy As clsConfig.ProxyType = config.UseProxy, port As String = config.ProxyPort
+        config.UseProxy = clsConfig.ProxyType.Manual
+        config.ProxyPort = ""
+        Dim shown As String = Nothing
+        Try
+            Using d As New Dialogs(Sub(f)
+                                       Dim message As Label = Field(Of Label)(f, "lblMessage")
+                                       TestHost.WaitUntil(Function() Not message.Text.StartsWith("Please wait"))
+                                       shown = message.Text
+                                       Dialogs.Press("Cancel")(f)
+                                   End Sub)
+                Assert.Equal("Operation was cancelled by the user.", RunWizard("rdbActivate"))
+            End Using
+        Finally
+            config.UseProxy = proxy
+            config.ProxyPort = port
+        End Try
+        Assert.Equal("RowPro has encountered an unknown error.", shown)
+    End Sub
+
     <Fact>
     Public Sub TypedProductKeyIsRejected()
         Dim frm As frmActivationManager = Manager()
