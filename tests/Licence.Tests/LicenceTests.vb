@@ -315,4 +315,22 @@ Public Class LicenceTests
         Assert.Contains("MESSAGE %0D%0AThe help file 'RowPro Help.chm' could not be found", File.ReadAllText(opened))
     End Sub
 
+    ''' <summary>The report's percent and hash signs and its line feeds reach the mailto link encoded.</summary>
+    <Fact>
+    Public Sub ErrorReportMailToEncodesPercentHashAndLineFeeds()
+        Dim opened As String = TestHost.RecordOpenedLink()
+        Using d As New Dialogs(Sub(f)
+                                   Try
+                                       Click(f, "btnMailTo")
+                                       TestHost.WaitUntil(Function() File.Exists(opened))
+                                   Finally
+                                       f.Close()
+                                   End Try
+                               End Sub)
+            GetType(frmMain).Assembly.GetType("RowPro.GUI.modErrorHandler").GetMethod("DisplayError", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Boolean)}).Invoke(Nothing, New Object() {"Rowing Log", "RowPro", "at Save" & vbLf & "at Click", "Row #3 is 50% done", False})
+        End Using
+        Environment.SetEnvironmentVariable("BROWSER", Nothing)
+        Assert.EndsWith("LOCATION %0D%0Aat Save%0D%0Aat Click%0D%0AMESSAGE %0D%0ARow %233 is 50%25 done", File.ReadAllText(opened))
+    End Sub
+
 End Class
