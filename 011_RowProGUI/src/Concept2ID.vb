@@ -14,9 +14,9 @@ Public Class Concept2ID
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
-        ' Empty or non-numeric text shows the warning and leaves the dialog open, so the user's
-        ' index is changed only by numeric input.
-        If IsNumeric(Me.txtUserID.Text) = False Then
+        ' Text that is not a whole, non-negative number shows the warning and leaves the dialog
+        ' open, so the user's index is changed only by such input.
+        If Not System.Text.RegularExpressions.Regex.IsMatch(Me.txtUserID.Text.Trim(), "^[0-9]+$") Then
             Messaging.MessageBox(MLString.ml_string(1347, "Invalid Index#"), _
                                  MLString.ml_string(1181, "The Concept2 Index# must be numeric! Please re-enter and try again."), _
                                  Messaging.MessageBoxStyle.Exclamation)
