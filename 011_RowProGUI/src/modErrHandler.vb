@@ -40,7 +40,7 @@ Public Sub DisplayError(ByVal txtModule As String, ByRef e As System.Exception, 
     Else
         frmError.lblErrorIcon.ImageIndex = 1
     End If
-    frmError.txtSource.Text = CStr(IIf(IsError(e.Source), "RowPro", Trim(e.Source)))
+    frmError.txtSource.Text = CStr(IIf(String.IsNullOrEmpty(Trim(e.Source)), "RowPro", Trim(e.Source)))
 
     frmError.txtModule.Text = txtModule
 
