@@ -19,8 +19,9 @@ Public Class clsConnection
     ''' </summary>
     Const conTimeOut As Integer = 5000
     Public Function InternetConnection(ByVal ConnectionType As ConnectionType) As ConnectionMessage
-        Dim dlgConnection As New frmConnection()
-        Return dlgConnection.ShowDialog(ConnectionType)
+        Using dlgConnection As New frmConnection()
+            Return dlgConnection.ShowDialog(ConnectionType)
+        End Using
     End Function
     Public Function GetConnectionMessage(ByVal ConnectionType As ConnectionType) As ConnectionMessage
         Try
