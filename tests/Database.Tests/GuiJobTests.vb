@@ -443,6 +443,35 @@ Public Class GuiJobTests
         list.Dispose()
     End Sub
 
+    ''' <summary>A row clicked in a list, then the selection moved on to another with the arrow keys.</summary>
+    Private Sub ClickThenMoveTo(ByVal list As Form, ByVal view As ListView, ByVal clicked As ListViewItem, ByVal moved As ListViewItem)
+        clicked.Selected = True
+        Invoke(list, view.Name & "_MouseUp", view, New MouseEventArgs(MouseButtons.Left, 1, clicked.Bounds.X + 2, clicked.Bounds.Y + 2, 0))
+        clicked.Selected = False
+        moved.Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub TheSessionMovedToWithTheKeyboardIsTheOneDeleted()
+        NewUser("Ann", "Lee")
+        For Each name As String In {"Pyramid", "Ladder"}
+            Dim studio As New frmCustomSessionStudio
+            studio.Show()
+            Field(Of TextBox)(studio, "TxtName").Text = name
+            Click(studio, "btnSave")
+        Next
+        Dim list As New FrmSessionList
+        list.Show()
+        Dim sessions As ListView = Field(Of ListView)(list, "LsvSessions")
+        Dim named = Function(n As String) sessions.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = n)
+        ClickThenMoveTo(list, sessions, named("Pyramid"), named("Ladder"))
+        Click(list, "btnDelete")
+        Assert.Equal({"Pyramid"}, sessions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
+        Assert.Equal(0L, Db.GetTableCount("Session", "WHERE Name = 'Ladder'"))
+        Assert.Equal(1L, Db.GetTableCount("Session", "WHERE Name = 'Pyramid'"))
+        list.Dispose()
+    End Sub
+
     <Fact>
     Public Sub EditingACustomSessionShowsAndKeepsItsTargets()
         Dim user As Integer = NewUser("Ann", "Lee").UserID
@@ -486,6 +515,27 @@ Public Class GuiJobTests
         Dim list As New FrmBoatList
         list.Show()
         Assert.Contains("Steady 2k", Field(Of ListView)(list, "LsvBoats").Items.Cast(Of ListViewItem).SelectMany(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)).Select(Function(s) s.Text))
+        list.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheBoatMovedToWithTheKeyboardIsTheOneDeleted()
+        NewUser("Ann", "Lee")
+        For Each name As String In {"Steady 2k", "Fast 2k"}
+            Dim studio As New frmPaceBoatStudio
+            studio.Show()
+            Field(Of TextBox)(studio, "TxtName").Text = name
+            Click(studio, "btnSave")
+        Next
+        Dim list As New FrmBoatList
+        list.Show()
+        Dim boats As ListView = Field(Of ListView)(list, "LsvBoats")
+        Dim named = Function(n As String) boats.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = n)
+        ClickThenMoveTo(list, boats, named("Steady 2k"), named("Fast 2k"))
+        Click(list, "btnDelete")
+        Assert.Equal({"Steady 2k"}, boats.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
+        Assert.Equal(0L, Db.GetTableCount("Boat", "WHERE Name = 'Fast 2k'"))
+        Assert.Equal(1L, Db.GetTableCount("Boat", "WHERE Name = 'Steady 2k'"))
         list.Dispose()
     End Sub
 
