@@ -108,6 +108,28 @@ Public Class ImagingTests
     End Sub
 
     <Fact>
+    Public Sub DeleteAgainAfterAThemeIsDeletedDoesNothing()
+        Using app As New TestApp
+            ThemeMasks(app)
+            NewUser("Ann", "Lee")
+            Dim theme As New VisualTheme(0)
+            theme.Description = "Reds"
+            theme.Save()
+            Using list As New frmThemeList
+                list.Show()
+                Dim themes As ListView = Field(Of ListView)(list, "LsvThemes")
+                Dim row As ListViewItem = themes.Items(0)
+                row.Selected = True
+                Invoke(list, "LsvThemes_MouseUp", themes, New MouseEventArgs(MouseButtons.Left, 1, row.Bounds.X + 2, row.Bounds.Y + 2, 0))
+                Field(Of Button)(list, "btnDelete").PerformClick()
+                Field(Of Button)(list, "btnDelete").PerformClick()
+                Assert.Empty(themes.Items)
+                Assert.Equal(0L, app.Db.GetTableCount("VisualTheme"))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ASessionWritesEachLanesRowerBoatAndOarPictures()
         Using app As New TestApp
             RowerMasks(app)
@@ -175,6 +197,23 @@ Public Class ImagingTests
                 AssertColour(boat, saved.GetPixel(saved.Width \ 2, saved.Height \ 2), where:="boat")
             End Using
             AssertOar(hires & "oar_lane_4.jpg", Color.Red)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheRowerStudioStoresALookWithoutARowOnce()
+        Using app As New TestApp
+            RowerMasks(app)
+            NewUser("Ann", "Lee")
+            Dim look As New Visual
+            look.VisualId = 99
+            Dim before As Long = app.Db.GetTableCount("Visual")
+            TestApp.WhileShown(Of frmRowerStudio)(
+                Sub() Call New frmRowerStudio().ShowDialog(look),
+                Sub(studio) Field(Of Button)(studio, "btnSave").PerformClick())
+            ' Its rower, boat and oar pictures and the look itself are saved into one new row.
+            Assert.Equal(before + 1, app.Db.GetTableCount("Visual"))
+            Assert.Equal(1L, app.Db.GetTableCount("Visual", "WHERE VisualID = " & look.VisualId))
         End Using
     End Sub
 
