@@ -148,4 +148,43 @@ Public Class CardTests
         Assert.Equal(DialogResult.None, answer)
     End Sub
 
+    ''' <summary>
+    ''' A card with two users, ANN LEE in slot 1 and BOB RAY in slot 2, each with one result: Save
+    ''' Workouts gives each user a count of its own results and a checksum over its own totals.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedWorkoutsKeepEachUsersTotals()
+        WriteCard()
+        Dim image() As Byte = File.ReadAllBytes(card)
+        image(48 + 58) = 0                                              ' user slot 1 in use
+        Text.Encoding.ASCII.GetBytes("BOB RAY".PadRight(20)).CopyTo(image, 50 + 58)
+        Array.Copy(image, 3948, image, 3974, 26)                        ' the same result for him
+        Put(image, 338 + 222 + 71, 3, 3974)
+        File.WriteAllBytes(card, image)
+        Using dialogs As New Dialogs(
+            Function(f As Form)
+                If TypeOf f IsNot frmPm3LoadRow Then Return False
+                Pump(Function() Field(Of Button)(f, "btnReadCard").Enabled)
+                Click(f, "btnReadCard")
+                Field(Of TabControl)(f, "tabPM3LogCard").SelectedIndex = 1
+                Click(f, "btnSaveWorkouts")
+                Click(f, "btnClose")
+                Return True
+            End Function)
+            Dim frm As New frmPm3LoadRow
+            frm.ShowDialog(frmPm3LoadRow.StartTab.Rows)
+            Assert.True(dialogs.Done)
+        End Using
+
+        image = File.ReadAllBytes(card)
+        For Each totals As Integer In {338, 338 + 222}
+            Assert.Equal(1, Read(image, totals + 16, 2))
+            Dim sum As Integer = 0
+            For i As Integer = totals + 2 To totals + 73
+                sum += image(i)
+            Next
+            Assert.Equal(sum, Read(image, totals, 2))
+        Next
+    End Sub
+
 End Class
