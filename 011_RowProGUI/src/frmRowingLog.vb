@@ -160,6 +160,16 @@ Friend Class ListViewComparer
             string_y = item_y.SubItems(m_ColumnNumber).Text
         End If
 
+        ' In the date, time and number columns an empty cell sorts before any filled cell.
+        If m_ColumnNumber >= 1 AndAlso m_ColumnNumber <= 5 AndAlso m_ColumnNumber <> 3 _
+            AndAlso (string_x = "" OrElse string_y = "") Then
+            If m_SortOrder = SortOrder.Ascending Then
+                Return String.Compare(string_x, string_y)
+            Else
+                Return String.Compare(string_y, string_x)
+            End If
+        End If
+
         ' Columns other than 1 to 5 fall through and return 0, so every pair counts as equal and
         ' the rows are not reordered.
         Select Case m_ColumnNumber
