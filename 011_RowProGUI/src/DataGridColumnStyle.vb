@@ -185,14 +185,15 @@ Public Class DataGridDateTimePickerColumnStyle
             ByVal Value As Object) As Integer
 
         'This is based on number of lines in the string -- not currently using this method in Day Grid.
-        Dim pos As Integer = 0
+        Dim pos As Integer = -1
         Dim Count As Integer = 0
         Dim strText As String = GetText(Value)
 
-        Do While Not (pos = -1)
-            pos = strText.IndexOf("r\n", pos + 1)
+        Do
+            pos = strText.IndexOf(vbCrLf, pos + 1)
             Count += 1
-        Loop
+        Loop While Not (pos = -1)
+        Return Count * Me.DataGridTableStyle.DataGrid.Font.Height + yMargin
     End Function
     '###################################################################################################################
     Protected Overrides Function GetPreferredSize(ByVal g As System.Drawing.Graphics, _
@@ -306,6 +307,8 @@ Public Class DataGridDateTimePickerColumnStyle
 
         PaintText(g, New Rectangle(Bounds.X, Bounds.Y - yMargin, Bounds.Width, yMargin), "", back, fore, AlignToRight)
         PaintText(g, Bounds, Text, back, fore, AlignToRight)
+        back.Dispose()
+        fore.Dispose()
     End Sub
     '###################################################################################################################
     Private Overloads Sub PaintText(ByVal g As Graphics, ByVal TextBounds As Rectangle, ByVal Text As String, _
