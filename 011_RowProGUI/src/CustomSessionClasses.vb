@@ -161,9 +161,8 @@ Public Class DataGridTimePickerColumnStyle
         End If
     End Sub
     Protected Overloads Overrides Sub UpdateUI(ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal InstantText As String)
-        ' Loads the picker from the grid's source value, which after Commit holds the display
-        ' text.
-        TimePicker.Seconds = GetColumnValueAtRow(Source, RowNum)
+        ' Loads the picker from the stored seconds in the interval table.
+        TimePicker.Seconds = CType(objSessionInterval.Rows(RowNum).Item(Me.MappingName), Decimal)
     End Sub
 #End Region
 
@@ -416,8 +415,8 @@ Public Class DataGridPacePickerColumnStyle
         End If
     End Sub
     Protected Overloads Overrides Sub UpdateUI(ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal InstantText As String)
-        ' Loads the picker from the grid's source value, not from the interval table.
-        PacePicker.Time = GetColumnValueAtRow(Source, RowNum)
+        ' Loads the picker from the stored value in the interval table.
+        PacePicker.Time = CType(objSessionInterval.Rows(RowNum).Item(Me.MappingName), Decimal)
     End Sub
 #End Region
 
