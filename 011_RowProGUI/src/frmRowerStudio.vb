@@ -46,6 +46,7 @@ Public Class frmRowerStudio
             gvobjVisual = objVisual
         End If
         Application.DoEvents()
+        Return Me.DialogResult
 
     End Function
 
@@ -65,6 +66,7 @@ Public Class frmRowerStudio
             gvobjVisual = gvobjVisualTheme.Visual
         End If
         Application.DoEvents()
+        Return Me.DialogResult
 
     End Function
 #End Region
