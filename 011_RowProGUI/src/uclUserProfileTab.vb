@@ -244,6 +244,7 @@ Public Class uclUserProfileTab
     Private Sub btnColorStudio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnColorStudio.Click
         Dim form As New frmRowerStudio
         form.ShowDialog(clsUser.Visual, 0)
+        form.Dispose()
         JustRowSession.GetInstance.AllowAbort()
     End Sub
 
