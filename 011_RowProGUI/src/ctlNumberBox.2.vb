@@ -108,12 +108,20 @@ Public Class ctlNumberBox
     ' Validation occurs when field loses focus
     ' calls set value with newly entered value
     Private Sub txtNumber_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNumber.Leave
+        Dim intParsed As Integer
+        If Not Integer.TryParse(txtNumber.Text, intParsed) Then
+            Beep()
+            txtNumber.Text = intValue.ToString()
+            Me.txtNumber.Focus()
+            Return
+        End If
         'If less than MinValue
         If CInt(sender.Text) < intMinValue Then
             Beep()
             sender.Text = intMinValue
             ' Focus returns to the box so the corrected number stays in view.
             Me.txtNumber.Focus()
+            intValue = intMinValue
             RaiseEvent Number_Changed(Me)
             'If more than MaxValue
         ElseIf CInt(sender.Text) > intMaxValue Then
@@ -121,6 +129,7 @@ Public Class ctlNumberBox
             Beep()
             sender.Text = intMaxValue
             Me.txtNumber.Focus()
+            intValue = intMaxValue
             RaiseEvent Number_Changed(Me)
 
         End If
