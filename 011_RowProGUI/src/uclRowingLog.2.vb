@@ -45,6 +45,7 @@ Public Class uclRowingLog
         ' missing. The orphan deletes below must run after it so they also catch the children of
         ' rows removed here.
         Dim cmdDB As New OleDbCommand("DELETE FROM Row WHERE Row.RowID IN (SELECT Row.RowID FROM (Row LEFT JOIN Split AS SP2 ON Row.RowID = SP2.RowID) LEFT JOIN Split AS SP1 ON Row.RowID = SP1.RowID WHERE (((SP1.SplitTypeID)=2) AND ((SP1.Distance)=0) AND ((SP2.SplitTypeID)=2) AND ((SP2.Distance)=0) AND ((Row.TotalDistance)=0)) OR (((SP2.SplitTypeID)=2) AND ((SP2.Distance)=0) AND ((Row.TotalDistance)=0) AND ((IsNull([SP1].[SplitID]))<>False)) OR (((SP1.SplitTypeID)=2) AND ((SP1.Distance)=0) AND ((Row.TotalDistance)=0) AND ((IsNull([SP2].[SplitID]))<>False)) OR (((Row.TotalDistance)=0) AND ((IsNull([SP1].[SplitID]))<>False) AND ((IsNull([SP2].[SplitID]))<>False)))", cnnDB)
+        Try
         cnnDB.Open()
         cmdDB.ExecuteNonQuery()
         ' The same command object is reused with new text, and each statement deletes child
@@ -63,8 +64,11 @@ Public Class uclRowingLog
         cmdDB.ExecuteNonQuery()
         cmdDB.CommandText = "DELETE RowNote.* FROM Row RIGHT JOIN RowNote ON Row.RowID = RowNote.RowID WHERE Row.RowID Is Null "
         cmdDB.ExecuteNonQuery()
+        Finally
+        cmdDB.Dispose()
         cnnDB.Close()
         cnnDB.Dispose()
+        End Try
     End Sub
     Public Sub DisplayRowingLog()
         Me.Refresh()
@@ -116,6 +120,7 @@ Public Class uclRowingLog
                & "Row.TotalTime/1000 AS TotalTime, " _
                & "Row.TotalDistance, " _
                & "Row.AveragePace,  IIF(Row.AveragePace = 0, 0, FORMAT(2.8/(Row.AveragePace ^ 3), '#.0')) AS AverageWatts, " _
+               & "IIF(Row.AveragePace = 0, 0, 2.8/(Row.AveragePace ^ 3)) AS WattsValue, " _
                & "Row.TotalCalories, " _
                & "IIf(Row.UploadStatusID=0,'','C2') AS UploadStatusID, " _
                & "Row.RowPermissionID, " _
@@ -252,6 +257,7 @@ Public Class uclRowingLog
     Private Sub txtStartDistance_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStartDistance.Leave
         ' If the value of txtStartDistance has changed then change clsuser.StartMetres and call DisplayRowingLog
 
+        If txtStartDistance.Text = "" Then txtStartDistance.Text = "0"
         If clsuser.StartMetres <> CInt(txtStartDistance.Text) Then
             clsuser.StartMetres = CInt(txtStartDistance.Text)
             ' Tag keeps the raw digits, and Text is reformatted for display.
@@ -484,17 +490,18 @@ Public Class uclRowingLog
                     ' AverageWatts is 2.8 / pace cubed, with zero pace mapped to 0 to avoid
                     ' dividing by zero. With AveragePace in seconds per metre, 0.24 (2:00 per 500
                     ' m) gives 2.8 / 0.013824, about 202.5.
-                    gvstrSortCol = "IIF(Row.AveragePace = 0, 0, FORMAT(2.8/(Row.AveragePace ^ 3), '#.0'))"
+                    gvstrSortCol = "IIF(Row.AveragePace = 0, 0, 2.8/(Row.AveragePace ^ 3))"
                 Case 8 ' calories
                     gvstrSortCol = "Row.TotalCalories"
                 Case 9
-                    gvstrSortCol = " "
+                    gvstrSortCol = "IIf(IsNull((Select Int(Distance) FROM Split WHERE Split.RowID = Row.RowID AND Split.SplitID = 0)),0,(Select Int(Distance) FROM Split WHERE Split.RowID = Row.RowID AND Split.SplitID = 0)) " _
+                                 & "& '/' & IIf(IsNull((Select Int(Distance) FROM Split WHERE Split.RowID = Row.RowID AND Split.SplitID = -1)),0,(Select Int(Distance) FROM Split WHERE Split.RowID = Row.RowID AND Split.SplitID = -1))"
                 Case 10
-                    gvstrSortCol = " "
+                    gvstrSortCol = "Row.RowDate"
                 Case 11
-                    gvstrSortCol = " "
+                    gvstrSortCol = "IIF((SELECT COUNT(*) FROM [Stroke] WHERE Stroke.RowID = [Row].[RowID]) = 0, '', 'SD')"
                 Case 12
-                    gvstrSortCol = " "
+                    gvstrSortCol = "IIf(Row.UploadStatusID=0,'','C2')"
             End Select
             DisplayRowingLog()
         Catch ex As Exception
@@ -599,7 +606,9 @@ Public Class uclRowingLog
         ' selected in the list.
         If LsvFilter.Tag = Filter.ToString Then
             LsvFilter.Visible = False
-            If LsvFilter.SelectedItems(0).Text = "All" Then
+            If LsvFilter.SelectedItems.Count = 0 Then
+                LsvFilter.Tag = ""
+            ElseIf LsvFilter.SelectedItems(0).Text = "All" Then
                 setFilterValue(CInt(LsvFilter.Tag), False)
             Else
                 setFilterValue(CInt(LsvFilter.Tag), True, LsvFilter.SelectedItems(0).Tag)
@@ -819,7 +828,7 @@ Public Class uclRowingLog
                     fAlert.Show()
                 Catch ex As Exception
                     modInit.frmLoading.Hide()
-                    fAlert.Dispose()
+                    fAlert.Hide()
 
                     MsgBox("The row file failed to export! Please try again.", MsgBoxStyle.Exclamation, "Export Failed!")
                 Finally
