@@ -162,6 +162,7 @@ Public Class uclRowingLog
 
                 End If
             Loop
+            rstRaces.Close()
 
             trvRaceLog.Nodes(0).Expand()
         Else
@@ -362,8 +363,8 @@ Public Class uclRowingLog
                 Case 0
                     ReDim objsubitem(3)
                     objsubitem(0) = Format(rstRace.Item("RaceDate"), "g")
-                    objsubitem(1) = CStr(rstRace.Item("Description"))
-                    objsubitem(2) = CStr(rstRace.Item("Origin"))
+                    objsubitem(1) = rstRace.Item("Description").ToString
+                    objsubitem(2) = rstRace.Item("Origin").ToString
                     objsubitem(3) = CStr(rstRace.Item("Crews"))
                     objRow = New ListViewItem(objsubitem, CInt(rstRace.Item("RaceID")))
                     objRow.Tag = "RACE" & rstRace.Item("RaceID")
@@ -405,9 +406,9 @@ Public Class uclRowingLog
 
                 Case 2
                     ReDim objsubitem(2)
-                    objsubitem(0) = CStr(rstRace.Item("Name"))
-                    objsubitem(1) = formula.MillisecondsToString(CDec(rstRace.Item("TotalTime")), 1)
-                    objsubitem(2) = formula.PaceToString(CDbl(rstRace.Item("AveragePace")), 1)
+                    objsubitem(0) = rstRace.Item("Name").ToString
+                    objsubitem(1) = formula.MillisecondsToString(CDec(If(IsDBNull(rstRace.Item("TotalTime")), 0, rstRace.Item("TotalTime"))), 1)
+                    objsubitem(2) = formula.PaceToString(CDbl(If(IsDBNull(rstRace.Item("AveragePace")), 0, rstRace.Item("AveragePace"))), 1)
                     objRow = New ListViewItem(objsubitem, 0)
                     ' An erg without a Row record gets the bare tag "ERGM", which GetRecordID
                     ' turns into 0.
@@ -520,6 +521,7 @@ Public Class uclRowingLog
     Private Sub txtStartDistance_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStartDistance.Leave
         ' The text is plain digits here, because GotFocus replaced the formatted value with the
         ' raw Tag.
+        If txtStartDistance.Text = "" Then txtStartDistance.Text = "0"
         If clsuser.StartMetres <> CInt(txtStartDistance.Text) Then
             clsuser.StartMetres = CInt(txtStartDistance.Text)
             txtStartDistance.Tag = txtStartDistance.Text
@@ -572,6 +574,7 @@ Public Class uclRowingLog
                             Do While rstRaces.Read
                                 DeleteRowFromDB(CInt(rstRaces.Item("RowID")))
                             Loop
+                            rstRaces.Close()
 
                             objConn = New OleDbConnection(db.DBConnectionString)
                             objCmd = New OleDbCommand("DELETE FROM RaceRow WHERE RaceId = @RaceId", objConn)
@@ -639,6 +642,7 @@ Public Class uclRowingLog
                             Do While rstRace.Read
                                 DeleteRowStrokesFromDB(CInt(rstRace.Item("RowID")))
                             Loop
+                            rstRace.Close()
                         Next
                         DisplayRowingLog()
                     End If
@@ -1085,7 +1089,9 @@ Public Class uclRowingLog
         ' entry. "All" clears that filter.
         If LsvFilter.Tag = Filter.ToString Then
             LsvFilter.Visible = False
-            If LsvFilter.SelectedItems.Item(0).Text = "All" Then
+            If LsvFilter.SelectedItems.Count = 0 Then
+                LsvFilter.Tag = ""
+            ElseIf LsvFilter.SelectedItems.Item(0).Text = "All" Then
                 Call setFilterValue(CInt(LsvFilter.Tag), False)
             Else
                 Call setFilterValue(CInt(LsvFilter.Tag), True, LsvFilter.SelectedItems.Item(0).Tag)
