@@ -192,7 +192,8 @@ Public Class uclSystemSettingsTab
                 If MsgBox("WARNING: this will replace the current database with the database you have selected." & vbCrLf & "You will lose any information contained within the current database. Are you sure?" & vbCrLf & vbCrLf & "Click OK to proceed.", _
                                MsgBoxStyle.OKCancel, "Restore Database") = MsgBoxResult.OK Then
                     ' The Finally block deletes Temp.rpb after both success and a handled failure,
-                    ' including the Exit Sub in Catch.
+                    ' including the Exit Sub in Catch, unless the original could not be moved back.
+                    Dim keepTemp As Boolean = False
                     Try
                         ' Rename the current database file
                         IO.File.Delete(dirBackups & "\Temp.rpb")
@@ -220,8 +221,10 @@ Public Class uclSystemSettingsTab
                         If IO.File.Exists(dirBackups & "\Temp.rpb") Then
                             ' The partial restored file is removed before the original is moved
                             ' back into place.
+                            keepTemp = True
                             IO.File.Delete(db.GetFullDBPath & "\Rowing.mdb")
                             IO.File.Move(dirBackups & "\Temp.rpb", DBFil)
+                            keepTemp = False
                             IO.File.SetAttributes(DBFil, IO.FileAttributes.Normal)
                             RaiseEvent DatabaseRestored()
                             JustRowSession.GetInstance.AllowAbort()
@@ -230,7 +233,7 @@ Public Class uclSystemSettingsTab
                         Exit Sub
                     Finally
                         'Cleanup
-                        IO.File.Delete(dirBackups & "\Temp.rpb")
+                        If Not keepTemp Then IO.File.Delete(dirBackups & "\Temp.rpb")
                     End Try
                 End If
             Next
@@ -244,6 +247,7 @@ Public Class uclSystemSettingsTab
 
         'Display the form
         frmActivate.ShowDialog(Me)
+        frmActivate.Dispose()
 
         ' Only ReducedFunctionality withholds EnableUsers; any other licence type raises it, even
         ' if the wizard was cancelled.
