@@ -14,6 +14,7 @@ Public Class uclTrainingPlanDay
             End If
         End If
 
+        frmTrainingPlanDayDetails.Dispose()
 
     End Sub
 End Class
