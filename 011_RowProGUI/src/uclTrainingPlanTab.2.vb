@@ -197,10 +197,13 @@ Public Class uclTrainingPlanTab
                 ' Parameters are only added when the user answers Yes, so a count above zero means
                 ' the change was confirmed.
                 If mDBCmd.Parameters.Count > 0 Then
-                    mDBConn.Open()
-                    mRowsAffected = mDBCmd.ExecuteNonQuery()
-                    mDBConn.Close()
-                    mDBConn.Dispose()
+                    Try
+                        mDBConn.Open()
+                        mRowsAffected = mDBCmd.ExecuteNonQuery()
+                    Finally
+                        mDBConn.Close()
+                        mDBConn.Dispose()
+                    End Try
                     ' Reloading restores the Tag-to-row mapping and the active-plan icon.
                     DisplayTrainingPlans()
                 End If
@@ -226,10 +229,13 @@ Public Class uclTrainingPlanTab
                     mDBConn = New OleDbConnection(DBConnectionString)
                     mDBCmd = New OleDbCommand(sqlDeleteTrainingPlan, mDBConn)
                     mDBCmd.Parameters.Add("TrainingPlanID", OleDbType.Integer).Value = gvobjTrainingPlans.Tables(0).Rows(CInt(Me.LsvTrainingPlans.SelectedItems(0).Tag)).Item("TrainingPlanId")
-                    mDBConn.Open()
-                    mRowsAffected = mDBCmd.ExecuteNonQuery()
-                    mDBConn.Close()
-                    mDBConn.Dispose()
+                    Try
+                        mDBConn.Open()
+                        mRowsAffected = mDBCmd.ExecuteNonQuery()
+                    Finally
+                        mDBConn.Close()
+                        mDBConn.Dispose()
+                    End Try
                     ' Reloads so the Tags match the dataset again after the row is removed.
                     DisplayTrainingPlans()
                 End If
@@ -238,10 +244,13 @@ Public Class uclTrainingPlanTab
                     mDBConn = New OleDbConnection(DBConnectionString)
                     mDBCmd = New OleDbCommand(sqlDeleteTrainingPlan, mDBConn)
                     mDBCmd.Parameters.Add("TrainingPlanID", OleDbType.Integer).Value = gvobjTrainingPlans.Tables(0).Rows(CInt(Me.LsvTrainingPlans.SelectedItems(0).Tag)).Item("TrainingPlanId")
-                    mDBConn.Open()
-                    mRowsAffected = mDBCmd.ExecuteNonQuery()
-                    mDBConn.Close()
-                    mDBConn.Dispose()
+                    Try
+                        mDBConn.Open()
+                        mRowsAffected = mDBCmd.ExecuteNonQuery()
+                    Finally
+                        mDBConn.Close()
+                        mDBConn.Dispose()
+                    End Try
                     DisplayTrainingPlans()
                 End If
             End If
@@ -261,6 +270,7 @@ Public Class uclTrainingPlanTab
                 DisplayTrainingPlans()
             End If
         End If
+        mfrmTailor.Dispose()
 
     End Sub
 
@@ -350,7 +360,7 @@ Public Class uclTrainingPlanTab
             Dim aTable(1) As String
             aTable(0) = row("TemplateID")
             aTable(1) = row("Description")
-            lvwNew = New ListViewItem(aTable, CInt(row("TemplateID")))
+            lvwNew = New ListViewItem(aTable, -1)
             lvwNew.Tag = I
             LsvTrainingPlans.Items.AddRange(New ListViewItem() {lvwNew})
             I = I + 1
@@ -374,6 +384,7 @@ Public Class uclTrainingPlanTab
                 frmTP.ShowDialog(Me)
             End If
         End If
+        frmTP.Dispose()
 
     End Sub
 
