@@ -168,7 +168,7 @@ Public Class uclTrainingPlanTab
         Dim lintRowIndex As Integer
 
         'get currently selected training plan
-        If LsvTrainingPlans.SelectedItems.Count = 0 Then Exit Sub
+        If LsvTrainingPlans.SelectedItems.Count = 0 OrElse ChkTemplates.Checked Then Exit Sub
 
         lintRowIndex = LsvTrainingPlans.SelectedItems(0).Tag
 
@@ -213,7 +213,7 @@ Public Class uclTrainingPlanTab
     Public Sub DeleteTrainingPlan()
         Dim sTrainingPlan As String
 
-        If LsvTrainingPlans.SelectedItems.Count = 0 Then Exit Sub
+        If LsvTrainingPlans.SelectedItems.Count = 0 OrElse ChkTemplates.Checked Then Exit Sub
 
         sTrainingPlan = gvobjTrainingPlans.Tables(0).Rows(LsvTrainingPlans.SelectedItems(0).Tag).Item("Description")
 
@@ -263,6 +263,7 @@ Public Class uclTrainingPlanTab
         If ofrmTailor.ShowDialog(gvobjTrainingPlans.Tables(0).Rows(CInt(LsvTrainingPlans.SelectedItems(0).Tag))("TrainingPlanID"), gvobjTrainingPlans.Tables(0).Rows(CInt(LsvTrainingPlans.SelectedItems(0).Tag))("TestRowID")) = Windows.Forms.DialogResult.OK Then
             DisplayTrainingPlans()
         End If
+        ofrmTailor.Dispose()
 
     End Sub
 
@@ -374,6 +375,7 @@ Public Class uclTrainingPlanTab
             frmView.Tag = gvobjTrainingPlans.Tables(0).Rows(CInt(LsvTrainingPlans.SelectedItems(0).Tag))("TrainingPlanId")
             frmView.ShowDialog(Me)
         End If
+        frmView.Dispose()
 
     End Sub
 
