@@ -53,12 +53,15 @@ Public Class uclUserProfileTab
 
             'Gender
             strGender = clsUser.Gender
-            ' Any other value leaves both gender buttons as they were.
+            ' Any other value clears both gender buttons.
             Select Case strGender
                 Case "M"
                     .rdbMale.Checked = True
                 Case "F"
                     .rdbFemale.Checked = True
+                Case Else
+                    .rdbMale.Checked = False
+                    .rdbFemale.Checked = False
             End Select
             ' The panel Tag keeps the stored code exactly as it is. ReCalculateProfile reads this
             ' Tag rather than the radio buttons.
