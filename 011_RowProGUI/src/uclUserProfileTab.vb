@@ -162,11 +162,12 @@ Public Class uclUserProfileTab
     End Sub
 
     Private Sub btnAdvancedHRSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdvancedHRSettings.Click
-        Dim form As New frmAdvancedHRSettings
+        Using form As New frmAdvancedHRSettings
 
-        If form.ShowDialog() = DialogResult.OK Then
-            ReCalculateProfile()
-        End If
+            If form.ShowDialog() = DialogResult.OK Then
+                ReCalculateProfile()
+            End If
+        End Using
     End Sub
 
     Private Sub txtSurname_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
