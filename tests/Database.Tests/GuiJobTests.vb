@@ -175,6 +175,31 @@ Public Class GuiJobTests
         Assert.Equal({"All", "20:00.0"}, Field(Of ListView)(log, "LsvFilter").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub ASecondClickOnAFilterButtonWithNothingChosenClosesItsList()
+        NewUser("Ann", "Lee")
+        ManualRow(#3/1/2008#, 2000, 8, "A")
+        Dim log As uclRowingLog = RowingLog()
+        Dim list As ListView = Field(Of ListView)(log, "LsvFilter")
+        Invoke(log, "BtnCategory_Click", log, EventArgs.Empty)
+        list.SelectedItems.Clear()
+        Invoke(log, "BtnCategory_Click", log, EventArgs.Empty)
+        Assert.False(list.Visible)
+        Assert.Single(LogItems(log))
+    End Sub
+
+    <Fact>
+    Public Sub ClearingTheOpeningBalanceSetsItToNought()
+        NewUser("Ann", "Lee").StartMetres = 1500
+        Dim log As uclRowingLog = RowingLog()
+        Dim box As TextBox = Field(Of TextBox)(log, "txtStartDistance")
+        Invoke(log, "txtStartDistance_GotFocus", box, EventArgs.Empty)
+        box.Text = ""
+        Invoke(log, "txtStartDistance_Leave", box, EventArgs.Empty)
+        Assert.Equal(0, CurrentUser().StartMetres)
+        Assert.Equal("0", box.Text)
+    End Sub
+
     ''' <summary>Runs one of the program's statements with its parameters in order.</summary>
     Private Sub Run(ByVal sql As String, ByVal ParamArray values() As Object)
         TestDatabase.Run(Db.DBConnectionString, sql, values)
