@@ -629,6 +629,25 @@ Public Class GuiJobTests
         host.Dispose()
     End Sub
 
+    ''' <summary>Set as Active and Delete on a listed template (the menu stays on) change no plan.</summary>
+    <Fact>
+    Public Sub ThePlanMenuOnATemplateLeavesThePlansAlone()
+        NewUser("John", "Sample")
+        GetType(frmMain).Assembly.GetType("RowPro.GUI.modTrainingPlan").GetMethod("CreateTrainingPlan").Invoke(Nothing, New Object() {502, "Get fit", Date.Today})
+        Dim host As New Form
+        Dim plans As New uclTrainingPlanTab
+        host.Controls.Add(plans)
+        host.Show()
+        plans.DisplayTrainingPlans()
+        Field(Of CheckBox)(plans, "ChkTemplates").Checked = True
+        Field(Of ListView)(plans, "LsvTrainingPlans").Items(0).Selected = True
+        Field(Of MenuItem)(plans, "TPCurrent").PerformClick()
+        Field(Of MenuItem)(plans, "TPDelete").PerformClick()
+        Assert.Equal(1, Db.GetInteger("SELECT CurrentTrainingPlanID FROM [User] WHERE UserID = 1"))
+        Assert.Equal(1L, Db.GetTableCount("TrainingPlan"))
+        host.Dispose()
+    End Sub
+
     Private Iterator Function AllText(ByVal c As Control) As IEnumerable(Of String)
         If c.Text <> "" Then Yield c.Text
         For Each child As Control In c.Controls
