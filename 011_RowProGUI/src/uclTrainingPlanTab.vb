@@ -194,10 +194,13 @@ Public Class uclTrainingPlanTab
             If ldbCmd.Parameters.Count > 0 Then
                 Dim lintRecordsAffected As Integer
 
-                ldbConn.Open()
-                lintRecordsAffected = ldbCmd.ExecuteNonQuery()
-                ldbConn.Close()
-                ldbConn.Dispose()
+                Try
+                    ldbConn.Open()
+                    lintRecordsAffected = ldbCmd.ExecuteNonQuery()
+                Finally
+                    ldbConn.Close()
+                    ldbConn.Dispose()
+                End Try
 
                 DisplayTrainingPlans()
             End If
@@ -228,10 +231,13 @@ Public Class uclTrainingPlanTab
                 Dim ldbCmd As New OleDb.OleDbCommand(sqlDeleteTrainingPlan, ldbConn)
 
                 ldbCmd.Parameters.Add("TrainingPlanID", OleDb.OleDbType.Integer).Value = gvobjTrainingPlans.Tables(0).Rows(CInt(LsvTrainingPlans.SelectedItems(0).Tag))("TrainingPlanId")
-                ldbConn.Open()
-                lintRecordsAffected = ldbCmd.ExecuteNonQuery()
-                ldbConn.Close()
-                ldbConn.Dispose()
+                Try
+                    ldbConn.Open()
+                    lintRecordsAffected = ldbCmd.ExecuteNonQuery()
+                Finally
+                    ldbConn.Close()
+                    ldbConn.Dispose()
+                End Try
 
                 DisplayTrainingPlans()
             End If
@@ -244,10 +250,13 @@ Public Class uclTrainingPlanTab
                 Dim ldbCmd As New OleDb.OleDbCommand(sqlDeleteTrainingPlan, ldbConn)
 
                 ldbCmd.Parameters.Add("TrainingPlanID", OleDb.OleDbType.Integer).Value = gvobjTrainingPlans.Tables(0).Rows(CInt(LsvTrainingPlans.SelectedItems(0).Tag))("TrainingPlanId")
-                ldbConn.Open()
-                lintRecordsAffected = ldbCmd.ExecuteNonQuery()
-                ldbConn.Close()
-                ldbConn.Dispose()
+                Try
+                    ldbConn.Open()
+                    lintRecordsAffected = ldbCmd.ExecuteNonQuery()
+                Finally
+                    ldbConn.Close()
+                    ldbConn.Dispose()
+                End Try
 
                 DisplayTrainingPlans()
             End If
