@@ -13,6 +13,7 @@ Public Class uclTrainingPlanDay
                 frmTpd.ShowDialog(intTrainingPlanID, Me.Tag, True)
             End If
         End If
+        frmTpd.Dispose()
 
     End Sub
 
