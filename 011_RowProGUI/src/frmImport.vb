@@ -138,6 +138,7 @@ Public Class frmImport
                         If blnMovedAside AndAlso File.Exists(dirBackups & "\Temp.rpb") Then
                             File.Delete(db.GetFullDBPath & GlobalStrings.GetInstance().DBName)
                             File.Move(dirBackups & "\Temp.rpb", strDB)
+                            blnMovedAside = False
                             File.SetAttributes(strDB, FileAttributes.Normal)
                         End If
                     ElseIf optRowFile.Checked Then
@@ -146,7 +147,8 @@ Public Class frmImport
                         Messaging.MessageBox(MLString.ml_string(1190, "e-Row File Import Failed!"), MLString.ml_string(1189, "The e-Row file failed to load!") & vbCrLf & ex.Message, Messaging.MessageBoxStyle.Exclamation)
                     End If
                 Finally
-                    If optRestoreDB.Checked Then
+                    ' A database still moved aside is the only copy of the original, so it stays.
+                    If optRestoreDB.Checked AndAlso Not blnMovedAside Then
                         File.Delete(dirBackups & "\Temp.rpb")
                     End If
                 End Try
