@@ -63,6 +63,9 @@ Public Class uclUserProfileTab
                     .rdbMale.Checked = True
                 Case "F"
                     .rdbFemale.Checked = True
+                Case Else
+                    .rdbMale.Checked = False
+                    .rdbFemale.Checked = False
             End Select
             ' The panel Tags hold the codes that ReCalculateProfile reads. With handlers detached,
             ' checking a radio button no longer sets them, so they are set here. A gender other
