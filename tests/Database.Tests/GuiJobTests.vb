@@ -58,6 +58,26 @@ Public Class GuiJobTests
         Assert.Equal(170.0F, CurrentUser().Height)
     End Sub
 
+    ''' <summary>A profile with no gender, shown after a man's, checks neither button, so Male can be stored.</summary>
+    <Fact>
+    Public Sub SwitchingToAUserWithNoGenderLetsMaleBeStored()
+        NewUser("Ann", "Lee")
+        Using host As New Form, profile As New uclUserProfileTab
+            host.Controls.Add(profile)
+            host.Show()
+            profile.DisplayUserDetails()
+            Field(Of RadioButton)(profile, "rdbMale").Checked = True
+            Dim bob As Integer = NewUser("Bob", "Day").UserID
+            profile.DisplayUserDetails()
+            Assert.False(Field(Of RadioButton)(profile, "rdbMale").Checked)
+            Field(Of RadioButton)(profile, "rdbMale").Checked = True
+        End Using
+        CurrentUser().SetCurrentUser(1)
+        Assert.Equal("M", CurrentUser().Gender)
+        CurrentUser().SetCurrentUser(2)
+        Assert.Equal("M", CurrentUser().Gender)
+    End Sub
+
     <Fact>
     Public Sub AUserWithNoNameIsRefused()
         Using answer As New DialogAnswerer("OK")
