@@ -210,10 +210,11 @@ Public Class uclUserProfileTab
 
 
     Private Sub btnAdvancedHRSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdvancedHRSettings.Click
-        Dim frmAdvHRSettings As New frmAdvancedHRSettings
-        If frmAdvHRSettings.ShowDialog = DialogResult.OK Then
-            ReCalculateProfile()
-        End If
+        Using frmAdvHRSettings As New frmAdvancedHRSettings
+            If frmAdvHRSettings.ShowDialog = DialogResult.OK Then
+                ReCalculateProfile()
+            End If
+        End Using
     End Sub
     Private Sub txtSurname_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
         'Check to make sure you dont leave the text blank - must be a surname
