@@ -145,6 +145,7 @@ Public Class frmImport
                         If blnMovedAside AndAlso System.IO.File.Exists(dirBackups & "\Temp.rpb") Then
                             File.Delete(db.GetFullDBPath & "\Rowing.mdb")
                             File.Move(dirBackups & "\Temp.rpb", activeDB)
+                            blnMovedAside = False
                             File.SetAttributes(activeDB, FileAttributes.Normal)
                         End If
                     ElseIf optRowFile.Checked Then
@@ -154,8 +155,9 @@ Public Class frmImport
                     End If
                 Finally
                     ' On success this drops the saved copy. After a rollback the copy has already
-                    ' been moved back, so nothing is left to delete.
-                    If optRestoreDB.Checked Then File.Delete(dirBackups & "\Temp.rpb")
+                    ' been moved back, so nothing is left to delete. A copy still moved aside is
+                    ' the only one of the original, so it stays.
+                    If optRestoreDB.Checked AndAlso Not blnMovedAside Then File.Delete(dirBackups & "\Temp.rpb")
                 End Try
             Next
         End If
