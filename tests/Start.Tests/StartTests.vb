@@ -20,12 +20,9 @@ Public Class StartTests
         Dim setup As New AppDomainSetup With {.ApplicationBase = folder, .ConfigurationFile = folder & "RowProGUI.exe.config"}
         Dim domain As AppDomain = AppDomain.CreateDomain("RowProGUI", Nothing, setup)
         Dim probe = CType(domain.CreateInstanceAndUnwrap(GetType(StartProbe).Assembly.FullName, GetType(StartProbe).FullName), StartProbe)
-        Dim server As New StandIn.StandInServer(FreePort())
-        server.Start()
 
-        Dim purchased As Boolean? = probe.RunToMainWindow(server.Port)
+        Dim purchased As Boolean? = probe.RunToMainWindow()
 
-        server.Stop()
         Assert.True(purchased.HasValue, "the start did not reach the main window")
         Assert.False(purchased.Value)
         Assert.StartsWith("Activation Problem |", probe.TryoutShowed.Single())
@@ -111,10 +108,16 @@ Public Class StartProbe
     ''' <summary>What Free Tryout showed: the dialogs answered, each as its title and texts, or the exception it threw.</summary>
     Public ReadOnly Property TryoutShowed As New List(Of String)
 
-    ''' <summary>Whether the licence is a purchased edition, or Nothing if the main window was not reached.</summary>
-    Public Function RunToMainWindow(ByVal licencePort As Integer) As Boolean?
+    ''' <summary>
+    ''' Whether the licence is a purchased edition, or Nothing if the main window was not reached. The
+    ''' stand-in server runs in this domain: under Mono a timer of its left in the test's domain can
+    ''' hang the runner when that domain is unloaded.
+    ''' </summary>
+    Public Function RunToMainWindow() As Boolean?
+        Dim server As New StandIn.StandInServer(FreePort())
+        server.Start()
         Dim settings = CType(GetType(frmMain).Assembly.GetType("RowPro.GUI.My.MySettings").GetProperty("Default").GetValue(Nothing, Nothing), Configuration.ApplicationSettingsBase)
-        settings("RPEngine_License_LicenseService") = "http://127.0.0.1:" & licencePort & "/LicenseService.asmx"
+        settings("RPEngine_License_LicenseService") = "http://127.0.0.1:" & server.Port & "/LicenseService.asmx"
         Dim purchased As Boolean? = Nothing
         Dim answerer As DialogAnswerer = Nothing
         Dim shown As Boolean = False
@@ -154,6 +157,7 @@ Public Class StartProbe
         ticker.Start()
         GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
         If answerer IsNot Nothing Then answerer.Dispose()
+        server.Stop()
         Return purchased
     End Function
 
