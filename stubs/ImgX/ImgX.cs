@@ -1,4 +1,4 @@
-// Stand-in for the .NET wrapper of the COM imaging control (001_AtalasoftImgX6Net.ImgX), which
+// Stand-in for the .NET wrapper of the COM imaging control (Atalasoft.ImgX6Net.ImgX), which
 // subclasses a COM class that cannot be had here. It holds the members the GUI calls: the
 // constructors, Image, JPGQuality, Register, DotNet.ExportBitmap and the Channels, Draw, Effects,
 // Import and Export groups (see ImgX6Interop.cs), working on System.Drawing.

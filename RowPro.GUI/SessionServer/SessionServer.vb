@@ -7,7 +7,7 @@ Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
 
 ' The proxy sits in namespace com_solvonixwww beside the data types it sends (the C# project
-' 008_Quaratia/src/com_solvonixwww); the GUI project imports SessionServer as an alias of that
+' com_solvonixwww); the GUI project imports SessionServer as an alias of that
 ' namespace, so SessionServer.X and com_solvonixwww.X name the same types.
 Namespace Global.com_solvonixwww
     

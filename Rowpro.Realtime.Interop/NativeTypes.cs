@@ -6,7 +6,7 @@ using System.Runtime.InteropServices;
 
 /// <summary>Native C++ exception object; internal, so that VB's <c>Exception</c> still finds System.Exception.</summary>
 internal struct exception { }
-/// <summary>Opaque native value (008 DeviceManagerM's handle to itself).</summary>
+/// <summary>Opaque native value (DeviceManagerM's handle to itself).</summary>
 internal struct NativeToken { }
 public struct HWND__ { }
 public struct HDC__ { }
