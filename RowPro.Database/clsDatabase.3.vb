@@ -386,7 +386,7 @@ Partial Public Class clsDatabase
         Dim catVendor As New ADOX.Catalog
         Dim ind As New ADOX.Index
         Dim key As New ADOX.Key
-        Dim x As Boolean = False
+        Dim blnHasColumn As Boolean = False
         Try
             catVendor.ActiveConnection = strDBConnectionString
             ' In the related tables, indexes named after the column and foreign keys that point
@@ -408,22 +408,22 @@ Partial Public Class clsDatabase
             ' Jet will not drop a column that is still part of a key or index, so those are
             ' deleted first.
             For Each key In catVendor.Tables(TableName).Keys
-                x = False
+                blnHasColumn = False
                 For Each col As ADOX.Column In key.Columns
                     If LCase(col.Name) = LCase(ColumnName) Then
-                        x = True
+                        blnHasColumn = True
                     End If
                 Next
-                If x Then catVendor.Tables(TableName).Keys.Delete(key.Name)
+                If blnHasColumn Then catVendor.Tables(TableName).Keys.Delete(key.Name)
             Next
             For Each ind In catVendor.Tables(TableName).Indexes
-                x = False
+                blnHasColumn = False
                 For Each col As ADOX.Column In ind.Columns
                     If LCase(col.Name) = LCase(ColumnName) Then
-                        x = True
+                        blnHasColumn = True
                     End If
                 Next
-                If x Then catVendor.Tables(TableName).Indexes.Delete(ind.Name)
+                If blnHasColumn Then catVendor.Tables(TableName).Indexes.Delete(ind.Name)
             Next
 
             catVendor.Tables(TableName).Columns.Delete(ColumnName)
