@@ -25,7 +25,7 @@ Module Main
                 MsgBox("RowPro Configuration changed successfully!  RowPro will start in 2D Graphics Mode the next time you run it.", MsgBoxStyle.OKOnly, "RowPro Configuration Changed")
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString & ControlChars.NewLine & ControlChars.NewLine & "RowPro configuration was NOT changed!", MsgBoxStyle.OKOnly, "Issue Encountered")
+            MsgBox(ex.Message & ControlChars.NewLine & ControlChars.NewLine & "RowPro configuration was NOT changed!", MsgBoxStyle.OKOnly, "Issue Encountered")
         End Try
     End Sub
 End Module
