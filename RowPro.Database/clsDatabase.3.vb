@@ -449,11 +449,11 @@ Partial Public Class clsDatabase
     Public Sub UpdateRaceDurations()
         Dim dtRow As DataRow
         Dim dtSet As New DataSet
-        Dim dbCommand1 As OleDbCommand
+        Dim dbCommand As OleDbCommand
         Dim dbConnection As OleDbConnection = New OleDbConnection(DBConnectionString)
 
         ' This uses its own connection, because GetDataSet opens and closes a separate one.
-        dbCommand1 = New OleDbCommand("UPDATE Race SET Duration = @Duration WHERE RaceID = @RaceID", dbConnection)
+        dbCommand = New OleDbCommand("UPDATE Race SET Duration = @Duration WHERE RaceID = @RaceID", dbConnection)
 
         ' Duration is set to the largest TotalDistance among the top-level rows (ParentID = 0) of
         ' each race. For example, rows of 2000 and 5000 give 5000. Races without such rows are not
@@ -467,12 +467,12 @@ Partial Public Class clsDatabase
         For Each dtRow In dtSet.Tables(0).Rows
             ' OleDb ignores parameter names and binds by order, so @Duration must be added before
             ' @RaceID to match the SQL text.
-            dbCommand1.Parameters.Add("@Duration", OleDbType.Integer).Value = CInt(dtRow.Item("Duration"))
-            dbCommand1.Parameters.Add("@RaceID", OleDbType.Integer).Value = CInt(dtRow.Item("RaceID"))
-            dbCommand1.ExecuteNonQuery()
+            dbCommand.Parameters.Add("@Duration", OleDbType.Integer).Value = CInt(dtRow.Item("Duration"))
+            dbCommand.Parameters.Add("@RaceID", OleDbType.Integer).Value = CInt(dtRow.Item("RaceID"))
+            dbCommand.ExecuteNonQuery()
             ' Clearing the parameters lets each row bind a fresh pair instead of piling them up on
             ' the shared command.
-            dbCommand1.Parameters.Clear()
+            dbCommand.Parameters.Clear()
         Next
 
         dbConnection.Close()
