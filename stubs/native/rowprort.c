@@ -1,5 +1,5 @@
 /*
- * Stand-in for the native realtime engine behind Rowpro.Realtime.Interop (010): the display
+ * Stand-in for the native realtime engine behind Rowpro.Realtime.Interop: the display
  * mediator, sessions and their segments, the PM ergometers and their device manager, the PM3
  * smart-card reader, the race client's memory block and the OpenGL/Win32 calls of the rower
  * preview. It holds the entry points the wrappers' [DllImport]s name (librowprort.so).
