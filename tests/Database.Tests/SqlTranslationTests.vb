@@ -2,8 +2,8 @@ Imports System.Globalization
 Imports System.Threading
 
 ''' <summary>
-''' The Jet SQL rules the jobs rest on, run against statements taken from the code (006's sql*
-''' fields and the GUI's statements) on a copy of the blank database.
+''' The Jet SQL rules the jobs rest on, run against statements taken from the code (the sql*
+''' fields of RowPro.Database and the GUI's statements) on a copy of the blank database.
 ''' </summary>
 Public Class SqlTranslationTests
     Implements IDisposable
