@@ -200,11 +200,9 @@ Public Class TextBoxMarginCustomise
     ''' DropDownList combo box has no such child.
     ''' </summary>
     Public Shared Function ComboEdithWnd(ByVal theHandle As IntPtr) As IntPtr
-        Dim retVal As IntPtr
         Dim result As IntPtr
         result = FindWindowEx(theHandle, IntPtr.Zero, "EDIT", Nothing)
-        retVal = result
-        Return retVal
+        Return result
     End Function
 
     Private m_image As Image
