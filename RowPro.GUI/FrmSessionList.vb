@@ -32,7 +32,7 @@ Public Class FrmSessionList
         Dim conn As New OleDb.OleDbConnection(db.DBConnectionString)
         Dim cmd As New OleDb.OleDbCommand("", conn)
         Dim dr As OleDb.OleDbDataReader
-        Dim tim As ListViewItem
+        Dim lviSession As ListViewItem
         If ChkShowAll.Checked = True Then
             ' The <UserCriteria> placeholder in db.sqlGetSessions is removed to list every user's
             ' sessions, or replaced with a UserId filter otherwise.
@@ -45,8 +45,8 @@ Public Class FrmSessionList
         dr = cmd.ExecuteReader
         Do While dr.Read
             ' The session id is kept in ImageKey; MouseUp reads it back as the selected id.
-            tim = New ListViewItem(New String() {CStr(dr.Item("UserName")), CStr(dr.Item("Name")), CStr(dr.Item("Type")), CStr(dr.Item("Duration")), CStr(dr.Item("Modified"))}, dr.Item("SessionId").ToString)
-            LsvSessions.Items.AddRange(New System.Windows.Forms.ListViewItem() {tim})
+            lviSession = New ListViewItem(New String() {CStr(dr.Item("UserName")), CStr(dr.Item("Name")), CStr(dr.Item("Type")), CStr(dr.Item("Duration")), CStr(dr.Item("Modified"))}, dr.Item("SessionId").ToString)
+            LsvSessions.Items.AddRange(New System.Windows.Forms.ListViewItem() {lviSession})
             ' Reselects the row whose id is still held in LblSessionId.
             If CStr(dr.Item("SessionId")) = LblSessionId.Text Then
                 LsvSessions.Items(LsvSessions.Items.Count - 1).Selected = True
