@@ -123,12 +123,12 @@ Public Class ctlPaceBox
     End Sub
 
     Private Sub ChangeToolTip()
-        Dim mystring As String
+        Dim strToolTipText As String
         ' {0} is a line break, {1} the format pattern, {2} and {3} the limits, and {4} the default
         ' time.
-        mystring = String.Format(MLString.ml_string(2010, "The time is shown in {1} format. Type in a time string (see{0}the examples below):{0}{0} •  type 030  for  0:30{0} •  type 6    for  6:00{0} •  type 10   for 10:00{0} •  type 120  for  1:20{0} •  type 03520 for 0:35:20{0}{0}The time must be between {2} and {3} (default {4})."), _
+        strToolTipText = String.Format(MLString.ml_string(2010, "The time is shown in {1} format. Type in a time string (see{0}the examples below):{0}{0} •  type 030  for  0:30{0} •  type 6    for  6:00{0} •  type 10   for 10:00{0} •  type 120  for  1:20{0} •  type 03520 for 0:35:20{0}{0}The time must be between {2} and {3} (default {4})."), _
             Chr(13) & Chr(10), GetFormatString, GetTimeString(decMinTime), GetTimeString(decMaxTime), GetTimeString(decDefaultTime))
-        tipPaceBox.SetToolTip(txtDisplay, mystring)
+        tipPaceBox.SetToolTip(txtDisplay, strToolTipText)
     End Sub
 #End Region
 
