@@ -61,8 +61,7 @@ Public Class ThemeCombo
 
             ' The focused item is painted again over the plain one, in highlight colours.
             If CBool(e.State And DrawItemState.Focus) Then
-                Dim bru As Brush = SystemBrushes.Highlight
-                e.Graphics.FillRectangle(bru, e.Bounds)
+                e.Graphics.FillRectangle(SystemBrushes.Highlight, e.Bounds)
                 e.Graphics.DrawString(strItem, CType(sender, ComboBox).Font, Brushes.White, _
                     imlThemes.Images(e.Index).Width * 2, e.Bounds.Y)
                 e.Graphics.DrawImage(imlThemes.Images(e.Index), e.Bounds.X, e.Bounds.Y)
