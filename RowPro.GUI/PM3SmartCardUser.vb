@@ -362,10 +362,10 @@ Public Class PM3SmartCardUser
                         .Parameters.Add("@TotalDistance", OleDb.OleDbType.Double).Value = APRow.GetTotalDistance
                         .Parameters.Add("@TotalTime", OleDb.OleDbType.Numeric).Value = APRow.GetTotalTime(True)
                         .Parameters.Add("@AveragePace", OleDb.OleDbType.Double).Value = APRow.GetTotalPace
-                        .Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = APRowPace.ConvertPace(APRow.GetTotalPace * 500, 2, 1)
+                        .Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = APRowPace.ConvertPace(APRow.GetTotalPace * 500, clsPace.Watts, clsPace.per500m)
                         ' The rate is scaled by total time over 3600000, the same form used for
                         ' the split and interval calories below.
-                        .Parameters.Add("@TotalCalories", OleDb.OleDbType.Double).Value = (APRowPace.ConvertPace(APRow.GetTotalPace * 500, 3, 1) * APRow.GetTotalTime(True)) / 3600000
+                        .Parameters.Add("@TotalCalories", OleDb.OleDbType.Double).Value = (APRowPace.ConvertPace(APRow.GetTotalPace * 500, clsPace.Calories, clsPace.per500m) * APRow.GetTotalTime(True)) / 3600000
                         .Parameters.Add("@UserID", OleDb.OleDbType.Numeric).Value = clsUser.UserID
                         .ExecuteNonQuery()
 
@@ -441,8 +441,8 @@ Public Class PM3SmartCardUser
                                         .Parameters("@StrokeRate").Value = APSplit.StrokeRate
                                         .Parameters("@Pace").Value = decSplitPace
                                         .Parameters("@HR").Value = APSplit.HeartRate
-                                        .Parameters("@Calories").Value = (APRowPace.ConvertPace(decSplitPace * 500, 3, 1) * (APSplit.GetSplitTime - intBaseTime)) / 3600000
-                                        .Parameters("@Watts").Value = APRowPace.ConvertPace(decSplitPace * 500, 2, 1)
+                                        .Parameters("@Calories").Value = (APRowPace.ConvertPace(decSplitPace * 500, clsPace.Calories, clsPace.per500m) * (APSplit.GetSplitTime - intBaseTime)) / 3600000
+                                        .Parameters("@Watts").Value = APRowPace.ConvertPace(decSplitPace * 500, clsPace.Watts, clsPace.per500m)
                                         .Parameters("@AverageHR").Value = 0
                                         .ExecuteNonQuery()
 
@@ -467,8 +467,8 @@ Public Class PM3SmartCardUser
                                     .Parameters("@StrokeRate").Value = APInterval.StrokeRate
                                     .Parameters("@Pace").Value = APInterval.GetSplitPace(1)
                                     .Parameters("@HR").Value = APInterval.WorkHeartRate
-                                    .Parameters("@Calories").Value = (APRowPace.ConvertPace(APInterval.GetSplitPace(1) * 500, 3, 1) * APInterval.WorkIntervalTime) / 3600000
-                                    .Parameters("@Watts").Value = APRowPace.ConvertPace(APInterval.GetSplitPace(1) * 500, 2, 1)
+                                    .Parameters("@Calories").Value = (APRowPace.ConvertPace(APInterval.GetSplitPace(1) * 500, clsPace.Calories, clsPace.per500m) * APInterval.WorkIntervalTime) / 3600000
+                                    .Parameters("@Watts").Value = APRowPace.ConvertPace(APInterval.GetSplitPace(1) * 500, clsPace.Watts, clsPace.per500m)
                                     .Parameters("@AverageHR").Value = 0
                                     .ExecuteNonQuery()
                                     intInc = intInc + 1
@@ -480,8 +480,8 @@ Public Class PM3SmartCardUser
                                     .Parameters("@StrokeRate").Value = APInterval.StrokeRate
                                     .Parameters("@Pace").Value = APInterval.GetSplitPace(0)
                                     .Parameters("@HR").Value = APInterval.RestHeartRate
-                                    .Parameters("@Calories").Value = (APRowPace.ConvertPace(APInterval.GetSplitPace(0) * 500, 3, 1) * APInterval.RestIntervalTime) / 3600000
-                                    .Parameters("@Watts").Value = APRowPace.ConvertPace(APInterval.GetSplitPace(0) * 500, 2, 1)
+                                    .Parameters("@Calories").Value = (APRowPace.ConvertPace(APInterval.GetSplitPace(0) * 500, clsPace.Calories, clsPace.per500m) * APInterval.RestIntervalTime) / 3600000
+                                    .Parameters("@Watts").Value = APRowPace.ConvertPace(APInterval.GetSplitPace(0) * 500, clsPace.Watts, clsPace.per500m)
                                     .Parameters("@AverageHR").Value = 0
                                     .ExecuteNonQuery()
                                     intInc = intInc + 1
