@@ -350,8 +350,8 @@ Public Class RowFile
 							dtSplit.Rows(0).Item("distance") = dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("TotalDistance")
 							datPace = dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("avgPace") * 500
 							dtSplit.Rows(0).Item("avgPace") = dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("avgPace")
-							dtSplit.Rows(0).Item("avgWatts") = pObj.ConvertPace(datPace, 2, 1)
-							dtSplit.Rows(0).Item("Cals") = pObj.ConvertPace(datPace, 3, 1)
+							dtSplit.Rows(0).Item("avgWatts") = pObj.ConvertPace(datPace, clsPace.Watts, clsPace.per500m)
+							dtSplit.Rows(0).Item("Cals") = pObj.ConvertPace(datPace, clsPace.Calories, clsPace.per500m)
 							' add the spm from the last one
 							dtSplit.Rows(0).Item("SPM") = dtSplit.Rows(dtSplit.Rows.Count - 2).Item("SPM")
 							' add the HR from the last one
@@ -428,8 +428,8 @@ Public Class RowFile
 								Case 5
 									datPace = strValue.Substring(0, p - 1)
 									dtSplit.Rows(dtSplit.Rows.Count - 1).Item("avgPace") = datPace / 500
-									dtSplit.Rows(dtSplit.Rows.Count - 1).Item("avgWatts") = pObj.ConvertPace(datPace, 2, 1)
-									dtSplit.Rows(dtSplit.Rows.Count - 1).Item("Cals") = pObj.ConvertPace(datPace, 3, 1)
+									dtSplit.Rows(dtSplit.Rows.Count - 1).Item("avgWatts") = pObj.ConvertPace(datPace, clsPace.Watts, clsPace.per500m)
+									dtSplit.Rows(dtSplit.Rows.Count - 1).Item("Cals") = pObj.ConvertPace(datPace, clsPace.Calories, clsPace.per500m)
 								Case 6
 									dtSplit.Rows(dtSplit.Rows.Count - 1).Item("SPM") = strValue.Substring(0, p - 1)
 							End Select
@@ -455,7 +455,7 @@ Public Class RowFile
 										dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("avgPace") = dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("TotalTime") / 1000 / dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("TotalDistance")
 										datPace = dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("avgPace") * 500
 									End If
-									dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("TotalCals") = pObj.ConvertPace(datPace, 3, 1)
+									dtSessiona.Rows(dtSessiona.Rows.Count - 1).Item("TotalCals") = pObj.ConvertPace(datPace, clsPace.Calories, clsPace.per500m)
 								Case 4
 							End Select
 							If intInterval > 1 Then
@@ -466,8 +466,8 @@ Public Class RowFile
 										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("Distance") = CDbl(strValue.Substring(0, p - 1))
 									Case 3
 										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("AvgPace") = datPace / 500
-										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("AvgWatts") = pObj.ConvertPace(datPace, 2, 1)
-										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("Cals") = pObj.ConvertPace(datPace, 3, 1)
+										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("AvgWatts") = pObj.ConvertPace(datPace, clsPace.Watts, clsPace.per500m)
+										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("Cals") = pObj.ConvertPace(datPace, clsPace.Calories, clsPace.per500m)
 									Case 4
 										dtSplit.Rows(dtSplit.Rows.Count - 1).Item("SPM") = strValue.Substring(0, p - 1)
 								End Select
