@@ -437,8 +437,8 @@ Public Class PM3SmartCardUser
                     cmdCreateRow.Parameters.Add("@AveragePace", OleDbType.Double).Value = objRow.GetTotalPace
                     ' Pace is multiplied by 500 before ConvertPace, as in every ConvertPace call
                     ' in this method.
-                    cmdCreateRow.Parameters.Add("@AverageWatts", OleDbType.Double).Value = objPace.ConvertPace(objRow.GetTotalPace * 500, 2, 1)
-                    cmdCreateRow.Parameters.Add("@TotalCalories", OleDbType.Double).Value = (objPace.ConvertPace(objRow.GetTotalPace * 500, 3, 1) * objRow.GetTotalTime(True)) / 3600000
+                    cmdCreateRow.Parameters.Add("@AverageWatts", OleDbType.Double).Value = objPace.ConvertPace(objRow.GetTotalPace * 500, clsPace.Watts, clsPace.per500m)
+                    cmdCreateRow.Parameters.Add("@TotalCalories", OleDbType.Double).Value = (objPace.ConvertPace(objRow.GetTotalPace * 500, clsPace.Calories, clsPace.per500m) * objRow.GetTotalTime(True)) / 3600000
                     cmdCreateRow.Parameters.Add("@UserID", OleDbType.Numeric).Value = clsUser.UserID
 
                     cmdCreateRow.ExecuteNonQuery()
@@ -520,8 +520,8 @@ Public Class PM3SmartCardUser
                                     cmdCreateRow.Parameters("@Pace").Value = decActiveSplitPace
 
                                     cmdCreateRow.Parameters("@HR").Value = objSplit.HeartRate
-                                    cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((decActiveSplitPace * 500), 3, 1) * (objSplit.GetSplitTime - intBaseTime)) / 3600000
-                                    cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(decActiveSplitPace * 500, 2, 1)
+                                    cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((decActiveSplitPace * 500), clsPace.Calories, clsPace.per500m) * (objSplit.GetSplitTime - intBaseTime)) / 3600000
+                                    cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(decActiveSplitPace * 500, clsPace.Watts, clsPace.per500m)
                                     cmdCreateRow.Parameters("@AverageHR").Value = 0
 
                                     cmdCreateRow.ExecuteNonQuery()
@@ -545,8 +545,8 @@ Public Class PM3SmartCardUser
                                 cmdCreateRow.Parameters("@Pace").Value = objInterval.GetSplitPace(1)
                                 cmdCreateRow.Parameters("@HR").Value = objInterval.WorkHeartRate
 
-                                cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((objInterval.GetSplitPace(1) * 500), 3, 1) * (objInterval.WorkIntervalTime)) / 3600000
-                                cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(objInterval.GetSplitPace(1) * 500, 2, 1)
+                                cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((objInterval.GetSplitPace(1) * 500), clsPace.Calories, clsPace.per500m) * (objInterval.WorkIntervalTime)) / 3600000
+                                cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(objInterval.GetSplitPace(1) * 500, clsPace.Watts, clsPace.per500m)
                                 cmdCreateRow.Parameters("@AverageHR").Value = 0
                                 cmdCreateRow.ExecuteNonQuery()
 
@@ -561,8 +561,8 @@ Public Class PM3SmartCardUser
                                 cmdCreateRow.Parameters("@HR").Value = objInterval.RestHeartRate
 
 
-                                cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((objInterval.GetSplitPace(0) * 500), 3, 1) * (objInterval.RestIntervalTime)) / 3600000
-                                cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(objInterval.GetSplitPace(0) * 500, 2, 1)
+                                cmdCreateRow.Parameters("@Calories").Value = (objPace.ConvertPace((objInterval.GetSplitPace(0) * 500), clsPace.Calories, clsPace.per500m) * (objInterval.RestIntervalTime)) / 3600000
+                                cmdCreateRow.Parameters("@Watts").Value = objPace.ConvertPace(objInterval.GetSplitPace(0) * 500, clsPace.Watts, clsPace.per500m)
                                 cmdCreateRow.Parameters("@AverageHR").Value = 0
                                 cmdCreateRow.ExecuteNonQuery()
                                 intSplitID += 1
