@@ -376,8 +376,8 @@ Public Class RowFile
                             lvobjRow.Rows(0).Item("distance") = lvobjSession.Rows(lvobjSession.Rows.Count - 1).Item("TotalDistance")
                             dblDistance = CDec(lvobjSession.Rows(lvobjSession.Rows.Count - 1).Item("avgPace") * 500)
                             lvobjRow.Rows(0).Item("avgPace") = lvobjSession.Rows(lvobjSession.Rows.Count - 1).Item("avgPace")
-                            lvobjRow.Rows(0).Item("avgWatts") = lvobjPace.ConvertPace(dblDistance, 2, 1)
-                            lvobjRow.Rows(0).Item("Cals") = lvobjPace.ConvertPace(dblDistance, 3, 1)
+                            lvobjRow.Rows(0).Item("avgWatts") = lvobjPace.ConvertPace(dblDistance, clsPace.Watts, clsPace.per500m)
+                            lvobjRow.Rows(0).Item("Cals") = lvobjPace.ConvertPace(dblDistance, clsPace.Calories, clsPace.per500m)
                             lvobjRow.Rows(0).Item("SPM") = lvobjRow.Rows(lvobjRow.Rows.Count - 2).Item("SPM")
                             lvobjRow.Rows(0).Item("EndHR") = lvobjRow.Rows(lvobjRow.Rows.Count - 2).Item("EndHR")
 
@@ -485,8 +485,8 @@ Public Class RowFile
 
                                     'Add values to field
                                     lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("avgPace") = dblDistance / 500
-                                    lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("avgWatts") = lvobjPace.ConvertPace(dblDistance, 2, 1)
-                                    lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("Cals") = lvobjPace.ConvertPace(dblDistance, 3, 1)
+                                    lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("avgWatts") = lvobjPace.ConvertPace(dblDistance, clsPace.Watts, clsPace.per500m)
+                                    lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("Cals") = lvobjPace.ConvertPace(dblDistance, clsPace.Calories, clsPace.per500m)
 
                                 Case 6
                                     lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("SPM") = strValue.Substring(0, intPos - 1)
@@ -539,7 +539,7 @@ Public Class RowFile
                                         dblDistance = CDec(lvobjSession.Rows(lvobjSession.Rows.Count - 1).Item("avgPace") * 500)
                                     End If
 
-                                    lvobjSession.Rows(lvobjSession.Rows.Count - 1).Item("TotalCals") = lvobjPace.ConvertPace(dblDistance, 3, 1)
+                                    lvobjSession.Rows(lvobjSession.Rows.Count - 1).Item("TotalCals") = lvobjPace.ConvertPace(dblDistance, clsPace.Calories, clsPace.per500m)
                                 Case 4
 
                             End Select
@@ -553,8 +553,8 @@ Public Class RowFile
                                         lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("Distance") = CDbl(strValue.Substring(0, intPos - 1))
                                     Case 3
                                         lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("AvgPace") = dblDistance / 500
-                                        lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("AvgWatts") = lvobjPace.ConvertPace(dblDistance, 2, 1)
-                                        lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("Cals") = lvobjPace.ConvertPace(dblDistance, 3, 1)
+                                        lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("AvgWatts") = lvobjPace.ConvertPace(dblDistance, clsPace.Watts, clsPace.per500m)
+                                        lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("Cals") = lvobjPace.ConvertPace(dblDistance, clsPace.Calories, clsPace.per500m)
                                     Case 4
                                         lvobjRow.Rows(lvobjRow.Rows.Count - 1).Item("SPM") = strValue.Substring(0, intPos - 1)
                                 End Select
