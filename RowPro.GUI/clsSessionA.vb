@@ -164,9 +164,9 @@ Imports Atalasoft.ImgX6Net
     Public ReadOnly Property EventUnit() As String
         Get
             Select Case EventType
-                Case 1, 3
+                Case conEventType.Distance, conEventType.JustRow
                     Return "(meters)"
-                Case 2
+                Case conEventType.Time
                     Return "(mm:ss)"
                 Case Else
                     Return ""
@@ -184,10 +184,10 @@ Imports Atalasoft.ImgX6Net
     Public ReadOnly Property EventUnitName() As String
         Get
             Select Case EventType
-                Case 1
+                Case conEventType.Distance
                     'distance workout
                     Return "meter"
-                Case 2
+                Case conEventType.Time
                     'time workout
                     Return "minute"
                 Case Else
@@ -294,7 +294,7 @@ Imports Atalasoft.ImgX6Net
             Select Case dstExists.Tables("UserSessionDefault").Rows(0).Item("SplitType")
                 Case 0
                     Select Case EventType
-                        Case 1, 2
+                        Case conEventType.Distance, conEventType.Time
                             ' Integer division truncates the result. Example: Duration 2000 with
                             ' SplitNo 3 gives 666. A SplitNo of 0 throws DivideByZeroException.
                             TotalSplits = Duration \ dstExists.Tables("UserSessionDefault").Rows(0).Item("SplitNo")
@@ -304,14 +304,14 @@ Imports Atalasoft.ImgX6Net
 
                 Case 1
                     Select Case EventType
-                        Case 1
+                        Case conEventType.Distance
                             If blnDefault Then
                                 TotalSplits = Duration \ dstExists.Tables("UserSessionDefault").Rows(0).Item("SplitNo")
                             Else
                                 TotalSplits = dstExists.Tables("UserSessionDefault").Rows(0).Item("SplitDistance")
                             End If
 
-                        Case 2
+                        Case conEventType.Time
                             If blnDefault Then
                                 TotalSplits = Duration \ dstExists.Tables("UserSessionDefault").Rows(0).Item("SplitNo")
                             Else
@@ -334,7 +334,7 @@ Imports Atalasoft.ImgX6Net
     ''' </summary>
     Public Sub ValidateSplit(ByRef Value As Integer)
         Select Case EventType
-            Case 2
+            Case conEventType.Time
                 If Value < CInt(Duration / 30) Then
                     Value = CInt(Duration / 30)
                 End If
@@ -346,7 +346,7 @@ Imports Atalasoft.ImgX6Net
     End Sub
     Public Sub ValidateWarmUpDn(ByRef Value As Integer, ByVal EventType As Integer)
         Select Case EventType
-            Case 2
+            Case conEventType.Time
 
             Case Else
                 ' For non-time events, a non-zero warm-up or warm-down below 100 is raised to 100.
@@ -374,13 +374,13 @@ Imports Atalasoft.ImgX6Net
 
         If dstExists.Tables("UserSessionDefault").Rows.Count > 0 Then
             Select Case EventType
-                Case 1
+                Case conEventType.Distance
                     WarmUp = dstExists.Tables("UserSessionDefault").Rows(0).Item("WarmUpDistance")
                     WarmDown = dstExists.Tables("UserSessionDefault").Rows(0).Item("WarmDownDistance")
-                Case 2
+                Case conEventType.Time
                     WarmUp = dstExists.Tables("UserSessionDefault").Rows(0).Item("WarmUpTime")
                     WarmDown = dstExists.Tables("UserSessionDefault").Rows(0).Item("WarmDownTime")
-                Case 3
+                Case conEventType.JustRow
                     WarmUp = 0
                     WarmDown = 0
             End Select
@@ -397,7 +397,7 @@ Imports Atalasoft.ImgX6Net
     ''' IntervalType.
     ''' </summary>
     Public Function CanRace() As Boolean
-        If IntervalType = 1 Then
+        If IntervalType = conIntervalType.Continuous Then
             Return True
         Else
             Return False
@@ -679,9 +679,9 @@ Imports Atalasoft.ImgX6Net
         ' Only event types 1 and 2 create a segment. For any other type the list holds one Nothing
         ' entry.
         Select Case EventType
-            Case 1
+            Case conEventType.Distance
                 objSegment = New DistanceWorkoutSegmentM(objSession, speTarget, intWarmUpDown, 0)
-            Case 2
+            Case conEventType.Time
                 objSegment = New TimeWorkoutSegmentM(objSession, speTarget, intWarmUpDown, 0)
         End Select
 
@@ -1526,9 +1526,9 @@ Imports Atalasoft.ImgX6Net
         For Split = 1 To objPacesetterBoatM.SplitCount
             speSplit = New PaceBoatM.PaceBoatSplitM
             Select Case EventType
-                Case 1
+                Case conEventType.Distance
                     speSplit.distance = objPacesetterBoatM.SplitDuration(Split)
-                Case 2
+                Case conEventType.Time
                     speSplit.time = objPacesetterBoatM.SplitDuration(Split)
             End Select
             ' The duty cycle is stored as a percentage: 40 becomes 0.4.
@@ -1697,7 +1697,7 @@ Imports Atalasoft.ImgX6Net
                     End If
                     ' IntervalType 2 saves one split per segment, numbered i + 1. Any other
                     ' interval type saves every split in the segment's SplitList.
-                    If clsSession.IntervalType = 2 Then
+                    If clsSession.IntervalType = conIntervalType.Interval Then
                         'Save the split for a free row
                         clsSession.CreateSplit(i + 1, _
                                         CInt(Segment.GetUserData), _
