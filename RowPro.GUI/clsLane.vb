@@ -119,7 +119,7 @@ Public Class clsLane_QuickPaceBoat
    Public Overrides ReadOnly Property RowerDataM() As RowerDataM
       Get
          ' A new PaceBoatM is built on every read.
-         Return clsSession.GetRowerData(clsUser.Visual.GetRowerImage(), clsUser.Visual.GetBoatImage(7, LaneNumber, 0, ""), clsUser.Visual.GetOarImage(5, 0), 7, LaneNumber, PaceBoatM, 0)
+         Return clsSession.GetRowerData(clsUser.Visual.GetRowerImage(), clsUser.Visual.GetBoatImage(conLaneType.QuickPaceBoat, LaneNumber, 0, ""), clsUser.Visual.GetOarImage(conLaneType.Myself, 0), conLaneType.QuickPaceBoat, LaneNumber, PaceBoatM, 0)
       End Get
    End Property
 
@@ -186,7 +186,7 @@ Public Class clsLane_PaceBoat
 #Region " Properties "
    Public Overrides ReadOnly Property RowerDataM() As RowerDataM
       Get
-         Return clsSession.GetRowerData(clsUser.Visual.GetPaceBoatImage(ID), clsUser.Visual.GetBoatImage(4, LaneNumber, ID, ""), clsUser.Visual.GetOarImage(4, ID), 4, LaneNumber, PaceBoatM, ID)
+         Return clsSession.GetRowerData(clsUser.Visual.GetPaceBoatImage(ID), clsUser.Visual.GetBoatImage(conLaneType.PaceBoat, LaneNumber, ID, ""), clsUser.Visual.GetOarImage(conLaneType.PaceBoat, ID), conLaneType.PaceBoat, LaneNumber, PaceBoatM, ID)
       End Get
    End Property
 
@@ -260,7 +260,7 @@ Public Class clsLane_PaceSetter
 #Region " Properties "
    Public Overrides ReadOnly Property RowerDataM() As RowerDataM
       Get
-         Return clsSession.GetRowerData(clsUser.Visual.GetRowerImage(), clsUser.Visual.GetBoatImage(6, LaneNumber, 0, ""), clsUser.Visual.GetOarImage(6, 0), 6, LaneNumber, PaceSetterM, 0)
+         Return clsSession.GetRowerData(clsUser.Visual.GetRowerImage(), clsUser.Visual.GetBoatImage(conLaneType.PaceSetter, LaneNumber, 0, ""), clsUser.Visual.GetOarImage(conLaneType.PaceSetter, 0), conLaneType.PaceSetter, LaneNumber, PaceSetterM, 0)
       End Get
    End Property
 
@@ -291,7 +291,7 @@ Public Class clsLane_PastRow
 #Region " Properties "
    Public Overrides ReadOnly Property RowerDataM() As RowerDataM
       Get
-         Return clsSession.GetRowerData(clsUser.Visual.GetRowImage(ID), clsUser.Visual.GetBoatImage(1, LaneNumber, ID, ""), clsUser.Visual.GetOarImage(1, ID), 1, LaneNumber, StrokeM, ID)
+         Return clsSession.GetRowerData(clsUser.Visual.GetRowImage(ID), clsUser.Visual.GetBoatImage(conLaneType.PastRow, LaneNumber, ID, ""), clsUser.Visual.GetOarImage(conLaneType.PastRow, ID), conLaneType.PastRow, LaneNumber, StrokeM, ID)
       End Get
    End Property
 
@@ -325,7 +325,7 @@ Public Class clsLane_Competitor
 #Region " Properties "
    Public Overrides ReadOnly Property RowerDataM() As RowerDataM
       Get
-         Return clsSession.GetRowerData(clsUser.Visual.GetRowImage(ID), clsUser.Visual.GetBoatImage(2, LaneNumber, ID, ""), clsUser.Visual.GetOarImage(2, ID), 2, LaneNumber, StrokeM, ID)
+         Return clsSession.GetRowerData(clsUser.Visual.GetRowImage(ID), clsUser.Visual.GetBoatImage(conLaneType.Competitor, LaneNumber, ID, ""), clsUser.Visual.GetOarImage(conLaneType.Competitor, ID), conLaneType.Competitor, LaneNumber, StrokeM, ID)
       End Get
    End Property
 
@@ -368,7 +368,7 @@ Public Class clsLane_Myself
 #Region " Properties "
    Public Overrides ReadOnly Property RowerDataM() As RowerDataM
       Get
-         Return clsSession.GetRowerData(clsUser.Visual.GetRowerImage(), clsUser.Visual.GetBoatImage(5, LaneNumber, 0, ""), clsUser.Visual.GetOarImage(5, 0), 5, LaneNumber, _
+         Return clsSession.GetRowerData(clsUser.Visual.GetRowerImage(), clsUser.Visual.GetBoatImage(conLaneType.Myself, LaneNumber, 0, ""), clsUser.Visual.GetOarImage(conLaneType.Myself, 0), conLaneType.Myself, LaneNumber, _
          New ErgM(0, -1), 0)
       End Get
    End Property
@@ -473,7 +473,7 @@ Public Class clsLane_Crew
    ''' </summary>
    Public Overloads ReadOnly Property RowerDataM() As RowerDataM
       Get
-         Return clsSession.GetVenueRaceRowerData(clsUser.Visual.GetVenueRowerImage(intGender, intVisualThemeID), clsUser.Visual.GetBoatImage(8, LaneNumber, intVisualThemeID, strShortDescription), clsUser.Visual.GetOarImage(8, intVisualThemeID), LaneNumber, New ErgM(arrErgs, -1), strShortDescription, intGender)
+         Return clsSession.GetVenueRaceRowerData(clsUser.Visual.GetVenueRowerImage(intGender, intVisualThemeID), clsUser.Visual.GetBoatImage(conLaneType.Crew, LaneNumber, intVisualThemeID, strShortDescription), clsUser.Visual.GetOarImage(conLaneType.Crew, intVisualThemeID), LaneNumber, New ErgM(arrErgs, -1), strShortDescription, intGender)
       End Get
    End Property
 
