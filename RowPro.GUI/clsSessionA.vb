@@ -554,7 +554,7 @@ Imports Atalasoft.ImgX6Net
                     obj2DGraphic.SetHeartRateDisplayMode(SessionGraphicM.HeartRateDisplayMode.HR_OFF)
             End Select
 
-            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(5, 4), clsUser.Visual.GetOarImage(5), 5, 4, New ErgM))
+            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(conLaneType.User, 4), clsUser.Visual.GetOarImage(conLaneType.User), conLaneType.User, 4, New ErgM))
             obj2DGraphic.SetField(arrRower)
         Else
 
@@ -571,7 +571,7 @@ Imports Atalasoft.ImgX6Net
                     obj3DGraphic.SetHeartRateDisplayMode(SessionGraphicM.HeartRateDisplayMode.HR_OFF)
             End Select
 
-            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(5, 4), clsUser.Visual.GetOarImage(5), 5, 4, New ErgM))
+            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(conLaneType.User, 4), clsUser.Visual.GetOarImage(conLaneType.User), conLaneType.User, 4, New ErgM))
             obj3DGraphic.SetField(arrRower)
 
         End If
@@ -617,7 +617,7 @@ Imports Atalasoft.ImgX6Net
                     obj2DGraphic.SetHeartRateDisplayMode(SessionGraphicM.HeartRateDisplayMode.HR_OFF)
             End Select
 
-            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(5, 4), clsUser.Visual.GetOarImage(5), 5, 4, New ErgM))
+            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(conLaneType.User, 4), clsUser.Visual.GetOarImage(conLaneType.User), conLaneType.User, 4, New ErgM))
             obj2DGraphic.SetField(arrRower)
         Else
 
@@ -634,7 +634,7 @@ Imports Atalasoft.ImgX6Net
                     obj3DGraphic.SetHeartRateDisplayMode(SessionGraphicM.HeartRateDisplayMode.HR_OFF)
             End Select
 
-            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(5, 4), clsUser.Visual.GetOarImage(5), 5, 4, New ErgM))
+            arrRower.Add(clsSession.GetRowerData(clsUser.Visual.GetRowerImage, clsUser.Visual.GetBoatImage(conLaneType.User, 4), clsUser.Visual.GetOarImage(conLaneType.User), conLaneType.User, 4, New ErgM))
             obj3DGraphic.SetField(arrRower)
 
         End If
