@@ -110,13 +110,13 @@ Public Class DataGridTimePickerColumnStyle
     End Function
 
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As Integer
-        Dim lines As Integer = -1
+        Dim pos As Integer = -1
         Dim LineNumber As Integer = 0
         Dim Text As String = GetText(Value)
         Do
-            lines = Text.IndexOf(vbCrLf, lines + 1)
+            pos = Text.IndexOf(vbCrLf, pos + 1)
             LineNumber += 1
-        Loop While (lines <> -1)
+        Loop While (pos <> -1)
         Return Me.DataGridTableStyle.DataGrid.Font.Height * LineNumber + yMargin
     End Function
 
