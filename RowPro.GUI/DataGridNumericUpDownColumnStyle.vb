@@ -117,11 +117,11 @@ Public Class DataGridNumericUpDownColumnStyle
     End Function
 
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As System.Drawing.Graphics, ByVal Value As Object) As Integer
-        Dim lines As Integer = 0
+        Dim pos As Integer = 0
         Dim LineNumber As Integer = 0
         Dim Text As String = GetText(Value)
-        Do While (lines <> -1)
-            lines = Text.IndexOf(vbCrLf, lines + 1)
+        Do While (pos <> -1)
+            pos = Text.IndexOf(vbCrLf, pos + 1)
             LineNumber += 1
         Loop
         Return LineNumber * FontHeight
