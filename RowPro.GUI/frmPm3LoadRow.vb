@@ -50,9 +50,7 @@ Public Class frmPm3LoadRow
             pnlEnable.Enabled = True
         End If
 
-        Dim ReturnValue As DialogResult = MyBase.ShowDialog
-
-        Return ReturnValue
+        Return MyBase.ShowDialog
 
 
     End Function
