@@ -84,8 +84,7 @@ Public Class frmReportViewer
     ''' </summary>
     Private Function GetPictureObject(ByRef report As ReportClass, ByVal reportObjectName As String) As PictureObject
         If TypeOf report.ReportDefinition.ReportObjects(reportObjectName) Is PictureObject Then
-            Dim picObj As PictureObject = CType(report.ReportDefinition.ReportObjects(reportObjectName), PictureObject)
-            Return picObj
+            Return CType(report.ReportDefinition.ReportObjects(reportObjectName), PictureObject)
         Else
             Return Nothing
         End If
