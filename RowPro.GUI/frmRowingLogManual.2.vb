@@ -369,11 +369,9 @@ Public Class frmRowingLogManual
 
 
     Public Function GetTotalTime() As Decimal
-        Dim dblTime As Decimal
         ' Total seconds, with tenths as the last digit. For example, 1:02:03.4 gives 3600 + 120 +
         ' 3 + 0.4 = 3723.4.
-        dblTime = (CType(txtTimeHH.Text, Decimal) * 3600) + (CType(txtTimeMM.Text, Decimal) * 60) + CType(txtTimeSS.Text, Decimal) + (CType(txtTimeD.Text, Decimal) / 10)
-        Return dblTime
+        Return (CType(txtTimeHH.Text, Decimal) * 3600) + (CType(txtTimeMM.Text, Decimal) * 60) + CType(txtTimeSS.Text, Decimal) + (CType(txtTimeD.Text, Decimal) / 10)
     End Function
 
 #Region " Datagrid Functions "
