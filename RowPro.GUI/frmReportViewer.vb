@@ -472,7 +472,7 @@ Public Class frmReportViewer
         Dim Reader As OleDb.OleDbDataReader
         Dim VGL As Double
         Dim Background As String
-        Dim P As String
+        Dim PerformanceText As String
 
         'get all ratios/deltas
         Command = New OleDb.OleDbCommand("", Connection)
@@ -548,7 +548,7 @@ Public Class frmReportViewer
             Row.Item(3) = ""
             Analysis.Tables(0).Rows.Add(Row.ItemArray)
             VGL = VGL + Row.Item(1)
-            P = rm.GetString("PerfAll") & vbCrLf
+            PerformanceText = rm.GetString("PerfAll") & vbCrLf
             Background = rm.GetString("PaceAll") & vbCrLf
             ' The pace text is chosen by the signs of Pace, then DPS, then SPM; Pace0 covers every
             ' combination without its own string. The performance text is chosen by the signs of
@@ -590,18 +590,18 @@ Public Class frmReportViewer
                     Select Case Math.Sign(Reader("HR"))
                         Case -1
                             If Math.Abs(Reader("Pace")) > Math.Abs(Reader("HR")) Then
-                                P = P & rm.GetString("Perf13")
+                                PerformanceText = PerformanceText & rm.GetString("Perf13")
                             Else
                                 If Math.Abs(Reader("Pace")) < Math.Abs(Reader("HR")) Then
-                                    P = P & rm.GetString("Perf11")
+                                    PerformanceText = PerformanceText & rm.GetString("Perf11")
                                 Else
-                                    P = P & rm.GetString("Perf12")
+                                    PerformanceText = PerformanceText & rm.GetString("Perf12")
                                 End If
                             End If
                         Case 0
-                            P = P & rm.GetString("Perf10")
+                            PerformanceText = PerformanceText & rm.GetString("Perf10")
                         Case Else
-                            P = P & rm.GetString("Perf9")
+                            PerformanceText = PerformanceText & rm.GetString("Perf9")
                     End Select
                 Case 0
                     Select Case Math.Sign(Reader("DPS"))
@@ -638,11 +638,11 @@ Public Class frmReportViewer
                     End Select
                     Select Case Math.Sign(Reader("HR"))
                         Case -1
-                            P = P & rm.GetString("Perf8")
+                            PerformanceText = PerformanceText & rm.GetString("Perf8")
                         Case 0
-                            P = P & rm.GetString("Perf7")
+                            PerformanceText = PerformanceText & rm.GetString("Perf7")
                         Case Else
-                            P = P & rm.GetString("Perf6")
+                            PerformanceText = PerformanceText & rm.GetString("Perf6")
                     End Select
                 Case 1
                     Select Case Math.Sign(Reader("DPS"))
@@ -679,17 +679,17 @@ Public Class frmReportViewer
                     End Select
                     Select Case Math.Sign(Reader("HR"))
                         Case -1
-                            P = P & rm.GetString("Perf5")
+                            PerformanceText = PerformanceText & rm.GetString("Perf5")
                         Case 0
-                            P = P & rm.GetString("Perf4")
+                            PerformanceText = PerformanceText & rm.GetString("Perf4")
                         Case Else
                             If Reader("Pace") > Reader("HR") Then
-                                P = P & rm.GetString("Perf1")
+                                PerformanceText = PerformanceText & rm.GetString("Perf1")
                             Else
                                 If Reader("Pace") < Reader("HR") Then
-                                    P = P & rm.GetString("Perf3")
+                                    PerformanceText = PerformanceText & rm.GetString("Perf3")
                                 Else
-                                    P = P & rm.GetString("Perf2")
+                                    PerformanceText = PerformanceText & rm.GetString("Perf2")
                                 End If
                             End If
                     End Select
@@ -701,7 +701,7 @@ Public Class frmReportViewer
             Row = Analysis.Tables(0).NewRow
             Row.Item(0) = "Performance"
             Row.Item(1) = 0
-            Row.Item(2) = P & vbCrLf
+            Row.Item(2) = PerformanceText & vbCrLf
             Row.Item(3) = "T"
             Analysis.Tables(0).Rows.Add(Row.ItemArray)
 
