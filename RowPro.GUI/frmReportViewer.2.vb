@@ -532,7 +532,7 @@ Public Class frmReportViewer
         Dim NewRow As DataRow
         Dim temp As Double
         Dim Summary As String
-        Dim Summary2 As String
+        Dim PaceSummary As String
         Dim lvdataAdapter As New OleDb.OleDbDataAdapter
         Dim lvConnection As New OleDb.OleDbConnection(DBConnectionString)
         ' A second connection is needed because comment lookups run while the reader on the first
@@ -605,33 +605,33 @@ Public Class frmReportViewer
             ' Overall COmments based on Delta
 
             Summary = rm.GetString("PerfAll") + vbNewLine
-            Summary2 = rm.GetString("PaceAll") + vbNewLine
+            PaceSummary = rm.GetString("PaceAll") + vbNewLine
 
             'Performance
             If Math.Sign(lvreader.Item("Pace")) = -1 Then ' Decreased Pace and fell outside Zone 2000
                 If Math.Sign(lvreader.Item("DPS")) = -1 Then ' DPS is significantly more
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace13")
+                        PaceSummary = PaceSummary + rm.GetString("Pace13")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace12")
+                        PaceSummary = PaceSummary + rm.GetString("Pace12")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace11")
+                        PaceSummary = PaceSummary + rm.GetString("Pace11")
                     End If
                 ElseIf Math.Sign(lvreader.Item("DPS")) = 0 Then ' DPS is about the same 
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace10")
+                        PaceSummary = PaceSummary + rm.GetString("Pace10")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     End If
                 ElseIf Math.Sign(lvreader.Item("DPS")) = 1 Then ' DPS is significantly less
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace9")
+                        PaceSummary = PaceSummary + rm.GetString("Pace9")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     End If
                 End If
                 If Math.Sign(lvreader.Item("HR")) = -1 Then ' HR is significantly more
@@ -654,27 +654,27 @@ Public Class frmReportViewer
             ElseIf Math.Sign(lvreader.Item("Pace")) = 0 Then ' Pace is about the same 
                 If Math.Sign(lvreader.Item("DPS")) = -1 Then ' DPS is significantly more
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace8")
+                        PaceSummary = PaceSummary + rm.GetString("Pace8")
                     End If
                 ElseIf Math.Sign(lvreader.Item("DPS")) = 0 Then ' DPS is about the same 
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace7")
+                        PaceSummary = PaceSummary + rm.GetString("Pace7")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     End If
                 ElseIf Math.Sign(lvreader.Item("DPS")) = 1 Then ' DPS is significantly less
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace6")
+                        PaceSummary = PaceSummary + rm.GetString("Pace6")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     End If
                 End If
                 If Math.Sign(lvreader.Item("HR")) = -1 Then ' HR is significantly more
@@ -687,27 +687,27 @@ Public Class frmReportViewer
             ElseIf Math.Sign(lvreader.Item("Pace")) = 1 Then ' Increased Pace and improved Zone 2000
                 If Math.Sign(lvreader.Item("DPS")) = -1 Then ' DPS is significantly more
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace5")
+                        PaceSummary = PaceSummary + rm.GetString("Pace5")
                     End If
                 ElseIf Math.Sign(lvreader.Item("DPS")) = 0 Then ' DPS is about the same 
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace0")
+                        PaceSummary = PaceSummary + rm.GetString("Pace0")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace4")
+                        PaceSummary = PaceSummary + rm.GetString("Pace4")
                     End If
                 ElseIf Math.Sign(lvreader.Item("DPS")) = 1 Then ' DPS is significantly less
                     If Math.Sign(lvreader.Item("SPM")) = -1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace3")
+                        PaceSummary = PaceSummary + rm.GetString("Pace3")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 0 Then
-                        Summary2 = Summary2 + rm.GetString("Pace2")
+                        PaceSummary = PaceSummary + rm.GetString("Pace2")
                     ElseIf Math.Sign(lvreader.Item("SPM")) = 1 Then
-                        Summary2 = Summary2 + rm.GetString("Pace1")
+                        PaceSummary = PaceSummary + rm.GetString("Pace1")
                     End If
                 End If
                 If Math.Sign(lvreader.Item("HR")) = -1 Then ' HR is significantly more
@@ -740,7 +740,7 @@ Public Class frmReportViewer
             NewRow = lvAnalysis.Tables(0).NewRow
             NewRow(0) = "Pace"
             NewRow(1) = 0
-            NewRow(2) = Summary2 + vbNewLine
+            NewRow(2) = PaceSummary + vbNewLine
             NewRow(3) = "T"
             lvAnalysis.Tables(0).Rows.Add(NewRow.ItemArray)
 
