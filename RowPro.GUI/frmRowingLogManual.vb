@@ -580,28 +580,28 @@ Partial Public Class frmRowingLogManual
     'Moves an interval in a Dataset
     'Takes RowIndex which is the row absolute location in the DataTable and moves in the direction
     'indicated by the Offset (-1 for up 1 for down)
-    Dim table1 As DataTable = gvobjSplitsDS.Tables(Table)
+    Dim tblSplits As DataTable = gvobjSplitsDS.Tables(Table)
     ' Saves the neighbour's values first, because the next assignment overwrites them. The caller
     ' must keep RowIndex+Offset inside the table, which the Up and Down buttons ensure at the
     ' ends.
-    Dim row1Items As Object() = table1.Rows(RowIndex + Offset).ItemArray()
+    Dim row1Items As Object() = tblSplits.Rows(RowIndex + Offset).ItemArray()
 
-    table1.Rows(RowIndex + Offset).ItemArray() = table1.Rows(RowIndex).ItemArray()
+    tblSplits.Rows(RowIndex + Offset).ItemArray() = tblSplits.Rows(RowIndex).ItemArray()
     ' ItemArray carries the old SplitNo, so each swapped row is renumbered to its position plus
     ' one.
-    table1.Rows(RowIndex + Offset)("SplitNo") = RowIndex + Offset + 1
-    table1.Rows(RowIndex).ItemArray() = row1Items
-    table1.Rows(RowIndex)("SplitNo") = RowIndex + 1
+    tblSplits.Rows(RowIndex + Offset)("SplitNo") = RowIndex + Offset + 1
+    tblSplits.Rows(RowIndex).ItemArray() = row1Items
+    tblSplits.Rows(RowIndex)("SplitNo") = RowIndex + 1
   End Sub
 
   Private Sub CopyInterval(ByVal Table As String, ByVal RowIndex As Integer, ByVal Offset As Integer)
     'Copies an Interval in a Dataset
     'Takes RowIndex which is the row absolute location in the DataTable and copies in the direction
     'indicated by the Offset (-1 for up 1 for down)
-    Dim table1 As DataTable = gvobjSplitsDS.Tables(Table)
+    Dim tblSplits As DataTable = gvobjSplitsDS.Tables(Table)
 
-    table1.Rows(RowIndex + Offset).ItemArray() = table1.Rows(RowIndex).ItemArray()
-    table1.Rows(RowIndex + Offset)("SplitNo") = RowIndex + Offset + 1
+    tblSplits.Rows(RowIndex + Offset).ItemArray() = tblSplits.Rows(RowIndex).ItemArray()
+    tblSplits.Rows(RowIndex + Offset)("SplitNo") = RowIndex + Offset + 1
   End Sub
 
   Private Sub CopyDownInterval(ByVal FromRowIndex As Integer)
