@@ -370,19 +370,19 @@ Partial Public Class frmRowingLogManual
         Dim decPaceMin As Integer
         Dim decPaceSecond As Integer
         Dim decPaceTenths As Decimal
-        Dim decTemp As Decimal
-        Dim decTemp2 As Decimal
+        Dim decPaceRounded As Decimal
+        Dim decSecondsPart As Decimal
 
         ' Seconds per 500 m, shown as m:ss.t. Example: 450 s over 2000 m gives 112.5. Mod 60
         ' leaves 52.5, so the minutes are 1, the seconds 52 and the tenths digit 5, shown as
         ' 1:52.5. This branch only runs with a nonzero distance.
         decPaceSec = (Me.GetTotalTime * 500) / CInt(txtMetres.Text)
-        decTemp = Math.Round(decPaceSec, 1)
+        decPaceRounded = Math.Round(decPaceSec, 1)
 
-        decTemp2 = decTemp Mod 60
-        decPaceMin = CInt((decTemp - decTemp2) / 60)
-        decPaceTenths = decTemp2 Mod 1
-        decPaceSecond = CInt((decTemp2) - decPaceTenths)
+        decSecondsPart = decPaceRounded Mod 60
+        decPaceMin = CInt((decPaceRounded - decSecondsPart) / 60)
+        decPaceTenths = decSecondsPart Mod 1
+        decPaceSecond = CInt((decSecondsPart) - decPaceTenths)
         txtPaceM.Text = decPaceMin
         txtPaceSS.Text = Format(decPaceSecond, "00")
         txtPaceD.Text = Format(decPaceTenths * 10, "0")
