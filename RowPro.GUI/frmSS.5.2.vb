@@ -199,13 +199,13 @@ Partial Public Class frmSS
             'set time trial values if applicable
             If dstTrainingPlan.Tables("Result").Rows(intIndex).Item("CanRace") = "1" Then
 
-                Dim strCompare As Integer
+                Dim intDuration As Integer
                 ' Compares against the plan's raw Duration, before any conversion to seconds. If
                 ' several entries match, the last one wins. With no match, the first entry is
                 ' chosen.
-                strCompare = dstTrainingPlan.Tables("Result").Rows(intIndex).Item("Duration")
+                intDuration = dstTrainingPlan.Tables("Result").Rows(intIndex).Item("Duration")
                 For intItem = 0 To (comTTSelection.Items.Count - 1)
-                    If comTTSelection.DataSource.Rows(intItem).Item("Length") = strCompare Then
+                    If comTTSelection.DataSource.Rows(intItem).Item("Length") = intDuration Then
                         intPos = intItem
                     End If
                 Next
