@@ -241,18 +241,16 @@ Next_i:
         For i = lsvComputers.Items.Count - 1 To 0 Step -1
             robjItems = lsvComputers.Items(i)
 
-            ' Here blnFound ends up True when the item's name is not in Computers, and that is the
-            ' case that removes it.
-            Dim blnFound As Boolean = True
+            Dim blnMissing As Boolean = True
             Dim robjComputers As Realtime.Interop.RaceClientM.ComputerData
             For Each robjComputers In Computers
                 If robjComputers.name = robjItems.Text Then
-                    blnFound = False
+                    blnMissing = False
                     Exit For
                 End If
             Next
 
-            If blnFound Then lsvComputers.Items.RemoveAt(i)
+            If blnMissing Then lsvComputers.Items.RemoveAt(i)
         Next
 
 
