@@ -513,37 +513,37 @@ Partial Public Class frmCustomSessionStudio
 
     Private Sub SetRecoveryValues(ByVal Level As Integer)
         Dim i As Integer
-        Dim dr1 As DataRow
-        Dim dr2 As DataRow
+        Dim drDisplay As DataRow
+        Dim drInterval As DataRow
 
         For i = 0 To gvobjSessionDS.Tables("SessionInterval").Rows.Count - 1
-            dr2 = gvobjSessionDS.Tables("SessionInterval").Rows(i)
+            drInterval = gvobjSessionDS.Tables("SessionInterval").Rows(i)
             ' DisplayInterval must have at least as many rows as SessionInterval, in the same
-            ' order. dr1 is the displayed copy of dr2.
-            dr1 = gvobjSessionDS.Tables("DisplayInterval").Rows(i)
+            ' order.
+            drDisplay = gvobjSessionDS.Tables("DisplayInterval").Rows(i)
 
             ' Restet rows with active level to default
-            If dr2("ActiveLevel") < 3 Then
-                If dr2("ActiveLevel") = 0 AndAlso OptTime.Checked = False Then
-                    dr2("ActiveDuration") = CInt(dr1("ActiveDuration") / 0.27)
-                    dr1("ActiveDuration") = dr2("ActiveDuration")
+            If drInterval("ActiveLevel") < 3 Then
+                If drInterval("ActiveLevel") = 0 AndAlso OptTime.Checked = False Then
+                    drInterval("ActiveDuration") = CInt(drDisplay("ActiveDuration") / 0.27)
+                    drDisplay("ActiveDuration") = drInterval("ActiveDuration")
                 End If
-                dr2("ActiveLevel") = 3
-                dr1("ActiveLevel") = WorkLevelName(WorkLevelID(3))
+                drInterval("ActiveLevel") = 3
+                drDisplay("ActiveLevel") = WorkLevelName(WorkLevelID(3))
             End If
 
             ' NEW OCT09 CHALLENGE MODE
-            If Level = 7 AndAlso OptTime.Checked = False AndAlso dr2("RecoveryLevel") <> 0 Then
-                dr2("RecoveryDuration") = CInt(dr2("RecoveryDuration") * 0.27)
-                dr1("RecoveryDuration") = formula.MillisecondsToString(dr2("RecoveryDuration"), 0)
-            ElseIf Level <> 7 AndAlso OptTime.Checked = False AndAlso dr2("RecoveryLevel") = 0 Then
-                dr2("RecoveryDuration") = CInt(dr2("RecoveryDuration") / 0.27)
-                dr1("RecoveryDuration") = dr2("RecoveryDuration")
+            If Level = 7 AndAlso OptTime.Checked = False AndAlso drInterval("RecoveryLevel") <> 0 Then
+                drInterval("RecoveryDuration") = CInt(drInterval("RecoveryDuration") * 0.27)
+                drDisplay("RecoveryDuration") = formula.MillisecondsToString(drInterval("RecoveryDuration"), 0)
+            ElseIf Level <> 7 AndAlso OptTime.Checked = False AndAlso drInterval("RecoveryLevel") = 0 Then
+                drInterval("RecoveryDuration") = CInt(drInterval("RecoveryDuration") / 0.27)
+                drDisplay("RecoveryDuration") = drInterval("RecoveryDuration")
             End If
             ' The recovery level is set on every row after any rescaling, since the checks above
             ' compare against the old level.
-            dr2("RecoveryLevel") = WorkLevelID(Level)
-            dr1("RecoveryLevel") = WorkLevelName(Level)
+            drInterval("RecoveryLevel") = WorkLevelID(Level)
+            drDisplay("RecoveryLevel") = WorkLevelName(Level)
         Next
 
     End Sub
