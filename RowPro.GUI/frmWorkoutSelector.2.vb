@@ -353,8 +353,8 @@ Public Class frmWorkoutSelector
 
                 Case conSessionOrigin.Custom
 
-                    Dim varTempPM3SmartCardWorkoutVariable1 As PM3SmartCardWorkoutVariable
-                    Dim varTempPM3SmartCardWorkoutVariable2 As PM3SmartCardWorkoutVariable
+                    Dim objWorkoutVariable As PM3SmartCardWorkoutVariable
+                    Dim objRest As PM3SmartCardWorkoutVariable
                     Dim intIntervalCount As Integer
                     Dim ObjDR As DataRow
                     Dim SessionType As conSessionType
@@ -420,41 +420,41 @@ Public Class frmWorkoutSelector
                                 objNewPM3SmartCardWorkout.IntervalRestTime = 0
 
                                 For Each ObjDR In gvobjSessionDS.Tables("SessionInterval").Rows
-                                    varTempPM3SmartCardWorkoutVariable1 = New PM3SmartCardWorkoutVariable
-                                    varTempPM3SmartCardWorkoutVariable2 = New PM3SmartCardWorkoutVariable
+                                    objWorkoutVariable = New PM3SmartCardWorkoutVariable
+                                    objRest = New PM3SmartCardWorkoutVariable
                                     If intIntervalCount = 0 Then
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalNo = intIntervalCount
+                                        objRest.IntervalNo = intIntervalCount
                                         ' The first row's active duration becomes the parent's
                                         ' IntervalSize; only its recovery goes into
                                         ' VariableIntervals.
                                         objNewPM3SmartCardWorkout.IntervalSize = ObjDR.Item("ActiveDuration")
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalType = objNewPM3SmartCardWorkout.IntervalType
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalSize = ObjDR.Item("RecoveryDuration")
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalRestTime = 0
+                                        objRest.IntervalType = objNewPM3SmartCardWorkout.IntervalType
+                                        objRest.IntervalSize = ObjDR.Item("RecoveryDuration")
+                                        objRest.IntervalRestTime = 0
                                         If gvobjSessionDS.Tables("[Session]").Rows(0).Item("Pace") Then
-                                            varTempPM3SmartCardWorkoutVariable2.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
+                                            objRest.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
                                         End If
 
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable2)
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objRest)
                                     Else
-                                        varTempPM3SmartCardWorkoutVariable1.IntervalNo = intIntervalCount
-                                        varTempPM3SmartCardWorkoutVariable1.IntervalType = objNewPM3SmartCardWorkout.IntervalType
-                                        varTempPM3SmartCardWorkoutVariable1.IntervalSize = ObjDR.Item("ActiveDuration")
-                                        varTempPM3SmartCardWorkoutVariable1.IntervalRestTime = 0
+                                        objWorkoutVariable.IntervalNo = intIntervalCount
+                                        objWorkoutVariable.IntervalType = objNewPM3SmartCardWorkout.IntervalType
+                                        objWorkoutVariable.IntervalSize = ObjDR.Item("ActiveDuration")
+                                        objWorkoutVariable.IntervalRestTime = 0
                                         If gvobjSessionDS.Tables("[Session]").Rows(0).Item("Pace") Then
-                                            varTempPM3SmartCardWorkoutVariable1.PaceTime = GetPace(ObjDR.Item("ActiveLevel"))
+                                            objWorkoutVariable.PaceTime = GetPace(ObjDR.Item("ActiveLevel"))
                                         End If
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable1)
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objWorkoutVariable)
                                         intIntervalCount += 1
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalNo = intIntervalCount
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalType = objNewPM3SmartCardWorkout.IntervalType
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalSize = ObjDR.Item("RecoveryDuration")
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalRestTime = 0
+                                        objRest.IntervalNo = intIntervalCount
+                                        objRest.IntervalType = objNewPM3SmartCardWorkout.IntervalType
+                                        objRest.IntervalSize = ObjDR.Item("RecoveryDuration")
+                                        objRest.IntervalRestTime = 0
                                         If gvobjSessionDS.Tables("[Session]").Rows(0).Item("Pace") Then
-                                            varTempPM3SmartCardWorkoutVariable2.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
+                                            objRest.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
                                         End If
 
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable2)
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objRest)
                                     End If
                                     intIntervalCount += 1
                                 Next
@@ -479,8 +479,8 @@ Public Class frmWorkoutSelector
                             intIntervalCount = 0
 
                             For Each ObjDR In gvobjSessionDS.Tables("SessionInterval").Rows
-                                varTempPM3SmartCardWorkoutVariable1 = New PM3SmartCardWorkoutVariable
-                                varTempPM3SmartCardWorkoutVariable2 = New PM3SmartCardWorkoutVariable
+                                objWorkoutVariable = New PM3SmartCardWorkoutVariable
+                                objRest = New PM3SmartCardWorkoutVariable
                                 If intIntervalCount = 0 Then
                                     ' The first row's work is the parent's IntervalSize rather
                                     ' than a list entry.
@@ -488,16 +488,16 @@ Public Class frmWorkoutSelector
                                     If SessionType = conSessionType.Modern Then
                                         objNewPM3SmartCardWorkout.IntervalRestTime = 0
 
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalNo = intIntervalCount
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalType = objNewPM3SmartCardWorkout.IntervalType
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalSize = ObjDR.Item("RecoveryDuration")
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalRestTime = 0
+                                        objRest.IntervalNo = intIntervalCount
+                                        objRest.IntervalType = objNewPM3SmartCardWorkout.IntervalType
+                                        objRest.IntervalSize = ObjDR.Item("RecoveryDuration")
+                                        objRest.IntervalRestTime = 0
 
                                         If gvobjSessionDS.Tables("[Session]").Rows(0).Item("Pace") Then
-                                            varTempPM3SmartCardWorkoutVariable2.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
+                                            objRest.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
                                         End If
 
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable2)
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objRest)
                                     Else
                                         ' A missing recovery on the first row gives no rest
                                         ' between intervals.
@@ -508,33 +508,33 @@ Public Class frmWorkoutSelector
                                         End If
                                     End If
                                 Else
-                                    varTempPM3SmartCardWorkoutVariable1.IntervalNo = intIntervalCount
-                                    varTempPM3SmartCardWorkoutVariable1.IntervalType = objNewPM3SmartCardWorkout.IntervalType
-                                    varTempPM3SmartCardWorkoutVariable1.IntervalSize = ObjDR.Item("ActiveDuration")
+                                    objWorkoutVariable.IntervalNo = intIntervalCount
+                                    objWorkoutVariable.IntervalType = objNewPM3SmartCardWorkout.IntervalType
+                                    objWorkoutVariable.IntervalSize = ObjDR.Item("ActiveDuration")
 
                                     If gvobjSessionDS.Tables("[Session]").Rows(0).Item("Pace") Then
-                                        varTempPM3SmartCardWorkoutVariable1.PaceTime = GetPace(ObjDR.Item("ActiveLevel"))
+                                        objWorkoutVariable.PaceTime = GetPace(ObjDR.Item("ActiveLevel"))
                                     End If
 
                                     If SessionType = conSessionType.Modern Then
-                                        varTempPM3SmartCardWorkoutVariable1.IntervalRestTime = 0
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable1)
+                                        objWorkoutVariable.IntervalRestTime = 0
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objWorkoutVariable)
                                         intIntervalCount += 1
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalNo = intIntervalCount
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalType = objNewPM3SmartCardWorkout.IntervalType
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalSize = ObjDR.Item("RecoveryDuration")
-                                        varTempPM3SmartCardWorkoutVariable2.IntervalRestTime = 0
+                                        objRest.IntervalNo = intIntervalCount
+                                        objRest.IntervalType = objNewPM3SmartCardWorkout.IntervalType
+                                        objRest.IntervalSize = ObjDR.Item("RecoveryDuration")
+                                        objRest.IntervalRestTime = 0
                                         If gvobjSessionDS.Tables("[Session]").Rows(0).Item("Pace") Then
-                                            varTempPM3SmartCardWorkoutVariable2.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
+                                            objRest.PaceTime = GetPace(ObjDR.Item("RecoveryLevel"))
                                         End If
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable2)
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objRest)
                                     Else
                                         If ObjDR.Item("RecoveryDuration") Is System.DBNull.Value Then
-                                            varTempPM3SmartCardWorkoutVariable1.IntervalRestTime = 0
+                                            objWorkoutVariable.IntervalRestTime = 0
                                         Else
-                                            varTempPM3SmartCardWorkoutVariable1.IntervalRestTime = ObjDR.Item("RecoveryDuration") / 5
+                                            objWorkoutVariable.IntervalRestTime = ObjDR.Item("RecoveryDuration") / 5
                                         End If
-                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(varTempPM3SmartCardWorkoutVariable1)
+                                        objNewPM3SmartCardWorkout.VariableIntervals.Add(objWorkoutVariable)
                                     End If
                                 End If
                                 intIntervalCount += 1
