@@ -284,7 +284,7 @@ Public Class frmWorkoutSelector
 
                     ' Zero reps means one continuous piece with splits instead of intervals.
                     If CInt(gvobjSessionDS.Tables("TrainingPlanSession").Rows(0).Item("IntervalReps")) = 0 Then
-                        objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("TrainingPlanSession").Rows(0).Item("EventTypeID") = 2, 0, 1)
+                        objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("TrainingPlanSession").Rows(0).Item("EventTypeID") = 2, SplitType.Time, SplitType.Distance)
                         objNewPM3SmartCardWorkout.WorkoutType = IIf(objNewPM3SmartCardWorkout.IntervalType = SplitType.Distance, WorkoutType.FixedDistanceSplits, WorkoutType.FixedTimeSplits)
                         ' With EventTypeID 2 the duration is multiplied by 60, so 30 becomes 1800.
                         ' Any other type passes it through unchanged.
@@ -295,7 +295,7 @@ Public Class frmWorkoutSelector
                         objNewPM3SmartCardWorkout.PaceTime = 0
                     Else
                         intIntervalCount = 0
-                        objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("TrainingPlanSession").Rows(0).Item("EventTypeID") = 2, 0, 1)
+                        objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("TrainingPlanSession").Rows(0).Item("EventTypeID") = 2, SplitType.Time, SplitType.Distance)
                         objNewPM3SmartCardWorkout.WorkoutType = WorkoutType.VariableInterval
                         ' Each rep counts as one work entry and one rest entry.
                         objNewPM3SmartCardWorkout.NumIntervals = CInt(gvobjSessionDS.Tables("TrainingPlanSession").Rows(0).Item("IntervalReps")) * 2
@@ -368,7 +368,7 @@ Public Class frmWorkoutSelector
 
                         Case Is = conSessionType.Continuous
 
-                            objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitID") = 2, 0, 1)
+                            objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitID") = 2, SplitType.Time, SplitType.Distance)
                             objNewPM3SmartCardWorkout.WorkoutType = IIf(objNewPM3SmartCardWorkout.IntervalType = SplitType.Distance, WorkoutType.FixedDistanceSplits, WorkoutType.FixedTimeSplits)
                             objNewPM3SmartCardWorkout.IntervalSize = gvobjSessionDS.Tables("[Session]").Rows(0).Item("Duration")
                             objNewPM3SmartCardWorkout.SplitSize = 400
@@ -385,7 +385,7 @@ Public Class frmWorkoutSelector
 
                         Case Is = conSessionType.FixedIntervals
 
-                            objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitID") = 2, 0, 1)
+                            objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitID") = 2, SplitType.Time, SplitType.Distance)
                             objNewPM3SmartCardWorkout.SplitSize = 0
 
                             ' PaceTime ends up with the pace of the last row's ActiveLevel, as in
@@ -462,7 +462,7 @@ Public Class frmWorkoutSelector
 
                         Case conSessionType.Classic, conSessionType.Modern, conSessionType.Freestyle
 
-                            objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitID") = 2, 0, 1)
+                            objNewPM3SmartCardWorkout.IntervalType = IIf(gvobjSessionDS.Tables("[Session]").Rows(0).Item("UnitID") = 2, SplitType.Time, SplitType.Distance)
                             objNewPM3SmartCardWorkout.SplitSize = 0
 
                             For Each ObjDR In gvobjSessionDS.Tables("SessionInterval").Rows
