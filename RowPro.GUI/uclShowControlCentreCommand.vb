@@ -21,7 +21,7 @@ Public Class uclShowControlCentreCommand
         End Try
 
         ' This runs whether the dialog closed normally or threw.
-        frmDisplayMediator.EnableButtons(-1)
+        frmDisplayMediator.EnableButtons(ButtonCode.All)
     End Sub
 
 End Class
