@@ -213,7 +213,7 @@ Public Class uclRowingLog
         LsvRowLog.Refresh()
         ' The running total is only meaningful over the full, unfiltered personal list. It is
         ' hidden when a filter is on or in the race log.
-        ShowCumMetersFields((Not clsRowingLogFilter.UseFilter) And Not (comLogType.SelectedIndex = 2))
+        ShowCumMetersFields((Not clsRowingLogFilter.UseFilter) And Not (comLogType.SelectedIndex = LogTypeIndex.RaceLog))
         ' The Tag holds the unformatted start distance; the Text holds it with thousands
         ' separators.
         intCumMeters = CInt(txtStartDistance.Tag)
@@ -798,7 +798,7 @@ Public Class uclRowingLog
                 comLogType.Items.Add(MLString.ml_string(1969, "Race Log"))
                 ' This raises SelectedIndexChanged, but gvboolReady is still False at this point,
                 ' so no reload starts yet.
-                comLogType.SelectedIndex = 0
+                comLogType.SelectedIndex = LogTypeIndex.MyLog
             End If
         End If
         Me.Refresh()
@@ -1114,9 +1114,9 @@ Public Class uclRowingLog
             ' log being shown.
             If User.UserID = 0 Then
                 strUserFilter = " AND UserRow.UserID = " & -2 & " "
-            ElseIf comLogType.SelectedIndex = 1 Then
+            ElseIf comLogType.SelectedIndex = LogTypeIndex.CompetitorLog Then
                 strUserFilter = " AND UserRow.UserID = 0 "
-            ElseIf comLogType.SelectedIndex = 2 Then
+            ElseIf comLogType.SelectedIndex = LogTypeIndex.RaceLog Then
                 strUserFrom = " INNER JOIN RaceRow ON Row.RowID = RaceRow.RowID "
             Else
                 strUserFilter = " AND UserRow.UserID = " & User.UserID & " "
