@@ -313,7 +313,7 @@ Public Class uclRowingLog
                 ' then greatest distance. Duplicates counts crews in the same race with an equal
                 ' result, including the crew itself, so 1 means untied.
                 Select Case intEventType
-                    Case 1
+                    Case conEventType.Distance
                         strSQLTo = "SELECT Row.RowID, IIF(ISNULL(Row.Name), '{None}', Row.Name) AS Name, " & _
                             "IIF(ISNULL(Row.TotalTime/1000), 0, Row.TotalTime/1000) AS TotalTime, " & _
                             "IIF(ISNULL(Row.TotalDistance), 0, Row.TotalDistance) AS TotalDistance, " & _
@@ -326,7 +326,7 @@ Public Class uclRowingLog
                         lsvRaceLog.Columns.Add(MLString.ml_string(175, "Time"), 70, HorizontalAlignment.Right)
                         lsvRaceLog.Columns.Add(MLString.ml_string(159, "Pace"), 70, HorizontalAlignment.Right)
                         lsvRaceLog.Columns.Add(MLString.ml_string(1009, "Place"), 60, HorizontalAlignment.Right)
-                    Case 2
+                    Case conEventType.Time
                         strSQLTo = "SELECT Row.RowID, IIF(ISNULL(Row.Name), '{None}', Row.Name) AS Name, " & _
                             "IIF(ISNULL(Row.TotalTime/1000), 0, Row.TotalTime/1000) AS TotalTime, " & _
                             "IIF(ISNULL(Row.TotalDistance), 0, Row.TotalDistance) AS TotalDistance, " & _
@@ -377,7 +377,7 @@ Public Class uclRowingLog
                     If Not (blnrecord3place And rstRace.Item("Duplicates") > 1) Then intDuplicates += 1
                     strRowPosition = CStr(intDuplicates) & If(rstRace.Item("Duplicates") = 1, " ", "=")
                     Select Case intEventType
-                        Case 1
+                        Case conEventType.Distance
                             ' A crew that misses the race distance shows DNF, but it still
                             ' advanced the place counter.
                             If rstRace.Item("TotalDistance") <> intDuration Then strRowPosition = "DNF"
@@ -387,7 +387,7 @@ Public Class uclRowingLog
                             objsubitem(2) = formula.PaceToString(CDbl(rstRace.Item("AveragePace")), 1)
                             objsubitem(3) = strRowPosition
                             objRow = New ListViewItem(objsubitem, 0)
-                        Case 2
+                        Case conEventType.Time
                             ' For a fixed-time race, a crew whose time differs from Duration shows
                             ' DNF.
                             If rstRace.Item("TotalTime") <> intDuration Then strRowPosition = "DNF"
