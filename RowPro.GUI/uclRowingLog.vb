@@ -291,8 +291,8 @@ Public Class uclRowingLog
         Dim strSQLTo, strRowPosition As String
         Dim objRow, objAllRows() As ListViewItem
         Dim intRows As Integer = 0
-        Dim blnrecord3place As Boolean = False
-        Dim intDuplicates As Integer = 0
+        Dim blnPreviousCrewTied As Boolean = False
+        Dim intPlace As Integer = 0
         Dim intDuration, intEventType As Integer
 
         lsvRaceLog.Columns.Clear()
@@ -371,11 +371,11 @@ Public Class uclRowingLog
                 Case 1
                     intDuration = db.GetInteger("SELECT Duration FROM Race WHERE RaceID = " & Strings.Right(Node.Name, Len(Node.Name) - 4))
                     intEventType = db.GetInteger("SELECT EventTypeID FROM Race WHERE RaceID = " & Strings.Right(Node.Name, Len(Node.Name) - 4))
-                    ' intDuplicates is the place counter. It only stays put when both the previous
+                    ' The place only stays put when both the previous
                     ' crew and this one are tied. With Duplicates of 1, 2, 2, 1 the places read "1
                     ' ", "2=", "2=", "3 ".
-                    If Not (blnrecord3place And rstRace.Item("Duplicates") > 1) Then intDuplicates += 1
-                    strRowPosition = CStr(intDuplicates) & If(rstRace.Item("Duplicates") = 1, " ", "=")
+                    If Not (blnPreviousCrewTied And rstRace.Item("Duplicates") > 1) Then intPlace += 1
+                    strRowPosition = CStr(intPlace) & If(rstRace.Item("Duplicates") = 1, " ", "=")
                     Select Case intEventType
                         Case conEventType.Distance
                             ' A crew that misses the race distance shows DNF, but it still
@@ -402,7 +402,7 @@ Public Class uclRowingLog
                     ' the node.
                     objRow.Tag = "BOAT" & rstRace.Item("RowID")
                     ' Records whether this crew was tied, for the next row's place decision.
-                    blnrecord3place = rstRace.Item("Duplicates") > 1
+                    blnPreviousCrewTied = rstRace.Item("Duplicates") > 1
 
                 Case 2
                     ReDim objsubitem(2)
