@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Public Class uclRowingLog
     Inherits System.Windows.Forms.UserControl
 
-    Public Event test()
+    Public Event DatabaseRestored()
 
     Private clsuser As User
     Private gvobjRowingLog As New DataSet
@@ -219,11 +219,11 @@ Public Class uclRowingLog
     Private Sub btnImportRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportRow.Click
         Dim frm As New frmImport
         frm.ShowDialog()
-        ' When the import asks for a database refresh, the host handles the test event and no
+        ' When the import asks for a database refresh, the host handles DatabaseRestored and no
         ' local reload is done.
         If frm.blnRefreshDB Then
             'Get the main form to refresh the database
-            RaiseEvent test()
+            RaiseEvent DatabaseRestored()
         Else
             DisplayRowingLog()
         End If

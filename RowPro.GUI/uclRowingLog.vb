@@ -12,7 +12,7 @@ Public Class uclRowingLog
     ''' <summary>
     ''' Raised instead of a local reload when the import dialog sets blnRefreshDB.
     ''' </summary>
-    Public Event test()
+    Public Event DatabaseRestored()
     Private clsuser As User
     Private gvboolReady As Boolean = False
 
@@ -477,7 +477,7 @@ Public Class uclRowingLog
         ' When the import asks for a database refresh, the event is raised instead of reloading
         ' locally.
         If objImport.blnRefreshDB Then
-            RaiseEvent test()
+            RaiseEvent DatabaseRestored()
         Else
             DisplayRowingLog()
         End If
