@@ -81,7 +81,7 @@ Public Class uclRowingLog
         Dim Parameters() As typParameters
         Dim clsFormula As New clsFormula
         Dim itmRowingLog As ListViewItem
-        Dim pintC As Integer = 0
+        Dim pintRowCount As Integer = 0
         Dim CumMeters As Integer
         Dim rowRowingLog As DataRow
         chkUseFilter.Checked = clsRowingLogFilter.UseFilter
@@ -188,7 +188,7 @@ Public Class uclRowingLog
             ' The RowID kept in Tag is the key every row action below uses.
             itmRowingLog.Tag = rowRowingLog.Item("RowID")
             LsvRowLog.Items.AddRange(New ListViewItem() {itmRowingLog})
-            pintC = pintC + 1
+            pintRowCount = pintRowCount + 1
         Next
         If LsvRowLog.Items.Count > 0 Then
             LsvRowLog.EnsureVisible(LsvRowLog.Items.Count - 1)
@@ -614,7 +614,7 @@ Public Class uclRowingLog
                 setFilterValue(CInt(LsvFilter.Tag), True, LsvFilter.SelectedItems(0).Tag)
             End If
         Else
-            Dim Left1 As Integer
+            Dim intCol As Integer
             ' Tag is cleared before the list is repopulated, so SelectedIndexChanged fired during
             ' the refill exits at the IsNumeric check.
             LsvFilter.Tag = ""
@@ -624,8 +624,8 @@ Public Class uclRowingLog
             LsvFilter.Left = LsvRowLog.Left
             ' Left is the sum of the widths of columns 0 to Filter. For Category (1), that is 20 +
             ' 68, so the list sits 88 pixels in, and its width is 65.
-            For Left1 = 0 To Filter
-                LsvFilter.Left = LsvFilter.Left + LsvRowLog.Columns(Left1).Width
+            For intCol = 0 To Filter
+                LsvFilter.Left = LsvFilter.Left + LsvRowLog.Columns(intCol).Width
 
             Next
             Select Case Filter
@@ -688,10 +688,10 @@ Public Class uclRowingLog
 #End Region
 
     Private Sub Notes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Notes.Click
-        Dim noteRow As New frmNotes
+        Dim frmRowNotes As New frmNotes
         ' A True result means the row now has a note, which is image 0. This matches the '0' the
         ' query returns when a note exists.
-        If noteRow.ShowDialog(CInt(LsvRowLog.SelectedItems(0).Tag)) Then
+        If frmRowNotes.ShowDialog(CInt(LsvRowLog.SelectedItems(0).Tag)) Then
             LsvRowLog.SelectedItems(0).ImageIndex = 0
         Else
             LsvRowLog.SelectedItems(0).ImageIndex = 1
@@ -718,43 +718,43 @@ Public Class uclRowingLog
     End Sub
 
     Private Sub ResizeAndPositionButtons()
-        Dim Left1 As Integer, Left2 As Integer = 2
-        Left2 = Left2 + LsvRowLog.Left
+        Dim intCol As Integer, intLeft As Integer = 2
+        intLeft = intLeft + LsvRowLog.Left
         ' The buttons are placed over columns by adding up column widths from LsvRowLog.Left + 2.
         ' With the designer widths, BtnDate starts at 4 + 20 = 24 and is 68 wide.
-        For Left1 = 0 To 7
-            Select Case Left1
+        For intCol = 0 To 7
+            Select Case intCol
                 Case 1
-                    BtnDate.Left = Left2
-                    BtnDate.Width = LsvRowLog.Columns(Left1).Width
+                    BtnDate.Left = intLeft
+                    BtnDate.Width = LsvRowLog.Columns(intCol).Width
 
                 Case 2
-                    BtnCategory.Left = Left2
-                    BtnCategory.Width = LsvRowLog.Columns(Left1).Width
+                    BtnCategory.Left = intLeft
+                    BtnCategory.Width = LsvRowLog.Columns(intCol).Width
 
                 Case 3
-                    BtnType.Left = Left2
-                    BtnType.Width = LsvRowLog.Columns(Left1).Width
+                    BtnType.Left = intLeft
+                    BtnType.Width = LsvRowLog.Columns(intCol).Width
 
                 Case 4
-                    BtnFormat.Left = Left2
-                    BtnFormat.Width = LsvRowLog.Columns(Left1).Width
+                    BtnFormat.Left = intLeft
+                    BtnFormat.Width = LsvRowLog.Columns(intCol).Width
 
                 Case 5
-                    BtnTime.Left = Left2
-                    BtnTime.Width = LsvRowLog.Columns(Left1).Width
+                    BtnTime.Left = intLeft
+                    BtnTime.Width = LsvRowLog.Columns(intCol).Width
 
                 Case 6
-                    BtnMeters.Left = Left2
-                    BtnMeters.Width = LsvRowLog.Columns(Left1).Width
+                    BtnMeters.Left = intLeft
+                    BtnMeters.Width = LsvRowLog.Columns(intCol).Width
 
                 Case 7
                     ' The pace button follows column 7, whose width is 50 or 0 depending on the
                     ' pace option.
-                    BtnPace.Left = Left2 + 2
+                    BtnPace.Left = intLeft + 2
 
             End Select
-            Left2 = Left2 + LsvRowLog.Columns(Left1).Width
+            intLeft = intLeft + LsvRowLog.Columns(intCol).Width
         Next
     End Sub
 
