@@ -41,7 +41,7 @@ Public Class uclTrainingPlanTab
         Dim lobjItem As ListViewItem
         Dim larrColumns(6) As String
         Dim params() As clsDatabase.typParameters  'This defines the parameter array type.
-        Dim ltmpIndex As Integer = 0
+        Dim lintRowIndex As Integer = 0
 
         ' Processes pending window messages so the panel repaints before the query runs. Queued
         ' clicks can also run here and call back into this panel.
@@ -90,7 +90,7 @@ Public Class uclTrainingPlanTab
             lobjItem = New ListViewItem(larrColumns, -1)
             ' The Tag is the row position, not a database key; handlers look up the key through
             ' it.
-            lobjItem.Tag = ltmpIndex
+            lobjItem.Tag = lintRowIndex
 
             ' "X" in Use marks the active plan. Image 1 is the marker, and other code tests
             ' ImageIndex <> -1 to mean "active".
@@ -107,7 +107,7 @@ Public Class uclTrainingPlanTab
                 Me.lblTrainingPlanAlert.Visible = False
                 Me.picTrainingPlanAlert.Visible = False
             End If
-            ltmpIndex += 1
+            lintRowIndex += 1
 
         Next
 
@@ -333,7 +333,7 @@ Public Class uclTrainingPlanTab
         Dim robjRow As DataRow
         Dim lobjItem As ListViewItem
         Dim larrColumns(1) As String
-        Dim ltmpIndex As Integer = 0
+        Dim lintRowIndex As Integer = 0
 
         gvobjTrainingPlans.Tables.Clear()
         ' Templates are read for all users with no parameters, and they replace the plan rows in
@@ -354,11 +354,11 @@ Public Class uclTrainingPlanTab
             larrColumns(1) = robjRow("Description")
             lobjItem = New ListViewItem(larrColumns, robjRow("TemplateID").ToString)
             ' Same rule as for plans: the Tag is the row position in the template table.
-            lobjItem.Tag = ltmpIndex
+            lobjItem.Tag = lintRowIndex
 
             LsvTrainingPlans.Items.AddRange(New ListViewItem() {lobjItem})
 
-            ltmpIndex += 1
+            lintRowIndex += 1
 
         Next
 
