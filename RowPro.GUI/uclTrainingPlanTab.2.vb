@@ -55,7 +55,7 @@ Public Class uclTrainingPlanTab
 
         Dim mParams() As typParameters
         Dim lvwNew As ListViewItem
-        Dim aTable() As String
+        Dim aColumns() As String
         Dim I As Integer
         I = 0
 
@@ -77,17 +77,17 @@ Public Class uclTrainingPlanTab
         Me.LsvTrainingPlans.Columns.AddRange(New ColumnHeader() {Me.TUse, Me.TDescription, Me.TStartSate, Me.TEndDate, Me.TTailored, Me.TSource, Me.TRowed})
         Dim row As DataRow
         For Each row In gvobjTrainingPlans.Tables(0).Rows
-            ReDim aTable(6)
-            aTable(0) = ""
-            aTable(1) = row("Description")
-            aTable(2) = row("StartDate")
-            aTable(3) = row("EndDate")
+            ReDim aColumns(6)
+            aColumns(0) = ""
+            aColumns(1) = row("Description")
+            aColumns(2) = row("StartDate")
+            aColumns(3) = row("EndDate")
             ' Tailored may be null in the database; it is shown as an empty cell.
-            aTable(4) = IIf(IsDBNull(row("Tailored")), "", row("Tailored"))
-            aTable(5) = row("Source")
-            aTable(6) = row("Rowed")
+            aColumns(4) = IIf(IsDBNull(row("Tailored")), "", row("Tailored"))
+            aColumns(5) = row("Source")
+            aColumns(6) = row("Rowed")
 
-            lvwNew = New ListViewItem(aTable, -1)
+            lvwNew = New ListViewItem(aColumns, -1)
             ' Items are added in table row order, so row 0 gets Tag 0, row 1 gets Tag 1, and so
             ' on.
             lvwNew.Tag = I
@@ -357,10 +357,10 @@ Public Class uclTrainingPlanTab
         Me.LsvTrainingPlans.Columns.AddRange(New ColumnHeader() {Me.TemplateID, Me.TDescription})
         Dim row As DataRow
         For Each row In gvobjTrainingPlans.Tables(0).Rows
-            Dim aTable(1) As String
-            aTable(0) = row("TemplateID")
-            aTable(1) = row("Description")
-            lvwNew = New ListViewItem(aTable, -1)
+            Dim aColumns(1) As String
+            aColumns(0) = row("TemplateID")
+            aColumns(1) = row("Description")
+            lvwNew = New ListViewItem(aColumns, -1)
             lvwNew.Tag = I
             LsvTrainingPlans.Items.AddRange(New ListViewItem() {lvwNew})
             I = I + 1
