@@ -9,7 +9,7 @@ Public Class uclJustRowEnded
     ''' Only FINISHED does any work; ABORTED and DISPOSED leave every flag and the state untouched.
     ''' </summary>
     Public Overrides Sub Execute()
-        Dim frmMainForm As frmPrompt
+        Dim frmJustRowPrompt As frmPrompt
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -24,8 +24,8 @@ Public Class uclJustRowEnded
                 If clsJustRowSession.RunNextJustRow AndAlso (Not clsJustRowSession.SuppressPrompt) Then
                     ' The save prompt appears only when chaining is on and the prompt is not
                     ' suppressed.
-                    frmMainForm = New frmPrompt
-                    With frmMainForm
+                    frmJustRowPrompt = New frmPrompt
+                    With frmJustRowPrompt
                         .Text = "Just Row Session"
                         .pnlWarmUp.Visible = False
                         .pnlWarmDown.Visible = False
@@ -69,16 +69,16 @@ Public Class uclJustRowEnded
                         System.Windows.Forms.Application.DoEvents()
                     End With
                     'Get the form info.
-                    clsJustRowSession.SaveJustRow = frmMainForm.SaveJustRow
-                    clsJustRowSession.UserID = frmMainForm.UserID
+                    clsJustRowSession.SaveJustRow = frmJustRowPrompt.SaveJustRow
+                    clsJustRowSession.UserID = frmJustRowPrompt.UserID
                     'Save the row.
                     If clsJustRowSession.UserID > 0 AndAlso clsJustRowSession.SaveJustRow Then
                         ' CreateRow runs first, so clsSession.RowID holds the new ID before
                         ' SaveRow uses it.
                         clsSession.RowID = clsJustRowSession.CreateRow
-                        clsSession.SaveRow(True, frmMainForm.chkSaveStrokes.Checked, clsJustRowSession.StartSession)
+                        clsSession.SaveRow(True, frmJustRowPrompt.chkSaveStrokes.Checked, clsJustRowSession.StartSession)
                     End If
-                    frmMainForm.Dispose()
+                    frmJustRowPrompt.Dispose()
                 End If
 
                 If clsJustRowSession.RunNextJustRow Then
