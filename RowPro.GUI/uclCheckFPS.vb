@@ -9,10 +9,10 @@ Public Class uclCheckFPS
     ''' </summary>
     Private Sub ShowWelcomeForm(ByVal WelcomeText As String)
         'Show the User Welcome form
-        Dim tmpForm As frmResPrompt
+        Dim frmWelcome As frmResPrompt
 
-        tmpForm = New frmResPrompt()
-        With tmpForm
+        frmWelcome = New frmResPrompt()
+        With frmWelcome
             .btnSettings.Visible = False
 
             .Width = 700
