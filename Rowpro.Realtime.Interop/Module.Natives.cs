@@ -223,11 +223,11 @@ internal partial class Module
     // Template helpers that Module.cs's vector and list code calls.
 
     /// <summary>vector&lt;PlayerProfile*&gt; asked for more than MaxSize elements.</summary>
-    public static unsafe void yq(std.dg* @this) { throw new InvalidOperationException("vector<T> too long"); }
+    public static unsafe void ThrowTooLong(std.dg* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;Segment*&gt; asked for more than MaxSize elements.</summary>
-    public static unsafe void aea(std.en* @this) { throw new InvalidOperationException("vector<T> too long"); }
+    public static unsafe void ThrowTooLong(std.en* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;SingleStroke&gt; asked for more than MaxSize elements.</summary>
-    public static unsafe void afi(std.dl* @this) { throw new InvalidOperationException("vector<T> too long"); }
+    public static unsafe void ThrowTooLong(std.dl* @this) { throw new InvalidOperationException("vector<T> too long"); }
 
     /// <summary>The list's head node: one node whose next and prev point at itself.</summary>
     public static unsafe std.ea._Node* zu(std.dv* @this)

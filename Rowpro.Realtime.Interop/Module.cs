@@ -1470,7 +1470,7 @@ internal partial class Module
         // uint. Above it the length-error path is taken before any multiplication.
         if (1073741823u < _Capacity)
         {
-            yq(@this);
+            ThrowTooLong(@this);
         }
         int storage;
         uint byteCount = _Capacity * 4u;
@@ -2602,7 +2602,7 @@ internal partial class Module
         }
         if (1073741823u < _Capacity)
         {
-            aea(@this);
+            ThrowTooLong(@this);
         }
         int arg0;
         uint arg1 = _Capacity * 4;
@@ -2860,7 +2860,7 @@ internal partial class Module
         // 67108863 is 2²⁶ − 1, so capacity × 64 stays within a uint: at most 2³² − 64 bytes.
         if (67108863u < _Capacity)
         {
-            afi(@this);
+            ThrowTooLong(@this);
         }
         int arg0;
         uint arg1 = _Capacity * 64;
