@@ -1760,13 +1760,13 @@ internal partial class Module
     }
 
     /// <summary>
-    /// The list starts with a head node made by zu and a size of 0 at offset 8. A head node is
+    /// The list starts with a head node made by MakeHeadNode and a size of 0 at offset 8. A head node is
     /// always present, even when the list is empty.
     /// </summary>
     [SpecialName]
     public static unsafe std.dv* DefaultConstruct(std.dv* @this)
     {
-        *(int*)((nint)@this + 4) = (int)zu(@this);
+        *(int*)((nint)@this + 4) = (int)MakeHeadNode(@this);
         *(int*)((nint)@this + 8) = 0;
         return @this;
     }
