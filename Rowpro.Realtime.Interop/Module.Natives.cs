@@ -239,21 +239,21 @@ internal partial class Module
     }
 
     /// <summary>Copies *_Val into _Count uninitialised 64-byte strokes from _First.</summary>
-    public static unsafe void afx(SingleStroke* _First, uint _Count, SingleStroke* _Val, std.dk* _Al, std._Nonscalar_ptr_iterator_tag tag)
+    public static unsafe void UninitializedFillN(SingleStroke* _First, uint _Count, SingleStroke* _Val, std.dk* _Al, std._Nonscalar_ptr_iterator_tag tag)
     {
         for (uint i = 0; i < _Count; i++)
             _First[i] = *_Val;
     }
 
     /// <summary>Moves [_First, _Last) so that it ends at _Dest, and returns its new start.</summary>
-    public static unsafe SingleStroke* afz(SingleStroke* _First, SingleStroke* _Last, SingleStroke* _Dest, std._Nonscalar_ptr_iterator_tag tag)
+    public static unsafe SingleStroke* CopyBackward(SingleStroke* _First, SingleStroke* _Last, SingleStroke* _Dest, std._Nonscalar_ptr_iterator_tag tag)
     {
         uint byteCount = (uint)((byte*)_Last - (byte*)_First);
         return (SingleStroke*)memmove((byte*)_Dest - byteCount, _First, byteCount);
     }
 
     /// <summary>Copies [_First, _Last) to _Dest and returns the end of the copy.</summary>
-    public static unsafe SingleStroke* agc(SingleStroke* _First, SingleStroke* _Last, SingleStroke* _Dest, std.dk* _Al, std._Nonscalar_ptr_iterator_tag tag)
+    public static unsafe SingleStroke* UninitializedCopy(SingleStroke* _First, SingleStroke* _Last, SingleStroke* _Dest, std.dk* _Al, std._Nonscalar_ptr_iterator_tag tag)
     {
         uint byteCount = (uint)((byte*)_Last - (byte*)_First);
         return (SingleStroke*)((byte*)memmove(_Dest, _First, byteCount) + byteCount);

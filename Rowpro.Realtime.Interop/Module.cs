@@ -2879,7 +2879,7 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        afx(_Ptr, _Count, _Val, (std.dk*)@this, tag);
+        UninitializedFillN(_Ptr, _Count, _Val, (std.dk*)@this, tag);
         return (Rowpro.Realtime.Datasource.SingleStroke*)((int)(_Count * 64) + (nint)_Ptr);
     }
 
@@ -2940,7 +2940,7 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        afx(_First, _Count, _Val, _Al, tag);
+        UninitializedFillN(_First, _Count, _Val, _Al, tag);
     }
 
     public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, std.dk* _Al)
@@ -2951,14 +2951,14 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        return agc(_First, _Last, _Ptr, (std.dk*)@this, tag);
+        return UninitializedCopy(_First, _Last, _Ptr, (std.dk*)@this, tag);
     }
 
     public static unsafe Rowpro.Realtime.Datasource.SingleStroke* CopyBackward(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, Rowpro.Realtime.Datasource.SingleStroke* _Dest)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        return afz(_First, _Last, _Dest, tag);
+        return CopyBackward(_First, _Last, _Dest, tag);
     }
 
     public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Allocate(uint _Count, Rowpro.Realtime.Datasource.SingleStroke* hint)
@@ -2981,7 +2981,7 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        return agc(_First, _Last, _Dest, _Al, tag);
+        return UninitializedCopy(_First, _Last, _Dest, _Al, tag);
     }
 
     public static unsafe void Destroy(std.dk* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
