@@ -63,6 +63,6 @@ namespace Rowpro.Realtime.Util
 {
     internal static class ExportsModule
     {
-        [DllImport(Module.Lib, EntryPoint = "GetStringChars")] public static extern unsafe sbyte* String_CStr(std.g* p0);
+        [DllImport(Module.Lib, EntryPoint = "GetStringChars")] public static extern unsafe sbyte* String_CStr(std.NativeString* p0);
     }
 }

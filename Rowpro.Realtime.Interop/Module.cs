@@ -23,12 +23,12 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe void DestroyString(std.g* p0);
+    public static extern unsafe void DestroyString(std.NativeString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe sbyte* GetStringChars(std.g* p0);
+    public static extern unsafe sbyte* GetStringChars(std.NativeString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -130,7 +130,7 @@ internal partial class Module
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe std.g* ConstructString(std.g* p0, std.g* p1);
+    public static extern unsafe std.NativeString* ConstructString(std.NativeString* p0, std.NativeString* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -193,29 +193,29 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.g* AppendString(std.g* p0, std.g* p1);
+    public static extern unsafe std.NativeString* AppendString(std.NativeString* p0, std.NativeString* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe std.g* ConstructString(std.g* p0, sbyte* p1);
+    public static extern unsafe std.NativeString* ConstructString(std.NativeString* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe std.g* ConstructString(std.g* p0, uint p1, sbyte p2);
+    public static extern unsafe std.NativeString* ConstructString(std.NativeString* p0, uint p1, sbyte p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.g* AppendString(std.g* p0, sbyte* p1);
+    public static extern unsafe std.NativeString* AppendString(std.NativeString* p0, sbyte* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.g* AppendString(std.g* p0, sbyte p1);
+    public static extern unsafe std.NativeString* AppendString(std.NativeString* p0, sbyte p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -337,7 +337,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.g* AppendChars(std.g* p0, uint p1, sbyte p2);
+    public static extern unsafe std.NativeString* AppendChars(std.NativeString* p0, uint p1, sbyte p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -364,7 +364,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe uint StringSize(std.g* p0);
+    public static extern unsafe uint StringSize(std.NativeString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -374,7 +374,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.g* EraseString(std.g* p0, uint p1, uint p2);
+    public static extern unsafe std.NativeString* EraseString(std.NativeString* p0, uint p1, uint p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -404,7 +404,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe uint StringLength(std.g* p0);
+    public static extern unsafe uint StringLength(std.NativeString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -419,7 +419,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe sbyte* StringCharAt(std.g* p0, uint p1);
+    public static extern unsafe sbyte* StringCharAt(std.NativeString* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -1011,7 +1011,7 @@ internal partial class Module
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
     [DllImport(Lib)]
-    public static extern unsafe bool RaceClientRequest1(Rowpro.Realtime.Race.RaceClient* p0, std.g* p1, std.g* p2, std.g* p3);
+    public static extern unsafe bool RaceClientRequest1(Rowpro.Realtime.Race.RaceClient* p0, std.NativeString* p1, std.NativeString* p2, std.NativeString* p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -1038,7 +1038,7 @@ internal partial class Module
     [SuppressUnmanagedCodeSecurity]
     [return: MarshalAs(UnmanagedType.U1)]
     [DllImport(Lib)]
-    public static extern unsafe bool RaceClientRequest2(Rowpro.Realtime.Race.RaceClient* p0, std.g* p1, std.g* p2, bool p3);
+    public static extern unsafe bool RaceClientRequest2(Rowpro.Realtime.Race.RaceClient* p0, std.NativeString* p1, std.NativeString* p2, bool p3);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -1288,7 +1288,7 @@ internal partial class Module
     /// </summary>
     public static unsafe sbyte* GetLogicErrorMessage(std.logic_error* error)
     {
-        return GetStringChars((std.g*)((nint)error + 12));
+        return GetStringChars((std.NativeString*)((nint)error + 12));
     }
 
     /// <summary>
@@ -1965,19 +1965,19 @@ internal partial class Module
     /// Returns a pointer into the client, not a copy. It stays valid only while the RaceClient
     /// lives and is not reassigned.
     /// </summary>
-    public static unsafe std.g* GetRaceText1(Rowpro.Realtime.Race.RaceClient* @this)
+    public static unsafe std.NativeString* GetRaceText1(Rowpro.Realtime.Race.RaceClient* @this)
     {
-        return (std.g*)((nint)@this + 2604);
+        return (std.NativeString*)((nint)@this + 2604);
     }
 
-    public static unsafe std.g* GetRaceText2(Rowpro.Realtime.Race.RaceClient* @this)
+    public static unsafe std.NativeString* GetRaceText2(Rowpro.Realtime.Race.RaceClient* @this)
     {
-        return (std.g*)((nint)@this + 2632);
+        return (std.NativeString*)((nint)@this + 2632);
     }
 
-    public static unsafe std.g* GetRaceText3(Rowpro.Realtime.Race.RaceClient* @this)
+    public static unsafe std.NativeString* GetRaceText3(Rowpro.Realtime.Race.RaceClient* @this)
     {
-        return (std.g*)((nint)@this + 2568);
+        return (std.NativeString*)((nint)@this + 2568);
     }
 
     /// <summary>
@@ -2259,7 +2259,7 @@ internal partial class Module
     /// </summary>
     public static unsafe void DestroyComputerData(Rowpro.Realtime.Race.ComputerData* @this)
     {
-        DestroyString((std.g*)@this);
+        DestroyString((std.NativeString*)@this);
     }
 
     /// <summary>

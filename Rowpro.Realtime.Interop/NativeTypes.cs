@@ -158,7 +158,7 @@ namespace Rowpro.Realtime.Race
     [StructLayout(LayoutKind.Sequential, Size = 44)]
     public struct ComputerData
     {
-        public std.g name;
+        public std.NativeString name;
         public ERowState state;
     }
 
@@ -167,9 +167,9 @@ namespace Rowpro.Realtime.Race
     public struct RaceClient
     {
         [FieldOffset(2565)] public bool m_active;
-        [FieldOffset(2568)] public std.g m_lastError;
-        [FieldOffset(2604)] public std.g m_privateChatMessage;
-        [FieldOffset(2632)] public std.g m_publicChatMessage;
+        [FieldOffset(2568)] public std.NativeString m_lastError;
+        [FieldOffset(2604)] public std.NativeString m_privateChatMessage;
+        [FieldOffset(2632)] public std.NativeString m_publicChatMessage;
         [FieldOffset(2936)] public int m_currentState;
         [FieldOffset(2940)] public ERowState m_localRowState;
     }
@@ -194,7 +194,7 @@ namespace rprt.core
 namespace std
 {
     // Strings, streams and locale pieces.
-    [StructLayout(LayoutKind.Sequential, Size = 28)] public struct g { }
+    [StructLayout(LayoutKind.Sequential, Size = 28)] public struct NativeString { }
     public struct ac { }
     public struct logic_error { }
     public struct u { }
