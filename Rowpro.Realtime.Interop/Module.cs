@@ -220,40 +220,40 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe void DestroyWideString(std.ac* p0);
+    public static extern unsafe void DestroyWideString(std.NativeWideString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* AssignWideString(std.ac* p0, std.ac* p1);
-
-    [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
-    [SuppressUnmanagedCodeSecurity]
-    [SpecialName]
-    [DllImport(Lib)]
-    public static extern unsafe std.ac* ConstructWideString(std.ac* p0, std.ac* p1);
+    public static extern unsafe std.NativeWideString* AssignWideString(std.NativeWideString* p0, std.NativeWideString* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* ConstructWideString(std.ac* p0, ushort* p1);
+    public static extern unsafe std.NativeWideString* ConstructWideString(std.NativeWideString* p0, std.NativeWideString* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* ConstructWideString(std.ac* p0, uint p1, ushort p2);
+    public static extern unsafe std.NativeWideString* ConstructWideString(std.NativeWideString* p0, ushort* p1);
+
+    [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
+    [SuppressUnmanagedCodeSecurity]
+    [SpecialName]
+    [DllImport(Lib)]
+    public static extern unsafe std.NativeWideString* ConstructWideString(std.NativeWideString* p0, uint p1, ushort p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* AssignWideString(std.ac* p0, ushort* p1);
+    public static extern unsafe std.NativeWideString* AssignWideString(std.NativeWideString* p0, ushort* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* AssignWideString(std.ac* p0, ushort p1);
+    public static extern unsafe std.NativeWideString* AssignWideString(std.NativeWideString* p0, ushort p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -449,7 +449,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* AppendWideChars(std.ac* p0, uint p1, ushort p2);
+    public static extern unsafe std.NativeWideString* AppendWideChars(std.NativeWideString* p0, uint p1, ushort p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -476,17 +476,17 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe uint WideStringSize(std.ac* p0);
+    public static extern unsafe uint WideStringSize(std.NativeWideString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.ac* EraseWideString(std.ac* p0, uint p1, uint p2);
+    public static extern unsafe std.NativeWideString* EraseWideString(std.NativeWideString* p0, uint p1, uint p2);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe uint WideStringLength(std.ac* p0);
+    public static extern unsafe uint WideStringLength(std.NativeWideString* p0);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -501,7 +501,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe ushort* WideStringCharAt(std.ac* p0, uint p1);
+    public static extern unsafe ushort* WideStringCharAt(std.NativeWideString* p0, uint p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]

@@ -195,7 +195,7 @@ namespace std
 {
     // Strings, streams and locale pieces.
     [StructLayout(LayoutKind.Sequential, Size = 28)] public struct NativeString { }
-    public struct ac { }
+    public struct NativeWideString { }
     public struct logic_error { }
     public struct u { }
     public struct r { }
