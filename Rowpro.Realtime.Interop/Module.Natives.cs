@@ -202,11 +202,11 @@ internal partial class Module
             Increment(&si);
         }
 
-        std.dl* strokes = (std.dl*)((byte*)splits + sizeof(std.el));
-        std.dl.iterator ki, kend;
+        std.SingleStrokeVector* strokes = (std.SingleStrokeVector*)((byte*)splits + sizeof(std.el));
+        std.SingleStrokeVector.iterator ki, kend;
         Begin(strokes, &ki);
         End(strokes, &kend);
-        while (IteratorNotEquals((std.dl.const_iterator*)&ki, (std.dl.const_iterator*)&kend))
+        while (IteratorNotEquals((std.SingleStrokeVector.const_iterator*)&ki, (std.SingleStrokeVector.const_iterator*)&kend))
         {
             SingleStroke* st = Dereference(&ki);
             results.StrokeList.Add(new Rowpro.Realtime.Interop.SegmentM.SegmentStroke
@@ -227,7 +227,7 @@ internal partial class Module
     /// <summary>vector&lt;Segment*&gt; asked for more than MaxSize elements.</summary>
     public static unsafe void ThrowTooLong(std.en* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;SingleStroke&gt; asked for more than MaxSize elements.</summary>
-    public static unsafe void ThrowTooLong(std.dl* @this) { throw new InvalidOperationException("vector<T> too long"); }
+    public static unsafe void ThrowTooLong(std.SingleStrokeVector* @this) { throw new InvalidOperationException("vector<T> too long"); }
 
     /// <summary>The list's head node: one node whose next and prev point at itself.</summary>
     public static unsafe std.ea._Node* MakeHeadNode(std.dv* @this)

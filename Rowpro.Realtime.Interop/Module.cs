@@ -1111,7 +1111,7 @@ internal partial class Module
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe Rowpro.Realtime.Datasource.Stroke* ConstructStroke(Rowpro.Realtime.Datasource.Stroke* p0, std.dl* p1);
+    public static extern unsafe Rowpro.Realtime.Datasource.Stroke* ConstructStroke(Rowpro.Realtime.Datasource.Stroke* p0, std.SingleStrokeVector* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -2356,13 +2356,13 @@ internal partial class Module
         return (uint)count;
     }
 
-    public static unsafe std.dl.iterator* Begin(std.dl* @this, std.dl.iterator* result)
+    public static unsafe std.SingleStrokeVector.iterator* Begin(std.SingleStrokeVector* @this, std.SingleStrokeVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 4);
         return result;
     }
 
-    public static unsafe std.dl.iterator* End(std.dl* @this, std.dl.iterator* result)
+    public static unsafe std.SingleStrokeVector.iterator* End(std.SingleStrokeVector* @this, std.SingleStrokeVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 8);
         return result;
@@ -2394,18 +2394,18 @@ internal partial class Module
         return comp != 0;
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Dereference(std.dl.iterator* @this)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Dereference(std.SingleStrokeVector.iterator* @this)
     {
         return (Rowpro.Realtime.Datasource.SingleStroke*)*(int*)@this;
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* GetPointer(std.dl.iterator* @this)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* GetPointer(std.SingleStrokeVector.iterator* @this)
     {
         return (Rowpro.Realtime.Datasource.SingleStroke*)*(int*)@this;
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool IteratorNotEquals(std.dl.const_iterator* @this, std.dl.const_iterator* _Right)
+    public static unsafe bool IteratorNotEquals(std.SingleStrokeVector.const_iterator* @this, std.SingleStrokeVector.const_iterator* _Right)
     {
         int comp;
         if (*(int*)@this == *(int*)_Right)
@@ -2424,7 +2424,7 @@ internal partial class Module
     /// vector.
     /// </summary>
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool IteratorGreaterThan(std.dl.const_iterator* @this, std.dl.const_iterator* _Right)
+    public static unsafe bool IteratorGreaterThan(std.SingleStrokeVector.const_iterator* @this, std.SingleStrokeVector.const_iterator* _Right)
     {
         return (uint)(*(int*)_Right) < (uint)(*(int*)@this);
     }
@@ -2466,7 +2466,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dl.iterator* ConstructIterator(std.dl.iterator* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
+    public static unsafe std.SingleStrokeVector.iterator* ConstructIterator(std.SingleStrokeVector.iterator* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -2475,31 +2475,31 @@ internal partial class Module
     /// <summary>
     /// SingleStroke elements are 64 bytes, matching the shift by 6 in Size, Capacity and Distance.
     /// </summary>
-    public static unsafe std.dl.iterator* Increment(std.dl.iterator* @this)
+    public static unsafe std.SingleStrokeVector.iterator* Increment(std.SingleStrokeVector.iterator* @this)
     {
         *(int*)@this += 64;
         return @this;
     }
 
-    public static unsafe std.dl.iterator* Decrement(std.dl.iterator* @this)
+    public static unsafe std.SingleStrokeVector.iterator* Decrement(std.SingleStrokeVector.iterator* @this)
     {
         *(int*)@this += -64;
         return @this;
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Dereference(std.dl.const_iterator* @this)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Dereference(std.SingleStrokeVector.const_iterator* @this)
     {
         return (Rowpro.Realtime.Datasource.SingleStroke*)*(int*)@this;
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool IteratorEquals(std.dl.const_iterator* @this, std.dl.const_iterator* _Right)
+    public static unsafe bool IteratorEquals(std.SingleStrokeVector.const_iterator* @this, std.SingleStrokeVector.const_iterator* _Right)
     {
         return *(int*)@this == *(int*)_Right;
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool IteratorLessThan(std.dl.const_iterator* @this, std.dl.const_iterator* _Right)
+    public static unsafe bool IteratorLessThan(std.SingleStrokeVector.const_iterator* @this, std.SingleStrokeVector.const_iterator* _Right)
     {
         return (uint)(*(int*)@this) < (uint)(*(int*)_Right);
     }
@@ -2518,7 +2518,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dl.const_iterator* ConstructIterator(std.dl.const_iterator* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
+    public static unsafe std.SingleStrokeVector.const_iterator* ConstructIterator(std.SingleStrokeVector.const_iterator* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -2803,7 +2803,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dl* DefaultConstruct(std.dl* @this)
+    public static unsafe std.SingleStrokeVector* DefaultConstruct(std.SingleStrokeVector* @this)
     {
         *(int*)((nint)@this + 4) = 0;
         *(int*)((nint)@this + 8) = 0;
@@ -2814,7 +2814,7 @@ internal partial class Module
     /// <summary>
     /// The shift by 6 divides by the 64-byte SingleStroke size. A 640-byte capacity span gives 10.
     /// </summary>
-    public static unsafe uint Capacity(std.dl* @this)
+    public static unsafe uint Capacity(std.SingleStrokeVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -2829,7 +2829,7 @@ internal partial class Module
         return (uint)count;
     }
 
-    public static unsafe uint Size(std.dl* @this)
+    public static unsafe uint Size(std.SingleStrokeVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -2848,7 +2848,7 @@ internal partial class Module
     /// Same reset-then-reserve contract, but for 64-byte elements.
     /// </summary>
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool AllocateStorage(std.dl* @this, uint _Capacity)
+    public static unsafe bool AllocateStorage(std.SingleStrokeVector* @this, uint _Capacity)
     {
         *(int*)((nint)@this + 4) = 0;
         *(int*)((nint)@this + 8) = 0;
@@ -2875,7 +2875,7 @@ internal partial class Module
     /// Returns the position `_Count` × 64 bytes past `_Ptr`, which is just after the filled
     /// elements.
     /// </summary>
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* UninitializedFill(std.dl* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr, uint _Count, Rowpro.Realtime.Datasource.SingleStroke* _Val)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* UninitializedFill(std.SingleStrokeVector* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr, uint _Count, Rowpro.Realtime.Datasource.SingleStroke* _Val)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
@@ -2895,7 +2895,7 @@ internal partial class Module
         return @this;
     }
 
-    public static unsafe uint MaxSize(std.dl* @this)
+    public static unsafe uint MaxSize(std.SingleStrokeVector* @this)
     {
         return 67108863u;
     }
@@ -2903,7 +2903,7 @@ internal partial class Module
     /// <summary>
     /// The SingleStroke elements need no per-element cleanup, so the range release is empty.
     /// </summary>
-    public static unsafe void DestroyRange(std.dl* @this, Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last)
+    public static unsafe void DestroyRange(std.SingleStrokeVector* @this, Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last)
     {
     }
 
@@ -2922,7 +2922,7 @@ internal partial class Module
         return 67108863u;
     }
 
-    public static unsafe std.dl.iterator* Advance(std.dl.iterator* @this, int _Off)
+    public static unsafe std.SingleStrokeVector.iterator* Advance(std.SingleStrokeVector.iterator* @this, int _Off)
     {
         *(int*)@this += _Off * 64;
         return @this;
@@ -2931,7 +2931,7 @@ internal partial class Module
     /// <summary>
     /// A byte difference of 192 between iterators gives 3 strokes.
     /// </summary>
-    public static unsafe int Distance(std.dl.const_iterator* @this, std.dl.const_iterator* _Right)
+    public static unsafe int Distance(std.SingleStrokeVector.const_iterator* @this, std.SingleStrokeVector.const_iterator* _Right)
     {
         return *(int*)@this - *(int*)_Right >> 6;
     }
@@ -2947,7 +2947,7 @@ internal partial class Module
     {
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* UninitializedCopy(std.dl* @this, Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* UninitializedCopy(std.SingleStrokeVector* @this, Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);

@@ -230,7 +230,7 @@ namespace std
         public struct iterator { }
         public struct const_iterator { }
     }
-    public struct dl
+    public struct SingleStrokeVector
     {
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
         public struct const_iterator { }
@@ -252,7 +252,6 @@ namespace std
         public struct iterator { }
         public struct const_iterator { }
     }
-    public struct SingleStrokeVector { }
     public struct dh { }
     public struct di { }
     public struct dk { }

@@ -30,7 +30,7 @@ namespace Rowpro.Realtime.Interop
       /// </summary>
       public unsafe StrokeM(System.Collections.ArrayList strokes)
       {
-        std.dl* vector = Module.DefaultConstruct((std.dl*)Module.@new(16u));
+        std.SingleStrokeVector* vector = Module.DefaultConstruct((std.SingleStrokeVector*)Module.@new(16u));
         uint count = (uint)strokes.Count;
         if (Module.AllocateStorage(vector, count))
         {
