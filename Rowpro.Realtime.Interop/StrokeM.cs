@@ -46,7 +46,7 @@ namespace Rowpro.Realtime.Interop
           }
           *(int*)((byte*)vector + 8) = (int)(first + count);
         }
-        m_strokeData = (std.SingleStrokeVector*)vector;
+        m_strokeData = vector;
         m_realModel = (Rowpro.Realtime.Datasource.MovementModel*)Module.ConstructStroke((Rowpro.Realtime.Datasource.Stroke*)Module.@new(ModelSize), vector);
       }
     }
