@@ -186,11 +186,11 @@ internal partial class Module
         results.HeartRate = totals->HeartRate;
         results.DutyCycle = totals->DutyCycle;
 
-        std.el* splits = (std.el*)((byte*)block + sizeof(SingleSplit));
-        std.el.iterator si, send;
+        std.SingleSplitVector* splits = (std.SingleSplitVector*)((byte*)block + sizeof(SingleSplit));
+        std.SingleSplitVector.iterator si, send;
         Begin(splits, &si);
         End(splits, &send);
-        while (IteratorNotEquals((std.el.const_iterator*)&si, (std.el.const_iterator*)&send))
+        while (IteratorNotEquals((std.SingleSplitVector.const_iterator*)&si, (std.SingleSplitVector.const_iterator*)&send))
         {
             SingleSplit* sp = Dereference(&si);
             results.SplitList.Add(new Rowpro.Realtime.Interop.SegmentM.SegmentSplit
@@ -202,7 +202,7 @@ internal partial class Module
             Increment(&si);
         }
 
-        std.SingleStrokeVector* strokes = (std.SingleStrokeVector*)((byte*)splits + sizeof(std.el));
+        std.SingleStrokeVector* strokes = (std.SingleStrokeVector*)((byte*)splits + sizeof(std.SingleSplitVector));
         std.SingleStrokeVector.iterator ki, kend;
         Begin(strokes, &ki);
         End(strokes, &kend);

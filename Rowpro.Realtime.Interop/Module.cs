@@ -2326,13 +2326,13 @@ internal partial class Module
         return (cal);
     }
 
-    public static unsafe std.el.iterator* Begin(std.el* @this, std.el.iterator* result)
+    public static unsafe std.SingleSplitVector.iterator* Begin(std.SingleSplitVector* @this, std.SingleSplitVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 4);
         return result;
     }
 
-    public static unsafe std.el.iterator* End(std.el* @this, std.el.iterator* result)
+    public static unsafe std.SingleSplitVector.iterator* End(std.SingleSplitVector* @this, std.SingleSplitVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 8);
         return result;
@@ -2341,7 +2341,7 @@ internal partial class Module
     /// <summary>
     /// SingleSplit elements are 72 bytes, so the span is divided by 72.
     /// </summary>
-    public static unsafe uint Size(std.el* @this)
+    public static unsafe uint Size(std.SingleSplitVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -2368,19 +2368,19 @@ internal partial class Module
         return result;
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleSplit* Dereference(std.el.iterator* @this)
+    public static unsafe Rowpro.Realtime.Datasource.SingleSplit* Dereference(std.SingleSplitVector.iterator* @this)
     {
         return (Rowpro.Realtime.Datasource.SingleSplit*)*(int*)@this;
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool IteratorEquals(std.el.const_iterator* @this, std.el.const_iterator* _Right)
+    public static unsafe bool IteratorEquals(std.SingleSplitVector.const_iterator* @this, std.SingleSplitVector.const_iterator* _Right)
     {
         return *(int*)@this == *(int*)_Right;
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool IteratorNotEquals(std.el.const_iterator* @this, std.el.const_iterator* _Right)
+    public static unsafe bool IteratorNotEquals(std.SingleSplitVector.const_iterator* @this, std.SingleSplitVector.const_iterator* _Right)
     {
         int comp;
         if (*(int*)@this == *(int*)_Right)
@@ -2430,7 +2430,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.el.iterator* ConstructIterator(std.el.iterator* @this, Rowpro.Realtime.Datasource.SingleSplit* _Ptr)
+    public static unsafe std.SingleSplitVector.iterator* ConstructIterator(std.SingleSplitVector.iterator* @this, Rowpro.Realtime.Datasource.SingleSplit* _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -2439,13 +2439,13 @@ internal partial class Module
     /// <summary>
     /// Each step moves one 72-byte SingleSplit.
     /// </summary>
-    public static unsafe std.el.iterator* Increment(std.el.iterator* @this)
+    public static unsafe std.SingleSplitVector.iterator* Increment(std.SingleSplitVector.iterator* @this)
     {
         *(int*)@this += 72;
         return @this;
     }
 
-    public static unsafe std.el.iterator* Decrement(std.el.iterator* @this)
+    public static unsafe std.SingleSplitVector.iterator* Decrement(std.SingleSplitVector.iterator* @this)
     {
         *(int*)@this += -72;
         return @this;
@@ -2454,13 +2454,13 @@ internal partial class Module
     /// <summary>
     /// `_Off` is negated and scaled by 72. Retreat(3) moves back 216 bytes.
     /// </summary>
-    public static unsafe std.el.iterator* Retreat(std.el.iterator* @this, int _Off)
+    public static unsafe std.SingleSplitVector.iterator* Retreat(std.SingleSplitVector.iterator* @this, int _Off)
     {
         *(int*)@this += _Off * -72;
         return @this;
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleSplit* Dereference(std.el.const_iterator* @this)
+    public static unsafe Rowpro.Realtime.Datasource.SingleSplit* Dereference(std.SingleSplitVector.const_iterator* @this)
     {
         return (Rowpro.Realtime.Datasource.SingleSplit*)*(int*)@this;
     }
@@ -2504,14 +2504,14 @@ internal partial class Module
         return (uint)(*(int*)@this) < (uint)(*(int*)_Right);
     }
 
-    public static unsafe std.el.iterator* Advance(std.el.iterator* @this, int _Off)
+    public static unsafe std.SingleSplitVector.iterator* Advance(std.SingleSplitVector.iterator* @this, int _Off)
     {
         *(int*)@this += _Off * 72;
         return @this;
     }
 
     [SpecialName]
-    public static unsafe std.el.const_iterator* ConstructIterator(std.el.const_iterator* @this, Rowpro.Realtime.Datasource.SingleSplit* _Ptr)
+    public static unsafe std.SingleSplitVector.const_iterator* ConstructIterator(std.SingleSplitVector.const_iterator* @this, Rowpro.Realtime.Datasource.SingleSplit* _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;

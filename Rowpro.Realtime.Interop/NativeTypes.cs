@@ -242,7 +242,7 @@ namespace std
         public struct const_iterator { }
     }
     [StructLayout(LayoutKind.Sequential, Size = 16)]
-    public struct el
+    public struct SingleSplitVector
     {
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
         public struct const_iterator { }
