@@ -1059,7 +1059,7 @@ internal partial class Module
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
     [DllImport(Lib)]
-    public static extern unsafe std.ei* GetComputerDataList(Rowpro.Realtime.Race.RaceClient* p0, std.ei* p1);
+    public static extern unsafe std.ComputerDataVector* GetComputerDataList(Rowpro.Realtime.Race.RaceClient* p0, std.ComputerDataVector* p1);
 
     /// <summary>
     /// Releases the client created by CreateRaceClient. Pointers from the GetRaceText helpers
@@ -2095,7 +2095,7 @@ internal partial class Module
     /// pointers, so the vector is reusable and a second call is harmless. An unallocated vector
     /// skips straight to the reset.
     /// </summary>
-    public static unsafe void Tidy(std.ei* @this)
+    public static unsafe void Tidy(std.ComputerDataVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         if (first != 0u)
@@ -2114,7 +2114,7 @@ internal partial class Module
     /// ComputerData elements are 44 bytes. A span of 88 bytes gives 2, which is why this divides
     /// rather than shifts.
     /// </summary>
-    public static unsafe uint Size(std.ei* @this)
+    public static unsafe uint Size(std.ComputerDataVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -2129,7 +2129,7 @@ internal partial class Module
         return (uint)count;
     }
 
-    public static unsafe std.ei.iterator* Begin(std.ei* @this, std.ei.iterator* result)
+    public static unsafe std.ComputerDataVector.iterator* Begin(std.ComputerDataVector* @this, std.ComputerDataVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 4);
         return result;
@@ -2139,7 +2139,7 @@ internal partial class Module
     /// This body matches Tidy: it frees the storage rather than keeping capacity. Capacity is 0
     /// afterwards.
     /// </summary>
-    public static unsafe void Clear(std.ei* @this)
+    public static unsafe void Clear(std.ComputerDataVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         if (first != 0u)
@@ -2154,12 +2154,12 @@ internal partial class Module
         *(int*)((nint)@this + 12) = 0;
     }
 
-    public static unsafe Rowpro.Realtime.Race.ComputerData* Dereference(std.ei.iterator* @this)
+    public static unsafe Rowpro.Realtime.Race.ComputerData* Dereference(std.ComputerDataVector.iterator* @this)
     {
         return (Rowpro.Realtime.Race.ComputerData*)*(int*)@this;
     }
 
-    public static unsafe void DestroyRange(std.ei* @this, Rowpro.Realtime.Race.ComputerData* _First, Rowpro.Realtime.Race.ComputerData* _Last)
+    public static unsafe void DestroyRange(std.ComputerDataVector* @this, Rowpro.Realtime.Race.ComputerData* _First, Rowpro.Realtime.Race.ComputerData* _Last)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
@@ -2172,7 +2172,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.ei.iterator* ConstructIterator(std.ei.iterator* @this, Rowpro.Realtime.Race.ComputerData* _Ptr)
+    public static unsafe std.ComputerDataVector.iterator* ConstructIterator(std.ComputerDataVector.iterator* @this, Rowpro.Realtime.Race.ComputerData* _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -2181,19 +2181,19 @@ internal partial class Module
     /// <summary>
     /// The step is 44 bytes per element, in line with Size.
     /// </summary>
-    public static unsafe std.ei.iterator* Advance(std.ei.iterator* @this, int _Off)
+    public static unsafe std.ComputerDataVector.iterator* Advance(std.ComputerDataVector.iterator* @this, int _Off)
     {
         *(int*)@this += _Off * 44;
         return @this;
     }
 
-    public static unsafe Rowpro.Realtime.Race.ComputerData* Dereference(std.ei.const_iterator* @this)
+    public static unsafe Rowpro.Realtime.Race.ComputerData* Dereference(std.ComputerDataVector.const_iterator* @this)
     {
         return (Rowpro.Realtime.Race.ComputerData*)*(int*)@this;
     }
 
     [SpecialName]
-    public static unsafe std.ei.const_iterator* ConstructIterator(std.ei.const_iterator* @this, Rowpro.Realtime.Race.ComputerData* _Ptr)
+    public static unsafe std.ComputerDataVector.const_iterator* ConstructIterator(std.ComputerDataVector.const_iterator* @this, Rowpro.Realtime.Race.ComputerData* _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;

@@ -236,7 +236,7 @@ namespace std
         public struct const_iterator { }
     }
     [StructLayout(LayoutKind.Sequential, Size = 16)]
-    public struct ei
+    public struct ComputerDataVector
     {
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
         public struct const_iterator { }

@@ -385,10 +385,10 @@ namespace Rowpro.Realtime.Interop
       unsafe private ArrayList GetComputerStateList()
       {
         ArrayList list = new ArrayList();
-        std.ei computers = default(std.ei);
+        std.ComputerDataVector computers = default(std.ComputerDataVector);
         Module.GetComputerDataList(Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance(), &computers);
         uint count = Module.Size(&computers);
-        std.ei.iterator it;
+        std.ComputerDataVector.iterator it;
         Module.Begin(&computers, &it);
         for (uint i = 0; i < count; i++)
         {
