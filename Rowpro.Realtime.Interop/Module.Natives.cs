@@ -225,7 +225,7 @@ internal partial class Module
     /// <summary>vector&lt;PlayerProfile*&gt; asked for more than MaxSize elements.</summary>
     public static unsafe void ThrowTooLong(std.dg* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;Segment*&gt; asked for more than MaxSize elements.</summary>
-    public static unsafe void ThrowTooLong(std.en* @this) { throw new InvalidOperationException("vector<T> too long"); }
+    public static unsafe void ThrowTooLong(std.SegmentVector* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;SingleStroke&gt; asked for more than MaxSize elements.</summary>
     public static unsafe void ThrowTooLong(std.SingleStrokeVector* @this) { throw new InvalidOperationException("vector<T> too long"); }
 

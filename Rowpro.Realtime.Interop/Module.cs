@@ -2542,7 +2542,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.en* DefaultConstruct(std.en* @this)
+    public static unsafe std.SegmentVector* DefaultConstruct(std.SegmentVector* @this)
     {
         *(int*)((nint)@this + 4) = 0;
         *(int*)((nint)@this + 8) = 0;
@@ -2550,7 +2550,7 @@ internal partial class Module
         return @this;
     }
 
-    public static unsafe uint Capacity(std.en* @this)
+    public static unsafe uint Capacity(std.SegmentVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -2565,13 +2565,13 @@ internal partial class Module
         return (uint)count;
     }
 
-    public static unsafe std.en.iterator* End(std.en* @this, std.en.iterator* result)
+    public static unsafe std.SegmentVector.iterator* End(std.SegmentVector* @this, std.SegmentVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 8);
         return result;
     }
 
-    public static unsafe uint Size(std.en* @this)
+    public static unsafe uint Size(std.SegmentVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -2591,7 +2591,7 @@ internal partial class Module
     /// − 1 the length-error path runs before count × 4 could overflow.
     /// </summary>
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool AllocateStorage(std.en* @this, uint _Capacity)
+    public static unsafe bool AllocateStorage(std.SegmentVector* @this, uint _Capacity)
     {
         *(int*)((nint)@this + 4) = 0;
         *(int*)((nint)@this + 8) = 0;
@@ -2613,7 +2613,7 @@ internal partial class Module
         return true;
     }
 
-    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedFill(std.en* @this, Rowpro.Realtime.Session.Segment** _Ptr, uint _Count, Rowpro.Realtime.Session.Segment** _Val)
+    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedFill(std.SegmentVector* @this, Rowpro.Realtime.Session.Segment** _Ptr, uint _Count, Rowpro.Realtime.Session.Segment** _Val)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
@@ -2633,13 +2633,13 @@ internal partial class Module
         return @this;
     }
 
-    public static unsafe std.en.iterator* Begin(std.en* @this, std.en.iterator* result)
+    public static unsafe std.SegmentVector.iterator* Begin(std.SegmentVector* @this, std.SegmentVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 4);
         return result;
     }
 
-    public static unsafe uint MaxSize(std.en* @this)
+    public static unsafe uint MaxSize(std.SegmentVector* @this)
     {
         return 1073741823u;
     }
@@ -2656,7 +2656,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.en.iterator* ConstructIterator(std.en.iterator* @this, Rowpro.Realtime.Session.Segment** _Ptr)
+    public static unsafe std.SegmentVector.iterator* ConstructIterator(std.SegmentVector.iterator* @this, Rowpro.Realtime.Session.Segment** _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -2665,7 +2665,7 @@ internal partial class Module
     /// <summary>
     /// Segment pointers are not owned here, so no segment is destroyed when the range is released.
     /// </summary>
-    public static unsafe void DestroyRange(std.en* @this, Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last)
+    public static unsafe void DestroyRange(std.SegmentVector* @this, Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last)
     {
     }
 
@@ -2679,20 +2679,20 @@ internal partial class Module
         return 1073741823u;
     }
 
-    public static unsafe std.en.iterator* Advance(std.en.iterator* @this, int _Off)
+    public static unsafe std.SegmentVector.iterator* Advance(std.SegmentVector.iterator* @this, int _Off)
     {
         *(int*)@this += _Off << 2;
         return @this;
     }
 
     [SpecialName]
-    public static unsafe std.en.const_iterator* ConstructIterator(std.en.const_iterator* @this, Rowpro.Realtime.Session.Segment** _Ptr)
+    public static unsafe std.SegmentVector.const_iterator* ConstructIterator(std.SegmentVector.const_iterator* @this, Rowpro.Realtime.Session.Segment** _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
     }
 
-    public static unsafe int Distance(std.en.const_iterator* @this, std.en.const_iterator* _Right)
+    public static unsafe int Distance(std.SegmentVector.const_iterator* @this, std.SegmentVector.const_iterator* _Right)
     {
         return *(int*)@this - *(int*)_Right >> 2;
     }
@@ -2704,7 +2704,7 @@ internal partial class Module
         UninitializedFillN(_First, _Count, _Val, _Al, tag);
     }
 
-    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(std.en* @this, Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Ptr)
+    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(std.SegmentVector* @this, Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Ptr)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);

@@ -247,7 +247,7 @@ namespace std
         [StructLayout(LayoutKind.Sequential, Size = 4)] public struct iterator { }
         public struct const_iterator { }
     }
-    public struct en
+    public struct SegmentVector
     {
         public struct iterator { }
         public struct const_iterator { }
