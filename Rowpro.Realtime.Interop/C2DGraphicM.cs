@@ -18,7 +18,7 @@ namespace Rowpro.Realtime.Interop
 
 		protected DirectorM m_director;
 
-		protected unsafe dg* m_players;
+		protected unsafe PlayerProfileVector* m_players;
 
 		protected string m_mediaPath;
 

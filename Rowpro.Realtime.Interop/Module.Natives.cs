@@ -223,7 +223,7 @@ internal partial class Module
     // Template helpers that Module.cs's vector and list code calls.
 
     /// <summary>vector&lt;PlayerProfile*&gt; asked for more than MaxSize elements.</summary>
-    public static unsafe void ThrowTooLong(std.dg* @this) { throw new InvalidOperationException("vector<T> too long"); }
+    public static unsafe void ThrowTooLong(std.PlayerProfileVector* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;Segment*&gt; asked for more than MaxSize elements.</summary>
     public static unsafe void ThrowTooLong(std.SegmentVector* @this) { throw new InvalidOperationException("vector<T> too long"); }
     /// <summary>vector&lt;SingleStroke&gt; asked for more than MaxSize elements.</summary>

@@ -1399,7 +1399,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dg* DefaultConstruct(std.dg* @this)
+    public static unsafe std.PlayerProfileVector* DefaultConstruct(std.PlayerProfileVector* @this)
     {
         *(int*)((nint)@this + 4) = 0;
         *(int*)((nint)@this + 8) = 0;
@@ -1412,7 +1412,7 @@ internal partial class Module
     /// at offset 12. The shift by 2 divides the byte span by the 4-byte element size. An
     /// unallocated vector, with first == 0, reports 0.
     /// </summary>
-    public static unsafe uint Capacity(std.dg* @this)
+    public static unsafe uint Capacity(std.PlayerProfileVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -1427,7 +1427,7 @@ internal partial class Module
         return (uint)count;
     }
 
-    public static unsafe std.dg.iterator* End(std.dg* @this, std.dg.iterator* result)
+    public static unsafe std.PlayerProfileVector.iterator* End(std.PlayerProfileVector* @this, std.PlayerProfileVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 8);
         return result;
@@ -1437,7 +1437,7 @@ internal partial class Module
     /// The size is (last − first) / 4. For 3 stored pointers the span is 12 bytes and the result is
     /// 3.
     /// </summary>
-    public static unsafe uint Size(std.dg* @this)
+    public static unsafe uint Size(std.PlayerProfileVector* @this)
     {
         uint first = (uint)(*(int*)((nint)@this + 4));
         int count;
@@ -1457,7 +1457,7 @@ internal partial class Module
     /// any. A capacity of 0 returns false and leaves all three pointers null.
     /// </summary>
     [return: MarshalAs(UnmanagedType.U1)]
-    public static unsafe bool AllocateStorage(std.dg* @this, uint _Capacity)
+    public static unsafe bool AllocateStorage(std.PlayerProfileVector* @this, uint _Capacity)
     {
         *(int*)((nint)@this + 4) = 0;
         *(int*)((nint)@this + 8) = 0;
@@ -1485,7 +1485,7 @@ internal partial class Module
     /// Writes `_Count` copies of `*_Val` starting at `_Ptr`, and returns the slot just past the
     /// last one written.
     /// </summary>
-    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedFill(std.dg* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr, uint _Count, Rowpro.Realtime.Datasource.PlayerProfile** _Val)
+    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedFill(std.PlayerProfileVector* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr, uint _Count, Rowpro.Realtime.Datasource.PlayerProfile** _Val)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
@@ -1505,7 +1505,7 @@ internal partial class Module
         return @this;
     }
 
-    public static unsafe std.dg.iterator* Begin(std.dg* @this, std.dg.iterator* result)
+    public static unsafe std.PlayerProfileVector.iterator* Begin(std.PlayerProfileVector* @this, std.PlayerProfileVector.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 4);
         return result;
@@ -1514,7 +1514,7 @@ internal partial class Module
     /// <summary>
     /// This is the same limit as the allocation check, so MaxSize and AllocateStorage agree.
     /// </summary>
-    public static unsafe uint MaxSize(std.dg* @this)
+    public static unsafe uint MaxSize(std.PlayerProfileVector* @this)
     {
         return 1073741823u;
     }
@@ -1531,7 +1531,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dg.iterator* ConstructIterator(std.dg.iterator* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr)
+    public static unsafe std.PlayerProfileVector.iterator* ConstructIterator(std.PlayerProfileVector.iterator* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -1541,7 +1541,7 @@ internal partial class Module
     /// The elements are raw pointers, so destroying them does nothing. The pointed-to profiles are
     /// not owned or freed by the vector.
     /// </summary>
-    public static unsafe void DestroyRange(std.dg* @this, Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last)
+    public static unsafe void DestroyRange(std.PlayerProfileVector* @this, Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last)
     {
     }
 
@@ -1558,14 +1558,14 @@ internal partial class Module
         return 1073741823u;
     }
 
-    public static unsafe std.dg.iterator* Advance(std.dg.iterator* @this, int _Off)
+    public static unsafe std.PlayerProfileVector.iterator* Advance(std.PlayerProfileVector.iterator* @this, int _Off)
     {
         *(int*)@this = *(int*)@this + (_Off << 2);
         return @this;
     }
 
     [SpecialName]
-    public static unsafe std.dg.const_iterator* ConstructIterator(std.dg.const_iterator* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr)
+    public static unsafe std.PlayerProfileVector.const_iterator* ConstructIterator(std.PlayerProfileVector.const_iterator* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr)
     {
         *(int*)@this = (int)_Ptr;
         return @this;
@@ -1575,7 +1575,7 @@ internal partial class Module
     /// This is the element distance. The byte difference is shifted by 2, so two iterators 20 bytes
     /// apart give 5.
     /// </summary>
-    public static unsafe int Distance(std.dg.const_iterator* @this, std.dg.const_iterator* _Right)
+    public static unsafe int Distance(std.PlayerProfileVector.const_iterator* @this, std.PlayerProfileVector.const_iterator* _Right)
     {
         return *(int*)@this - *(int*)_Right >> 2;
     }
@@ -1587,7 +1587,7 @@ internal partial class Module
         UninitializedFillN(_First, _Count, _Val, _Al, tag);
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedCopy(std.dg* @this, Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr)
+    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedCopy(std.PlayerProfileVector* @this, Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);

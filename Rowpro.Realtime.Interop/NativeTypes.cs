@@ -225,7 +225,7 @@ namespace std
     // Vectors: allocator at +0, first/last/end of storage as 32-bit pointers at +4/+8/+12. The
     // sizes are given where a vector or an iterator is held by value (RaceClientM's computer
     // list, ToSegmentResults' iterators and its step over the split vector).
-    public struct dg
+    public struct PlayerProfileVector
     {
         public struct iterator { }
         public struct const_iterator { }
