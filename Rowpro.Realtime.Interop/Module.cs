@@ -1489,18 +1489,18 @@ internal partial class Module
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
-        UninitializedFillN(_Ptr, _Count, _Val, (std.dh*)@this, tag);
+        UninitializedFillN(_Ptr, _Count, _Val, (std.PlayerProfileAllocator*)@this, tag);
         return (Rowpro.Realtime.Datasource.PlayerProfile**)((int)(_Count * 4u) + (nint)_Ptr);
     }
 
     [SpecialName]
-    public static unsafe std.di* ConstructFromAllocator(std.di* @this, std.dh* _Al)
+    public static unsafe std.di* ConstructFromAllocator(std.di* @this, std.PlayerProfileAllocator* _Al)
     {
         return @this;
     }
 
     [SpecialName]
-    public static unsafe std.dh* DefaultConstruct(std.dh* @this)
+    public static unsafe std.PlayerProfileAllocator* DefaultConstruct(std.PlayerProfileAllocator* @this)
     {
         return @this;
     }
@@ -1520,12 +1520,12 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dh* CopyConstruct(std.dh* @this, std.dh* other)
+    public static unsafe std.PlayerProfileAllocator* CopyConstruct(std.PlayerProfileAllocator* @this, std.PlayerProfileAllocator* other)
     {
         return @this;
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** Allocate(std.dh* @this, uint _Count)
+    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** Allocate(std.PlayerProfileAllocator* @this, uint _Count)
     {
         return (Rowpro.Realtime.Datasource.PlayerProfile**)@new(_Count << 2);
     }
@@ -1548,12 +1548,12 @@ internal partial class Module
     /// <summary>
     /// The element count is ignored, since one delete releases the whole block.
     /// </summary>
-    public static unsafe void Deallocate(std.dh* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr, uint count)
+    public static unsafe void Deallocate(std.PlayerProfileAllocator* @this, Rowpro.Realtime.Datasource.PlayerProfile** _Ptr, uint count)
     {
         delete((void*)_Ptr);
     }
 
-    public static unsafe uint MaxSize(std.dh* @this)
+    public static unsafe uint MaxSize(std.PlayerProfileAllocator* @this)
     {
         return 1073741823u;
     }
@@ -1580,7 +1580,7 @@ internal partial class Module
         return *(int*)@this - *(int*)_Right >> 2;
     }
 
-    public static unsafe void UninitializedFillN(Rowpro.Realtime.Datasource.PlayerProfile** _First, uint _Count, Rowpro.Realtime.Datasource.PlayerProfile** _Val, std.dh* _Al)
+    public static unsafe void UninitializedFillN(Rowpro.Realtime.Datasource.PlayerProfile** _First, uint _Count, Rowpro.Realtime.Datasource.PlayerProfile** _Val, std.PlayerProfileAllocator* _Al)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
@@ -1591,7 +1591,7 @@ internal partial class Module
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
-        return UninitializedCopy(_First, _Last, _Ptr, (std.dh*)@this, tag);
+        return UninitializedCopy(_First, _Last, _Ptr, (std.PlayerProfileAllocator*)@this, tag);
     }
 
     /// <summary>
@@ -1622,7 +1622,7 @@ internal partial class Module
         return (Rowpro.Realtime.Datasource.PlayerProfile**)@new(_Count << 2);
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, std.dh* _Al)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, std.PlayerProfileAllocator* _Al)
     {
     }
 
@@ -1636,7 +1636,7 @@ internal partial class Module
     /// <summary>
     /// The count is tested before the do-while, so a count of 0 writes nothing.
     /// </summary>
-    public static unsafe void UninitializedFillN(Rowpro.Realtime.Datasource.PlayerProfile** _First, uint _Count, Rowpro.Realtime.Datasource.PlayerProfile** _Val, std.dh* allocator, std._Scalar_ptr_iterator_tag category)
+    public static unsafe void UninitializedFillN(Rowpro.Realtime.Datasource.PlayerProfile** _First, uint _Count, Rowpro.Realtime.Datasource.PlayerProfile** _Val, std.PlayerProfileAllocator* allocator, std._Scalar_ptr_iterator_tag category)
     {
         uint remaining;
         Rowpro.Realtime.Datasource.PlayerProfile** dest = _First;
@@ -1652,7 +1652,7 @@ internal partial class Module
         }
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedCopy(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, Rowpro.Realtime.Datasource.PlayerProfile** _Dest, std.dh* _Al)
+    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedCopy(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, Rowpro.Realtime.Datasource.PlayerProfile** _Dest, std.PlayerProfileAllocator* _Al)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
@@ -1671,7 +1671,7 @@ internal partial class Module
         return (Rowpro.Realtime.Datasource.PlayerProfile**)memmove((void*)((nint)_Dest - (int)byteCount), (void*)_First, byteCount);
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, std.dh* _Al, std._Scalar_ptr_iterator_tag category)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, std.PlayerProfileAllocator* _Al, std._Scalar_ptr_iterator_tag category)
     {
     }
 
@@ -1693,7 +1693,7 @@ internal partial class Module
     /// Returns the position just past the last copied element. memmove returns `_Dest`, and the
     /// byte count is added to that.
     /// </summary>
-    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedCopy(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, Rowpro.Realtime.Datasource.PlayerProfile** _Dest, std.dh* allocator, std._Scalar_ptr_iterator_tag category)
+    public static unsafe Rowpro.Realtime.Datasource.PlayerProfile** UninitializedCopy(Rowpro.Realtime.Datasource.PlayerProfile** _First, Rowpro.Realtime.Datasource.PlayerProfile** _Last, Rowpro.Realtime.Datasource.PlayerProfile** _Dest, std.PlayerProfileAllocator* allocator, std._Scalar_ptr_iterator_tag category)
     {
         uint byteCount = (uint)(int)(((nint)_Last - (nint)_First >> 2) * 4);
         return (Rowpro.Realtime.Datasource.PlayerProfile**)((nint)memmove((void*)_Dest, (void*)_First, byteCount) + (int)byteCount);

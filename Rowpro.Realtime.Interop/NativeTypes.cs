@@ -252,7 +252,7 @@ namespace std
         public struct iterator { }
         public struct const_iterator { }
     }
-    public struct dh { }
+    public struct PlayerProfileAllocator { }
     public struct di { }
     public struct dk { }
     public struct dm { }
