@@ -239,7 +239,7 @@ internal partial class Module
     }
 
     /// <summary>Copies *_Val into _Count uninitialised 64-byte strokes from _First.</summary>
-    public static unsafe void UninitializedFillN(SingleStroke* _First, uint _Count, SingleStroke* _Val, std.dk* _Al, std._Nonscalar_ptr_iterator_tag tag)
+    public static unsafe void UninitializedFillN(SingleStroke* _First, uint _Count, SingleStroke* _Val, std.SingleStrokeAllocator* _Al, std._Nonscalar_ptr_iterator_tag tag)
     {
         for (uint i = 0; i < _Count; i++)
             _First[i] = *_Val;
@@ -253,7 +253,7 @@ internal partial class Module
     }
 
     /// <summary>Copies [_First, _Last) to _Dest and returns the end of the copy.</summary>
-    public static unsafe SingleStroke* UninitializedCopy(SingleStroke* _First, SingleStroke* _Last, SingleStroke* _Dest, std.dk* _Al, std._Nonscalar_ptr_iterator_tag tag)
+    public static unsafe SingleStroke* UninitializedCopy(SingleStroke* _First, SingleStroke* _Last, SingleStroke* _Dest, std.SingleStrokeAllocator* _Al, std._Nonscalar_ptr_iterator_tag tag)
     {
         uint byteCount = (uint)((byte*)_Last - (byte*)_First);
         return (SingleStroke*)((byte*)memmove(_Dest, _First, byteCount) + byteCount);

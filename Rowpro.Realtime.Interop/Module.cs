@@ -1700,7 +1700,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dk* CopyConstruct(std.dk* @this, std.dk* other)
+    public static unsafe std.SingleStrokeAllocator* CopyConstruct(std.SingleStrokeAllocator* @this, std.SingleStrokeAllocator* other)
     {
         return @this;
     }
@@ -2879,18 +2879,18 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        UninitializedFillN(_Ptr, _Count, _Val, (std.dk*)@this, tag);
+        UninitializedFillN(_Ptr, _Count, _Val, (std.SingleStrokeAllocator*)@this, tag);
         return (Rowpro.Realtime.Datasource.SingleStroke*)((int)(_Count * 64) + (nint)_Ptr);
     }
 
     [SpecialName]
-    public static unsafe std.dp* ConstructFromAllocator(std.dp* @this, std.dk* _Al)
+    public static unsafe std.dp* ConstructFromAllocator(std.dp* @this, std.SingleStrokeAllocator* _Al)
     {
         return @this;
     }
 
     [SpecialName]
-    public static unsafe std.dk* DefaultConstruct(std.dk* @this)
+    public static unsafe std.SingleStrokeAllocator* DefaultConstruct(std.SingleStrokeAllocator* @this)
     {
         return @this;
     }
@@ -2907,17 +2907,17 @@ internal partial class Module
     {
     }
 
-    public static unsafe void Deallocate(std.dk* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr, uint count)
+    public static unsafe void Deallocate(std.SingleStrokeAllocator* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr, uint count)
     {
         delete((void*)_Ptr);
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Allocate(std.dk* @this, uint _Count)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* Allocate(std.SingleStrokeAllocator* @this, uint _Count)
     {
         return (Rowpro.Realtime.Datasource.SingleStroke*)@new(_Count * 64);
     }
 
-    public static unsafe uint MaxSize(std.dk* @this)
+    public static unsafe uint MaxSize(std.SingleStrokeAllocator* @this)
     {
         return 67108863u;
     }
@@ -2936,14 +2936,14 @@ internal partial class Module
         return *(int*)@this - *(int*)_Right >> 6;
     }
 
-    public static unsafe void UninitializedFillN(Rowpro.Realtime.Datasource.SingleStroke* _First, uint _Count, Rowpro.Realtime.Datasource.SingleStroke* _Val, std.dk* _Al)
+    public static unsafe void UninitializedFillN(Rowpro.Realtime.Datasource.SingleStroke* _First, uint _Count, Rowpro.Realtime.Datasource.SingleStroke* _Val, std.SingleStrokeAllocator* _Al)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
         UninitializedFillN(_First, _Count, _Val, _Al, tag);
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, std.dk* _Al)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, std.SingleStrokeAllocator* _Al)
     {
     }
 
@@ -2951,7 +2951,7 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        return UninitializedCopy(_First, _Last, _Ptr, (std.dk*)@this, tag);
+        return UninitializedCopy(_First, _Last, _Ptr, (std.SingleStrokeAllocator*)@this, tag);
     }
 
     public static unsafe Rowpro.Realtime.Datasource.SingleStroke* CopyBackward(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, Rowpro.Realtime.Datasource.SingleStroke* _Dest)
@@ -2973,18 +2973,18 @@ internal partial class Module
         return tag;
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, std.dk* _Al, std._Nonscalar_ptr_iterator_tag category)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, std.SingleStrokeAllocator* _Al, std._Nonscalar_ptr_iterator_tag category)
     {
     }
 
-    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* UninitializedCopy(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, Rowpro.Realtime.Datasource.SingleStroke* _Dest, std.dk* _Al)
+    public static unsafe Rowpro.Realtime.Datasource.SingleStroke* UninitializedCopy(Rowpro.Realtime.Datasource.SingleStroke* _First, Rowpro.Realtime.Datasource.SingleStroke* _Last, Rowpro.Realtime.Datasource.SingleStroke* _Dest, std.SingleStrokeAllocator* _Al)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
         return UninitializedCopy(_First, _Last, _Dest, _Al, tag);
     }
 
-    public static unsafe void Destroy(std.dk* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
+    public static unsafe void Destroy(std.SingleStrokeAllocator* @this, Rowpro.Realtime.Datasource.SingleStroke* _Ptr)
     {
     }
 

@@ -254,7 +254,7 @@ namespace std
     }
     public struct PlayerProfileAllocator { }
     public struct di { }
-    public struct dk { }
+    public struct SingleStrokeAllocator { }
     public struct dm { }
     public struct dp { }
     public struct ek { }
