@@ -2102,7 +2102,7 @@ internal partial class Module
         {
             std._Nonscalar_ptr_iterator_tag tag;
             tag = default(std._Nonscalar_ptr_iterator_tag);
-            DestroyRange((Rowpro.Realtime.Race.ComputerData*)first, (Rowpro.Realtime.Race.ComputerData*)*(int*)((nint)@this + 8), (std.ek*)@this, tag);
+            DestroyRange((Rowpro.Realtime.Race.ComputerData*)first, (Rowpro.Realtime.Race.ComputerData*)*(int*)((nint)@this + 8), (std.ComputerDataAllocator*)@this, tag);
             delete((void*)*(int*)((nint)@this + 4));
         }
         *(int*)((nint)@this + 4) = 0;
@@ -2146,7 +2146,7 @@ internal partial class Module
         {
             std._Nonscalar_ptr_iterator_tag tag;
             tag = default(std._Nonscalar_ptr_iterator_tag);
-            DestroyRange((Rowpro.Realtime.Race.ComputerData*)first, (Rowpro.Realtime.Race.ComputerData*)*(int*)((nint)@this + 8), (std.ek*)@this, tag);
+            DestroyRange((Rowpro.Realtime.Race.ComputerData*)first, (Rowpro.Realtime.Race.ComputerData*)*(int*)((nint)@this + 8), (std.ComputerDataAllocator*)@this, tag);
             delete((void*)*(int*)((nint)@this + 4));
         }
         *(int*)((nint)@this + 4) = 0;
@@ -2163,10 +2163,10 @@ internal partial class Module
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
-        DestroyRange(_First, _Last, (std.ek*)@this, tag);
+        DestroyRange(_First, _Last, (std.ComputerDataAllocator*)@this, tag);
     }
 
-    public static unsafe void Deallocate(std.ek* @this, Rowpro.Realtime.Race.ComputerData* _Ptr, uint count)
+    public static unsafe void Deallocate(std.ComputerDataAllocator* @this, Rowpro.Realtime.Race.ComputerData* _Ptr, uint count)
     {
         delete((void*)_Ptr);
     }
@@ -2199,7 +2199,7 @@ internal partial class Module
         return @this;
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Race.ComputerData* _First, Rowpro.Realtime.Race.ComputerData* _Last, std.ek* _Al)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Race.ComputerData* _First, Rowpro.Realtime.Race.ComputerData* _Last, std.ComputerDataAllocator* _Al)
     {
         std._Nonscalar_ptr_iterator_tag tag;
         tag = default(std._Nonscalar_ptr_iterator_tag);
@@ -2217,7 +2217,7 @@ internal partial class Module
     /// Each element is destroyed in place while walking in 44-byte steps. An empty range does
     /// nothing.
     /// </summary>
-    public static unsafe void DestroyRange(Rowpro.Realtime.Race.ComputerData* _First, Rowpro.Realtime.Race.ComputerData* _Last, std.ek* _Al, std._Nonscalar_ptr_iterator_tag category)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Race.ComputerData* _First, Rowpro.Realtime.Race.ComputerData* _Last, std.ComputerDataAllocator* _Al, std._Nonscalar_ptr_iterator_tag category)
     {
         if ((nint)_First != (nint)_Last)
         {
@@ -2229,7 +2229,7 @@ internal partial class Module
         }
     }
 
-    public static unsafe void Destroy(std.ek* _Al, Rowpro.Realtime.Race.ComputerData* _Ptr)
+    public static unsafe void Destroy(std.ComputerDataAllocator* _Al, Rowpro.Realtime.Race.ComputerData* _Ptr)
     {
         DestroyComputerData(_Ptr);
     }

@@ -257,7 +257,7 @@ namespace std
     public struct SingleStrokeAllocator { }
     public struct dm { }
     public struct dp { }
-    public struct ek { }
+    public struct ComputerDataAllocator { }
     public struct eo { }
     public struct ep { }
 
