@@ -2617,18 +2617,18 @@ internal partial class Module
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
-        UninitializedFillN(_Ptr, _Count, _Val, (std.eo*)@this, tag);
+        UninitializedFillN(_Ptr, _Count, _Val, (std.SegmentAllocator*)@this, tag);
         return (Rowpro.Realtime.Session.Segment**)((int)(_Count * 4) + (nint)_Ptr);
     }
 
     [SpecialName]
-    public static unsafe std.ep* ConstructFromAllocator(std.ep* @this, std.eo* _Al)
+    public static unsafe std.ep* ConstructFromAllocator(std.ep* @this, std.SegmentAllocator* _Al)
     {
         return @this;
     }
 
     [SpecialName]
-    public static unsafe std.eo* DefaultConstruct(std.eo* @this)
+    public static unsafe std.SegmentAllocator* DefaultConstruct(std.SegmentAllocator* @this)
     {
         return @this;
     }
@@ -2645,12 +2645,12 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.eo* CopyConstruct(std.eo* @this, std.eo* other)
+    public static unsafe std.SegmentAllocator* CopyConstruct(std.SegmentAllocator* @this, std.SegmentAllocator* other)
     {
         return @this;
     }
 
-    public static unsafe Rowpro.Realtime.Session.Segment** Allocate(std.eo* @this, uint _Count)
+    public static unsafe Rowpro.Realtime.Session.Segment** Allocate(std.SegmentAllocator* @this, uint _Count)
     {
         return (Rowpro.Realtime.Session.Segment**)@new(_Count << 2);
     }
@@ -2669,12 +2669,12 @@ internal partial class Module
     {
     }
 
-    public static unsafe void Deallocate(std.eo* @this, Rowpro.Realtime.Session.Segment** _Ptr, uint count)
+    public static unsafe void Deallocate(std.SegmentAllocator* @this, Rowpro.Realtime.Session.Segment** _Ptr, uint count)
     {
         delete((void*)_Ptr);
     }
 
-    public static unsafe uint MaxSize(std.eo* @this)
+    public static unsafe uint MaxSize(std.SegmentAllocator* @this)
     {
         return 1073741823u;
     }
@@ -2697,7 +2697,7 @@ internal partial class Module
         return *(int*)@this - *(int*)_Right >> 2;
     }
 
-    public static unsafe void UninitializedFillN(Rowpro.Realtime.Session.Segment** _First, uint _Count, Rowpro.Realtime.Session.Segment** _Val, std.eo* _Al)
+    public static unsafe void UninitializedFillN(Rowpro.Realtime.Session.Segment** _First, uint _Count, Rowpro.Realtime.Session.Segment** _Val, std.SegmentAllocator* _Al)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
@@ -2708,7 +2708,7 @@ internal partial class Module
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
-        return UninitializedCopy(_First, _Last, _Ptr, (std.eo*)@this, tag);
+        return UninitializedCopy(_First, _Last, _Ptr, (std.SegmentAllocator*)@this, tag);
     }
 
     public static unsafe void Fill(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Val)
@@ -2735,7 +2735,7 @@ internal partial class Module
         return (Rowpro.Realtime.Session.Segment**)@new(_Count << 2);
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, std.eo* _Al)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, std.SegmentAllocator* _Al)
     {
     }
 
@@ -2746,7 +2746,7 @@ internal partial class Module
         return tag;
     }
 
-    public static unsafe void UninitializedFillN(Rowpro.Realtime.Session.Segment** _First, uint _Count, Rowpro.Realtime.Session.Segment** _Val, std.eo* allocator, std._Scalar_ptr_iterator_tag category)
+    public static unsafe void UninitializedFillN(Rowpro.Realtime.Session.Segment** _First, uint _Count, Rowpro.Realtime.Session.Segment** _Val, std.SegmentAllocator* allocator, std._Scalar_ptr_iterator_tag category)
     {
         uint count;
         Rowpro.Realtime.Session.Segment** dest = _First;
@@ -2762,7 +2762,7 @@ internal partial class Module
         }
     }
 
-    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Dest, std.eo* _Al)
+    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Dest, std.SegmentAllocator* _Al)
     {
         std._Scalar_ptr_iterator_tag tag;
         tag = default(std._Scalar_ptr_iterator_tag);
@@ -2778,7 +2778,7 @@ internal partial class Module
         return (Rowpro.Realtime.Session.Segment**)memmove((void*)((nint)_Dest - (int)numsize), (void*)_First, numsize);
     }
 
-    public static unsafe void DestroyRange(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, std.eo* _Al, std._Scalar_ptr_iterator_tag category)
+    public static unsafe void DestroyRange(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, std.SegmentAllocator* _Al, std._Scalar_ptr_iterator_tag category)
     {
     }
 
@@ -2796,7 +2796,7 @@ internal partial class Module
         }
     }
 
-    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Dest, std.eo* allocator, std._Scalar_ptr_iterator_tag category)
+    public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Dest, std.SegmentAllocator* allocator, std._Scalar_ptr_iterator_tag category)
     {
         uint numsize = (uint)(int)(((nint)_Last - (nint)_First >> 2) * 4);
         return (Rowpro.Realtime.Session.Segment**)((nint)memmove((void*)_Dest, (void*)_First, numsize) + (int)numsize);

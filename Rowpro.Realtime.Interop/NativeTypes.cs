@@ -258,7 +258,7 @@ namespace std
     public struct dm { }
     public struct dp { }
     public struct ComputerDataAllocator { }
-    public struct eo { }
+    public struct SegmentAllocator { }
     public struct ep { }
 
     // List: allocator at +0, head node at +4, size at +8; nodes hold next at +0, prev at +4.
