@@ -230,7 +230,7 @@ internal partial class Module
     public static unsafe void ThrowTooLong(std.SingleStrokeVector* @this) { throw new InvalidOperationException("vector<T> too long"); }
 
     /// <summary>The list's head node: one node whose next and prev point at itself.</summary>
-    public static unsafe std.ea._Node* MakeHeadNode(std.dv* @this)
+    public static unsafe std.ea._Node* MakeHeadNode(std.PaceDataList* @this)
     {
         std.ea._Node* node = Allocate((std.ee*)@this, 1u);
         *(int*)NextNode(node) = (int)node;

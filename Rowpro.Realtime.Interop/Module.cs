@@ -893,7 +893,7 @@ internal partial class Module
     [SuppressUnmanagedCodeSecurity]
     [SpecialName]
     [DllImport(Lib)]
-    public static extern unsafe Rowpro.Realtime.Datasource.PaceBoat* ConstructPaceBoat(Rowpro.Realtime.Datasource.PaceBoat* p0, std.dv* p1);
+    public static extern unsafe Rowpro.Realtime.Datasource.PaceBoat* ConstructPaceBoat(Rowpro.Realtime.Datasource.PaceBoat* p0, std.PaceDataList* p1);
 
     [MethodImpl(MethodImplOptions.Unmanaged | MethodImplOptions.PreserveSig)]
     [SuppressUnmanagedCodeSecurity]
@@ -1764,14 +1764,14 @@ internal partial class Module
     /// always present, even when the list is empty.
     /// </summary>
     [SpecialName]
-    public static unsafe std.dv* DefaultConstruct(std.dv* @this)
+    public static unsafe std.PaceDataList* DefaultConstruct(std.PaceDataList* @this)
     {
         *(int*)((nint)@this + 4) = (int)MakeHeadNode(@this);
         *(int*)((nint)@this + 8) = 0;
         return @this;
     }
 
-    public static unsafe std.dv.iterator* Begin(std.dv* @this, std.dv.iterator* result)
+    public static unsafe std.PaceDataList.iterator* Begin(std.PaceDataList* @this, std.PaceDataList.iterator* result)
     {
         *(int*)result = *(int*)((nint)@this + 4);
         return result;
@@ -1844,13 +1844,13 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dv.iterator* ConstructIterator(std.dv.iterator* @this, std.ea._Node* _Pnode)
+    public static unsafe std.PaceDataList.iterator* ConstructIterator(std.PaceDataList.iterator* @this, std.ea._Node* _Pnode)
     {
         *(int*)@this = (int)_Pnode;
         return @this;
     }
 
-    public static unsafe std.ea._Node* GetNode(std.dv.const_iterator* @this)
+    public static unsafe std.ea._Node* GetNode(std.PaceDataList.const_iterator* @this)
     {
         return (std.ea._Node*)*(int*)@this;
     }
@@ -1858,7 +1858,7 @@ internal partial class Module
     /// <summary>
     /// The node limit is 134217727 (2²⁷ − 1).
     /// </summary>
-    public static unsafe uint MaxSize(std.dv* @this)
+    public static unsafe uint MaxSize(std.PaceDataList* @this)
     {
         return 134217727u;
     }
@@ -1870,7 +1870,7 @@ internal partial class Module
     }
 
     [SpecialName]
-    public static unsafe std.dv.const_iterator* ConstructIterator(std.dv.const_iterator* @this, std.ea._Node* _Pnode)
+    public static unsafe std.PaceDataList.const_iterator* ConstructIterator(std.PaceDataList.const_iterator* @this, std.ea._Node* _Pnode)
     {
         *(int*)@this = (int)_Pnode;
         return @this;

@@ -262,7 +262,7 @@ namespace std
     public struct ep { }
 
     // List: allocator at +0, head node at +4, size at +8; nodes hold next at +0, prev at +4.
-    public struct dv
+    public struct PaceDataList
     {
         public struct iterator { }
         public struct const_iterator { }

@@ -8,7 +8,7 @@ namespace Rowpro.Realtime.Interop
 	public class PaceBoatM : MovementModelM
 	{
 
-		protected unsafe dv* m_paceData;
+		protected unsafe PaceDataList* m_paceData;
 
 		/// <summary>
 		/// A boat that rows the given PaceBoatSplitM splits in turn, each at its pace (seconds per
