@@ -2604,12 +2604,12 @@ internal partial class Module
         {
             ThrowTooLong(@this);
         }
-        int arg0;
-        uint arg1 = _Capacity * 4;
-        arg0 = (int)@new(arg1);
-        *(int*)((nint)@this + 4) = arg0;
-        *(int*)((nint)@this + 8) = arg0;
-        *(int*)((nint)@this + 12) = (int)arg1 + arg0;
+        int storage;
+        uint byteCount = _Capacity * 4;
+        storage = (int)@new(byteCount);
+        *(int*)((nint)@this + 4) = storage;
+        *(int*)((nint)@this + 8) = storage;
+        *(int*)((nint)@this + 12) = (int)byteCount + storage;
         return true;
     }
 
@@ -2774,8 +2774,8 @@ internal partial class Module
     /// </summary>
     public static unsafe Rowpro.Realtime.Session.Segment** CopyBackward(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Dest, std._Scalar_ptr_iterator_tag category)
     {
-        uint numsize = (uint)(int)(((nint)_Last - (nint)_First >> 2) * 4);
-        return (Rowpro.Realtime.Session.Segment**)memmove((void*)((nint)_Dest - (int)numsize), (void*)_First, numsize);
+        uint byteCount = (uint)(int)(((nint)_Last - (nint)_First >> 2) * 4);
+        return (Rowpro.Realtime.Session.Segment**)memmove((void*)((nint)_Dest - (int)byteCount), (void*)_First, byteCount);
     }
 
     public static unsafe void DestroyRange(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, std.SegmentAllocator* _Al, std._Scalar_ptr_iterator_tag category)
@@ -2798,8 +2798,8 @@ internal partial class Module
 
     public static unsafe Rowpro.Realtime.Session.Segment** UninitializedCopy(Rowpro.Realtime.Session.Segment** _First, Rowpro.Realtime.Session.Segment** _Last, Rowpro.Realtime.Session.Segment** _Dest, std.SegmentAllocator* allocator, std._Scalar_ptr_iterator_tag category)
     {
-        uint numsize = (uint)(int)(((nint)_Last - (nint)_First >> 2) * 4);
-        return (Rowpro.Realtime.Session.Segment**)((nint)memmove((void*)_Dest, (void*)_First, numsize) + (int)numsize);
+        uint byteCount = (uint)(int)(((nint)_Last - (nint)_First >> 2) * 4);
+        return (Rowpro.Realtime.Session.Segment**)((nint)memmove((void*)_Dest, (void*)_First, byteCount) + (int)byteCount);
     }
 
     [SpecialName]
@@ -2862,12 +2862,12 @@ internal partial class Module
         {
             ThrowTooLong(@this);
         }
-        int arg0;
-        uint arg1 = _Capacity * 64;
-        arg0 = (int)@new(arg1);
-        *(int*)((nint)@this + 4) = arg0;
-        *(int*)((nint)@this + 8) = arg0;
-        *(int*)((nint)@this + 12) = (int)arg1 + arg0;
+        int storage;
+        uint byteCount = _Capacity * 64;
+        storage = (int)@new(byteCount);
+        *(int*)((nint)@this + 4) = storage;
+        *(int*)((nint)@this + 8) = storage;
+        *(int*)((nint)@this + 12) = (int)byteCount + storage;
         return true;
     }
 
