@@ -143,7 +143,7 @@ namespace Rowpro.Realtime.Interop
       /// </summary>
       unsafe public string GetLastError() {
     sbyte* csharpValue;
-    csharpValue = (sbyte*) Rowpro.Realtime.Util.ExportsModule.String_CStr(&Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance()->m_lastError);
+    csharpValue = Rowpro.Realtime.Util.ExportsModule.String_CStr(&Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance()->m_lastError);
     return Marshal.PtrToStringAnsi((IntPtr) csharpValue);
 }
 
