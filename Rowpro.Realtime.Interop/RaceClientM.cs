@@ -142,9 +142,9 @@ namespace Rowpro.Realtime.Interop
       /// native string later changes.
       /// </summary>
       unsafe public string GetLastError() {
-    sbyte* csharpValue;
-    csharpValue = Rowpro.Realtime.Util.ExportsModule.String_CStr(&Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance()->m_lastError);
-    return Marshal.PtrToStringAnsi((IntPtr) csharpValue);
+    sbyte* lastError;
+    lastError = Rowpro.Realtime.Util.ExportsModule.String_CStr(&Rowpro.Realtime.Interop.ExportsModule.RaceClient_GetInstance()->m_lastError);
+    return Marshal.PtrToStringAnsi((IntPtr) lastError);
 }
 
            /// <summary>
