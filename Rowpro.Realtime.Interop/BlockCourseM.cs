@@ -80,9 +80,9 @@ namespace Rowpro.Realtime.Interop
 			Module.SetCourseProfileValue3(m_realCP, interval);
 		}
 
-		public unsafe void SetNumberOfLanes(int num)
+		public unsafe void SetNumberOfLanes(int lanes)
 		{
-			Module.SetCourseProfileIndex(m_realCP, num);
+			Module.SetCourseProfileIndex(m_realCP, lanes);
 		}
 
 	}

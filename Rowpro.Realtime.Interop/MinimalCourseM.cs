@@ -19,9 +19,9 @@ namespace Rowpro.Realtime.Interop
 			m_realObj = (CourseProfile*)m_realCP;
 		}
 
-		public unsafe void SetNumberOfLanes(int num)
+		public unsafe void SetNumberOfLanes(int lanes)
 		{
-			Module.SetMinimalProfileIndex(m_realCP, num);
+			Module.SetMinimalProfileIndex(m_realCP, lanes);
 		}
 
 		public unsafe void SetBlockNames(ArrayList nameList)
