@@ -68,8 +68,7 @@ Module.RowSession_SetSessionID(m_realObj, sessionID);
 
 public virtual unsafe int GetSessionID()
 {
-int	sessionID = Module.RowSession_GetSessionID(m_realObj);
-return sessionID;
+return Module.RowSession_GetSessionID(m_realObj);
 }
 
 protected ArrayList m_field;
