@@ -112,7 +112,7 @@ Public Class frmRowingLogManual
         ' / 500 = 0.21. The watts call below multiplies by 500 to pass seconds per 500 m again.
         dblPace = ((CType("0" & txtPaceM.Text, Decimal) * 60) + CType("0" & txtPaceSS.Text, Decimal) + (CType("0" & txtPaceD.Text, Decimal) / 10)) / 500
         cmdInsert.Parameters.Add("@AveragePace", OleDb.OleDbType.Double).Value = dblPace
-        cmdInsert.Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = clsPace.ConvertPace(dblPace * 500, 2, 1)
+        cmdInsert.Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = clsPace.ConvertPace(dblPace * 500, clsPace.Watts, clsPace.per500m)
         cmdInsert.Parameters.Add("@TotalCalories", OleDb.OleDbType.Double).Value = CInt(txtCalories.Tag)
         cmdInsert.Parameters.Add("@Format", OleDb.OleDbType.VarChar, 20).Value = TxtFormat.Text
         cmdInsert.Parameters.Add("@UserID", OleDb.OleDbType.Numeric).Value = clsUser.UserID
@@ -166,8 +166,8 @@ Public Class frmRowingLogManual
             cmdInsert.Parameters("@StrokeRate").Value = dr("StrokeRate")
             cmdInsert.Parameters("@Pace").Value = dr("Pace") / 500
             cmdInsert.Parameters("@HR").Value = dr("HR")
-            cmdInsert.Parameters("@Calories").Value = clsPace.ConvertPace(dr("Pace"), 3, 1)
-            cmdInsert.Parameters("@Watts").Value = clsPace.ConvertPace(dr("Pace"), 2, 1)
+            cmdInsert.Parameters("@Calories").Value = clsPace.ConvertPace(dr("Pace"), clsPace.Calories, clsPace.per500m)
+            cmdInsert.Parameters("@Watts").Value = clsPace.ConvertPace(dr("Pace"), clsPace.Watts, clsPace.per500m)
             cmdInsert.Parameters("@AverageHR").Value = 0
             cmdInsert.ExecuteNonQuery()
         Next

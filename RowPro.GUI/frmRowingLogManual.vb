@@ -134,7 +134,7 @@ Partial Public Class frmRowingLogManual
         objcmdUser.Parameters.Add("@AveragePace", OleDb.OleDbType.Double).Value = sngPace
         ' Multiplying by 500 passes seconds per 500 m, the same unit the interval rows pass from
         ' their Pace column.
-        objcmdUser.Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = objPace.ConvertPace(sngPace * 500, 2, 1)
+        objcmdUser.Parameters.Add("@AverageWatts", OleDb.OleDbType.Double).Value = objPace.ConvertPace(sngPace * 500, clsPace.Watts, clsPace.per500m)
         objcmdUser.Parameters.Add("@TotalCalories", OleDb.OleDbType.Double).Value = CInt(txtCalories.Tag)
         objcmdUser.Parameters.Add("@Format", OleDb.OleDbType.VarChar, 20).Value = TxtFormat.Text
         objcmdUser.Parameters.Add("@UserID", OleDb.OleDbType.Numeric).Value = clsUser.UserID
@@ -198,8 +198,8 @@ Partial Public Class frmRowingLogManual
             ' Example: 120 gives 0.24.
             objcmdUser.Parameters("@Pace").Value = (objRow("Pace") / 500) ' Convert into secs per m
             objcmdUser.Parameters("@HR").Value = objRow("HR")
-            objcmdUser.Parameters("@Calories").Value = objPace.ConvertPace(CDec(objRow("Pace")), 3, 1)
-            objcmdUser.Parameters("@Watts").Value = objPace.ConvertPace(CDec(objRow("Pace")), 2, 1)
+            objcmdUser.Parameters("@Calories").Value = objPace.ConvertPace(CDec(objRow("Pace")), clsPace.Calories, clsPace.per500m)
+            objcmdUser.Parameters("@Watts").Value = objPace.ConvertPace(CDec(objRow("Pace")), clsPace.Watts, clsPace.per500m)
             objcmdUser.Parameters("@AverageHR").Value = 0
             ' - Run the command...
             objcmdUser.ExecuteNonQuery()
