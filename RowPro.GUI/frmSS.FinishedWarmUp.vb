@@ -145,7 +145,7 @@ Partial Public Class frmSS
 
     End Sub
 
-    ' The rest of this file repeats frmSS.6.vb and frmSS.7.vb, which are built; only FinishedWarmUp is taken from here.
+    ' The rest of this file repeats frmSS.SessionRuns.vb and frmSS.Races.vb, which are built; only FinishedWarmUp is taken from here.
 #If False Then
     Sub FinishedMainSession()
         ' This starts as True, so scsAborted and any status other than scsComplete are treated as
