@@ -16,7 +16,7 @@ Partial Public Class frmCustomSessionStudio
         VariableIntervalEasy = 3
         VariableIntervalNone = 4
         FixedIntervalNone = 12
-        ' Names the load and save code (frmCustomSessionStudio.3.vb, .5.vb) uses for the same types.
+        ' Names the load and save code (frmCustomSessionStudio.Load.vb, .Save.vb) uses for the same types.
         Just_Row = Continuous
         VariableInterval = VariableIntervalStop
         Just_Row_Intervals = FixedInterval
