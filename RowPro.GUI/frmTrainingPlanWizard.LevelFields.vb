@@ -37,7 +37,7 @@ Partial Public Class frmTrainingPlanWizard
     Friend WithEvents picElite As System.Windows.Forms.Label
     Friend WithEvents picCompetitive As System.Windows.Forms.Label
 
-    ' The code below repeats frmTrainingPlanWizard.3.vb and .4.vb, which are built; only the fields above are taken from here.
+    ' The code below repeats frmTrainingPlanWizard.Choices.vb and .TemplateSelection.vb, which are built; only the fields above are taken from here.
 #If False Then
     Public Sub ChangeFocus()
         Dim ctl As Control
