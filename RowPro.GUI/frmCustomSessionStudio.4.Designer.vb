@@ -1,4 +1,0 @@
-Partial Class frmCustomSessionStudio
-    Inherits System.Windows.Forms.Form
-
-End Class
