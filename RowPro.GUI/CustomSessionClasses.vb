@@ -111,16 +111,16 @@ Public Class DataGridTimePickerColumnStyle
         Return 8
     End Function
     ''' <summary>
-    ''' Plain text without a match counts as one line. With a 13-pixel font: 1 * 13 + 1 * 2 = 15.
+    ''' Plain text without a line break counts as one line. With a 13-pixel font: 1 * 13 + 1 * 2 = 15.
     ''' </summary>
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As Graphics, ByVal Value As Object) As Integer
         Dim lines As Integer = 0
-        Dim pos As Integer = 0
+        Dim pos As Integer = -1
         Dim s As String = GetText(Value)
-        While pos <> -1
-            pos = s.IndexOf("r\n", pos + 1)
+        Do
+            pos = s.IndexOf(vbCrLf, pos + 1)
             lines += 1
-        End While
+        Loop While pos <> -1
         Return lines * Me.TimePicker.Font.Height + yMargin * 2
     End Function
     ''' <summary>
@@ -143,7 +143,7 @@ Public Class DataGridTimePickerColumnStyle
 
         PaintText(g, Bounds, Text, AlignToRight)
     End Sub
-    Protected Overloads Sub Paint(ByVal g As Graphics, ByVal Bounds As Rectangle, ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
+    Protected Overloads Overrides Sub Paint(ByVal g As Graphics, ByVal Bounds As Rectangle, ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
         Dim Text As String = GetText(GetColumnValueAtRow(Source, RowNum))
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
     End Sub
@@ -376,12 +376,12 @@ Public Class DataGridPacePickerColumnStyle
     ''' </summary>
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As Graphics, ByVal Value As Object) As Integer
         Dim lines As Integer = 0
-        Dim pos As Integer = 0
+        Dim pos As Integer = -1
         Dim s As String = GetText(Value)
-        While pos <> -1
-            pos = s.IndexOf("r\n", pos + 1)
+        Do
+            pos = s.IndexOf(vbCrLf, pos + 1)
             lines += 1
-        End While
+        Loop While pos <> -1
         Return lines * Me.PacePicker.Font.Height + yMargin * 2
     End Function
     Protected Overloads Overrides Function GetPreferredSize(ByVal g As Graphics, ByVal Value As Object) As Size
@@ -397,7 +397,7 @@ Public Class DataGridPacePickerColumnStyle
 
         PaintText(g, Bounds, Text, AlignToRight)
     End Sub
-    Protected Overloads Sub Paint(ByVal g As Graphics, ByVal Bounds As Rectangle, ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
+    Protected Overloads Overrides Sub Paint(ByVal g As Graphics, ByVal Bounds As Rectangle, ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
         Dim Text As String = GetText(GetColumnValueAtRow(Source, RowNum))
 
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
@@ -603,12 +603,12 @@ Public Class DataGridDateTimePickerColumnStyle
     End Function
     Protected Overloads Overrides Function GetPreferredHeight(ByVal g As Graphics, ByVal Value As Object) As Integer
         Dim lines As Integer = 0
-        Dim pos As Integer = 0
+        Dim pos As Integer = -1
         Dim s As String = GetText(Value)
-        While pos <> -1
-            pos = s.IndexOf("r\n", pos + 1)
+        Do
+            pos = s.IndexOf(vbCrLf, pos + 1)
             lines += 1
-        End While
+        Loop While pos <> -1
         Return lines * Me.DateTimePicker.Font.Height + yMargin * 2
     End Function
     Protected Overloads Overrides Function GetPreferredSize(ByVal g As Graphics, ByVal Value As Object) As Size
@@ -624,7 +624,7 @@ Public Class DataGridDateTimePickerColumnStyle
 
         PaintText(g, Bounds, Text, AlignToRight)
     End Sub
-    Protected Overloads Sub Paint(ByVal g As Graphics, ByVal Bounds As Rectangle, ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
+    Protected Overloads Overrides Sub Paint(ByVal g As Graphics, ByVal Bounds As Rectangle, ByVal Source As CurrencyManager, ByVal RowNum As Integer, ByVal BackBrush As Brush, ByVal ForeBrush As Brush, ByVal AlignToRight As Boolean)
         Dim Text As String = GetText(GetColumnValueAtRow(Source, RowNum))
 
         PaintText(g, Bounds, Text, BackBrush, ForeBrush, AlignToRight)
