@@ -371,7 +371,7 @@ Public Class frmReportViewer
             lvobjTestReport.OpenSubreport("rptSessionData.rpt").Database.Tables("Session").SetDataSource(lvobjSession.Tables("Session"))
             lvobjTestReport.OpenSubreport("rptTestChart.rpt").Database.Tables("Chart").SetDataSource(lvobjSession.Tables("Chart"))
             lvobjTestReport.OpenSubreport("rptTestChart.rpt").Database.Tables("Header").SetDataSource(lvobjSession.Tables("Header"))
-            lvobjTestReport.OpenSubreport("rptTestRanges.rpt").Database.Tables("Ranges").SetDataSource(lvobjSession.Tables("Ranges"))
+            lvobjTestReport.OpenSubreport("rptTestRanges.rpt").Database.Tables("Ranges").SetDataSource(lvobjTestRanges.Tables("Ranges"))
             Me.CRPrinter.ReportSource = lvobjTestReport
         Else
             'set data for subreports
@@ -418,7 +418,9 @@ Public Class frmReportViewer
         Else
             NewRow = ds.Tables(0).NewRow
             NewRow(0) = "Ranges cannot be calculated"
+            ds.Tables(0).Rows.Add(NewRow)
         End If
+        Return ds
     End Function
 #End Region
     Private Sub frmReportViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
