@@ -864,13 +864,13 @@ Public Class frmReportViewer
         lvdataAdapter = New OleDb.OleDbDataAdapter
         lvdataAdapter.SelectCommand = New OleDb.OleDbCommand("", lvConnection)
         lvIntervals = ""
-        ' The ids are joined into one comma-separated string, for example {3,7,9} becomes "3,7,9".
+        ' Each id gets one placeholder and one parameter, for example {3,7,9} becomes "?,?,?".
         ' An empty array makes Mid get length -1, which throws.
         For Each lvID In IDs
-            lvIntervals = lvIntervals & lvID & ","
+            lvIntervals = lvIntervals & "?,"
+            lvdataAdapter.SelectCommand.Parameters.Add("Id", OleDb.OleDbType.Integer).Value = lvID
         Next
-        lvdataAdapter.SelectCommand.Parameters.Add("Id", OleDb.OleDbType.VarChar, 100).Value = Mid(lvIntervals, 1, lvIntervals.Length - 1)
-        lvdataAdapter.SelectCommand.CommandText = "SELECT RowID as SessionId, RowDate as [Date], SessionOrigin.Description as Type, '" & CmbChart.Text & "' as ChartValue, 'End Heart Rate' as ChartValue2, iif(SessionType.IntervalTypeID IN (1,5),'Split','Interval') as [Group] FROM (SessionOrigin INNER JOIN Row ON SessionOrigin.SessionOriginID = Row.SessionOriginID) INNER JOIN SessionType ON Row.SessionTypeID = SessionType.SessionTypeId WHERE RowId in (@Ids)"
+        lvdataAdapter.SelectCommand.CommandText = "SELECT RowID as SessionId, RowDate as [Date], SessionOrigin.Description as Type, '" & CmbChart.Text & "' as ChartValue, 'End Heart Rate' as ChartValue2, iif(SessionType.IntervalTypeID IN (1,5),'Split','Interval') as [Group] FROM (SessionOrigin INNER JOIN Row ON SessionOrigin.SessionOriginID = Row.SessionOriginID) INNER JOIN SessionType ON Row.SessionTypeID = SessionType.SessionTypeId WHERE RowId in (" & Mid(lvIntervals, 1, lvIntervals.Length - 1) & ")"
         lvConnection.Open()
         lvdataAdapter.Fill(lvSession, "Header")
         ' Reads the first header row, so at least one row must come back from the header query.
