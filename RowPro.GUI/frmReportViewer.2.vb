@@ -877,7 +877,7 @@ Public Class frmReportViewer
         lvTargets = (lvSession.Tables("Header").Rows(0).Item("Group") = "Split")
 
         lvcommand = New OleDb.OleDbCommand("", lvConnection)
-        lvcommand.CommandText = "SELECT Row.SessionTypeId, SessionOriginId,  Row.TotalTime AS [Time], Row.TotalDistance as Distance, Row.AverageWatts as Watts, Row.TotalCalories as Cals, Split.SplitID as Split, 0 as SplitTypeID, Split.Time as [Time], Distance, Pace, Watts, Calories as Cals, StrokeRate as SPM, HR, SplitTarget.SRUpper, SplitTarget.SRLower, SplitTarget.HRUpper, SplitTarget.HRLower, SplitTarget.PaceUpper, SplitTarget.PaceLower " & _
+        lvcommand.CommandText = "SELECT Row.SessionTypeId, SessionOriginId,  Row.TotalTime, Row.TotalDistance, Row.AverageWatts, Row.TotalCalories, Split.SplitID as Split, SplitTypeID, Split.Time as [Time], Distance, Pace, Watts, Calories as Cals, StrokeRate as SPM, HR, SplitTarget.SRUpper, SplitTarget.SRLower, SplitTarget.HRUpper, SplitTarget.HRLower, SplitTarget.PaceUpper, SplitTarget.PaceLower " & _
                         "FROM (Row INNER JOIN Split ON Row.RowID = Split.RowID) LEFT OUTER JOIN SplitTarget ON (Split.RowID = SplitTarget.RowID) AND (Split.SplitID = SplitTarget.SplitID) WHERE Split.RowID=@RowId"
 
         lvcommand.Parameters.Clear()
