@@ -1036,7 +1036,7 @@ Public Class frmReportViewer
             SessionOverall = lvSession.Tables("Session").NewRow
             InitSessionRow(SessionOverall, "% in Target", "BTP", lvID)
             SessionOverall(1) = ""
-            SessionOverall(3) = Format(CInt(lvInTargetPace / lvActivereps * 100), "0%")
+            SessionOverall(3) = CInt(lvInTargetPace / lvActivereps * 100) & "%"
             SessionOverall(6) = CInt(lvInTargetSR / lvActivereps * 100)
             SessionOverall(7) = CInt(lvInTarget / lvActivereps * 100)
             lvSession.Tables("Session").Rows.Add(SessionOverall)
