@@ -181,14 +181,15 @@ Public Class DataGridComboBoxColumnStyle
         ByVal g As System.Drawing.Graphics, ByVal Value As Object) As Integer
         'This is based on number of lines in the string -- not currently using this method in Day Grid.
 
-        Dim pos As Integer = 0
+        Dim pos As Integer = -1
         Dim Count As Integer = 0
         Dim strText As String = GetText(Value)
 
-        Do While Not (pos = -1)
-            pos = strText.IndexOf("r\n", pos + 1)
+        Do
+            pos = strText.IndexOf(vbCrLf, pos + 1)
             Count = Count + 1
-        Loop
+        Loop While Not (pos = -1)
+        Return Count * Me.DataGridTableStyle.DataGrid.Font.Height + yMargin
 
     End Function
     '###################################################################################################################
