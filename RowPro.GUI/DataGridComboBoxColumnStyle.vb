@@ -304,6 +304,8 @@ Public Class DataGridComboBoxColumnStyle
 
         PaintText(g, New Rectangle(Bounds.X, Bounds.Y - yMargin, Bounds.Width, yMargin), "", back, fore, AlignToRight)
         PaintText(g, Bounds, Text, back, fore, AlignToRight)
+        back.Dispose()
+        fore.Dispose()
     End Sub
     '###################################################################################################################
     Private Overloads Sub PaintText(ByVal g As Graphics, ByVal TextBounds As Rectangle, ByVal Text As String, _
