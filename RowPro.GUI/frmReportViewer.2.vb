@@ -10,13 +10,13 @@ Imports CrystalDecisions.CrystalReports.Engine
 Public Class frmReportViewer
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Holds the id array from the multi-session ShowAnalysis overload. The option and combo
-    ''' handlers rebuild from gvintId and gvintId2, not from this array.
+    ''' Holds the id array from the multi-session ShowAnalysis overload, and Nothing after the
+    ''' two-id overload. The option and combo handlers rebuild from this array when it is set.
     ''' </summary>
     Private gvintIds() As Integer
     ''' <summary>
-    ''' Zero means no session or analysis is loaded. CmbChart_SelectedIndexChanged relies on this to
-    ''' ignore changes made before a report exists.
+    ''' Zero with no id array means no session or analysis is loaded. CmbChart_SelectedIndexChanged
+    ''' relies on this to ignore changes made before a report exists.
     ''' </summary>
     Private gvintId As Integer = 0
     Private gvintId2 As Integer = 0
@@ -165,6 +165,7 @@ Public Class frmReportViewer
             gvintId = Id2
             gvintId2 = Id1
         End If
+        gvintIds = Nothing
         gvintType = gcintAnalysis
         AnalysisReport(gvintId, gvintId2)
         Cursor.Current = Cursors.Default
@@ -187,8 +188,8 @@ Public Class frmReportViewer
         lvobjConnection.Close()
     End Function
     ''' <summary>
-    ''' Builds the session-style report for a set of ids. Later option changes go through the two-id
-    ''' AnalysisReport using gvintId and gvintId2.
+    ''' Builds the session-style report for a set of ids. Later option changes rebuild it from
+    ''' gvintIds.
     ''' </summary>
     Public Function ShowAnalysis(ByVal Id() As Integer) As DialogResult
         Cursor.Current = Cursors.WaitCursor
@@ -1596,12 +1597,12 @@ Public Class frmReportViewer
     Private Sub OptData_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptData.CheckedChanged
         If OptData.Checked Then
             ShowTypeList(False)
-            ' Analysis rebuilds always use the two-id overload with gvintId and gvintId2.
+            ' Analysis rebuilds use the id array when one is set, else gvintId and gvintId2.
             Select Case gvintType
                 Case gcintSession
                     SessionReport(gvintId)
                 Case gcintAnalysis
-                    AnalysisReport(gvintId, gvintId2)
+                    If gvintIds Is Nothing Then AnalysisReport(gvintId, gvintId2) Else AnalysisReport(gvintIds)
             End Select
         End If
     End Sub
@@ -1613,7 +1614,7 @@ Public Class frmReportViewer
                 Case gcintSession
                     SessionReport(gvintId)
                 Case gcintAnalysis
-                    AnalysisReport(gvintId, gvintId2)
+                    If gvintIds Is Nothing Then AnalysisReport(gvintId, gvintId2) Else AnalysisReport(gvintIds)
             End Select
         End If
     End Sub
@@ -1645,14 +1646,14 @@ Public Class frmReportViewer
     Private Sub CmbChart_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbChart.SelectedIndexChanged
         ' Nothing compares equal to 0 here, so changes before any session or analysis is loaded
         ' are ignored.
-        If gvintId = Nothing Then
+        If gvintId = Nothing AndAlso gvintIds Is Nothing Then
             Exit Sub ' Ignore
         ElseIf OptChart.Checked = True Then
             Select Case gvintType
                 Case gcintSession
                     SessionReport(gvintId)
                 Case gcintAnalysis
-                    AnalysisReport(gvintId, gvintId2)
+                    If gvintIds Is Nothing Then AnalysisReport(gvintId, gvintId2) Else AnalysisReport(gvintIds)
             End Select
         ElseIf optStroke.Checked = True Then
             SessionReport(gvintId)
