@@ -28,7 +28,7 @@ Public Class frmRowerStudio
     Public Overloads Function ShowDialog(ByVal objVisual As Visual, Optional ByVal BoatID As Integer = 0) As DialogResult
 
         gvobjVisual = objVisual
-        ' Cancel only reads VisualId from this, to reload the stored look in btnClose_Click.
+        ' Cancel reloads this visual's stored look by its VisualId in btnClose_Click.
         gvobjOriginalVisual = objVisual 'for cancels
         intBoatID = BoatID
 
@@ -151,7 +151,7 @@ Public Class frmRowerStudio
 
         ' The look is reloaded from storage by id before closing, since colour edits were applied
         ' to the visual as they were made.
-        clsUser.Visual.GetVisual(gvobjOriginalVisual.VisualId)
+        gvobjOriginalVisual.GetVisual(gvobjOriginalVisual.VisualId)
         Me.Close()
     End Sub
 

@@ -328,7 +328,7 @@ Public Class frmRowerStudio
     ''' branches.
     ''' </summary>
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        modInit.clsUser.Visual.GetVisual(gvobjOriginalVisual.VisualId)
+        gvobjOriginalVisual.GetVisual(gvobjOriginalVisual.VisualId)
         Me.Close()
     End Sub
 #End Region

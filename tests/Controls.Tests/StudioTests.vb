@@ -4,7 +4,8 @@ Imports RowPro.GUI
 
 ''' <summary>
 ''' The custom row and pace boat studios as a user takes them: values typed into their grids are
-''' saved and shown again, and the work levels keep their colours from visit to visit.
+''' saved and shown again, the work levels keep their colours from visit to visit, and the rower
+''' studio's Cancel on a theme leaves the user's own look.
 ''' </summary>
 Public Class StudioTests
 
@@ -216,6 +217,27 @@ Public Class StudioTests
             End Using
         Next
         Assert.Equal(seen(0), seen(1))
+    End Sub
+
+    ''' <summary>
+    ''' Rower Studio opened on a theme, as the theme list opens it: Cancel leaves the user's own look
+    ''' (its row and colours) as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub CancellingAThemeLeavesTheUsersLook()
+        Dim user As User = NewUser("Ann", "Lee")
+        Dim theme As New VisualTheme(0)
+        theme.Description = "Blues"
+        theme.Visual.Hair = Color.Blue.ToArgb()
+        theme.Save()
+        Dim look As Integer = user.Visual.VisualId
+        Dim hair As Long = user.Visual.Hair
+        Using dialogs As New Dialogs(Dialogs.Press("Cancel"))
+            Call New frmRowerStudio().ShowTheme(theme.VisualThemeID)
+            Assert.True(dialogs.Done)
+        End Using
+        Assert.Equal(look, user.Visual.VisualId)
+        Assert.Equal(hair, user.Visual.Hair)
     End Sub
 
 End Class
