@@ -51,6 +51,7 @@ Public Class uclShowHelpCommand
             ' Execute.
             DisplayError("Help Index", ex, False)
         Finally
+            frmDisplayMediator.EnableButtons(ButtonCode.All)
         End Try
 
     End Sub
