@@ -271,10 +271,11 @@ End Class
 Public Class clsRowingLog
 
     Function GetIcon() As System.Drawing.Icon
+        ' The icon the program's own windows carry in their resources (the logbook's, or RowPro's).
         If blnRowingLog Then
-            Return New System.Drawing.Icon("C:\Data\Visual Studio Projects\RowProSln\RowingLog\C2Logo Small.ico")
+            Return CType(New System.ComponentModel.ComponentResourceManager(GetType(frmRowingLog)).GetObject("$this.Icon"), System.Drawing.Icon)
         Else
-            Return New System.Drawing.Icon("C:\Data\Visual Studio Projects\RowProSln\RowPro\RowPro Small Icon.ico")
+            Return CType(New System.ComponentModel.ComponentResourceManager(GetType(templateForm)).GetObject("$this.Icon"), System.Drawing.Icon)
         End If
     End Function
 
