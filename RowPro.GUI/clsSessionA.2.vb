@@ -489,6 +489,7 @@ Public Class clsSessionA
             objSegment = New DistanceWorkoutSegmentM(objSession, objTarget, dsDB.Tables("SessionIntervals").Rows(Section).Item("Duration"), dsDB.Tables("SessionIntervals").Rows(Section).Item("Duration"))
             arlPlaylist.Add(objSegment)
         Next
+        objSession.SetPlaylist(arlPlaylist)
 
     End Sub
 

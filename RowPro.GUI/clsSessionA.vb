@@ -523,6 +523,7 @@ Imports Atalasoft.ImgX6Net
             arrPlayList.Add(objSegment)
 
         Next
+        objSession.SetPlaylist(arrPlayList)
 
 
     End Sub

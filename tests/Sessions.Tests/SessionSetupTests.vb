@@ -112,6 +112,24 @@ Public Class SessionSetupTests
         Assert.Equal(2L, Db.GetTableCount("SplitTarget", " WHERE RowID = " & CStr(row("RowID"))))
     End Sub
 
+    ''' <summary>clsSessionA.RunCustom gives the session a distance piece for each interval of the custom session.</summary>
+    <Fact>
+    Public Sub RunCustomGivesTheSessionAPieceForEachInterval()
+        Dim id As Integer = NewUser("Ann", "Lee").UserID
+        Sql("INSERT INTO [Session] (UserID, Name, TypeID, Duration, UnitID, Pace, HR, SPM, PaceTypeID, Intervals) VALUES (?, 'Two pieces', 4, 500, 1, True, False, True, 1, 2)", id)
+        Dim sessionID As Integer = Db.GetInteger("SELECT MAX(SessionID) FROM [Session]")
+        Sql("INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, [Level]) VALUES (?, 1, 1, 200, 2)", sessionID)
+        Sql("INSERT INTO SessionInterval (SessionID, IntervalNo, IntervalType, Duration, [Level]) VALUES (?, 2, 1, 300, 4)", sessionID)
+
+        Dim rowing As New SessionM(New frmSS.clsMainSessionEnded(Nothing))
+        Session().SessionID = sessionID
+        Session().RunCustom(rowing)
+        Assert.NotNull(rowing.GetPlaylist())
+        Assert.Equal(2, rowing.GetPlaylist().Count)
+        Assert.All(rowing.GetPlaylist().Cast(Of Object), Sub(s) Assert.IsType(Of DistanceWorkoutSegmentM)(s))
+        rowing.Dispose()
+    End Sub
+
     ''' <summary>
     ''' A 500 m race against a pace boat of the user's (as the Pace Boat Studio stores one) in
     ''' lane 3, picked with the lane's button: the display rows both boats, the pace boat at its
