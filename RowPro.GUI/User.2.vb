@@ -364,8 +364,9 @@ Public Class User
         cmdGetUserDetails.Parameters.Clear()
         cmdGetUserDetails.Parameters.Add("@UserID", Data.OleDb.OleDbType.Integer).Value = CurrentUserID
         rdrGetUserDetails = cmdGetUserDetails.ExecuteReader
-        ' From here on, any failed read or conversion is skipped and the next statement runs, so a
-        ' bad or null column leaves that field at its default value instead of stopping the load.
+        ' Within the loop, any failed read or conversion is skipped and the next statement runs, so
+        ' a bad or null column leaves that field at its default value instead of stopping the load.
+        ' A failed load of this user's defaults goes to LoadFailed.
         On Error Resume Next
         ' If no row matches, the loop body never runs and the previous id and details stay in
         ' place, yet the title and last login below are still updated.
@@ -379,10 +380,12 @@ Public Class User
                 ' defaults load for this user.
                 .intUserID = CurrentUserID
                 gvobjVisual.VisualId = CInt(CStr(rdrGetUserDetails("VisualId")))
+                On Error GoTo LoadFailed
                 'Get CurrentUser Session Defaults
                 objSessionDefaults.GetSessionDefaults(intUserID)
                 'Get User Training Plan Defaults
                 objTrainingPlanDefaults.GetTrainingPlanDefaults(intUserID)
+                On Error Resume Next
                 .Password = CStr(rdrGetUserDetails("Password"))
                 .Surname = CStr(rdrGetUserDetails("Surname"))
                 .FirstNames = CStr(rdrGetUserDetails("FirstNames"))
@@ -417,6 +420,11 @@ Public Class User
         ' Trim drops the space left when first names or surname is empty.
         Config.LastLogin = Trim(FirstNames & " " & Surname)
         SetWindowTitle()
+        Exit Sub
+LoadFailed:
+        cnnGetUserDeatils.Close()
+        LoadingUser = False
+        Throw Err.GetException()
     End Sub
 
     Public Function SetTest(ByVal TestID As Object) As Boolean

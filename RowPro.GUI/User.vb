@@ -328,10 +328,11 @@ Public Class User
         cmd.Parameters.Add("@UserID", OleDbType.Integer).Value = CurrentUserID
         Dim recUser As OleDbDataReader = cmd.ExecuteReader()
         With Me
-            ' From here to the end of the method, an error moves on to the next statement.
+            ' Within the loop, a column that fails to convert moves on to the next statement.
             ' Convert.ToString turns a DBNull into "", and CType of "" to Integer or Single
-            ' throws. So a null numeric column leaves that field at its default value. If no row
-            ' matches, the loop body never runs and UserID keeps its old value.
+            ' throws. So a null numeric column leaves that field at its default value. A failed
+            ' load of this user's defaults, or a failed network switch below, goes to LoadFailed.
+            ' If no row matches, the loop body never runs and UserID keeps its old value.
             On Error Resume Next
             While recUser.Read
                 ' Start from the default values so no field keeps the previous user's data.
@@ -341,8 +342,10 @@ Public Class User
                 ' user.
                 intUserID = CurrentUserID
                 gvobjVisual.VisualId = CType(Convert.ToString(recUser("VisualId")), Integer)
+                On Error GoTo LoadFailed
                 objSessionDefaults.GetSessionDefaults(intUserID)
                 objTrainingPlanDefaults.GetTrainingPlanDefaults(intUserID)
+                On Error Resume Next
                 Password = Convert.ToString(recUser("Password"))
                 Surname = Convert.ToString(recUser("Surname"))
                 FirstNames = Convert.ToString(recUser("FirstNames"))
@@ -375,6 +378,7 @@ Public Class User
         If blnRowingLog = False Then
             SetWindowTitle(MainForm, "")
         End If
+        On Error GoTo LoadFailed
         ' Only the Connecting and SignedIn states act; every other state leaves the connection
         ' alone. Guest (UserID 0) disconnects, and a real user switches the session user.
         Select Case NetServerConnection.GetConnectionState

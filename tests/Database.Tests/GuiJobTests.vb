@@ -58,6 +58,16 @@ Public Class GuiJobTests
         Assert.Equal(170.0F, CurrentUser().Height)
     End Sub
 
+    ''' <summary>A profile whose training plan defaults fail to load is reported, not shown as loaded.</summary>
+    <Fact>
+    Public Sub SwitchingToAUserWhoseDefaultsFailToLoadFails()
+        NewUser("Ann", "Lee")
+        Dim bob As Integer = NewUser("Bob", "Day").UserID
+        Run("UPDATE UserTrainingPlanDefaults SET YearsRacing = NULL WHERE UserID = @UserID", bob)
+        CurrentUser().SetCurrentUser(1)
+        Assert.Throws(Of InvalidCastException)(Sub() CurrentUser().SetCurrentUser(bob))
+    End Sub
+
     ''' <summary>A profile with no gender, shown after a man's, checks neither button, so Male can be stored.</summary>
     <Fact>
     Public Sub SwitchingToAUserWithNoGenderLetsMaleBeStored()
