@@ -831,12 +831,12 @@ Public Class frmReportViewer
         Dim str As String = ""
         For Each i As Integer In IDs
             ID = i
-            str = str & ID & ","
+            str = str & "?,"
+            DA.SelectCommand.Parameters.Add("Id", OleDb.OleDbType.Integer).Value = ID
         Next
         ' IDs must hold at least one element. An empty array leaves str empty, and Mid then gets a
-        ' length of -1. {12, 15} gives "12,15".
-        DA.SelectCommand.Parameters.Add("Id", OleDb.OleDbType.VarChar, 100).Value = Mid(str, 1, str.Length - 1)
-        DA.SelectCommand.CommandText = "SELECT RowID as SessionId, RowDate as [Date], SessionOrigin.Description as Type, '" & CmbChart.Text.Replace("'", "''") & "' as ChartValue, 'End Heart Rate' as ChartValue2, iif(SessionType.IntervalTypeID IN (1,5),'Split','Interval') as [Group] FROM (SessionOrigin INNER JOIN Row ON SessionOrigin.SessionOriginID = Row.SessionOriginID) INNER JOIN SessionType ON Row.SessionTypeID = SessionType.SessionTypeId WHERE RowId in (@Ids)"
+        ' length of -1. {12, 15} gives "?,?", one parameter per id.
+        DA.SelectCommand.CommandText = "SELECT RowID as SessionId, RowDate as [Date], SessionOrigin.Description as Type, '" & CmbChart.Text.Replace("'", "''") & "' as ChartValue, 'End Heart Rate' as ChartValue2, iif(SessionType.IntervalTypeID IN (1,5),'Split','Interval') as [Group] FROM (SessionOrigin INNER JOIN Row ON SessionOrigin.SessionOriginID = Row.SessionOriginID) INNER JOIN SessionType ON Row.SessionTypeID = SessionType.SessionTypeId WHERE RowId in (" & Mid(str, 1, str.Length - 1) & ")"
 
         Connection.Open()
         DA.Fill(Session, "Header")

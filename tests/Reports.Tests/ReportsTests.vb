@@ -142,6 +142,58 @@ Public Class ReportsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The analysis of logged rows by their ids (ShowAnalysis with an id array; no button or menu
+    ''' of this version opens it, so the test calls it on the program's report viewer) lists a row's
+    ''' splits with their own values, and keeps to the row when the view or the chart's value
+    ''' changes.
+    ''' </summary>
+    <Fact>
+    Public Sub ALoggedRowsAnalysisListsItsSplitsInDataAndChart()
+        Using app As New TestApp
+            NewUser("Ann", "Lee")
+            Dim rowID As Integer = LogRow(app, #3/8/2008#, {200, 210, 220, 230}, {})
+            Dim viewer As frmReportViewer = CType(Globals("ReportViewer"), frmReportViewer)
+
+            WhileShown(Of frmReportViewer)(
+                Sub() viewer.ShowAnalysis({rowID}),
+                Sub(shown)
+                    Dim data As ReportDocument = Bound("CRViewer", shown)
+                    Assert.IsType(Of rptSessionData)(data)
+                    Assert.Equal({"1", "2", "3", "4", "Totals", "Sum Warm Up/Dn", "Overall"}, Column(data, "Session", "Split").Select(Function(v) CStr(v)).ToArray())
+                    Assert.Equal({500.0, 500.0, 500.0, 500.0}, Column(data, "Session", "Distance").Take(4).Select(Function(v) CDbl(v)).ToArray())
+                    Assert.Equal({"200", "210", "220", "230"}, Column(data, "Session", "Watts").Take(4).Select(Function(w) CStr(w)).ToArray())
+
+                    Field(Of RadioButton)(shown, "OptChart").Checked = True
+                    Dim chart As ReportDocument = Bound("CRViewer", shown)
+                    Assert.IsType(Of rptSessionChart)(chart)
+                    Assert.Equal({200.0, 210.0, 220.0, 230.0}, Column(chart, "Chart", "Value").Select(Function(v) CDbl(v)).ToArray())
+
+                    ' Calories, 30 a split.
+                    Field(Of ComboBox)(shown, "CmbChart").SelectedIndex = 1
+                    Assert.Equal({30.0, 30.0, 30.0, 30.0}, Column(Bound("CRViewer", shown), "Chart", "Value").Select(Function(v) CDbl(v)).ToArray())
+
+                    Field(Of RadioButton)(shown, "OptData").Checked = True
+                    Assert.IsType(Of rptSessionData)(Bound("CRViewer", shown))
+                    Assert.IsType(Of rptSession)(Bound("CRPrinter", shown))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnAnalysisOfSeveralLoggedRowsHasAHeaderForEach()
+        Using app As New TestApp
+            NewUser("Ann", "Lee")
+            Dim first As Integer = LogRow(app, #3/1/2008#, {200, 200}, {})
+            Dim second As Integer = LogRow(app, #3/8/2008#, {210, 210}, {})
+            Dim viewer As frmReportViewer = CType(Globals("ReportViewer"), frmReportViewer)
+
+            WhileShown(Of frmReportViewer)(
+                Sub() viewer.ShowAnalysis({first, second}),
+                Sub(shown) Assert.Equal({first, second}, Column(Bound("CRViewer", shown), "Header", "SessionId").Select(Function(v) CInt(v)).ToArray()))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheRowingLogIsPrinted()
         Using app As New TestApp, host As New Form
