@@ -844,7 +844,7 @@ Public Class frmReportViewer
         isSplitNotInterval = Session.Tables("Header").Rows(0).Item("Group") = "Split"
         Command = New OleDb.OleDbCommand("", Connection)
         Command.CommandText = "SELECT Row.SessionTypeId, SessionOriginId, " _
-             & " Row.TotalTime AS [Time], Row.TotalDistance as Distance, Row.AverageWatts as Watts, Row.TotalCalories as Cals, Split.SplitID as Split, 0 as SplitTypeID, " _
+             & " Row.TotalTime, Row.TotalDistance, Row.AverageWatts, Row.TotalCalories, Split.SplitID as Split, SplitTypeID, " _
             & "Split.Time as [Time], Distance, Pace, Watts, Calories as Cals, StrokeRate as SPM, HR, " _
             & "SplitTarget.SRUpper, SplitTarget.SRLower, SplitTarget.HRUpper, SplitTarget.HRLower, " _
              & "SplitTarget.PaceUpper, SplitTarget.PaceLower " _
