@@ -6,11 +6,13 @@ Public Class frmReportViewer
     Private gvintId As Integer = 0
     Private gvintId2 As Integer = 0
     ''' <summary>
-    ''' gvintType is gcintSession or gcintAnalysis and tells the handlers which report to rebuild.
+    ''' gvintType is gcintSession, gcintAnalysis or gcintAnalysisIds (the analysis of gvintIds) and
+    ''' tells the handlers which report to rebuild.
     ''' </summary>
     Private gvintType As Integer = 0
     Private Const gcintSession As Integer = 1
     Private Const gcintAnalysis As Integer = 2
+    Private Const gcintAnalysisIds As Integer = 3
     Private gvintReport As Integer = 0
     Private gvboolPrintPreview As Boolean = True
     Private formula As New clsFormula
@@ -182,7 +184,7 @@ Public Class frmReportViewer
         CRViewer.ShowExportButton = True
 
         gvintIds = Id
-        gvintType = gcintAnalysis
+        gvintType = gcintAnalysisIds
         AnalysisReport(gvintIds)
 
         Cursor.Current = Cursors.Default
@@ -1599,6 +1601,8 @@ Public Class frmReportViewer
                     SessionReport(gvintId)
                 Case gcintAnalysis
                     AnalysisReport(gvintId, gvintId2)
+                Case gcintAnalysisIds
+                    AnalysisReport(gvintIds)
             End Select
         End If
     End Sub
@@ -1611,6 +1615,8 @@ Public Class frmReportViewer
                     SessionReport(gvintId)
                 Case gcintAnalysis
                     AnalysisReport(gvintId, gvintId2)
+                Case gcintAnalysisIds
+                    AnalysisReport(gvintIds)
             End Select
         End If
     End Sub
@@ -1635,17 +1641,19 @@ Public Class frmReportViewer
     End Sub
 
     ''' <summary>
-    ''' Has no Handles clause, so it runs only after ShowTypeList has attached it. gvintId 0 means
+    ''' Has no Handles clause, so it runs only after ShowTypeList has attached it. gvintType 0 means
     ''' no session or analysis has been shown yet.
     ''' </summary>
     Private Sub CmbChart_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If gvintId = 0 Then Exit Sub
+        If gvintType = 0 Then Exit Sub
         If OptChart.Checked Then
             Select Case gvintType
                 Case gcintSession
                     SessionReport(gvintId)
                 Case gcintAnalysis
                     AnalysisReport(gvintId, gvintId2)
+                Case gcintAnalysisIds
+                    AnalysisReport(gvintIds)
             End Select
         Else
             If optStroke.Checked Then SessionReport(gvintId)
