@@ -287,7 +287,7 @@ Public Class frmReportViewer
         Dim Session As Session = SessionReportDataset(Id)
         PanOptions.Visible = True
         If OptChart.Checked Then
-            If Session.Header(0).Type = "Test" Then
+            If Session.Header(0).Category = "Test" Then
                 Dim ChartReport As New rptTestChart
                 ChartReport.Database.Tables("Chart").SetDataSource(Session.Tables("Chart"))
                 ChartReport.Database.Tables("Header").SetDataSource(Session.Tables("Header"))
@@ -309,7 +309,7 @@ Public Class frmReportViewer
             DataReport.Database.Tables("Session").SetDataSource(Session.Tables("Session"))
             CRViewer.ReportSource = DataReport
         End If
-        If Session.Header(0).Type = "Test" Then
+        If Session.Header(0).Category = "Test" Then
             Dim Testreport As New rptTest
             Dim ds As DataSet = TestRangeDS(Id)
             Testreport.OpenSubreport("rptSessionData.rpt").Database.Tables("Header").SetDataSource(Session.Tables("Header"))

@@ -17,14 +17,14 @@ Public Class ReportsTests
     ''' A row in the user's log as a session stores it (the program's row, split, stroke and user-row
     ''' SQL): one 500 m split per watts value, a stroke per stroke watts value.
     ''' </summary>
-    Private Shared Function LogRow(ByVal app As TestApp, ByVal day As Date, ByVal splitWatts() As Integer, ByVal strokeWatts() As Integer, Optional ByVal sessionType As Integer = 0) As Integer
+    Private Shared Function LogRow(ByVal app As TestApp, ByVal day As Date, ByVal splitWatts() As Integer, ByVal strokeWatts() As Integer, Optional ByVal sessionType As Integer = 0, Optional ByVal origin As Integer = 3) As Integer
         Dim db As RowPro.Database.clsDatabase = app.Db
         Dim user As User = app.CurrentUser
         Dim rowID As Integer = db.GetNextID("Row", "RowID")
         Dim time As Integer = 0
         Using cn As New RowPro.OleDb.OleDbConnection(db.DBConnectionString)
             cn.Open()
-            Run(cn, db.sqlCreateRow, rowID, 1, 3, 1, sessionType, "2000m", user.Weight, 0, 0, 0, 0, 0, "", user.UserID)
+            Run(cn, db.sqlCreateRow, rowID, 1, origin, 1, sessionType, "2000m", user.Weight, 0, 0, 0, 0, 0, "", user.UserID)
             For i As Integer = 0 To splitWatts.Length - 1
                 Dim pace As Double = (2.8 / splitWatts(i)) ^ (1 / 3)       ' seconds per metre
                 time += CInt(pace * 500 * 1000)
@@ -235,6 +235,26 @@ Public Class ReportsTests
             Assert.Equal({"1", "2", "Sum Active", "Sum Rest", "Totals", "Sum Warm Up/Dn", "Overall"}, Column(data, "Session", "Split").Select(Function(v) CStr(v)).ToArray())
             Assert.Equal({500.0, 500.0, 1000.0, 150.0, 1150.0, 400.0, 1550.0}, Column(data, "Session", "Distance").Select(Function(v) CDbl(v)).ToArray())
             Assert.Equal({220.0, 200.0}, Column(Bound("CRPrinter", viewer).OpenSubreport("rptSessionChart.rpt"), "Chart", "Value").Select(Function(v) CDbl(v)).ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A test row (origin Test, a partial Conconi step test) shows its details with the test chart,
+    ''' and prints with its heart rate ranges.
+    ''' </summary>
+    <Fact>
+    Public Sub ATestRowsDetailsShowTheTestChartAndPrintItsRanges()
+        Using app As New TestApp
+            NewUser("Ann", "Lee")
+            Dim rowID As Integer = LogRow(app, #3/1/2008#, {100, 130, 160, 190, 220}, {}, 5, 4)
+            Dim viewer As frmReportViewer = CType(Globals("ReportViewer"), frmReportViewer)
+            Field(Of RadioButton)(viewer, "OptChart").Checked = True
+            viewer.ShowSession(rowID, True)
+
+            Assert.IsType(Of rptTestChart)(Bound("CRViewer", viewer))
+            Dim printed As ReportDocument = Bound("CRPrinter", viewer)
+            Assert.IsType(Of rptTest)(printed)
+            Assert.NotEmpty(printed.OpenSubreport("rptTestRanges.rpt").Database.Tables("Ranges").DataSource.Rows)
         End Using
     End Sub
 
