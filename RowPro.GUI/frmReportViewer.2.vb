@@ -331,9 +331,9 @@ Public Class frmReportViewer
         lvobjSession = SessionReportDataset(Id)
         Me.PanOptions.Visible = True
         If Me.OptChart.Checked Then
-            ' Type is the header's training type short name, or the session type title when the
-            ' session has no plan entry. It is not the session origin.
-            If lvobjSession.Header(0).Type = "Test" Then
+            ' Category is the session origin; Type is the training type short name, or the session
+            ' type title when the session has no plan entry.
+            If lvobjSession.Header(0).Category = "Test" Then
                 lvobjTestChartReport = New rptTestChart
                 'Set data for report
                 lvobjTestChartReport.Database.Tables("Chart").SetDataSource(lvobjSession.Tables("Chart"))
@@ -365,7 +365,7 @@ Public Class frmReportViewer
 
         ' Test sessions print with rptTest, which adds the test chart and ranges subreports. Other
         ' sessions print rptSession.
-        If lvobjSession.Header(0).Type = "Test" Then
+        If lvobjSession.Header(0).Category = "Test" Then
             lvobjTestReport = New rptTest
             lvobjTestRanges = TestRangeDS(Id)
             lvobjTestReport.OpenSubreport("rptSessionData.rpt").Database.Tables("Header").SetDataSource(lvobjSession.Tables("Header"))
