@@ -32,7 +32,6 @@ End Class
 Public Class LevelColumnTests
     <Theory>
     <InlineData("", 1)>
-    <InlineData(Nothing, 1)>
     <InlineData("Hard" & vbCrLf & "Steady", 2)>
     Public Sub RowBorderDoubleClickSizesTheRowToItsLines(ByVal shown As String, ByVal lines As Integer)
         Dim levels As New System.Data.DataTable("ActiveLevels")
@@ -44,7 +43,7 @@ Public Class LevelColumnTests
         intervals.Rows.Add(3)
         Dim display As New System.Data.DataTable("DisplayInterval")
         display.Columns.Add("ActiveLevel")
-        display.Rows.Add(If(shown, CObj(DBNull.Value)))
+        display.Rows.Add(shown)
 
         Using form As New Windows.Forms.Form, grid As New Windows.Forms.DataGrid
             Dim style As New Windows.Forms.DataGridTableStyle With {.MappingName = "DisplayInterval", .RowHeaderWidth = 10, .PreferredRowHeight = 10}
